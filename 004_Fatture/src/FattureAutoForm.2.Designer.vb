@@ -1,0 +1,60 @@
+Partial Class FattureAutoForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents CheckAutoFattEsecuzAnticipata As System.Windows.Forms.CheckBox
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents labDataDa As System.Windows.Forms.Label
+    Friend WithEvents DateTimeDa As System.Windows.Forms.DateTimePicker
+    Friend WithEvents GroupNuoveFattureAuto As System.Windows.Forms.GroupBox
+    Friend WithEvents ComboNuoveScadenze As System.Windows.Forms.ComboBox
+    Friend WithEvents ContextFattureAuto As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents AuftragLöschenMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AlleAufträgeLöschenMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RechnungsdatumÄndernMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PanelNuovaDataEsecuzione As System.Windows.Forms.Panel
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents DateTimeNuovaDataEsecuzione As System.Windows.Forms.DateTimePicker
+    Friend WithEvents butNuovaDataEsecuzioneOk As System.Windows.Forms.Button
+    Friend WithEvents NumericAutoFattMaxGiorniAnti As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents CheckVisualizzaMsgTest As System.Windows.Forms.CheckBox
+    Friend WithEvents butReloadData As System.Windows.Forms.Button
+    Friend WithEvents CheckAutoFattEsecuzInTest As System.Windows.Forms.CheckBox
+    Friend WithEvents RadioFattAutoChiuse As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioFattAutoAperte As System.Windows.Forms.RadioButton
+    Friend WithEvents TabLogFattAuto As System.Windows.Forms.TabPage
+    Friend WithEvents ListBoxLogs As System.Windows.Forms.ListBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents GroupLogsSelect As System.Windows.Forms.GroupBox
+    Friend WithEvents butLoadLogs As System.Windows.Forms.Button
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents RadioProtErrors As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioProtScadTestate As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioProtScadEmesse As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioProtEmesse As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioProtAll As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioProtCustom As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioProtWarnings As System.Windows.Forms.RadioButton
+    Friend WithEvents labDataProtDa As System.Windows.Forms.Label
+    Friend WithEvents DateTimeProtDa As System.Windows.Forms.DateTimePicker
+    Friend WithEvents labDataProtA As System.Windows.Forms.Label
+    Friend WithEvents DateTimeProtA As System.Windows.Forms.DateTimePicker
+    Friend WithEvents RadioProtTestate As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioFattAutoAll As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents butAutoFatthelp As System.Windows.Forms.Button
+    Friend WithEvents PanelHelp As System.Windows.Forms.Panel
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents RadioProtNoPdf As System.Windows.Forms.RadioButton
+    Friend WithEvents labFattAutoDaSalvare As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents NumericRidGiorniDataScadenza As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents GroupImpostRID As System.Windows.Forms.GroupBox
+    Friend WithEvents txbRidRootDirectory As System.Windows.Forms.TextBox
+    Friend WithEvents butRidRootDirOk As System.Windows.Forms.Button
+    Friend WithEvents labRidRootDirectory As System.Windows.Forms.Label
+    Friend WithEvents FolderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
+
+End Class

@@ -1,0 +1,61 @@
+Partial Class FattureForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
+
+    Friend WithEvents DataViewDetail As System.Data.DataView
+    Friend WithEvents LinkLabCliente As System.Windows.Forms.LinkLabel
+    Friend WithEvents txbProvOrig As System.Windows.Forms.TextBox
+    Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents DataGridTextBoxColumn12 As System.Windows.Forms.DataGridTextBoxColumn
+    Friend WithEvents ContextMenuDetail As System.Windows.Forms.ContextMenu
+    Friend WithEvents ToolBarButton8 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton9 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents SqlSelectCommand21 As System.Data.SqlClient.SqlCommand
+    Friend WithEvents daTabAttribConti As System.Data.SqlClient.SqlDataAdapter
+    Friend WithEvents DataGridTextBoxColumn20 As System.Windows.Forms.DataGridTextBoxColumn
+    Friend WithEvents labProv As System.Windows.Forms.Label
+    Friend WithEvents txbProvvigione As System.Windows.Forms.TextBox
+    Friend WithEvents GroupProvvig As System.Windows.Forms.GroupBox
+    Friend WithEvents butChangeProvvig As System.Windows.Forms.Button
+    Friend WithEvents labProvvigInfo As System.Windows.Forms.Label
+    Friend WithEvents butProvvigApplica As System.Windows.Forms.Button
+    Friend WithEvents butProvvigStandard As System.Windows.Forms.Button
+    Friend WithEvents butProvvigCancel As System.Windows.Forms.Button
+    Friend WithEvents labProvvigStandard As System.Windows.Forms.Label
+    Friend WithEvents TabPagamentiBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents FattureDetailTableAdapter1 As Fatture.dsFattureTableAdapters.FattureDetailTableAdapter
+    Friend WithEvents FattureTableAdapter1 As Fatture.dsFattureTableAdapters.FattureTableAdapter
+    Friend WithEvents PartiCliTableAdapter1 As Fatture.dsFattureTableAdapters.PartiCliTableAdapter
+    Friend WithEvents IntraStatTableAdapter1 As Fatture.dsFattureTableAdapters.IntraStatTableAdapter
+    Friend WithEvents ToolBarButton10 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents butAnaSpedizione As System.Windows.Forms.Button
+    Friend WithEvents ToolBarButton11 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton12 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents PacchiListaTableAdapter1 As Fatture.dsFattureTableAdapters.PacchiListaTableAdapter
+    Friend WithEvents MenuRicevutaDaBolla As System.Windows.Forms.MenuItem
+    Friend WithEvents TabPagamentiTableAdapter1 As Fatture.dsFattureTableAdapters.TabPagamentiTableAdapter
+    Friend WithEvents CheckProformaVis As System.Windows.Forms.CheckBox
+    Friend WithEvents pibLogoInsegna As System.Windows.Forms.PictureBox
+    Friend WithEvents ComboInsegnaLayout As System.Windows.Forms.ComboBox
+    Friend WithEvents ImageListInsegna As System.Windows.Forms.ImageList
+    Friend WithEvents txbSpedTel As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents GroupInsegna As System.Windows.Forms.GroupBox
+    Friend WithEvents ComboSpedNaz As System.Windows.Forms.ComboBox
+    Friend WithEvents txbSpedEmail As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents labSpedNaz As System.Windows.Forms.Label
+    Friend WithEvents LinkTestoDoc As System.Windows.Forms.LinkLabel
+    Friend WithEvents PanelTestoDoc As System.Windows.Forms.Panel
+    Friend WithEvents txbTestoDoc As System.Windows.Forms.TextBox
+    Friend WithEvents MenuFattDaOrdineOfferta As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuProformaDaOrdineOfferta As System.Windows.Forms.MenuItem
+    Friend WithEvents OfferteTableAdapter1 As Fatture.dsFattureTableAdapters.OfferteTableAdapter
+    Friend WithEvents OrdiniTableAdapter1 As Fatture.dsFattureTableAdapters.OrdiniTableAdapter
+    Friend WithEvents MenuRicevutaDaOrdineOfferta As System.Windows.Forms.MenuItem
+    Friend WithEvents DataGridBoolColumn2 As System.Windows.Forms.DataGridBoolColumn
+    Friend WithEvents MenuFatturaElettronica As System.Windows.Forms.MenuItem
+    Friend WithEvents ToolBarButton13 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents labOSS As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,65 @@
+Partial Class OrdiniStampa
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents daOrdini As System.Data.SqlClient.SqlDataAdapter
+    Friend WithEvents SqlConn As System.Data.SqlClient.SqlConnection
+    Friend WithEvents daOrdiniDetail As System.Data.SqlClient.SqlDataAdapter
+    Friend WithEvents daClienti As System.Data.SqlClient.SqlDataAdapter
+    Friend WithEvents GroupOptions As System.Windows.Forms.GroupBox
+    Friend WithEvents CheckCliente As System.Windows.Forms.CheckBox
+    Friend WithEvents RadioEvaso As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioPreparato As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioDaEvadere As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioAll As System.Windows.Forms.RadioButton
+    Friend WithEvents DataViewOrdini As System.Data.DataView
+    Friend WithEvents DataGridTableStyle1 As System.Windows.Forms.DataGridTableStyle
+    Friend WithEvents DataGridTextBoxColumn1 As DataGridNoActiveCellColumn
+    Friend WithEvents DataGridTextBoxColumn2 As DataGridNoActiveCellColumn
+    Friend WithEvents DataGridTextBoxColumn3 As DataGridNoActiveCellColumn
+    Friend WithEvents DataGridTextBoxColumn4 As DataGridNoActiveCellColumn
+    Friend WithEvents DataGridTextBoxColumn5 As DataGridNoActiveCellColumn
+    Friend WithEvents DataGridTextBoxColumn6 As DataGridNoActiveCellColumn
+    Friend WithEvents DataGridTextBoxColumn7 As System.Windows.Forms.DataGridTextBoxColumn
+    Friend WithEvents DataGridBoolColumn1 As System.Windows.Forms.DataGridBoolColumn
+    Friend WithEvents DataGridBoolColumn2 As System.Windows.Forms.DataGridBoolColumn
+    Friend WithEvents DataGridTextBoxColumn8 As System.Windows.Forms.DataGridTextBoxColumn
+    Friend WithEvents DataGridTextBoxColumn9 As System.Windows.Forms.DataGridTextBoxColumn
+    Friend WithEvents DataGridTextBoxColumn10 As System.Windows.Forms.DataGridTextBoxColumn
+    Friend WithEvents DataGridTextBoxColumn11 As System.Windows.Forms.DataGridTextBoxColumn
+    Friend WithEvents DataViewOrdiniDetail As System.Data.DataView
+    Friend WithEvents DataGridTableStyle2 As System.Windows.Forms.DataGridTableStyle
+    Friend WithEvents DataGridTextBoxColumn12 As System.Windows.Forms.DataGridTextBoxColumn
+    Friend WithEvents DataGridTextBoxColumn13 As System.Windows.Forms.DataGridTextBoxColumn
+    Friend WithEvents DataGridTextBoxColumn14 As System.Windows.Forms.DataGridTextBoxColumn
+    Friend WithEvents DataGridTextBoxColumn15 As System.Windows.Forms.DataGridTextBoxColumn
+    Friend WithEvents DataGridTextBoxColumn16 As System.Windows.Forms.DataGridTextBoxColumn
+    Friend WithEvents DataGridTextBoxColumn17 As System.Windows.Forms.DataGridTextBoxColumn
+    Friend WithEvents DataGridTextBoxColumn18 As System.Windows.Forms.DataGridTextBoxColumn
+    Friend WithEvents DataGridTextBoxColumn19 As System.Windows.Forms.DataGridTextBoxColumn
+    Friend WithEvents DataGridTextBoxColumn20 As System.Windows.Forms.DataGridTextBoxColumn
+    Friend WithEvents DataGridTextBoxColumn21 As System.Windows.Forms.DataGridTextBoxColumn
+    Friend WithEvents DataGridTextBoxColumn22 As System.Windows.Forms.DataGridTextBoxColumn
+    Friend WithEvents DataGridTextBoxColumn23 As System.Windows.Forms.DataGridTextBoxColumn
+    Friend WithEvents DataGridOrdini As System.Windows.Forms.DataGrid
+    Friend WithEvents butStampa As System.Windows.Forms.Button
+    Friend WithEvents ContextMenuOrdini As System.Windows.Forms.ContextMenu
+    Friend WithEvents butPageSetup As System.Windows.Forms.Button
+    Friend WithEvents FontDialog1 As System.Windows.Forms.FontDialog
+    Friend WithEvents GroupSetupPage As System.Windows.Forms.GroupBox
+    Friend WithEvents butFontSetup As System.Windows.Forms.Button
+    Friend WithEvents GroupPrtOptions As System.Windows.Forms.GroupBox
+    Friend WithEvents CheckLogoDitta As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckCliOnlyName As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckCliPosBusta As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupTipoOrdine As System.Windows.Forms.GroupBox
+    Friend WithEvents RadioOrdineCliente As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioRimanenzaCliente As System.Windows.Forms.RadioButton
+    Friend WithEvents butPreview As System.Windows.Forms.Button
+    Friend WithEvents SqlSelectCommand1 As System.Data.SqlClient.SqlCommand
+    Friend WithEvents DsOrdini1 As dsOrdini
+    Friend WithEvents daTabPorto As System.Data.SqlClient.SqlDataAdapter
+    Friend WithEvents SqlSelectCommand4 As System.Data.SqlClient.SqlCommand
+    Friend WithEvents daTabPagamenti As System.Data.SqlClient.SqlDataAdapter
+    Friend WithEvents SqlSelectCommand5 As System.Data.SqlClient.SqlCommand
+
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class PackageListForm
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,63 @@
+Imports System.Data.SqlClient
+Partial Class PrezziForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents SqlConn As System.Data.SqlClient.SqlConnection
+    Friend WithEvents daListePrezzi As System.Data.SqlClient.SqlDataAdapter
+    Friend WithEvents DsPrezzi1 As Prezzi.dsPrezzi
+    Friend WithEvents OpenFileImage As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents PrintPreviewDialog1 As System.Windows.Forms.PrintPreviewDialog
+    Friend WithEvents ImageSmallPrez As System.Windows.Forms.ImageList
+    Friend WithEvents ImageLargePrez As System.Windows.Forms.ImageList
+    Friend WithEvents ImageBut As System.Windows.Forms.ImageList
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPrezzi As System.Windows.Forms.TabPage
+    Friend WithEvents TabListini As System.Windows.Forms.TabPage
+    Friend WithEvents GroupPrezzi As System.Windows.Forms.GroupBox
+    Friend WithEvents butSelGrupOK As System.Windows.Forms.Button
+    Friend WithEvents ComboMisura As System.Windows.Forms.ComboBox
+    Friend WithEvents ComboProdCat As System.Windows.Forms.ComboBox
+    Friend WithEvents ListViewMod As System.Windows.Forms.ListView
+    Friend WithEvents GroupOptions As System.Windows.Forms.GroupBox
+    Friend WithEvents pibFoto As System.Windows.Forms.PictureBox
+    Friend WithEvents DataGridViewPrez As System.Windows.Forms.DataGrid
+    Friend WithEvents ChkListListePrezzi As System.Windows.Forms.CheckedListBox
+    Friend WithEvents ChkListLingua As System.Windows.Forms.CheckedListBox
+    Friend WithEvents ChkListAnno As System.Windows.Forms.CheckedListBox
+    Friend WithEvents daArtDetail As System.Data.SqlClient.SqlDataAdapter
+    Friend WithEvents SqlSelectCommand6 As System.Data.SqlClient.SqlCommand
+    Friend WithEvents labLief As System.Windows.Forms.Label
+    Friend WithEvents labProdCat As System.Windows.Forms.Label
+    Friend WithEvents daFornitori As System.Data.SqlClient.SqlDataAdapter
+    Friend WithEvents SqlSelectCommand7 As System.Data.SqlClient.SqlCommand
+    Friend WithEvents ComboFornitore As System.Windows.Forms.ComboBox
+    Friend WithEvents chkCompoPrezzo0 As System.Windows.Forms.CheckBox
+    Friend WithEvents butPrtPriceList As System.Windows.Forms.Button
+    Friend WithEvents butPrtPriceSheet As System.Windows.Forms.Button
+    Friend WithEvents DataGridTableStyle2 As System.Windows.Forms.DataGridTableStyle
+    Friend WithEvents butPageSetupPriceSheet As System.Windows.Forms.Button
+    Friend WithEvents PrintDialog1 As System.Windows.Forms.PrintDialog
+    Friend WithEvents butPreviewPriceList As System.Windows.Forms.Button
+    Friend WithEvents butPreviewPriceSheet As System.Windows.Forms.Button
+    Friend WithEvents labDefImaColor As System.Windows.Forms.Label
+    Friend WithEvents ComboGruppo As System.Windows.Forms.ComboBox
+    Friend WithEvents ComboDefImaColor As System.Windows.Forms.ComboBox
+    Friend WithEvents daColori As System.Data.SqlClient.SqlDataAdapter
+    Friend WithEvents SqlSelectCommand10 As System.Data.SqlClient.SqlCommand
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents labSelGruppo As System.Windows.Forms.Label
+    Friend WithEvents daTabArtGruppi As System.Data.SqlClient.SqlDataAdapter
+    Friend WithEvents SqlSelectCommand2 As System.Data.SqlClient.SqlCommand
+    Friend WithEvents daSelArt As System.Data.SqlClient.SqlDataAdapter
+    Friend WithEvents SqlSelectCommand5 As System.Data.SqlClient.SqlCommand
+    Friend WithEvents DataViewGruppi As System.Data.DataView
+    Friend WithEvents butImageLargePrez As System.Windows.Forms.Button
+    Friend WithEvents butImageSmallPrez As System.Windows.Forms.Button
+    Friend WithEvents labResolution As System.Windows.Forms.Label
+    Friend WithEvents ComboResolution As System.Windows.Forms.ComboBox
+    Friend WithEvents daListini As System.Data.SqlClient.SqlDataAdapter
+    Friend WithEvents SqlSelectCommand4 As System.Data.SqlClient.SqlCommand
+    Friend WithEvents daListiniDetail As System.Data.SqlClient.SqlDataAdapter
+    Friend WithEvents butListiniDetail As System.Windows.Forms.Button
+    Friend WithEvents butListini As System.Windows.Forms.Button
+End Class

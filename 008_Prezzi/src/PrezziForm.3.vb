@@ -1,0 +1,3 @@
+Partial Public Class PrezziForm : Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class StatDocForm
+    Inherits System.Windows.Forms.Form
+
+End Class
