@@ -498,8 +498,8 @@ Partial Class AltriImport
         '
         'SqlInsertCommand1
         '
-        Me.SqlInsertCommand1.CommandText = "INSERT INTO [ImportColori] ([ImportColore], [ColID], [ColIDDesc], [Selez], [Betv" & _
-            "erID], [ForID]) VALUES (@ImportColore, @ColID, @ColIDDesc, @Selez, @IxsatraID, @F" & _
+        Me.SqlInsertCommand1.CommandText = "INSERT INTO [ImportColori] ([ImportColore], [ColID], [ColIDDesc], [Selez], [Ixsa" & _
+            "traID], [ForID]) VALUES (@ImportColore, @ColID, @ColIDDesc, @Selez, @IxsatraID, @F" & _
             "orID)"
         Me.SqlInsertCommand1.Connection = Me.SqlConn
         Me.SqlInsertCommand1.Parameters.AddRange(New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@ImportColore", System.Data.SqlDbType.NVarChar, 0, "ImportColore"), New System.Data.SqlClient.SqlParameter("@ColID", System.Data.SqlDbType.NVarChar, 0, "ColID"), New System.Data.SqlClient.SqlParameter("@ColIDDesc", System.Data.SqlDbType.NVarChar, 0, "ColIDDesc"), New System.Data.SqlClient.SqlParameter("@Selez", System.Data.SqlDbType.Bit, 0, "Selez"), New System.Data.SqlClient.SqlParameter("@IxsatraID", System.Data.SqlDbType.Int, 0, "IxsatraID"), New System.Data.SqlClient.SqlParameter("@ForID", System.Data.SqlDbType.Int, 0, "ForID")})
@@ -524,6 +524,8 @@ Partial Class AltriImport
         'ImageList1
         '
         Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        ' The image strip is not in the repository: blank images stand in for it, so that the key names below have their images.
+        If Me.ImageList1.Images.Count = 0 Then Me.ImageList1.Images.AddRange(Enumerable.Repeat(Of Image)(New Bitmap(24, 24), 1).ToArray())
         Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
         Me.ImageList1.Images.SetKeyName(0, "Cancella_24.png")
         '

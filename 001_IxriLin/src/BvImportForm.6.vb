@@ -15,7 +15,7 @@ Partial Public Class BvImportForm
     ''' and the German error text otherwise. HashImpModID maps each source ModelID to the code used
     ''' in the database.
     ''' </summary>
-    Private Function CreaTableEntriesFromElriren(ByVal drExp As DataRow, _
+    Private Function CreaTableEntriesFromSimoart(ByVal drExp As DataRow, _
                                                  ByRef HashImpModID As Hashtable) As String
         Dim MessaggioErrore As String
         Dim r As DataRow

@@ -37,7 +37,7 @@ Partial Class BvImportForm
         Me.DataGridTableStyle4 = New System.Windows.Forms.DataGridTableStyle()
         Me.DataGridTextBoxColumn6 = New System.Windows.Forms.DataGridTextBoxColumn()
         Me.DataGridTextBoxColumn17 = New System.Windows.Forms.DataGridTextBoxColumn()
-        Me.DataGridComboBoxColumn1 = New ControlsSimosoft.DataGridComboBoxColumn()
+        Me.DataGridComboBoxColumn1 = New ControlsDorribex.DataGridComboBoxColumn()
         Me.DataGridBoolColumn1 = New System.Windows.Forms.DataGridBoolColumn()
         Me.DataGridTextBoxColumn2 = New System.Windows.Forms.DataGridTextBoxColumn()
         Me.DataGridArt = New System.Windows.Forms.DataGrid()
@@ -68,7 +68,7 @@ Partial Class BvImportForm
         Me.DataViewMod = New System.Data.DataView()
         Me.DataGridTableStyle1 = New System.Windows.Forms.DataGridTableStyle()
         Me.DataGridTextBoxColumn1 = New System.Windows.Forms.DataGridTextBoxColumn()
-        Me.DataGridComboBoxColumn3 = New ControlsSimosoft.DataGridComboBoxColumn()
+        Me.DataGridComboBoxColumn3 = New ControlsDorribex.DataGridComboBoxColumn()
         Me.DataGridTextBoxColumn29 = New System.Windows.Forms.DataGridTextBoxColumn()
         Me.DataGridTextBoxColumn3 = New System.Windows.Forms.DataGridTextBoxColumn()
         Me.DataGridTextBoxColumn15 = New System.Windows.Forms.DataGridTextBoxColumn()
@@ -174,7 +174,7 @@ Partial Class BvImportForm
         Me.DataViewImportGruppi = New System.Data.DataView()
         Me.DataGridTableStyle5 = New System.Windows.Forms.DataGridTableStyle()
         Me.DataGridTextBoxColumn25 = New System.Windows.Forms.DataGridTextBoxColumn()
-        Me.DataGridComboBoxColumn2 = New ControlsSimosoft.DataGridComboBoxColumn()
+        Me.DataGridComboBoxColumn2 = New ControlsDorribex.DataGridComboBoxColumn()
         Me.DataGridBoolColumn2 = New System.Windows.Forms.DataGridBoolColumn()
         Me.GroupMisure = New System.Windows.Forms.GroupBox()
         Me.daImportColori = New System.Data.SqlClient.SqlDataAdapter()
@@ -1328,6 +1328,8 @@ Partial Class BvImportForm
         'ImageTools
         '
         Me.ImageTools.ImageStream = CType(resources.GetObject("ImageTools.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        ' The image strip is not in the repository: blank images stand in for it, so that the key names below have their images.
+        If Me.ImageTools.Images.Count = 0 Then Me.ImageTools.Images.AddRange(Enumerable.Repeat(Of Image)(New Bitmap(24, 24), 17).ToArray())
         Me.ImageTools.TransparentColor = System.Drawing.Color.Transparent
         Me.ImageTools.Images.SetKeyName(0, "Simoart_24.png")
         Me.ImageTools.Images.SetKeyName(1, "")

@@ -137,7 +137,6 @@ Partial Class EmailDocForm
         Me.NominativiABindingSource.DataMember = "NominativiA"
         Me.NominativiABindingSource.DataSource = Me.DsEmail1
         Me.NominativiABindingSource.Filter = ""
-        Me.NominativiABindingSource.Sort = "RagioneSoc"
         '
         'DsEmail1
         '
@@ -501,6 +500,8 @@ Partial Class EmailDocForm
         Me.GroupSeleziona.PerformLayout()
         CType(Me.NominativiABindingSource, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.DsEmail1, System.ComponentModel.ISupportInitialize).EndInit()
+        ' The sorts are set once the binding sources are bound: Mono's BindingSource rejects a sort before.
+        Me.NominativiABindingSource.Sort = "RagioneSoc"
         CType(Me.TabCauPartiBindingSource, System.ComponentModel.ISupportInitialize).EndInit()
         Me.GroupEmailList.ResumeLayout(False)
         Me.PanelEmailDetail.ResumeLayout(False)

@@ -18,6 +18,7 @@ Partial Public Class OfferteForm
     Private IsNewArtItem As Boolean
     Private TblMisure As DataTable
     Private TblColori As DataTable
+    Private TblProdCat As DataTable
     Private DistributorListino As String
     Private CambioPerDiffValutaListe As Decimal
 
@@ -242,7 +243,7 @@ Partial Public Class OfferteForm
     ''' Picking the AllCategorie entry removes the group filter. Otherwise the filter column is
     ''' "Prod" followed by the language code.
     ''' </summary>
-    Private Sub ComboProdCat_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ComboProdCat_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboProdCat.SelectedIndexChanged
         If Me.ComboProdCat.SelectedValue > "" Then
             Dim Filter As String
             If Me.ComboProdCat.SelectedValue <> Me.AllCategorie Then
@@ -257,7 +258,7 @@ Partial Public Class OfferteForm
 
     End Sub
 
-    Private Sub ComboGruppo_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ComboGruppo_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboGruppo.SelectedIndexChanged
         If Not Me.ComboGruppo.SelectedValue Is Nothing Then
             Me.LoadGruppo()
         End If
@@ -342,7 +343,7 @@ Partial Public Class OfferteForm
 
 #End Region
 
-    Private Sub butSelArtOK_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub butSelArtOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles butSelArtOK.Click
         Me.ListViewArt.Items.Clear()
         Me.ImageSmall.Images.Clear()
         Me.ImageLarge.Images.Clear()
@@ -450,7 +451,7 @@ Partial Public Class OfferteForm
     ''' Runs off the UI thread, reading SelArt and appending to the image lists. The lists stay
     ''' detached from ListViewArt until RunWorkerCompleted.
     ''' </summary>
-    Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         Dim Arr As ArrayList = e.Argument
         Dim NoBildIma As Bitmap = Bitmap.FromFile(Me.NoBild)
 
@@ -467,7 +468,7 @@ Partial Public Class OfferteForm
         Arr = Nothing
     End Sub
 
-    Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         Me.ListViewArt.LargeImageList = Me.ImageLarge
         Me.ListViewArt.SmallImageList = Me.ImageSmall
         Me.butSelArtOK.Enabled = True
@@ -523,15 +524,15 @@ Partial Public Class OfferteForm
         Me.pibFoto.Image = Bitmap.FromFile(Me.NoBild)
     End Sub
 
-    Private Sub butLVDetail_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub butLVDetail_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles butLVDetail.Click
         Me.ListViewArt.View = View.Details
     End Sub
 
-    Private Sub butLVImageLarge_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub butLVImageLarge_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles butLVImageLarge.Click
         Me.ListViewArt.View = View.LargeIcon
     End Sub
 
-    Private Sub ListViewArt_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ListViewArt_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListViewArt.MouseClick
 
         If Me.ListViewArt.SelectedItems.Count > 0 AndAlso _
            Not Me.OfferteDetailBindingSource.Current Is Nothing Then

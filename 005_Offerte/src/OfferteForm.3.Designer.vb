@@ -35,7 +35,7 @@ Partial Class OfferteForm
     Friend WithEvents ComboAgente As System.Windows.Forms.ComboBox
     Friend WithEvents ComboOperatore As System.Windows.Forms.ComboBox
 
-    Public Structure SimoMessages
+    Public Structure BelvevikMessages
         Public ErrInOfferte As String
         Public ErrInOfferteDetail As String
         Public ErrInOfferteDetailCaption As String

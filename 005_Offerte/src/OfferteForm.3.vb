@@ -13,7 +13,7 @@ Partial Public Class OfferteForm
 
     Friend WithEvents BelvevikNumPad1 As ControlsDorribex.BelvevikNumPad
 
-    Private Sub ListViewArt_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ListViewArt_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListViewArt.SelectedIndexChanged
         If ListViewArt.SelectedItems.Count > 0 Then
             IsNewArtItem = True
             Dim ArtItem As ListViewItem = ListViewArt.SelectedItems(0)

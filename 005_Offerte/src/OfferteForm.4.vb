@@ -12,7 +12,6 @@ Imports System.Net.Mail
 Partial Public Class OfferteForm
     Inherits System.Windows.Forms.Form
 
-    Const LASTDETAILCOL As Int32 = 12
     Dim TblCopiaRighe As DataTable
 
     ''' <summary>
@@ -410,7 +409,7 @@ Partial Public Class OfferteForm
     ''' The toolbar follows the grid's enabled state. Paste is enabled only after rows have been
     ''' copied into TblCopiaRighe.
     ''' </summary>
-    Private Sub DataGridOfferteDetail_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DataGridOfferteDetail_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridOfferteDetail.EnabledChanged
 
         If DataGridOfferteDetail.Enabled Then
             ToolStripButCopia.Enabled = True

@@ -40,7 +40,7 @@ Partial Public Class OfferteForm
     '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
     '''''''''''''''''''''''' DATAGRID OFFERTE DETAIL CHANGED ''''''''''''''''
     '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-    Private Sub DataGridOfferteDetail_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DataGridOfferteDetail_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridOfferteDetail.CurrentCellChanged
 
         If DataGridOfferteDetail.CurrentRowIndex > -1 Then
 
@@ -419,7 +419,7 @@ Partial Public Class OfferteForm
     '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
     ''''''''''''''' SCONTO GLOBALE APPLICATO A TUTTE LE RIGHE ''''''''''''''
     '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-    Private Sub txbSconto_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub txbSconto_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txbSconto.Validating
 
         ' Cancelling keeps focus in the box until the text is numeric, and SaveSconto is left
         ' unchanged.
@@ -461,7 +461,7 @@ Partial Public Class OfferteForm
     '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
     ''''''''''''''''''''''''''''''''''''' TESTO DOCUMENTO ''''''''''''''''''
     ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-    Private Sub LinkTestoDoc_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub LinkTestoDoc_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkTestoDoc.LinkClicked
         ShowTestoDoc(Nothing)
     End Sub
 
@@ -518,7 +518,7 @@ Partial Public Class OfferteForm
     '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
     ''''''''''''''''''' TOOLTIP VOCI MAGAZZINO DA GRID DETAIL ''''''''''''''
     '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-    Private Sub DataGridOfferteDetail_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub DataGridOfferteDetail_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridOfferteDetail.MouseMove
         Dim g As DataGrid = DataGridOfferteDetail
         Dim hti As DataGrid.HitTestInfo = g.HitTest(New Point(e.X, e.Y))
         If MagActive Then
@@ -539,7 +539,7 @@ Partial Public Class OfferteForm
         End If
     End Sub
 
-    Private Sub SetToolTipChanged(ByVal MyToolTyp As ToolTip, ByVal g As Control, ByVal Msg As String)
+    Private Sub SetToolTipChanged(ByVal MyToolTyp As ToolTip, ByVal g As System.Windows.Forms.Control, ByVal Msg As String)
         ' The tooltip is set only when its text changes, not on every mouse move.
         If String.Compare(MyToolTyp.GetToolTip(g), Msg) <> 0 Then
             MyToolTyp.SetToolTip(g, Msg)

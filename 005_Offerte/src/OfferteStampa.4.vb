@@ -251,7 +251,7 @@ Partial Public Class OfferteStampa
             Next
 
             ' AGGIUNTO CODICE ARTICOLO
-            Dim dv As DataRow = Me.DsOfferte1.Tables("OfferteDetail").Rows(Me.CurrRowDetail)
+            Dim dv As DataRowView = CurrRowDetailView
             Dim sep_str As String = "/"
             Dim print_code As Boolean = Not New Config.CodControl(CStr(CurrRowDetailView("CodControl"))).CodTesto
             Dim print_delete_line As Boolean = New Config.CodControl(CStr(CurrRowDetailView("CodControl"))).CancArticolo

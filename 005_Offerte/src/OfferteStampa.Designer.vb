@@ -559,8 +559,8 @@ Partial Class OfferteStampa
         '
         'FKOfferteDetailOfferteBindingSource
         '
-        Me.FKOfferteDetailOfferteBindingSource.DataMember = "FK_OfferteDetail_Offerte"
         Me.FKOfferteDetailOfferteBindingSource.DataSource = Me.OfferteBindingSource
+        Me.FKOfferteDetailOfferteBindingSource.DataMember = "FK_OfferteDetail_Offerte"
         '
         'OfferteDetailBindingSource
         '

@@ -521,7 +521,6 @@ Partial Class PackageListForm
         '
         Me.FattureBindingSource.DataMember = "Fatture"
         Me.FattureBindingSource.DataSource = Me.DsPackageList1
-        Me.FattureBindingSource.Sort = "Data"
         '
         'GroupSelData
         '
@@ -863,7 +862,6 @@ Partial Class PackageListForm
         '
         Me.BolleBindingSource.DataMember = "Bolle"
         Me.BolleBindingSource.DataSource = Me.DsPackageList1
-        Me.BolleBindingSource.Sort = "Data"
         '
         'ComboVettoreDoc
         '
@@ -980,7 +978,6 @@ Partial Class PackageListForm
         '
         Me.FattureBindingSource1.DataMember = "Fatture"
         Me.FattureBindingSource1.DataSource = Me.DsPackageList1
-        Me.FattureBindingSource1.Sort = "Numero"
         '
         'BollaIDPackListTextBoxColumn
         '
@@ -999,7 +996,6 @@ Partial Class PackageListForm
         '
         Me.BolleBindingSource1.DataMember = "Bolle"
         Me.BolleBindingSource1.DataSource = Me.DsPackageList1
-        Me.BolleBindingSource1.Sort = "ID"
         '
         'PesoDataGridViewTextBoxColumn1
         '
@@ -1380,6 +1376,8 @@ Partial Class PackageListForm
         CType(Me.PacchiListaBindingSource1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ContextMenuFatture.ResumeLayout(False)
         CType(Me.FattureBindingSource, System.ComponentModel.ISupportInitialize).EndInit()
+        ' The sorts are set once the binding sources are bound: Mono's BindingSource rejects a sort before.
+        Me.FattureBindingSource.Sort = "Data"
         Me.GroupSelData.ResumeLayout(False)
         Me.GroupSelData.PerformLayout()
         Me.TabControl1.ResumeLayout(False)
@@ -1387,11 +1385,14 @@ Partial Class PackageListForm
         Me.TabSeleziona.PerformLayout()
         CType(Me.DataGridVBolle, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.BolleBindingSource, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.BolleBindingSource.Sort = "Data"
         Me.TabPackageList.ResumeLayout(False)
         CType(Me.DataGridVPackList, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.ClientiBindingSource, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.FattureBindingSource1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.FattureBindingSource1.Sort = "Numero"
         CType(Me.BolleBindingSource1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.BolleBindingSource1.Sort = "ID"
         CType(Me.PacchiListaBindingSource, System.ComponentModel.ISupportInitialize).EndInit()
         Me.GroupSelezPackList.ResumeLayout(False)
         Me.GroupSelezPackList.PerformLayout()

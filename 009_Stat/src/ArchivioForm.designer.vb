@@ -1126,7 +1126,6 @@ Partial Class ArchivioForm
         Me.SelArchivioBindingSource.AllowNew = False
         Me.SelArchivioBindingSource.DataMember = "SelArchivio"
         Me.SelArchivioBindingSource.DataSource = Me.DsStat1
-        Me.SelArchivioBindingSource.Sort = "DataDoc, NumDoc"
         '
         'TabControl1
         '
@@ -1355,7 +1354,6 @@ Partial Class ArchivioForm
         '
         Me.SelArcClientiBindingSource.DataMember = "SelArcClienti"
         Me.SelArcClientiBindingSource.DataSource = Me.DsStat1
-        Me.SelArcClientiBindingSource.Sort = "RagioneSoc, ModID, MisID, ColID"
         '
         'PanelTotaliClienti
         '
@@ -2025,7 +2023,6 @@ Partial Class ArchivioForm
         '
         Me.SelArcArticoliBindingSource.DataMember = "SelArcArticoli"
         Me.SelArcArticoliBindingSource.DataSource = Me.DsStat1
-        Me.SelArcArticoliBindingSource.Sort = "QuantitaA0 DESC"
         '
         'PanelTotaliArticoli
         '
@@ -2820,11 +2817,13 @@ Partial Class ArchivioForm
         Me.PanelTotaliGen.ResumeLayout(False)
         CType(Me.DataGridViewArchivio, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.SelArchivioBindingSource, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.SelArchivioBindingSource.Sort = "DataDoc, NumDoc"
         Me.TabControl1.ResumeLayout(False)
         Me.TabPageClienti.ResumeLayout(False)
         Me.GroupClienti.ResumeLayout(False)
         CType(Me.DataGridViewClienti, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.SelArcClientiBindingSource, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.SelArcClientiBindingSource.Sort = "RagioneSoc, ModID, MisID, ColID"
         Me.PanelTotaliClienti.ResumeLayout(False)
         Me.GroupOpzioniClienti.ResumeLayout(False)
         Me.GroupSubOpzioniClienti.ResumeLayout(False)
@@ -2838,6 +2837,7 @@ Partial Class ArchivioForm
         Me.GroupArticoli.ResumeLayout(False)
         CType(Me.DataGridViewArticoli, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.SelArcArticoliBindingSource, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.SelArcArticoliBindingSource.Sort = "QuantitaA0 DESC"
         Me.PanelTotaliArticoli.ResumeLayout(False)
         Me.GroupOpzioniArticoli.ResumeLayout(False)
         Me.GroupOpzioniArticoli.PerformLayout()

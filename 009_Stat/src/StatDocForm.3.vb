@@ -455,8 +455,8 @@ Partial Public Class StatDocForm
     ''' <summary>
     ''' Only direct children of aControl are visited. Scroll bars nested deeper are not re-enabled.
     ''' </summary>
-    Private Sub SetScrollBarEnable(ByVal aControl As Control)
-        Dim ctl As Control
+    Private Sub SetScrollBarEnable(ByVal aControl As System.Windows.Forms.Control)
+        Dim ctl As System.Windows.Forms.Control
 
         For Each ctl In aControl.Controls
             'quando la couleur des barres de défilement des DataGrid

@@ -213,7 +213,7 @@ Partial Public Class StatDocForm
 
     End Sub
 
-    Private Sub ComboCliente_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboCliente_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboCliente.SelectedIndexChanged
         If Not IsLoading And
             ComboCliente.SelectedIndex > -1 Then
 
@@ -233,44 +233,44 @@ Partial Public Class StatDocForm
         End If
     End Sub
 
-    Private Sub ComboFornitore_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboFornitore_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboFornitore.SelectedIndexChanged
         FilterChanged()
     End Sub
 
-    Private Sub ComboAgente_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboAgente_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboAgente.SelectedIndexChanged
         FilterChanged()
     End Sub
 
-    Private Sub ComboNazioneCli_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboNazioneCli_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboNazioneCli.SelectedIndexChanged
         FilterChanged()
     End Sub
 
-    Private Sub ComboGruppo_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboGruppo_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboGruppo.SelectedIndexChanged
         FilterChanged()
     End Sub
 
 
-    Private Sub txbModID_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txbModID_TextChanged(sender As Object, e As EventArgs) Handles txbModID.TextChanged
         FilterChanged()
     End Sub
 
-    Private Sub txbMisID_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txbMisID_TextChanged(sender As Object, e As EventArgs) Handles txbMisID.TextChanged
         FilterChanged()
     End Sub
 
-    Private Sub txbColID_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txbColID_TextChanged(sender As Object, e As EventArgs) Handles txbColID.TextChanged
         FilterChanged()
     End Sub
 
-    Private Sub txbDescUnica_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txbDescUnica_TextChanged(sender As Object, e As EventArgs) Handles txbDescUnica.TextChanged
         FilterChanged()
     End Sub
 
-    Private Sub RadioAll_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub RadioAll_CheckedChanged(sender As Object, e As EventArgs) Handles RadioAll.CheckedChanged
         FilterChanged()
     End Sub
 
-    Private Sub RadioDaEvadere_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub RadioDaEvadere_CheckedChanged(sender As Object, e As EventArgs) Handles RadioDaEvadere.CheckedChanged
         FilterChanged()
     End Sub
 
@@ -278,7 +278,7 @@ Partial Public Class StatDocForm
         FilterChanged()
     End Sub
 
-    Private Sub RadioEvaso_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub RadioEvaso_CheckedChanged(sender As Object, e As EventArgs) Handles RadioEvaso.CheckedChanged
         FilterChanged()
     End Sub
 
@@ -287,7 +287,7 @@ Partial Public Class StatDocForm
     End Sub
 
 
-    Private Sub CheckPerCliente_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckPerCliente_CheckedChanged(sender As Object, e As EventArgs) Handles CheckPerCliente.CheckedChanged
         SetDGDetailSort()
     End Sub
 
@@ -350,7 +350,7 @@ Partial Public Class StatDocForm
     End Sub
 
 
-    Private Sub PrintDoc_BeginPrint(sender As Object, e As PrintEventArgs)
+    Private Sub PrintDoc_BeginPrint(sender As Object, e As PrintEventArgs) Handles PrintDoc.BeginPrint
 
         ' Starts a print run from the first row with no customer or order carried over from an
         ' earlier run.
@@ -368,7 +368,7 @@ Partial Public Class StatDocForm
 
     End Sub
 
-    Private Sub PrintDoc_PrintPage(sender As Object, e As PrintPageEventArgs)
+    Private Sub PrintDoc_PrintPage(sender As Object, e As PrintPageEventArgs) Handles PrintDoc.PrintPage
         ' Document units are 1/300 inch while MarginBounds is in hundredths of an inch, so every
         ' margin value is multiplied by 3 (a left margin of 100 becomes 300 units).
         e.Graphics.PageUnit = GraphicsUnit.Document

@@ -444,7 +444,7 @@ Partial Public Class StatDocForm
 
 #Region " Buttons/Menu "
 
-    Private Sub butSelPeriodoOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub butSelPeriodoOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butSelPeriodoOk.Click
         Me.butAbort.Enabled = True
         LoadData()
     End Sub
@@ -508,7 +508,7 @@ Partial Public Class StatDocForm
         End Try
     End Sub
 
-    Private Sub butEndQuery_Click(sender As Object, e As EventArgs)
+    Private Sub butEndQuery_Click(sender As Object, e As EventArgs) Handles butEndQuery.Click
         SetupControlsEnableState(False)
         GroupPeriodo.Enabled = True
         butAbort.Enabled = False
@@ -613,7 +613,7 @@ Partial Public Class StatDocForm
         frmArchivio.Show()
     End Sub
 
-    Private Sub MenuExcelexport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuExcelexport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuExcelexport.Click
         Cursor.Current = Cursors.WaitCursor
         Dim frmStatArc As New StatArcForm
         frmStatArc.Show()

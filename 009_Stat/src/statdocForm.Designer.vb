@@ -900,13 +900,6 @@ Partial Class StatDocForm
         '
         Me.ImageTools.ImageStream = CType(resources.GetObject("ImageTools.ImageStream"), System.Windows.Forms.ImageListStreamer)
         Me.ImageTools.TransparentColor = System.Drawing.Color.Transparent
-        Me.ImageTools.Images.SetKeyName(0, "Mostra_24.png")
-        Me.ImageTools.Images.SetKeyName(1, "Stampa_24.png")
-        Me.ImageTools.Images.SetKeyName(2, "Fine_24.png")
-        Me.ImageTools.Images.SetKeyName(3, "")
-        Me.ImageTools.Images.SetKeyName(4, "")
-        Me.ImageTools.Images.SetKeyName(5, "")
-        Me.ImageTools.Images.SetKeyName(6, "")
         '
         'DataGridFattureDetail
         '

@@ -1,0 +1,627 @@
+-- Database of the program: plain T-SQL as SQL Server takes it (each statement ends with a GO line).
+-- The SQL Server stand-in (stubs/SqlServer) creates each catalog from this file, then db/data.sql.
+
+-- Shared master tables (customers, suppliers, articles, prices, lookup tables)
+
+CREATE TABLE [dbo].[Clienti] (
+    [ID] int IDENTITY(1,1) NOT NULL,
+    [DittaID] nvarchar(10) NOT NULL DEFAULT (N''),
+    [Piva] nvarchar(16) NOT NULL DEFAULT (N''),
+    [RagioneSoc] nvarchar(70) NOT NULL,
+    [Cognome] nvarchar(50) NULL,
+    [Nome] nvarchar(50) NULL,
+    [Indirizzo] nvarchar(50) NULL,
+    [Localita] nvarchar(50) NULL,
+    [Cap] nvarchar(10) NULL,
+    [Provincia] nvarchar(10) NULL,
+    [Nazione] nvarchar(30) NULL,
+    [Intestazione] nvarchar(30) NULL,
+    [Lingua] nchar(3) NULL,
+    [Attivita] nvarchar(50) NULL,
+    [Telefono] nvarchar(30) NULL,
+    [Telefono1] nvarchar(30) NULL,
+    [NoteTel1] nvarchar(30) NULL,
+    [Cellulare] nvarchar(30) NULL,
+    [Cellulare1] nvarchar(30) NULL,
+    [NoteCell1] nvarchar(30) NULL,
+    [Fax] nvarchar(30) NULL,
+    [EmailDitta] nvarchar(250) NULL,
+    [EmailPrivato] nvarchar(250) NULL,
+    [EmailPEC] nvarchar(250) NULL,
+    [Website] nvarchar(50) NULL,
+    [Listino] nvarchar(10) NULL,
+    [Sconto] decimal(18, 2) NULL,
+    [Credito] decimal(18, 2) NULL,
+    [CodFiscale] nvarchar(16) NULL,
+    [Pagamento] nvarchar(50) NULL,
+    [DichIntento] nvarchar(30) NULL,
+    [Attributo] nvarchar(30) NULL,
+    [Lavorazione] nvarchar(30) NULL,
+    [BancaDesc] nvarchar(70) NULL,
+    [BancaDom] nvarchar(70) NULL,
+    [BancaIBAN] nvarchar(50) NULL,
+    [BancaBIC] nvarchar(50) NULL,
+    [Porto] nvarchar(10) NULL,
+    [SpedNome] nvarchar(70) NULL,
+    [SpedInd] nvarchar(50) NULL,
+    [SpedLoc] nvarchar(100) NULL,
+    [SpedCap] nvarchar(10) NULL,
+    [SpedProv] nvarchar(10) NULL,
+    [SpedNaz] nvarchar(30) NULL,
+    [SpedTel] nvarchar(30) NULL,
+    [SpedEmail] nvarchar(250) NULL,
+    [PagamentoID] nvarchar(10) NULL,
+    [AgenteID] nvarchar(10) NULL,
+    [VettoreID] nvarchar(10) NULL,
+    [CliForSiglaID] nvarchar(10) NULL,
+    [Libero2ID] nvarchar(16) NULL,
+    [ContoID] nvarchar(10) NULL,
+    [Info1] nvarchar(50) NULL,
+    [Info2] nvarchar(50) NULL,
+    [Info3] nvarchar(50) NULL,
+    [Info4] nvarchar(50) NULL,
+    [Info5] nvarchar(50) NULL,
+    [UserName] nvarchar(250) NULL,
+    [Password] nvarchar(50) NULL,
+    [Status] tinyint NOT NULL DEFAULT (0),
+    [DataCreazione] datetime NULL,
+    [DataVariazione] datetime NULL,
+    [RagioneSoc1] nvarchar(70) NULL,
+    [Indirizzo1] nvarchar(50) NULL,
+    [Localita1] nvarchar(50) NULL,
+    [Cap1] nvarchar(10) NULL,
+    [Provincia1] nvarchar(10) NULL,
+    [Nazione1] nvarchar(30) NULL,
+    [EmailDitta1] nvarchar(250) NULL,
+    CONSTRAINT [PK_Clienti] PRIMARY KEY ([ID])
+)
+GO
+
+CREATE TABLE [dbo].[Fornitori] (
+    [ID] int IDENTITY(1,1) NOT NULL,
+    [DittaID] nvarchar(10) NOT NULL DEFAULT (N''),
+    [Piva] nvarchar(16) NOT NULL DEFAULT (N''),
+    [RagioneSoc] nvarchar(70) NOT NULL,
+    [Cognome] nvarchar(50) NULL,
+    [Nome] nvarchar(50) NULL,
+    [Indirizzo] nvarchar(50) NULL,
+    [Localita] nvarchar(50) NULL,
+    [Cap] nvarchar(10) NULL,
+    [Provincia] nvarchar(10) NULL,
+    [Nazione] nvarchar(30) NULL,
+    [Intestazione] nvarchar(30) NULL,
+    [Lingua] nchar(3) NULL,
+    [Attivita] nvarchar(50) NULL,
+    [Telefono] nvarchar(30) NULL,
+    [Telefono1] nvarchar(30) NULL,
+    [NoteTel1] nvarchar(30) NULL,
+    [Cellulare] nvarchar(30) NULL,
+    [Cellulare1] nvarchar(30) NULL,
+    [NoteCell1] nvarchar(30) NULL,
+    [Fax] nvarchar(30) NULL,
+    [EmailDitta] nvarchar(250) NULL,
+    [EmailPrivato] nvarchar(250) NULL,
+    [EmailPEC] nvarchar(250) NULL,
+    [Website] nvarchar(50) NULL,
+    [Listino] nvarchar(10) NULL,
+    [Sconto] decimal(18, 2) NULL,
+    [Credito] decimal(18, 2) NULL,
+    [CodFiscale] nvarchar(16) NULL,
+    [Pagamento] nvarchar(50) NULL,
+    [DichIntento] nvarchar(30) NULL,
+    [Attributo] nvarchar(30) NULL,
+    [Lavorazione] nvarchar(30) NULL,
+    [BancaDesc] nvarchar(70) NULL,
+    [BancaDom] nvarchar(70) NULL,
+    [BancaIBAN] nvarchar(50) NULL,
+    [BancaBIC] nvarchar(50) NULL,
+    [Porto] nvarchar(10) NULL,
+    [SpedNome] nvarchar(70) NULL,
+    [SpedInd] nvarchar(50) NULL,
+    [SpedLoc] nvarchar(100) NULL,
+    [SpedCap] nvarchar(10) NULL,
+    [SpedProv] nvarchar(10) NULL,
+    [SpedNaz] nvarchar(30) NULL,
+    [SpedTel] nvarchar(30) NULL,
+    [SpedEmail] nvarchar(250) NULL,
+    [PagamentoID] nvarchar(10) NULL,
+    [AgenteID] nvarchar(10) NULL,
+    [VettoreID] nvarchar(10) NULL,
+    [CliForSiglaID] nvarchar(10) NULL,
+    [Libero2ID] nvarchar(16) NULL,
+    [ContoID] nvarchar(10) NULL,
+    [Info1] nvarchar(50) NULL,
+    [Info2] nvarchar(50) NULL,
+    [Info3] nvarchar(50) NULL,
+    [Info4] nvarchar(50) NULL,
+    [Info5] nvarchar(50) NULL,
+    [UserName] nvarchar(250) NULL,
+    [Password] nvarchar(50) NULL,
+    [Status] tinyint NOT NULL DEFAULT (0),
+    [DataCreazione] datetime NULL,
+    [DataVariazione] datetime NULL,
+    [RagioneSoc1] nvarchar(70) NULL,
+    [Indirizzo1] nvarchar(50) NULL,
+    [Localita1] nvarchar(50) NULL,
+    [Cap1] nvarchar(10) NULL,
+    [Provincia1] nvarchar(10) NULL,
+    [Nazione1] nvarchar(30) NULL,
+    [EmailDitta1] nvarchar(250) NULL,
+    CONSTRAINT [PK_Fornitori] PRIMARY KEY ([ID])
+)
+GO
+
+CREATE TABLE [dbo].[Modelli] (
+    [ID] nvarchar(16) NOT NULL,
+    [Tipo] nvarchar(50) NULL,
+    [Gruppo] nvarchar(50) NULL,
+    [DescIta] nvarchar(250) NULL,
+    [DescDeu] nvarchar(250) NULL,
+    [DescEng] nvarchar(250) NULL,
+    [DescEsp] nvarchar(250) NULL,
+    [DescFra] nvarchar(250) NULL,
+    [Misura] float NULL,
+    [UnitaMis] nvarchar(10) NULL,
+    [FotoIco] image NULL,
+    [IvaID] nvarchar(10) NULL,
+    [ContoID] nvarchar(10) NULL,
+    [ForID] int NULL,
+    [Provvigione] real NULL,
+    [Sconto] real NULL,
+    [Info] nvarchar(250) NULL,
+    [Proprieta] nvarchar(50) NULL,
+    [Status] tinyint NOT NULL DEFAULT (0),
+    [VisInternet] bit NOT NULL DEFAULT (0),
+    [FotoLow] image NULL,
+    [DataCreazione] datetime NULL,
+    [ModInfoIta] nvarchar(max) NULL,
+    [ModInfoDeu] nvarchar(max) NULL,
+    [ModInfoEng] nvarchar(max) NULL,
+    [ModInfoEsp] nvarchar(max) NULL,
+    [ModInfoFra] nvarchar(max) NULL,
+    CONSTRAINT [PK_Modelli] PRIMARY KEY ([ID])
+)
+GO
+
+CREATE TABLE [dbo].[ArtDetail] (
+    [ModID] nvarchar(16) NOT NULL,
+    [MisID] nvarchar(8) NOT NULL,
+    [ColID] nvarchar(8) NOT NULL,
+    [MisCm] nvarchar(20) NULL,
+    [MisInch] nvarchar(20) NULL,
+    [CodControl] nvarchar(32) NULL,
+    [CodCompress] nvarchar(24) NULL,
+    [ForModID] nvarchar(16) NULL,
+    [ForMisID] nvarchar(8) NULL,
+    [Info] nvarchar(250) NULL,
+    [LinkModID] nvarchar(16) NULL,
+    [LinkMisID] nvarchar(8) NULL,
+    [LinkColID] nvarchar(8) NULL,
+    CONSTRAINT [PK_ArtDetail] PRIMARY KEY ([ModID], [MisID], [ColID])
+)
+GO
+
+CREATE TABLE [dbo].[ArtImage] (
+    [ModID] nvarchar(16) NOT NULL,
+    [ColID] nvarchar(8) NOT NULL,
+    [FotoIco] image NULL,
+    [FotoLow] image NULL,
+    [FotoMid] nvarchar(250) NULL,
+    [FotoHig] nvarchar(250) NULL,
+    CONSTRAINT [PK_ArtImage] PRIMARY KEY ([ModID], [ColID])
+)
+GO
+
+CREATE TABLE [dbo].[ArtMagaz] (
+    [ModID] nvarchar(16) NOT NULL,
+    [MisID] nvarchar(8) NOT NULL,
+    [ColID] nvarchar(8) NOT NULL,
+    [MagID] nvarchar(10) NOT NULL,
+    [QIn] real NULL DEFAULT (0),
+    [QOut] real NULL DEFAULT (0),
+    [QOrdCli] real NULL DEFAULT (0),
+    [QOrdFor] real NULL DEFAULT (0),
+    [QMin] real NULL DEFAULT (0),
+    [QSaldo1] real NULL DEFAULT (0),
+    [QSaldo2] real NULL DEFAULT (0),
+    CONSTRAINT [PK_ArtMagaz] PRIMARY KEY ([ModID], [MisID], [ColID], [MagID])
+)
+GO
+
+CREATE TABLE [dbo].[Prezzi] (
+    [TabID] nvarchar(10) NOT NULL,
+    [ModID] nvarchar(16) NOT NULL,
+    [MisID] nvarchar(8) NOT NULL,
+    [ColID] nvarchar(8) NOT NULL,
+    [Prezzo] money NULL,
+    [PrezzoA1] money NULL,
+    [PrezzoA2] money NULL,
+    [PrezzoBack] money NULL,
+    [PrezzoElab] money NULL,
+    CONSTRAINT [PK_Prezzi] PRIMARY KEY ([TabID], [ModID], [MisID], [ColID])
+)
+GO
+
+CREATE TABLE [dbo].[TabListePrezzi] (
+    [ID] nvarchar(10) NOT NULL,
+    [Maggiorazione] decimal(18, 4) NULL,
+    [MaggSuLista] nvarchar(10) NULL,
+    [Valuta] nvarchar(5) NULL,
+    [Cambio] decimal(18, 6) NULL,
+    [Decimali] tinyint NULL,
+    [Arrotond1] decimal(18, 4) NULL,
+    [ImportoRif] money NULL,
+    [Arrotond2] decimal(18, 4) NULL,
+    [IxsatraID] nvarchar(10) NULL,
+    [IsPrezziIvati] bit NOT NULL DEFAULT (0),
+    [RealeCalcolo] bit NOT NULL DEFAULT (0),
+    [ParamCalc] nvarchar(250) NULL,
+    CONSTRAINT [PK_TabListePrezzi] PRIMARY KEY ([ID])
+)
+GO
+
+CREATE TABLE [dbo].[TabArtGruppi] (
+    [ID] nvarchar(50) NOT NULL,
+    [GrupIta] nvarchar(50) NULL,
+    [GrupDeu] nvarchar(50) NULL,
+    [GrupEng] nvarchar(50) NULL,
+    [GrupEsp] nvarchar(50) NULL,
+    [GrupFra] nvarchar(50) NULL,
+    [ProdIta] nvarchar(50) NULL,
+    [ProdDeu] nvarchar(50) NULL,
+    [ProdEng] nvarchar(50) NULL,
+    [ProdEsp] nvarchar(50) NULL,
+    [ProdFra] nvarchar(50) NULL,
+    [VisInternet] bit NOT NULL DEFAULT (0),
+    [VisPerMisure] bit NOT NULL DEFAULT (0),
+    [FotoIco] image NULL,
+    [FotoLow] image NULL,
+    [FotoMid] nvarchar(250) NULL,
+    [FotoHig] nvarchar(250) NULL,
+    [InfoGruppo] nvarchar(max) NULL,
+    [VisVendita] bit NOT NULL DEFAULT (0),
+    [VisListini] bit NOT NULL DEFAULT (0),
+    [GrupInfoIta] nvarchar(max) NULL,
+    [GrupInfoDeu] nvarchar(max) NULL,
+    [GrupInfoEng] nvarchar(max) NULL,
+    [GrupInfoEsp] nvarchar(max) NULL,
+    [GrupInfoFra] nvarchar(max) NULL,
+    CONSTRAINT [PK_TabArtGruppi] PRIMARY KEY ([ID])
+)
+GO
+
+CREATE TABLE [dbo].[TabArtTipi] (
+    [ID] nvarchar(50) NOT NULL,
+    [CodControl] nvarchar(32) NULL,
+    [TipoIta] nvarchar(50) NULL,
+    [TipoDeu] nvarchar(50) NULL,
+    [TipoEng] nvarchar(50) NULL,
+    [TipoEsp] nvarchar(50) NULL,
+    [TipoFra] nvarchar(50) NULL,
+    [Comments] nvarchar(250) NULL,
+    CONSTRAINT [PK_TabArtTipi] PRIMARY KEY ([ID])
+)
+GO
+
+CREATE TABLE [dbo].[TabColori] (
+    [ID] nvarchar(8) NOT NULL,
+    [DescIta] nvarchar(50) NULL,
+    [DescDeu] nvarchar(50) NULL,
+    [DescEng] nvarchar(50) NULL,
+    [DescEsp] nvarchar(50) NULL,
+    [DescFra] nvarchar(50) NULL,
+    [LongDescIta] nvarchar(250) NULL,
+    [LongDescDeu] nvarchar(250) NULL,
+    [LongDescEng] nvarchar(250) NULL,
+    [LongDescEsp] nvarchar(250) NULL,
+    [LongDescFra] nvarchar(250) NULL,
+    CONSTRAINT [PK_TabColori] PRIMARY KEY ([ID])
+)
+GO
+
+CREATE TABLE [dbo].[TabMisure] (
+    [ID] nvarchar(8) NOT NULL,
+    [DescIta] nvarchar(50) NULL,
+    [DescDeu] nvarchar(50) NULL,
+    [DescEng] nvarchar(50) NULL,
+    [DescEsp] nvarchar(50) NULL,
+    [DescFra] nvarchar(50) NULL,
+    [MisCm] nvarchar(20) NULL,
+    [MisInch] nvarchar(20) NULL,
+    CONSTRAINT [PK_TabMisure] PRIMARY KEY ([ID])
+)
+GO
+
+CREATE TABLE [dbo].[TabCauParti] (
+    [ID] nvarchar(10) NOT NULL,
+    [CauIta] nvarchar(50) NULL,
+    [CauDeu] nvarchar(50) NULL,
+    [CauEng] nvarchar(50) NULL,
+    [CauEsp] nvarchar(50) NULL,
+    [CauFra] nvarchar(50) NULL,
+    [IsManual] bit NOT NULL DEFAULT (0),
+    [IsHidden] bit NOT NULL DEFAULT (0),
+    [Colonna] tinyint NOT NULL DEFAULT (0),
+    CONSTRAINT [PK_TabCauParti] PRIMARY KEY ([ID])
+)
+GO
+
+CREATE TABLE [dbo].[TabPagamenti] (
+    [ID] nvarchar(10) NOT NULL,
+    [DescIta] nvarchar(100) NULL,
+    [DescDeu] nvarchar(100) NULL,
+    [DescEng] nvarchar(100) NULL,
+    [DescEsp] nvarchar(100) NULL,
+    [DescFra] nvarchar(100) NULL,
+    [ScontoCond] decimal(18, 2) NULL,
+    [FineMese] bit NOT NULL DEFAULT (0),
+    [Bollo] bit NOT NULL DEFAULT (0),
+    [Scadenze#] int NULL,
+    [GiorniScad1] int NULL,
+    [GiorniScad2] int NULL,
+    [GiorniScad3] int NULL,
+    [GiorniScad4] int NULL,
+    [RicevutaID] nvarchar(10) NULL,
+    [Status] tinyint NOT NULL DEFAULT (0),
+    [ImportoForfait] money NULL,
+    [FE_ModalitaPagamento] nvarchar(10) NULL,
+    CONSTRAINT [PK_TabPagamenti] PRIMARY KEY ([ID])
+)
+GO
+
+CREATE TABLE [dbo].[TabVettori] (
+    [ID] nvarchar(10) NOT NULL,
+    [RagioneSoc] nvarchar(70) NULL,
+    [Indirizzo] nvarchar(50) NULL,
+    [Localita] nvarchar(50) NULL,
+    [Cap] nvarchar(10) NULL,
+    [Nazione] nvarchar(30) NULL,
+    [Piva] nvarchar(16) NULL,
+    [Telefono] nvarchar(30) NULL,
+    [Cellulare] nvarchar(30) NULL,
+    [Fax] nvarchar(30) NULL,
+    [Email] nvarchar(250) NULL,
+    [IxsatraID] int NULL,
+    [Status] tinyint NOT NULL DEFAULT (0),
+    [ImportoForfait] money NULL,
+    CONSTRAINT [PK_TabVettori] PRIMARY KEY ([ID])
+)
+GO
+
+CREATE TABLE [dbo].[TabAgenti] (
+    [ID] nvarchar(10) NOT NULL,
+    [Cognome] nvarchar(50) NULL,
+    [Nome] nvarchar(50) NULL,
+    [Provvigione1] decimal(18, 2) NULL,
+    [Provvigione2] decimal(18, 2) NULL,
+    [Budget] money NULL,
+    [Info1] nvarchar(250) NULL,
+    [Info2] nvarchar(250) NULL,
+    [Status] tinyint NOT NULL DEFAULT (0),
+    CONSTRAINT [PK_TabAgenti] PRIMARY KEY ([ID])
+)
+GO
+
+CREATE TABLE [dbo].[TabNazioni] (
+    [NazioneID] nvarchar(5) NOT NULL,
+    [NazEUFormat] nvarchar(2) NULL,
+    [DescInternaz] nvarchar(50) NULL,
+    [IvaID] nvarchar(10) NULL,
+    CONSTRAINT [PK_TabNazioni] PRIMARY KEY ([NazioneID])
+)
+GO
+
+CREATE TABLE [dbo].[TabOperatori] (
+    [ID] nvarchar(10) NOT NULL,
+    [Cognome] nvarchar(50) NULL,
+    [Nome] nvarchar(50) NULL,
+    [Status] tinyint NOT NULL DEFAULT (0),
+    CONSTRAINT [PK_TabOperatori] PRIMARY KEY ([ID])
+)
+GO
+
+CREATE TABLE [dbo].[TabPorto] (
+    [ID] nvarchar(10) NOT NULL,
+    [DescIta] nvarchar(50) NULL,
+    [DescDeu] nvarchar(50) NULL,
+    [DescEng] nvarchar(50) NULL,
+    [DescEsp] nvarchar(50) NULL,
+    [DescFra] nvarchar(50) NULL,
+    [Flag] bit NOT NULL DEFAULT (0),
+    CONSTRAINT [PK_TabPorto] PRIMARY KEY ([ID])
+)
+GO
+
+CREATE TABLE [dbo].[TabIva] (
+    [ID] nvarchar(10) NOT NULL,
+    [IvaIta] nvarchar(50) NULL,
+    [IvaDeu] nvarchar(50) NULL,
+    [IvaEng] nvarchar(50) NULL,
+    [Aliquota] decimal(5, 2) NOT NULL DEFAULT (0),
+    [PercIndetraibile] decimal(5, 2) NOT NULL DEFAULT (0),
+    [NaturaIva] nvarchar(10) NULL,
+    CONSTRAINT [PK_TabIva] PRIMARY KEY ([ID])
+)
+GO
+
+-- Config.Control
+CREATE TABLE Control (
+    VarName nvarchar(100) NOT NULL PRIMARY KEY,
+    VarValue nvarchar(max) NULL
+)
+GO
+-- 005_Offerte
+CREATE TABLE Offerte (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Data datetime NOT NULL,
+    Numero int NULL,
+    CliID int NOT NULL,
+    MagID nvarchar(10) NOT NULL,
+    OrdineID int NULL,
+    ConsegnaData datetime NULL,
+    ConsegnaNote nvarchar(100) NULL,
+    OperatoreID nvarchar(10) NULL,
+    PagamentoID nvarchar(20) NULL,
+    AgenteID nvarchar(20) NULL,
+    CausaleTraspID nvarchar(20) NULL,
+    VettoreID nvarchar(20) NULL,
+    Porto nvarchar(20) NULL,
+    Colli nvarchar(20) NULL,
+    Peso nvarchar(20) NULL,
+    SpedNome nvarchar(100) NULL,
+    SpedInd nvarchar(100) NULL,
+    SpedLoc nvarchar(100) NULL,
+    SpedCap nvarchar(20) NULL,
+    SpedProv nvarchar(20) NULL,
+    SpedNaz nvarchar(50) NULL,
+    SpedTel nvarchar(50) NULL,
+    SpedEmail nvarchar(100) NULL,
+    Preparato bit NULL,
+    Evaso bit NULL,
+    PoolCliID int NULL,
+    TestoDoc nvarchar(4000) NULL,
+    LayoutInsegna nvarchar(100) NOT NULL
+)
+GO
+CREATE TABLE OfferteDetail (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OffertaID int NOT NULL CONSTRAINT FK_OfferteDetail_Offerte REFERENCES Offerte (ID),
+    ModID nvarchar(50) NOT NULL,
+    MisID nvarchar(20) NOT NULL,
+    ColID nvarchar(20) NOT NULL,
+    Gruppo nvarchar(20) NOT NULL,
+    DescMod nvarchar(4000) NOT NULL,
+    DescMis nvarchar(100) NULL,
+    DescCol nvarchar(100) NULL,
+    Quantita real NOT NULL,
+    Prezzo money NOT NULL,
+    Importo money NULL,
+    Note nvarchar(255) NULL,
+    Sconto smallmoney NULL,
+    Provvigione money NULL,
+    QEvaso real NULL,
+    QPreparato real NULL,
+    CodControl nvarchar(50) NULL,
+    IvaID nvarchar(10) NULL,
+    ContoID nvarchar(20) NULL,
+    RifDetailID int NOT NULL,
+    RifID int NOT NULL
+)
+GO
+-- 009_Stat
+-- Sales archive: one line per sold article, written by the delivery notes (002_Bolle) when ArchActive
+-- is on; analysed, corrected and exported by the statistics.
+CREATE TABLE Archivio (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    DataOperaz datetime NOT NULL,
+    DataDoc datetime NOT NULL,
+    NumDoc int NULL,
+    CliID int NOT NULL,
+    ModID nvarchar(16) NULL,
+    MisID nvarchar(8) NULL,
+    ColID nvarchar(8) NULL,
+    DescMod nvarchar(255) NULL,
+    DescMis nvarchar(50) NULL,
+    DescCol nvarchar(100) NULL,
+    Quantita real NULL,
+    Prezzo money NULL,
+    Importo money NULL,
+    Note nvarchar(255) NULL,
+    CodControl nvarchar(32) NOT NULL,
+    Gruppo nvarchar(50) NOT NULL,
+    TabID nvarchar(10) NOT NULL,
+    CauPartiID nvarchar(10) NOT NULL,
+    Sconto smallmoney NULL,
+    PoolCliID int NULL,
+    DescUnica nvarchar(255) NULL
+)
+GO
+-- Components of a collective article code (ModID): quantity per piece, size and colour mapping
+-- ("*=x;from=to;from=skip").
+CREATE TABLE TabArtComponenti (
+    ModID nvarchar(16) NOT NULL,
+    CompoID nvarchar(16) NOT NULL,
+    QCompo real NOT NULL,
+    ColCompo nvarchar(255) NULL,
+    MisCompo nvarchar(255) NULL,
+    ShowMis bit NULL,
+    CONSTRAINT PK_TabArtComponenti PRIMARY KEY (ModID, CompoID)
+)
+GO
+-- Archive lines with the customer, the document type and the currency of the price list.
+CREATE VIEW SelArchivio AS
+SELECT TabCauParti.CauDeu, TabCauParti.CauIta, Archivio.DataOperaz, Archivio.DataDoc, Archivio.NumDoc, Archivio.CliID,
+       Clienti.RagioneSoc, Archivio.ModID, Archivio.MisID, Archivio.ColID, Archivio.DescMod, Archivio.DescMis,
+       Archivio.DescCol, Archivio.Quantita, Archivio.Prezzo, Archivio.Importo, Archivio.Note, Archivio.Gruppo,
+       Archivio.TabID, Archivio.Sconto, Archivio.ID, TabListePrezzi.Valuta, TabListePrezzi.Cambio, Clienti.Cap,
+       Clienti.Localita, Clienti.Provincia, Clienti.Nazione, Archivio.CodControl, Archivio.DescUnica
+FROM Archivio
+    INNER JOIN Clienti ON Archivio.CliID = Clienti.ID
+    LEFT OUTER JOIN TabCauParti ON Archivio.CauPartiID = TabCauParti.ID
+    LEFT OUTER JOIN TabListePrezzi ON Archivio.TabID = TabListePrezzi.ID
+GO
+
+-- 001_IxriLin
+CREATE TABLE ArtGruppi (
+    ModID nvarchar(16) NOT NULL,
+    MisID nvarchar(8) NOT NULL,
+    ColID nvarchar(8) NOT NULL,
+    Gruppo nvarchar(50) NOT NULL,
+    CONSTRAINT PK_ArtGruppi PRIMARY KEY (ModID, MisID, ColID, Gruppo)
+)
+GO
+CREATE TABLE TabTipoMisure (
+    ID nvarchar(10) NOT NULL PRIMARY KEY,
+    UMIta nvarchar(20) NULL, UMDeu nvarchar(20) NULL, UMEng nvarchar(20) NULL, UMEsp nvarchar(20) NULL, UMFra nvarchar(20) NULL,
+    Mis1 nvarchar(8) NULL, Mis2 nvarchar(8) NULL, Mis3 nvarchar(8) NULL, Mis4 nvarchar(8) NULL, Mis5 nvarchar(8) NULL,
+    Mis6 nvarchar(8) NULL, Mis7 nvarchar(8) NULL, Mis8 nvarchar(8) NULL, Mis9 nvarchar(8) NULL, Mis10 nvarchar(8) NULL,
+    Mis11 nvarchar(8) NULL, Mis12 nvarchar(8) NULL, Mis13 nvarchar(8) NULL, Mis14 nvarchar(8) NULL, Mis15 nvarchar(8) NULL,
+    Mis16 nvarchar(8) NULL, Mis17 nvarchar(8) NULL, Mis18 nvarchar(8) NULL, Mis19 nvarchar(8) NULL, Mis20 nvarchar(8) NULL
+)
+GO
+CREATE TABLE ImportColori (
+    ForID int NOT NULL,
+    ImportColore nvarchar(50) NOT NULL,
+    ColID nvarchar(8) NULL,
+    ColIDDesc nvarchar(8) NULL,
+    Selez bit NULL,
+    IxsatraID int NULL,
+    CONSTRAINT PK_ImportColori PRIMARY KEY (ForID, ImportColore)
+)
+GO
+CREATE TABLE ImportGruppi (
+    ForID int NOT NULL,
+    ImportGruppo nvarchar(50) NOT NULL,
+    GruppoID nvarchar(50) NULL,
+    Selez bit NULL,
+    Ricarico real NULL,
+    CONSTRAINT PK_ImportGruppi PRIMARY KEY (ForID, ImportGruppo)
+)
+GO
+CREATE TABLE ImportData (
+    SupplierID nvarchar(10) NOT NULL,
+    ModelID nvarchar(16) NOT NULL,
+    SizeID nvarchar(8) NOT NULL,
+    ColorID nvarchar(50) NOT NULL,
+    Price nvarchar(20) NULL,
+    Valuta nvarchar(10) NULL,
+    DescIta nvarchar(250) NULL, DescDeu nvarchar(250) NULL, DescEng nvarchar(250) NULL, DescEsp nvarchar(250) NULL, DescFra nvarchar(250) NULL,
+    ColorIta nvarchar(50) NULL, ColorDeu nvarchar(50) NULL, ColorEng nvarchar(50) NULL, ColorEsp nvarchar(50) NULL, ColorFra nvarchar(50) NULL,
+    GroupIta nvarchar(50) NULL, GroupDeu nvarchar(50) NULL, GroupEng nvarchar(50) NULL, GroupEsp nvarchar(50) NULL, GroupFra nvarchar(50) NULL,
+    SizeCm nvarchar(20) NULL,
+    SizeInch nvarchar(20) NULL,
+    Property nvarchar(max) NULL,
+    Version real NULL,
+    CONSTRAINT PK_ImportData PRIMARY KEY (SupplierID, ModelID, SizeID, ColorID)
+)
+GO
+CREATE TABLE ImportImage (
+    ModelID nvarchar(16) NOT NULL,
+    ColorID nvarchar(50) NOT NULL,
+    FotoIco image NULL,
+    FotoCol image NULL,
+    FotoLow image NULL,
+    FotoMid nvarchar(250) NULL,
+    CONSTRAINT PK_ImportImage PRIMARY KEY (ModelID, ColorID)
+)
+GO
