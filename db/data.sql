@@ -75,3 +75,6 @@ INSERT INTO TabNazioni (NazioneID, NazEUFormat, DescInternaz) VALUES (N'DE', N'D
 INSERT INTO TabNazioni (NazioneID, NazEUFormat, DescInternaz) VALUES (N'SM', N'SM', N'SAN MARINO')
 INSERT INTO TabNazioni (NazioneID, NazEUFormat, DescInternaz) VALUES (N'VA', N'VA', N'CITTA DEL VATICANO')
 GO
+-- 006_Ordini: the transport cause the orders preset (VENDITA)
+INSERT INTO TabCauTrasp (ID, DescIta, DescDeu, DescEng, DescEsp, DescFra) VALUES (N'VENDITA', N'Vendita', N'Verkauf', N'Sale', N'Venta', N'Vente')
+GO

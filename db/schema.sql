@@ -625,3 +625,333 @@ CREATE TABLE ImportImage (
     CONSTRAINT PK_ImportImage PRIMARY KEY (ModelID, ColorID)
 )
 GO
+-- 007_PackageList
+CREATE TABLE PacchiLista (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    VettoreID nvarchar(10) NOT NULL,
+    DataLista datetime NOT NULL,
+    CliID int NOT NULL,
+    FatturaID int NULL,
+    BollaID int NULL,
+    Peso nvarchar(10) NULL,
+    Lunghezza real NULL,
+    Larghezza real NULL,
+    Altezza real NULL,
+    VolumeKg real NULL,
+    Porto nvarchar(10) NULL,
+    Prezzo money NULL,
+    Note nvarchar(255) NULL,
+    Evaso bit NOT NULL,
+    Stampato bit NOT NULL,
+    DataRitiro datetime NULL
+)
+GO
+-- 003_EmailPdfDoc
+CREATE TABLE EmailDoc (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    IndirizzoDa nvarchar(250) NOT NULL,
+    IndirizzoA nvarchar(max) NOT NULL,
+    Oggetto nvarchar(250) NULL,
+    DataTrasmesso datetime NULL,
+    AllegatoPath nvarchar(500) NULL,
+    Body nvarchar(max) NULL,
+    CliForID int NULL,
+    CliForTable nvarchar(50) NULL,
+    CauPartiID nvarchar(10) NULL,
+    DocID int NULL,
+    Note nvarchar(250) NULL,
+    Letto bit NULL,
+    IsHtmlBody bit NULL,
+    SignatureImageFilePath nvarchar(500) NULL
+)
+GO
+CREATE TABLE EmailText (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CauPartiID nvarchar(10) NOT NULL,
+    TextIta nvarchar(max) NULL,
+    TextDeu nvarchar(max) NULL,
+    TextEng nvarchar(max) NULL,
+    TextEsp nvarchar(max) NULL,
+    TextFra nvarchar(max) NULL,
+    PdfDirName nvarchar(100) NULL
+)
+GO
+CREATE TABLE SollecitiDetail (
+    SollecitiID int NOT NULL,
+    FattNumero int NOT NULL,
+    FattData datetime NOT NULL
+)
+GO
+-- 008_Prezzi
+-- Price-list layouts: fonts, margins, the file names of the header, cover, page and back pictures
+-- (under PicturePath\Pricelist<n>) and the header and footer texts per language.
+CREATE TABLE Listini (
+    ID nvarchar(32) NOT NULL PRIMARY KEY,
+    FotoColID nvarchar(8) NULL,
+    FotoResolution nvarchar(10) NULL,
+    Font nvarchar(50) NULL,
+    Margini nvarchar(32) NULL,
+    HeaderPath nvarchar(250) NULL,
+    CopertinaPath nvarchar(250) NULL,
+    Copertina1Path nvarchar(250) NULL,
+    PaginaPath nvarchar(250) NULL,
+    Pagina1Path nvarchar(250) NULL,
+    RetroPath nvarchar(250) NULL,
+    HTextIta nvarchar(250) NULL,
+    HTextDeu nvarchar(250) NULL,
+    HTextEng nvarchar(250) NULL,
+    HTextEsp nvarchar(250) NULL,
+    HTextFra nvarchar(250) NULL,
+    FTextIta nvarchar(250) NULL,
+    FTextDeu nvarchar(250) NULL,
+    FTextEng nvarchar(250) NULL,
+    FTextEsp nvarchar(250) NULL,
+    FTextFra nvarchar(250) NULL,
+    HeaderFont nvarchar(50) NULL,
+    FooterFont nvarchar(50) NULL
+)
+GO
+-- The composition of a layout: its article groups in print order, each for all sizes ("-") or one
+-- size, with picture colour, resolution, zoom (percent), font, group picture and options.
+CREATE TABLE ListiniDetail (
+    ListinoID nvarchar(32) NOT NULL,
+    Ordine int NOT NULL,
+    Gruppo nvarchar(50) NULL,
+    MisID nvarchar(8) NULL,
+    FotoColID nvarchar(8) NULL,
+    FotoResolution nvarchar(10) NULL,
+    FotoZoom int NULL,
+    Font nvarchar(50) NULL,
+    FotoGruppoPath nvarchar(250) NULL,
+    Opzioni nvarchar(250) NULL,
+    CONSTRAINT PK_ListiniDetail PRIMARY KEY (ListinoID, Ordine)
+)
+GO
+-- Articles by model, size and colour with the model's group, texts and supplier, the colour texts,
+-- the model icon (FotoIco) and the colour's icon and picture (FotoCol, FotoLow).
+CREATE VIEW SelArt AS
+SELECT ArtDetail.ModID, ArtDetail.MisID, ArtDetail.ColID, Modelli.Gruppo, ArtDetail.MisCm, ArtDetail.MisInch,
+       ArtDetail.CodControl, ArtDetail.CodCompress, Modelli.DescIta, Modelli.DescDeu, Modelli.DescEng, Modelli.DescEsp,
+       Modelli.DescFra, TabColori.DescIta AS ColIta, TabColori.DescDeu AS ColDeu, TabColori.DescEng AS ColEng,
+       TabColori.DescEsp AS ColEsp, TabColori.DescFra AS ColFra, Modelli.FotoIco, ArtImage.FotoIco AS FotoCol,
+       ArtImage.FotoLow, Modelli.IvaID, Modelli.ContoID, Modelli.ForID, Modelli.Provvigione
+FROM ArtDetail
+    INNER JOIN Modelli ON ArtDetail.ModID = Modelli.ID
+    LEFT OUTER JOIN TabColori ON ArtDetail.ColID = TabColori.ID
+    LEFT OUTER JOIN ArtImage ON ArtDetail.ModID = ArtImage.ModID AND ArtDetail.ColID = ArtImage.ColID
+GO
+-- 006_Ordini
+-- Customer orders: header and lines. LayoutInsegna is "sign;layout" or "layout"; BollaID is the
+-- delivery note or invoice that took the order over; OrdiniForID the supplier order of a line.
+CREATE TABLE Ordini (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Data datetime NOT NULL,
+    Numero int NULL,
+    CliID int NOT NULL,
+    MagID nvarchar(10) NOT NULL,
+    BollaID int NULL,
+    ConsegnaData datetime NULL,
+    ConsegnaNote nvarchar(50) NULL,
+    OperatoreID nvarchar(10) NULL,
+    PagamentoID nvarchar(10) NULL,
+    AgenteID nvarchar(10) NULL,
+    CausaleTraspID nvarchar(20) NULL,
+    VettoreID nvarchar(10) NULL,
+    Porto nvarchar(10) NULL,
+    Colli nvarchar(20) NULL,
+    Peso nvarchar(20) NULL,
+    SpedNome nvarchar(70) NULL,
+    SpedInd nvarchar(50) NULL,
+    SpedLoc nvarchar(50) NULL,
+    SpedCap nvarchar(10) NULL,
+    SpedProv nvarchar(10) NULL,
+    SpedNaz nvarchar(30) NULL,
+    SpedTel nvarchar(30) NULL,
+    SpedEmail nvarchar(250) NULL,
+    Preparato bit NOT NULL DEFAULT (0),
+    Evaso bit NOT NULL DEFAULT (0),
+    PoolCliID int NULL,
+    TestoDoc nvarchar(4000) NULL,
+    LayoutInsegna nvarchar(100) NOT NULL DEFAULT (N'')
+)
+GO
+CREATE TABLE OrdiniDetail (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrdineID int NOT NULL,
+    ModID nvarchar(16) NOT NULL,
+    MisID nvarchar(8) NULL,
+    ColID nvarchar(8) NULL,
+    Gruppo nvarchar(50) NULL,
+    DescMod nvarchar(4000) NULL,
+    DescMis nvarchar(100) NULL,
+    DescCol nvarchar(100) NULL,
+    Quantita real NULL,
+    Prezzo money NULL,
+    Importo money NULL,
+    Note nvarchar(255) NULL,
+    Sconto smallmoney NULL,
+    Provvigione money NULL,
+    QEvaso real NULL,
+    QPreparato real NULL,
+    CodControl nvarchar(32) NULL,
+    IvaID nvarchar(10) NULL,
+    ContoID nvarchar(10) NULL,
+    OffDetailID int NULL,
+    OffID int NULL,
+    DescUnica nvarchar(255) NULL,
+    OrdiniForID int NULL
+)
+GO
+-- Supplier orders made from open customer order lines (OrdineDetailID links each line back).
+CREATE TABLE OrdiniFor (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Data datetime NOT NULL,
+    Numero int NULL,
+    ForID int NOT NULL,
+    MagID nvarchar(10) NOT NULL,
+    ConsegnaData datetime NULL,
+    ConsegnaNote nvarchar(100) NULL,
+    OperatoreID nvarchar(10) NULL,
+    PagamentoID nvarchar(10) NULL,
+    Totale money NULL,
+    IsOrdPerCli bit NULL,
+    Inviato bit NULL,
+    Evaso bit NULL,
+    TestoDoc nvarchar(4000) NULL,
+    LayoutInsegna nvarchar(100) NOT NULL DEFAULT (N'')
+)
+GO
+CREATE TABLE OrdiniForDetail (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    OrdineForID int NOT NULL,
+    ModID nvarchar(16) NOT NULL,
+    MisID nvarchar(8) NULL,
+    ColID nvarchar(8) NULL,
+    Gruppo nvarchar(50) NULL,
+    DescMod nvarchar(4000) NULL,
+    DescMis nvarchar(100) NULL,
+    DescCol nvarchar(100) NULL,
+    Quantita real NULL,
+    Prezzo money NULL,
+    Importo money NULL,
+    Note nvarchar(255) NULL,
+    Sconto smallmoney NULL,
+    QEvaso real NULL,
+    CodControl nvarchar(32) NULL,
+    CliID int NULL,
+    ForModID nvarchar(16) NULL,
+    ForMisID nvarchar(8) NULL,
+    OrdineID int NULL,
+    OrdineData datetime NULL,
+    DescUnica nvarchar(255) NULL,
+    OrdineDetailID int NULL
+)
+GO
+-- Customers registered in the web shop (ID is the shop's); CliID is the customer they became.
+CREATE TABLE ClientiWeb (
+    ID int NOT NULL PRIMARY KEY,
+    Piva nvarchar(16) NULL,
+    RagioneSoc nvarchar(70) NULL,
+    Cognome nvarchar(50) NULL,
+    Nome nvarchar(50) NULL,
+    Indirizzo nvarchar(50) NULL,
+    Localita nvarchar(50) NULL,
+    Cap nvarchar(10) NULL,
+    Nazione nvarchar(30) NULL,
+    Lingua nchar(3) NULL,
+    EmailDitta nvarchar(250) NULL,
+    Telefono nvarchar(30) NULL,
+    Fax nvarchar(30) NULL,
+    Commenti nvarchar(4000) NULL,
+    Trasferito bit NOT NULL DEFAULT (0),
+    SpedNome nvarchar(70) NULL,
+    SpedInd nvarchar(50) NULL,
+    SpedLoc nvarchar(100) NULL,
+    SpedCap nvarchar(10) NULL,
+    SpedProv nvarchar(10) NULL,
+    CodFiscale nvarchar(16) NULL,
+    PagamentoID nvarchar(10) NULL,
+    AgenteID nvarchar(10) NULL,
+    VettoreID nvarchar(10) NULL,
+    UserName nvarchar(250) NULL,
+    Password nvarchar(50) NULL,
+    Intestazione nvarchar(30) NULL,
+    SpedNaz nvarchar(30) NULL,
+    SpedTel nvarchar(30) NULL,
+    SpedEmail nvarchar(250) NULL,
+    CodiceSDI nvarchar(10) NULL,
+    DataCreazione datetime NULL,
+    EmailPEC nvarchar(250) NULL,
+    CliID int NULL
+)
+GO
+-- Web-shop order lines: one row per ordered article, the order is Data + Numero of a customer
+-- (CliID) or web customer (CliWebID); WebShopNote is the buyer's note for the document text.
+CREATE TABLE OrdiniWeb (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Data datetime NOT NULL,
+    Numero int NULL,
+    CliID int NULL,
+    CliWebID int NULL,
+    ModID nvarchar(16) NOT NULL,
+    MisID nvarchar(8) NULL,
+    ColID nvarchar(8) NULL,
+    Gruppo nvarchar(50) NULL,
+    Qord real NULL,
+    Prezzo money NULL,
+    Sconto smallmoney NULL,
+    TabID nvarchar(10) NULL,
+    PagamentoID nvarchar(10) NULL,
+    AgenteID nvarchar(10) NULL,
+    VettoreID nvarchar(10) NULL,
+    DataConsegna datetime NULL,
+    OrdinatoDa nvarchar(100) NULL,
+    Trasferito bit NOT NULL DEFAULT (0),
+    PoolCliID int NULL,
+    NoteRiga nvarchar(255) NULL,
+    NoteOrdine nvarchar(4000) NULL,
+    Importo money NULL,
+    WebShopNote nvarchar(4000) NULL
+)
+GO
+-- Transport causes of the documents (orders and delivery notes); VENDITA is the default.
+CREATE TABLE TabCauTrasp (
+    ID nvarchar(20) NOT NULL PRIMARY KEY,
+    DescIta nvarchar(50) NULL,
+    DescDeu nvarchar(50) NULL,
+    DescEng nvarchar(50) NULL,
+    DescEsp nvarchar(50) NULL,
+    DescFra nvarchar(50) NULL
+)
+GO
+-- Web-shop order lines with the article texts, size, colour names and pictures.
+CREATE VIEW SelOrdiniWeb AS
+SELECT OrdiniWeb.ID, OrdiniWeb.Data, OrdiniWeb.Numero, OrdiniWeb.CliID, OrdiniWeb.CliWebID, OrdiniWeb.PoolCliID,
+       OrdiniWeb.ModID, OrdiniWeb.MisID, OrdiniWeb.ColID, OrdiniWeb.Gruppo, OrdiniWeb.Qord, OrdiniWeb.Prezzo,
+       OrdiniWeb.Importo, OrdiniWeb.Sconto, OrdiniWeb.TabID, OrdiniWeb.PagamentoID, OrdiniWeb.AgenteID,
+       OrdiniWeb.VettoreID, OrdiniWeb.DataConsegna, OrdiniWeb.NoteOrdine, OrdiniWeb.NoteRiga, OrdiniWeb.WebShopNote,
+       OrdiniWeb.Trasferito, ArtDetail.CodControl, Modelli.DescIta, Modelli.DescDeu, Modelli.DescEng, Modelli.DescEsp,
+       Modelli.DescFra, TabColori.DescIta AS ColIta, TabColori.DescDeu AS ColDeu, TabColori.DescEng AS ColEng,
+       TabColori.DescEsp AS ColEsp, TabColori.DescFra AS ColFra, ArtDetail.MisCm, ArtImage.FotoIco AS FotoCol,
+       Modelli.FotoIco
+FROM OrdiniWeb
+    LEFT OUTER JOIN Modelli ON OrdiniWeb.ModID = Modelli.ID
+    LEFT OUTER JOIN ArtDetail ON OrdiniWeb.ModID = ArtDetail.ModID AND OrdiniWeb.MisID = ArtDetail.MisID AND OrdiniWeb.ColID = ArtDetail.ColID
+    LEFT OUTER JOIN TabColori ON OrdiniWeb.ColID = TabColori.ID
+    LEFT OUTER JOIN ArtImage ON OrdiniWeb.ModID = ArtImage.ModID AND OrdiniWeb.ColID = ArtImage.ColID
+GO
+-- Customer order lines with the article texts and the supplier of the model (Modelli.ForID), the
+-- source of the supplier orders.
+CREATE VIEW SelOrdFornitori AS
+SELECT OrdiniDetail.ModID, OrdiniDetail.MisID, OrdiniDetail.ColID, OrdiniDetail.Gruppo, Ordini.CliID, OrdiniDetail.OrdineID,
+       Ordini.Data AS OrdineData, Ordini.Numero, OrdiniDetail.Quantita, OrdiniDetail.QEvaso, OrdiniDetail.CodControl,
+       Modelli.DescIta, Modelli.DescDeu, Modelli.DescEng, Modelli.DescEsp, Modelli.DescFra, TabColori.DescIta AS ColIta,
+       TabColori.DescDeu AS ColDeu, TabColori.DescEng AS ColEng, TabColori.DescEsp AS ColEsp, TabColori.DescFra AS ColFra,
+       ArtDetail.MisCm, ArtDetail.MisInch, Modelli.ForID, ArtDetail.ForModID, ArtDetail.ForMisID, OrdiniDetail.Prezzo,
+       OrdiniDetail.Importo, OrdiniDetail.Note, OrdiniDetail.DescUnica, OrdiniDetail.ID, OrdiniDetail.OrdiniForID
+FROM OrdiniDetail
+    INNER JOIN Ordini ON OrdiniDetail.OrdineID = Ordini.ID
+    INNER JOIN Modelli ON OrdiniDetail.ModID = Modelli.ID
+    LEFT OUTER JOIN TabColori ON OrdiniDetail.ColID = TabColori.ID
+    LEFT OUTER JOIN ArtDetail ON OrdiniDetail.ModID = ArtDetail.ModID AND OrdiniDetail.MisID = ArtDetail.MisID AND OrdiniDetail.ColID = ArtDetail.ColID
+GO

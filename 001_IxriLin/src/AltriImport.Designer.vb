@@ -151,7 +151,6 @@ Partial Class AltriImport
         '
         Me.FornitoriBindingSource.DataMember = "Fornitori"
         Me.FornitoriBindingSource.DataSource = Me.DsImport
-        Me.FornitoriBindingSource.Sort = "RagioneSoc"
         '
         'DsImport
         '
@@ -314,7 +313,6 @@ Partial Class AltriImport
         '
         Me.ImportMisureBindingSource.DataMember = "ImportMisure"
         Me.ImportMisureBindingSource.DataSource = Me.DsImport
-        Me.ImportMisureBindingSource.Sort = "ImportMisura"
         '
         'DataGridVColori
         '
@@ -570,6 +568,9 @@ Partial Class AltriImport
         CType(Me.ImportColoriBindingSource, System.ComponentModel.ISupportInitialize).EndInit()
         Me.GroupAttribColMis.ResumeLayout(False)
         Me.GroupAttribColMis.PerformLayout()
+        ' The sorts are set once the data set and the binding sources are initialised: Mono's BindingSource rejects a sort before.
+        Me.FornitoriBindingSource.Sort = "RagioneSoc"
+        Me.ImportMisureBindingSource.Sort = "ImportMisura"
         Me.ResumeLayout(False)
         Me.PerformLayout()
 

@@ -414,7 +414,6 @@ Partial Class AnteprimaImport
         '
         Me.ImportColoriBindingSource.DataMember = "ImportColori"
         Me.ImportColoriBindingSource.DataSource = Me.DsImport1
-        Me.ImportColoriBindingSource.Sort = "ImportColore"
         '
         'butAddNuoviColori
         '
@@ -715,6 +714,8 @@ Partial Class AnteprimaImport
         CType(Me.TabColoriBindingSource, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.ImportColoriBindingSource, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.DataGrid1, System.ComponentModel.ISupportInitialize).EndInit()
+        ' The sorts are set once the data set and the binding sources are initialised: Mono's BindingSource rejects a sort before.
+        Me.ImportColoriBindingSource.Sort = "ImportColore"
         Me.ResumeLayout(False)
         Me.PerformLayout()
 

@@ -94,7 +94,6 @@ Partial Class CancellaAttrib
         '
         Me.FornitoriBindingSource.DataMember = "Fornitori"
         Me.FornitoriBindingSource.DataSource = Me.DsImport
-        Me.FornitoriBindingSource.Sort = "SiglaRagioneSoc"
         '
         'DsImport
         '
@@ -156,7 +155,6 @@ Partial Class CancellaAttrib
         '
         Me.ImportColoriBindingSource.DataMember = "ImportColori"
         Me.ImportColoriBindingSource.DataSource = Me.DsImport
-        Me.ImportColoriBindingSource.Sort = "ImportColore"
         '
         'DataGridVGruppi
         '
@@ -208,7 +206,6 @@ Partial Class CancellaAttrib
         '
         Me.ImportGruppiBindingSource.DataMember = "ImportGruppi"
         Me.ImportGruppiBindingSource.DataSource = Me.DsImport
-        Me.ImportGruppiBindingSource.Sort = "ImportGruppo"
         '
         'SqlSelectCommand1
         '
@@ -351,6 +348,10 @@ Partial Class CancellaAttrib
         CType(Me.DataGridVGruppi, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.TabArtGruppiBindingSource, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.ImportGruppiBindingSource, System.ComponentModel.ISupportInitialize).EndInit()
+        ' The sorts are set once the data set and the binding sources are initialised: Mono's BindingSource rejects a sort before.
+        Me.FornitoriBindingSource.Sort = "SiglaRagioneSoc"
+        Me.ImportColoriBindingSource.Sort = "ImportColore"
+        Me.ImportGruppiBindingSource.Sort = "ImportGruppo"
         Me.ResumeLayout(False)
 
     End Sub

@@ -177,6 +177,10 @@ Public Class EmailDocForm
             tstmsg(1) = "Mails abrufen"
             MessageBox.Show(tstmsg(0), tstmsg(1), MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
+        ' Mono's ComboBox drops its selection when its bound list changes; both take their list's
+        ' position again, as they keep it on .NET.
+        ComboA.SelectedIndex = NominativiABindingSource.Position
+        ComboCausale.SelectedIndex = TabCauPartiBindingSource.Position
         Cursor.Current = Cursors.Default
     End Sub
 

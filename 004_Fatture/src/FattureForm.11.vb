@@ -7,7 +7,6 @@ Imports Config
 Partial Public Class FattureForm
     Inherits System.Windows.Forms.Form
     Private Const PKGNAME As String = "Elriren"
-    Dim SimoMsg As SimoMessages
     ''' <summary>
     ''' Adds one line's taxable amount and tax to the per-rate and per-account totals. Each table
     ''' holds at most three distinct keys; a line bringing a fourth gets a RowError and is left out
@@ -52,7 +51,7 @@ Partial Public Class FattureForm
                     If IvaRighe.Count < 3 Then
                         IvaRighe.Add(dr.Item("IvaID"), ImpIVA)
                     Else
-                        dr.RowError = SimoMsg.ErrMaxIva
+                        dr.RowError = BelvevikMsg.ErrMaxIva
                     End If
                 End If
                 If ImponibiliRighe.ContainsKey(dr.Item("IvaID")) Then
@@ -61,7 +60,7 @@ Partial Public Class FattureForm
                     If ImponibiliRighe.Count < 3 Then
                         ImponibiliRighe.Add(dr.Item("IvaID"), Imponibile)
                     Else
-                        dr.RowError = SimoMsg.ErrMaxIva
+                        dr.RowError = BelvevikMsg.ErrMaxIva
                     End If
                 End If
             End If
@@ -74,7 +73,7 @@ Partial Public Class FattureForm
                     If Conti.Count < 3 Then
                         Conti.Add(dr.Item("ContoID"), Imponibile)
                     Else
-                        dr.RowError = SimoMsg.ErrMaxConti
+                        dr.RowError = BelvevikMsg.ErrMaxConti
                     End If
                 End If
             End If
@@ -202,17 +201,17 @@ Partial Public Class FattureForm
 
         SetToolTipChanged(ToolTip1, DataGridFattureDetail, CampoMsg)
     End Sub
-    Private Sub SetToolTipChanged(MyToolTyp As System.Windows.Forms.ToolTip, g As Control, Msg As String)
+    Private Sub SetToolTipChanged(MyToolTyp As System.Windows.Forms.ToolTip, g As System.Windows.Forms.Control, Msg As String)
         ' Repeated MouseMove events with the same text leave the tooltip untouched.
         If String.Compare(MyToolTyp.GetToolTip(g), Msg) <> 0 Then
             MyToolTyp.SetToolTip(g, Msg)
         End If
     End Sub
-    Private Sub DateTimeA_ValueChanged(sender As Object, e As System.EventArgs)
+    Private Sub DateTimeA_ValueChanged(sender As Object, e As System.EventArgs) Handles DateTimeA.ValueChanged
         FilterChanged()
     End Sub
 
-    Private Sub DateTimeDa_ValueChanged(sender As Object, e As System.EventArgs)
+    Private Sub DateTimeDa_ValueChanged(sender As Object, e As System.EventArgs) Handles DateTimeDa.ValueChanged
         FilterChanged()
     End Sub
     Private Sub CheckProformaVis_CheckedChanged(sender As Object, e As System.EventArgs) Handles CheckProformaVis.CheckedChanged
@@ -341,7 +340,7 @@ Partial Public Class FattureForm
         End Try
         Cursor.Current = Cursors.Default
     End Sub
-    Private Sub ComboCodiceIva_SelectedIndexChanged(sender As Object, e As System.EventArgs)
+    Private Sub ComboCodiceIva_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles ComboCodiceIva.SelectedIndexChanged
         If ComboCodiceIva.SelectedValue <> "" Then
             If DataGridFattureDetail.Enabled Then
                 ' Handlers are detached during the bulk update so per-column logic does not run

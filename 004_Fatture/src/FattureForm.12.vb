@@ -260,7 +260,7 @@ Partial Public Class FattureForm
     ''' The menu is rebuilt on each popup, so its items follow the current row and the toolbar
     ''' state.
     ''' </summary>
-    Private Sub ContextMenu_Popup(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ContextMenu_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenuFatture.Popup
         Me.ContextMenuFatture.MenuItems.Clear()
         If bmTblMain.Count > 0 Then
             ContextMenuFatture.MenuItems.Add("Rechnung anzeigen", New EventHandler(AddressOf Edita))

@@ -21,13 +21,9 @@ Partial Public Class FattureForm
 
 #Region "Variabili Pubbliche"
 
-    ''' <summary>
-    ''' When isFattDiretta is set, messages go to these lists instead of dialogs. Blocking errors go
-    ''' to msgBloccoFattDiretta as well as msgAvvisoFattDiretta.
-    ''' </summary>
-    Public Property msgAvvisoFattDiretta As List(Of String)
-    Public Property msgBloccoFattDiretta As List(Of String)
-    Public Property isFattDiretta As Boolean
+    ' When isFattDiretta is set, messages go to msgAvvisoFattDiretta / msgBloccoFattDiretta
+    ' (declared in FattureForm.4.vb) instead of dialogs. Blocking errors go to msgBloccoFattDiretta
+    ' as well as msgAvvisoFattDiretta.
 
 #End Region
 

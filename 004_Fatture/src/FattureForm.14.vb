@@ -30,11 +30,11 @@ Partial Public Class FattureForm
         ' Every check below sets the result to True without returning, so several messages can
         ' appear in one call. True means the save must stop.
         If DsFatture1.Fatture.HasErrors Then
-            MessageBox.Show(SimoMsg.ErrInFatture, SimoMsg.ErrInFatture, MessageBoxButtons.OK, MessageBoxIcon.Hand)
+            MessageBox.Show(BelvevikMsg.ErrInFatture, BelvevikMsg.ErrInFatture, MessageBoxButtons.OK, MessageBoxIcon.Hand)
             TblsError = True
         End If
         If DsFatture1.FattureDetail.HasErrors Then
-            MessageBox.Show(SimoMsg.ErrInFattureDetail, SimoMsg.ErrInFattureDetailCaption, MessageBoxButtons.OK, MessageBoxIcon.Hand)
+            MessageBox.Show(BelvevikMsg.ErrInFattureDetail, BelvevikMsg.ErrInFattureDetailCaption, MessageBoxButtons.OK, MessageBoxIcon.Hand)
             TblsError = True
         End If
         If IsIntraStat Then
@@ -47,20 +47,20 @@ Partial Public Class FattureForm
                     ' For a monthly Intrastat period, an 8-character NomencComb needs a MassaNetta
                     ' value.
                     If IntraPeriodo = "Mensile" And drErr("MassaNetta") Is DBNull.Value And CType(drErr("NomencComb"), String).Length = 8 Then
-                        MessageBox.Show(SimoMsg.ErrInIntraMassa, "Fehler im Intrastat", MessageBoxButtons.OK, MessageBoxIcon.Hand)
+                        MessageBox.Show(BelvevikMsg.ErrInIntraMassa, "Fehler im Intrastat", MessageBoxButtons.OK, MessageBoxIcon.Hand)
                         TblsError = True
                     End If
                     ' A NomencComb of "0" is only a warning. Answering Yes lets the save go on,
                     ' and the default button is No.
                     If CStr(drErr("NomencComb")) = "0" Then
-                        If MessageBox.Show(SimoMsg.ErrInIntraNoCodice, "Intrastat Hinweis", MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
+                        If MessageBox.Show(BelvevikMsg.ErrInIntraNoCodice, "Intrastat Hinweis", MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
                             TblsError = True
                         End If
                     Else
                         ' A NomencComb must be 8, 6 or 5 characters long. Any other length is a
                         ' hard error.
                         If CType(drErr("NomencComb"), String).Length <> 8 And CType(drErr("NomencComb"), String).Length <> 6 And CType(drErr("NomencComb"), String).Length <> 5 Then
-                            MessageBox.Show(SimoMsg.ErrInIntraNomenc, "Fehler im Intrastat", MessageBoxButtons.OK, MessageBoxIcon.Hand)
+                            MessageBox.Show(BelvevikMsg.ErrInIntraNomenc, "Fehler im Intrastat", MessageBoxButtons.OK, MessageBoxIcon.Hand)
                             TblsError = True
                         End If
                     End If
@@ -72,7 +72,7 @@ Partial Public Class FattureForm
                     ' An Intrastat taxable amount of zero asks for confirmation, the same way as
                     ' the NomencComb "0" case.
                     If intraImpon = 0 Then
-                        Dim m() As String = SimoMsg.FatturaEuSenzaIntra.Split("|")
+                        Dim m() As String = BelvevikMsg.FatturaEuSenzaIntra.Split("|")
                         If MessageBox.Show(m(0), m(1), MessageBoxButtons.YesNo,
                                         MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
                             TblsError = True

@@ -72,7 +72,7 @@ Partial Public Class FattureForm
             DsFatture1.IntraStat.Rows.Add(drIntra)
         End If
     End Sub
-    Private Sub txbDocID_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txbDocID_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txbDocID.TextChanged
         ' Non-numeric text leaves SelectedFatturaID unchanged.
         If IsNumeric(txbDocID.Text) Then SelectedFatturaID = CInt(txbDocID.Text)
     End Sub

@@ -12,9 +12,6 @@ Partial Public Class FattureForm
 
 #End Region
 
-    Public Property msgAvvisoFattDiretta As List(Of String)
-    Public Property msgBloccoFattDiretta As List(Of String)
-
 #Region "Print"
     ''' <summary>
     ''' Builds one invoice from a billing plan row and the lines in PianoFattDetail. Element 0 of

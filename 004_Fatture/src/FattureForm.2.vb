@@ -45,7 +45,7 @@ Partial Public Class FattureForm
     ''' </summary>
     Dim saveDGColumnWidth(5) As Integer
 
-    Dim isContabilizza As Boolean = False, isFatturaElettronica As Boolean = False, isFatturaAutomatica As Boolean = False
+    Dim isContabilizza As Boolean = False
     Dim VenditeQdefArt As Integer = 0
     Dim SkipVenditeQdefArt As Boolean = False
 

@@ -226,7 +226,7 @@ Partial Public Class FattureForm
                 End If
             Next
             ' The text must contain "|" to separate message and title; curMsg(1) is the caption.
-            Dim curMsg As String() = SelsaLin.Intra2010Istruzioni.Split("|")
+            Dim curMsg As String() = BelvevikMsg.Intra2010Istruzioni.Split("|")
             MessageBox.Show(curMsg(0), curMsg(1), MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End If
     End Sub

@@ -112,7 +112,7 @@ Partial Public Class FattureForm
                 drNew.Item("DescMod") = DR.Item("Desc" & CliForLingua)
                 drNew.Item("DescMis") = DR.Item(CliForMisDesc)
                 drNew.Item("DescCol") = DR.Item("Col" & CliForLingua)
-                drNew.Item("Quantita") = CSng(SimoNumPad1.Result)
+                drNew.Item("Quantita") = CSng(BelvevikNumPad1.Result)
                 drNew.Item("Prezzo") = Prezzo
                 drNew.Item("Sconto") = 0.0F
                 drNew.Item("Importo") = 0D

@@ -10,7 +10,7 @@ Partial Public Class FattureStampa
 #Region " WEB Form Designer Generated Controlvariables "
 #End Region
 
-    Private WithEvents PrintDoc As PrintDocument
+    Private WithEvents PrintDoc As New PrintDocument
 
     Public Property FatturaID() As Integer
         Get

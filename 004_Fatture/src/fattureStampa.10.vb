@@ -392,7 +392,7 @@ NextSect:
 
     End Sub
 
-    Private Sub CheckCompressione_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CheckCompressione_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckCompressione.CheckedChanged
         If Not IsLoading Then
             Dim drM As DataRow = CType(bmTblMain.Current, DataRowView).Row
             If CheckCompressione.Checked Then
@@ -436,7 +436,7 @@ NextSect:
         End If
     End Sub
 
-    Private Sub RadioCompConMisCol_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RadioCompConMisCol_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioCompConMisCol.CheckedChanged
         If RadioCompConMisCol.Checked Then
             LoadTblCompressa()
         End If
@@ -452,7 +452,7 @@ NextSect:
         End If
     End Sub
 
-    Private Sub txbSelFatNum_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txbSelFatNum_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txbSelFatNum.TextChanged
         ' The number is inserted into the RowFilter expression as typed.
         If txbSelFatNum.Text.Trim > "" Then
             FatNumFilter = "Numero = " & txbSelFatNum.Text
@@ -462,7 +462,7 @@ NextSect:
         FilterChanged()
     End Sub
 
-    Private Sub CheckCliente_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CheckCliente_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckCliente.CheckedChanged
         Dim cliID As Integer = 0
         If CheckCliente.Checked Then
             Dim SelCliFrm As New CliForQuery.CliForQ1("Elriren")
@@ -512,7 +512,7 @@ NextSect:
         DataViewFatture.RowFilter = fatFilter
     End Sub
 
-    Private Sub CheckFattAcc_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CheckFattAcc_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckFattAcc.CheckedChanged
         If Not IsLoading Then
             Dim drM As DataRow = CType(bmTblMain.Current, DataRowView).Row
             If CheckFattAcc.Checked Then
@@ -536,7 +536,7 @@ NextSect:
         End If
     End Sub
 
-    Private Sub GroupSpedizione_VisibleChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub GroupSpedizione_VisibleChanged(ByVal sender As Object, ByVal e As EventArgs) Handles GroupSpedizione.VisibleChanged
         ' Skipped before the form is loaded so the designer height is not changed. After that, the
         ' grid shrinks and grows by the group's height on every visibility switch.
         If Not IsFormLoaded Then Exit Sub
@@ -555,11 +555,11 @@ NextSect:
         LoadData()
     End Sub
 
-    Private Sub butPageSetup_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub butPageSetup_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles butPageSetup.Click
         PrintDoc.DefaultPageSettings = New Config.Printing().SimoSetupPagina(PrintDoc.DefaultPageSettings)
     End Sub
 
-    Private Sub butFontSetup_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub butFontSetup_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles butFontSetup.Click
         Dim DrResult As DialogResult
         FontDialog1.ShowColor = True
         FontDialog1.Font = FontStd
@@ -626,11 +626,11 @@ NextSect:
         End If
     End Sub
 
-    Private Sub butPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub butPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butPreview.Click
         StampaFatturePreview()
     End Sub
 
-    Private Sub butStampa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub butStampa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butStampa.Click
         StampaFatturePrint()
     End Sub
 

@@ -197,6 +197,8 @@ Partial Class OfferteForm
         '
         Me.OfferteBindingSource.DataMember = "Offerte"
         Me.OfferteBindingSource.DataSource = Me.DsOfferte1
+        ' New offers are added to the table by the code, never through the read-only offer list.
+        Me.OfferteBindingSource.AllowNew = False
         '
         'OfferteDetailBindingSource
         '

@@ -337,27 +337,29 @@ Partial Public Class OfferteStampa
 
     End Sub
 
+    ' The line order applies once the lines of an offer are listed: while no offer is loaded (as when
+    ' ReadConfiguration sets the option), Mono gives the relation's binding source a list that cannot sort.
     Private Sub RadioNoSortRighe_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioNoSortRighe.CheckedChanged
-        If RadioNoSortRighe.Checked Then
+        If RadioNoSortRighe.Checked AndAlso FKOfferteDetailOfferteBindingSource.SupportsSorting Then
             FKOfferteDetailOfferteBindingSource.Sort = "ID"
         End If
     End Sub
 
     Private Sub RadioSortGruppoCol_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioSortGruppoCol.CheckedChanged
-        If RadioSortGruppoCol.Checked Then
+        If RadioSortGruppoCol.Checked AndAlso FKOfferteDetailOfferteBindingSource.SupportsSorting Then
             ' Key order sets the grouping; the first key decides the main block of lines.
             FKOfferteDetailOfferteBindingSource.Sort = "Gruppo, ColID, MisID, ModID"
         End If
     End Sub
 
     Private Sub RadioSortGruppoMod_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioSortGruppoMod.CheckedChanged
-        If RadioSortGruppoMod.Checked Then
+        If RadioSortGruppoMod.Checked AndAlso FKOfferteDetailOfferteBindingSource.SupportsSorting Then
             FKOfferteDetailOfferteBindingSource.Sort = "Gruppo, ModID, ColID, MisID"
         End If
     End Sub
 
     Private Sub RadioSortColModMis_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioSortColModMis.CheckedChanged
-        If RadioSortColModMis.Checked Then
+        If RadioSortColModMis.Checked AndAlso FKOfferteDetailOfferteBindingSource.SupportsSorting Then
             FKOfferteDetailOfferteBindingSource.Sort = "ColID, ModID, MisID"
         End If
     End Sub

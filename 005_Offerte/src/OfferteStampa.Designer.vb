@@ -559,8 +559,6 @@ Partial Class OfferteStampa
         '
         'FKOfferteDetailOfferteBindingSource
         '
-        Me.FKOfferteDetailOfferteBindingSource.DataSource = Me.OfferteBindingSource
-        Me.FKOfferteDetailOfferteBindingSource.DataMember = "FK_OfferteDetail_Offerte"
         '
         'OfferteDetailBindingSource
         '
@@ -809,6 +807,10 @@ Partial Class OfferteStampa
         CType(Me.DataGridOfferte, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.OfferteBindingSource, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.DataGridOfferteDetail, System.ComponentModel.ISupportInitialize).EndInit()
+        ' The lines' source is joined to the offers' source once that one is initialized (under Mono a
+        ' relation named while its parent source is still initializing is dropped).
+        Me.FKOfferteDetailOfferteBindingSource.DataSource = Me.OfferteBindingSource
+        Me.FKOfferteDetailOfferteBindingSource.DataMember = "FK_OfferteDetail_Offerte"
         CType(Me.FKOfferteDetailOfferteBindingSource, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.OfferteDetailBindingSource, System.ComponentModel.ISupportInitialize).EndInit()
         Me.GroupPrtOptions.ResumeLayout(False)

@@ -74,7 +74,7 @@ Partial Public Class OrdFornitoriForm
 	Friend WithEvents DataGridTextBoxColumn6 As System.Windows.Forms.DataGridTextBoxColumn
 #End Region
 
-	Private Sub OrdFornitoriForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub OrdFornitoriForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 		' This must run before LoadTables, which needs the connection string read here.
 		ReadConfiguration()
@@ -116,7 +116,7 @@ Partial Public Class OrdFornitoriForm
 		AddHandler DsOrdiniFor1.OrdiniFor.ColumnChanged, AddressOf TblMain_ColumnChanged
 	End Sub
 
-	Private Sub Form_Closing(sender As Object, e As CancelEventArgs)
+	Private Sub Form_Closing(sender As Object, e As CancelEventArgs) Handles Me.Closing
 		' Closing is cancelled when Esci returns False.
 		If Not Esci() Then e.Cancel = True
 	End Sub
@@ -166,7 +166,7 @@ Partial Public Class OrdFornitoriForm
 		End Try
 	End Sub
 
-	Private Sub DataGridOrdiniForDetail_EnabledChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub DataGridOrdiniForDetail_EnabledChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DataGridOrdiniForDetail.EnabledChanged
 		' The text panel is hidden whenever the detail grid is disabled.
 		If DataGridOrdiniForDetail.Enabled = False Then PanelTestoDoc.Visible = False
 		LinkTestoDoc.Enabled = DataGridOrdiniForDetail.Enabled
@@ -262,8 +262,8 @@ Partial Public Class OrdFornitoriForm
 		DataGridOrdiniForDetail.CaptionText = ""
 	End Sub
 
-	Private Sub SetScrollBarEnable(ByVal aControl As Control)
-		Dim c As Control
+	Private Sub SetScrollBarEnable(ByVal aControl As System.Windows.Forms.Control)
+		Dim c As System.Windows.Forms.Control
 		For Each c In aControl.Controls
 			' Only exact VScrollBar and HScrollBar children are matched; derived types are not.
 			If c.GetType Is GetType(VScrollBar) Or c.GetType Is GetType(HScrollBar) Then
@@ -488,7 +488,7 @@ Partial Public Class OrdFornitoriForm
 		End If
 	End Sub
 
-	Private Sub ToolTip_DataGridOrdiniForDetail(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+	Private Sub ToolTip_DataGridOrdiniForDetail(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridOrdiniForDetail.MouseMove
 
 		Dim hti As DataGrid.HitTestInfo = DataGridOrdiniForDetail.HitTest(e.X, e.Y)
 		Dim bm As BindingManagerBase = Me.BindingContext(DataGridOrdiniForDetail.DataSource, DataGridOrdiniForDetail.DataMember)
@@ -520,7 +520,7 @@ Partial Public Class OrdFornitoriForm
 		End If
 	End Sub
 
-	Private Sub SetToolTipChanged(ByVal MyToolTyp As ToolTip, ByVal g As Control, ByVal Msg As String)
+	Private Sub SetToolTipChanged(ByVal MyToolTyp As ToolTip, ByVal g As System.Windows.Forms.Control, ByVal Msg As String)
 		' The tooltip is only re-set when its text changes, so mouse moves within cells showing
 		' the same text leave it as it is.
 		If String.Compare(MyToolTyp.GetToolTip(g), Msg) <> 0 Then
@@ -528,7 +528,7 @@ Partial Public Class OrdFornitoriForm
 		End If
 	End Sub
 
-	Private Sub CurrentCellChangedOrdiniDetail(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub CurrentCellChangedOrdiniDetail(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridOrdiniForDetail.CurrentCellChanged
 
 		Dim dr As DataRow
 		Dim drbmTbl As BindingManagerBase

@@ -404,11 +404,11 @@ Partial Public Class OrdFornitoriForm
 
     End Sub
 
-    Private Sub DateTimeA_ValueChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub DateTimeA_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles DateTimeA.ValueChanged
         FilterChanged()
     End Sub
 
-    Private Sub DateTimeDa_ValueChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub DateTimeDa_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles DateTimeDa.ValueChanged
         FilterChanged()
     End Sub
 
@@ -658,13 +658,13 @@ Partial Public Class OrdFornitoriForm
 
         TblsError = False
         If DsOrdiniFor1.OrdiniFor.HasErrors Then
-            MessageBox.Show(SimoMsg.ErrInOrdini, SimoMsg.ErrInOrdini, _
+            MessageBox.Show(BelvevikMsg.ErrInOrdini, BelvevikMsg.ErrInOrdini, _
                        MessageBoxButtons.OK, MessageBoxIcon.Error)
             TblsError = True
         End If
 
         If DsOrdiniFor1.OrdiniForDetail.HasErrors Then
-            MessageBox.Show(SimoMsg.ErrInOrdiniDetail, SimoMsg.ErrInOrdiniDetailCaption, _
+            MessageBox.Show(BelvevikMsg.ErrInOrdiniDetail, BelvevikMsg.ErrInOrdiniDetailCaption, _
                        MessageBoxButtons.OK, MessageBoxIcon.Error)
             TblsError = True
         End If

@@ -222,7 +222,7 @@ Partial Public Class OrdFornitoriForm
         If DataViewOrdiniFor.Count > 0 Then
             drMain = CType(bmTblMain.Current, DataRowView).Row
 
-            Dim msgs() As String = SimoMsg.ConfirmDoCDel.Split("|")
+            Dim msgs() As String = BelvevikMsg.ConfirmDoCDel.Split("|")
             msgs(0) = (labDocTipo.Text & ": " & drMain("ID").ToString & " - " & CDate(drMain("Data")).ToShortDateString & " - ") + drMain("RagioneSoc") + vbCrLf + vbCrLf + msgs(0)
             msgs(1) = labDocTipo.Text & " " + msgs(1)
             If MessageBox.Show(msgs(0), msgs(1), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
@@ -370,7 +370,7 @@ Partial Public Class OrdFornitoriForm
 
     End Sub
 
-    Private Sub ButSelOrdOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButSelOrdOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButSelOrdOk.Click
         '-- Selected forn can be Ueberall!!!
         '-- Select given For, otherwise open the selection Form
         Dim selForID As Integer = 0

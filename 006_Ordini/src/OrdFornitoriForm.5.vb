@@ -228,7 +228,7 @@ Partial Public Class OrdFornitoriForm
 #End Region
 
 #Region " Varie "
-    Private Sub ToolBar1_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs)
+    Private Sub ToolBar1_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar1.ButtonClick
         ' Actions are chosen by button position, so reordering the toolbar buttons changes what
         ' each one does.
         Select Case ToolBar1.Buttons.IndexOf(e.Button)

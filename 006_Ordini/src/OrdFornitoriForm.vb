@@ -25,12 +25,12 @@ Partial Public Class OrdFornitoriForm
     ''' </summary>
     Private LocCulture As String
     ''' <summary>
-    ''' Key derived from LocCulture. GetSimoMsg matches it against "Deu" and "Ita", so other values
+    ''' Key derived from LocCulture. GetBelvevikMsg matches it against "Deu" and "Ita", so other values
     ''' leave the messages as they are.
     ''' </summary>
     Private VarCulture As String
     Private Cfg As Config.Config
-    Private SimoMsg As SimoMessages
+    Private BelvevikMsg As BelvevikMessages
     Friend WithEvents MenuEdit As System.Windows.Forms.MenuItem
     Friend WithEvents MenuStampa As System.Windows.Forms.MenuItem
     Friend WithEvents DataGridTextBoxColumn20 As System.Windows.Forms.DataGridTextBoxColumn
@@ -70,24 +70,24 @@ Partial Public Class OrdFornitoriForm
     Friend WithEvents DataGridTextBoxColumn22 As DataGridTextBoxColumn
 
     ''' <summary>
-    ''' Fills SimoMsg with the texts for VarCulture, so CfgCulture must run first and SimoMsg must
+    ''' Fills BelvevikMsg with the texts for VarCulture, so CfgCulture must run first and BelvevikMsg must
     ''' already exist. Only "Deu" overwrites the texts; for "Ita" or any other value the fields keep
     ''' whatever they already hold.
     ''' </summary>
-    Private Sub GetSimoMsg()
+    Private Sub GetBelvevikMsg()
         Select Case VarCulture
             Case "Deu"
-                SimoMsg.ErrInOrdini = "Fehler im Bestellungskopf"
-                SimoMsg.ErrInOrdiniDetailCaption = "Fehler in den Bestellungszeilen"
-                SimoMsg.ErrInOrdiniDetail = "die Fehlerzeile is durch einen roten Punkt gekennzeichnet!"
-                SimoMsg.ConfirmRowDel = "lösche diese Zeile?"
-                SimoMsg.ConfirmDoCDel = "Wird der Löschvorgang bestätigt ?|löschen"
+                BelvevikMsg.ErrInOrdini = "Fehler im Bestellungskopf"
+                BelvevikMsg.ErrInOrdiniDetailCaption = "Fehler in den Bestellungszeilen"
+                BelvevikMsg.ErrInOrdiniDetail = "die Fehlerzeile is durch einen roten Punkt gekennzeichnet!"
+                BelvevikMsg.ConfirmRowDel = "lösche diese Zeile?"
+                BelvevikMsg.ConfirmDoCDel = "Wird der Löschvorgang bestätigt ?|löschen"
             Case "Ita"
         End Select
     End Sub
 
     ''' <summary>
-    ''' Both culture fields depend on the "culture" entry, so this must run before GetSimoMsg and
+    ''' Both culture fields depend on the "culture" entry, so this must run before GetBelvevikMsg and
     ''' before any localized text is loaded.
     ''' </summary>
     Private Sub CfgCulture()

@@ -96,7 +96,7 @@ Partial Public Class OrdFornitoriStampa
 
 #Region "        MOUSE Handling DetailGrid MOVE, UP, DWN"
 
-    Private Sub DataGridOrdiniForDetail_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub DataGridOrdiniForDetail_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridOrdiniForDetail.MouseMove
         If Not HorMoveDown Then
             ' The top three pixels of the detail grid act as a splitter between the two grids.
             Select Case e.Y
@@ -128,7 +128,7 @@ Partial Public Class OrdFornitoriStampa
         End If
     End Sub
 
-    Private Sub DataGridOrdiniForDetail_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub DataGridOrdiniForDetail_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridOrdiniForDetail.MouseDown
         If HorMove Then
             HorMoveDown = True
         Else
@@ -136,14 +136,14 @@ Partial Public Class OrdFornitoriStampa
         End If
     End Sub
 
-    Private Sub DataGridOrdiniForDetail_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub DataGridOrdiniForDetail_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridOrdiniForDetail.MouseUp
         If HorMoveDown Then
             HorMoveDown = False
             Me.Cursor = Cursors.Default
         End If
     End Sub
 
-    Private Sub DataGridOrdiniForDetail_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DataGridOrdiniForDetail_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridOrdiniForDetail.MouseLeave
         Cursor = Cursors.Default
     End Sub
 

@@ -333,7 +333,7 @@ Partial Public Class OrdFornitoriStampa
 
     End Sub
 
-    Private Sub RadioAll_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RadioAll_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioAll.CheckedChanged
 
         If RadioAll.Checked Then
             OptionFilter = ""
@@ -342,7 +342,7 @@ Partial Public Class OrdFornitoriStampa
 
     End Sub
 
-    Private Sub RadioInviati_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RadioInviati_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioDaInviare.CheckedChanged
         If RadioDaInviare.Checked Then
             ' Shows only orders that are not yet sent.
             OptionFilter = "Inviato=False"
@@ -350,7 +350,7 @@ Partial Public Class OrdFornitoriStampa
         End If
     End Sub
 
-    Private Sub CheckFornitore_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CheckFornitore_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckFornitore.CheckedChanged
         Dim ForID As Integer = 0
         If CheckFornitore.Checked Then
             Dim Qf As New CliForQuery.CliForQ1("Elriren") With {.CliForTyp = "Fornitori", .ChkLingua = True}
@@ -382,14 +382,14 @@ Partial Public Class OrdFornitoriStampa
         DataViewOrdiniFor.RowFilter = filterFin
     End Sub
 
-    Private Sub RadioNoSortRighe_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RadioNoSortRighe_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioNoSortRighe.CheckedChanged
         If RadioNoSortRighe.Checked Then
             RigheSort = ""
             If TblCompressa IsNot Nothing Then ViewFilterChanged()
         End If
     End Sub
 
-    Private Sub RadioSortColore_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RadioSortColore_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioSortColore.CheckedChanged
 
         If RadioSortColore.Checked Then
             RigheSort = "ColID, ModID, MisID"
@@ -463,19 +463,19 @@ Partial Public Class OrdFornitoriStampa
         GroupStampa.Enabled = True
         LoadData()
     End Sub
-    Private Sub butPreview_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub butPreview_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles butPreview.Click
         StampaOrdine("Preview")
     End Sub
 
-    Private Sub butStampa_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub butStampa_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles butStampa.Click
         StampaOrdine("Print")
     End Sub
 
-    Private Sub butPageSetup_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub butPageSetup_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles butPageSetup.Click
         PrintDoc.DefaultPageSettings = New Config.Printing().BelvevikSetupPagina(PrintDoc.DefaultPageSettings)
     End Sub
 
-    Private Sub butFontSetup_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub butFontSetup_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles butFontSetup.Click
         FontDialog1.ShowColor = True
         FontDialog1.Font = FontStd
         FontDialog1.Color = BrushStd.Color

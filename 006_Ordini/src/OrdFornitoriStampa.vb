@@ -59,7 +59,7 @@ Partial Public Class OrdFornitoriStampa
         End Set
     End Property
 
-    Private Sub OrdFornitoriStampa_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OrdFornitoriStampa_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' With a single order the master grid is cut to 60 px, and the detail grid moves up and
         ' grows by the same amount. For example, a master height of 200 gives difH = -140: the
         ' detail moves up 140 px and becomes 140 px taller.

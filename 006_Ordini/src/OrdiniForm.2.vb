@@ -30,13 +30,13 @@ Partial Public Class OrdiniForm
 
         Select Case VarCulture
             Case "Deu"
-                SimoMsg.ErrInOrdini = "Fehler im Bestellungskopf"
-                SimoMsg.ErrInOrdiniDetailCaption = "Fehler in den Bestellungszeilen"
-                SimoMsg.ErrInOrdiniDetail = "die Fehlerzeile is durch einen roten Punkt gekennzeichnet!"
-                SimoMsg.ConfirmRowDel = "lösche diese Zeile?"
-                SimoMsg.ConfirmDoCDel = "Wird der Löschvorgang bestätigt ?|löschen"
-                SimoMsg.ErrMaxIva = "es sind max 3 Mehrwertsteuersätze erlaubt!" & vbCrLf & "Gefundene Zuweisungen:"
-                SimoMsg.ErrMaxConti = "es sind max 3 Kontenzuweisungen erlaubt!" & vbCrLf & "Gefundene Zuweisungen:"
+                BelvevikMsg.ErrInOrdini = "Fehler im Bestellungskopf"
+                BelvevikMsg.ErrInOrdiniDetailCaption = "Fehler in den Bestellungszeilen"
+                BelvevikMsg.ErrInOrdiniDetail = "die Fehlerzeile is durch einen roten Punkt gekennzeichnet!"
+                BelvevikMsg.ConfirmRowDel = "lösche diese Zeile?"
+                BelvevikMsg.ConfirmDoCDel = "Wird der Löschvorgang bestätigt ?|löschen"
+                BelvevikMsg.ErrMaxIva = "es sind max 3 Mehrwertsteuersätze erlaubt!" & vbCrLf & "Gefundene Zuweisungen:"
+                BelvevikMsg.ErrMaxConti = "es sind max 3 Kontenzuweisungen erlaubt!" & vbCrLf & "Gefundene Zuweisungen:"
 
             Case "Ita"
 

@@ -520,7 +520,7 @@ Partial Public Class OrdiniForm
 
 #End Region
 
-    Private Sub ComboGruppo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboGruppo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboGruppo.SelectedIndexChanged
 
         If Not ComboGruppo.SelectedValue Is Nothing Then
             LoadGruppo()
@@ -621,7 +621,7 @@ Partial Public Class OrdiniForm
 
     ' butSelArtOK_Click() - sel. art. per Gruppo senza codice
     ' ======================================================
-    Private Sub butSelArtOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub butSelArtOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butSelArtOK.Click
 
         Dim StringItem As String
         Dim LVitem As ListViewItem

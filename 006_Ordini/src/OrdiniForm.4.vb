@@ -103,7 +103,7 @@ Partial Public Class OrdiniForm
     ''' adds 1, any other button subtracts 1. The first click after a new selection only clears
     ''' IsNewArtItem.
     ''' </summary>
-    Private Sub ListViewArt_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ListViewArt_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListViewArt.MouseClick
         If ListViewArt.SelectedItems.Count > 0 Then
             Dim bm As BindingManagerBase = Me.BindingContext(DataViewOrdiniDetail)
             If bm.Position > -1 Then
@@ -137,7 +137,7 @@ Partial Public Class OrdiniForm
     ''' it is a text block. Sets IsNewArtItem so that the click which made the selection does not
     ''' also change a quantity in ListViewArt_MouseClick.
     ''' </summary>
-    Private Sub ListViewArt_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ListViewArt_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListViewArt.SelectedIndexChanged
         If ListViewArt.SelectedItems.Count > 0 Then
             IsNewArtItem = True
             Dim LvItem As ListViewItem = ListViewArt.SelectedItems(0)
@@ -317,7 +317,7 @@ Partial Public Class OrdiniForm
 
         DataGridOrdiniDetail.CaptionText = Caption & RagioneSoc & Localita & Telefono
     End Sub
-    Private Sub DataGridOrdini_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub DataGridOrdini_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridOrdini.MouseMove
         Dim ToolTipTxt As String = ""
         Dim hti As DataGrid.HitTestInfo = DataGridOrdini.HitTest(e.X, e.Y)
 
@@ -335,7 +335,7 @@ Partial Public Class OrdiniForm
 
         SetToolTipChanged(ToolTip1, DataGridOrdini, ToolTipTxt)
     End Sub
-    Private Sub DataGridOrdini_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub DataGridOrdini_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridOrdini.MouseUp
         Dim hti As DataGrid.HitTestInfo = DataGridOrdini.HitTest(e.X, e.Y)
 
         If hti.Type = Windows.Forms.DataGrid.HitTestType.Cell Or hti.Type = Windows.Forms.DataGrid.HitTestType.RowHeader Then
@@ -466,7 +466,7 @@ Partial Public Class OrdiniForm
         End If
 
     End Sub
-    Private Sub DataGridOrdiniDetail_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DataGridOrdiniDetail_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridOrdiniDetail.EnabledChanged
         If Me.DataGridOrdiniDetail.Enabled Then
             ToolBarButton6.Enabled = True
             ToolBarButton8.Enabled = True
@@ -487,7 +487,7 @@ Partial Public Class OrdiniForm
         End If
         Me.LinkTestoDoc.Enabled = Me.DataGridOrdiniDetail.Enabled
     End Sub
-    Private Sub DataGridOrdiniDetail_Enter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DataGridOrdiniDetail_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridOrdiniDetail.Enter
         ' Entering the grid always puts the cursor in column 0 of the current row.
         If DataGridOrdiniDetail.CurrentCell.ColumnNumber <> 0 Then
             DataGridOrdiniDetail.CurrentCell = New DataGridCell(DataGridOrdiniDetail.CurrentCell.RowNumber, 0)

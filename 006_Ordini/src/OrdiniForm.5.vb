@@ -25,7 +25,7 @@ Partial Public Class OrdiniForm
     Private LastCellColNbr As Integer
 
 #Region " eventi datagrid "
-    Private Sub DataGridOrdiniDetail_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DataGridOrdiniDetail_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridOrdiniDetail.CurrentCellChanged
         ' CurrentRowIndex is -1 when the grid has no row.
         If DataGridOrdiniDetail.CurrentRowIndex > -1 Then
             Dim RowIdx As Integer

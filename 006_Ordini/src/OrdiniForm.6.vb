@@ -359,7 +359,7 @@ Partial Public Class OrdiniForm
         Return Tot
     End Function
 
-    Private Sub ToolTip_DataGridOrdiniDetail(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ToolTip_DataGridOrdiniDetail(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridOrdiniDetail.MouseMove
         Dim myHitTestInfo As DataGrid.HitTestInfo
         Dim myCurrencyManager As CurrencyManager
         myHitTestInfo = DataGridOrdiniDetail.HitTest(e.X, e.Y)

@@ -10,7 +10,6 @@ Partial Public Class OrdiniForm
     Private VarCulture As String
     Private SaveSconto As Single
     Private TipoAttribIvaConti As String
-    Private SimoMsg As SimoMessages
 
     Private Sub txbSconto_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txbSconto.Validating
         '-------------------------------------------------------------------------
@@ -441,7 +440,7 @@ Partial Public Class OrdiniForm
                 IvaIDMsg.Append(Chr(13) & Chr(10) & IvaI)
             Next
 
-            drD.RowError = SimoMsg.ErrMaxIva & IvaIDMsg.ToString
+            drD.RowError = BelvevikMsg.ErrMaxIva & IvaIDMsg.ToString
             ErrIva = True
         End If
 
@@ -465,7 +464,7 @@ Partial Public Class OrdiniForm
 
             ' This replaces any VAT message set above, so a row that breaks both limits shows only
             ' the account message.
-            drD.RowError = SimoMsg.ErrMaxConti & ContoIDMsg.ToString
+            drD.RowError = BelvevikMsg.ErrMaxConti & ContoIDMsg.ToString
             ErrIva = True
         End If
 

@@ -307,7 +307,7 @@ Partial Public Class OrdiniWebForm
         End If
     End Sub
 
-    Private Sub ChkListSingoliOrdini_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ChkListSingoliOrdini_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ChkListSingoliOrdini.SelectedIndexChanged
         ' A distributor works on one order at a time. Every checked item except the selected one
         ' is unchecked before the view reloads.
         If IsDistributor Then
@@ -323,11 +323,11 @@ Partial Public Class OrdiniWebForm
         SetTransferButEnableState()
     End Sub
 
-    Private Sub butSelDetail_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub butSelDetail_Click(ByVal sender As Object, ByVal e As EventArgs) Handles butSelDetail.Click
         ListViewOrdWeb.View = View.Details
     End Sub
 
-    Private Sub butSelLarge_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub butSelLarge_Click(ByVal sender As Object, ByVal e As EventArgs) Handles butSelLarge.Click
         ListViewOrdWeb.View = View.LargeIcon
     End Sub
 

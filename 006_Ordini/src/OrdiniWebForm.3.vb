@@ -208,7 +208,7 @@ Partial Public Class OrdiniWebForm
 			LoopOrdiniWeb = False
 		End If
 	End Sub
-	Private Sub butTransfer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub butTransfer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butTransfer.Click
 		Dim iCliID As Integer
 
 		' A web customer is first turned into a local customer. A result of 0 aborts the transfer.
@@ -260,7 +260,7 @@ Partial Public Class OrdiniWebForm
         ' message.
         Me.Close()
     End Sub
-    Private Sub ButTransferOtherCli_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButTransferOtherCli_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButTransferOtherCli.Click
         Dim mForm As New CliForQuery.CliForQ1("Elriren")
 		mForm.CliForTyp = "Clienti"
 		mForm.CliForCaption = "Kunden"
@@ -301,7 +301,7 @@ Partial Public Class OrdiniWebForm
         End If
     End Sub
 
-	Private Sub butDeleteOrdiniWeb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub butDeleteOrdiniWeb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butDeleteOrdiniWeb.Click
 		Dim Domanda(2) As String
 		' In the transferred view the rows are deleted for good. In the open view they are only
 		' marked as transferred.

@@ -87,7 +87,7 @@ Partial Public Class OrdiniWebForm
 
     End Sub
 
-    Private Sub OrdiniWebForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OrdiniWebForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ReadConfiguration()
 
         DataGridClientiWeb.DataSource = DsOrdini1.ClientiWeb.DefaultView
@@ -292,7 +292,7 @@ Partial Public Class OrdiniWebForm
         DsOrdini1.OrdiniWeb.Clear()
     End Sub
 
-    Private Sub dataGridClienti_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub dataGridClienti_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridClienti.MouseDown
         Dim hti As DataGrid.HitTestInfo = DataGridClienti.HitTest(e.X, e.Y)
 
 
@@ -314,7 +314,7 @@ Partial Public Class OrdiniWebForm
         End If
     End Sub
 
-    Private Sub dataGridClientiWeb_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub dataGridClientiWeb_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridClientiWeb.MouseDown
         Dim hti As DataGrid.HitTestInfo = DataGridClientiWeb.HitTest(e.X, e.Y)
 
         If hti.Type = DataGrid.HitTestType.Cell Or hti.Type = DataGrid.HitTestType.RowHeader Then

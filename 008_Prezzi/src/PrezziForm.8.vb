@@ -5,8 +5,6 @@ Imports ModelliMisure
 Partial Public Class PrezziForm
     Inherits System.Windows.Forms.Form
 
-    Private SimoMsg As SimoMessages
-
     Private Function PrtPageHeader(e As PrintPageEventArgs, Bounds As RectangleF, SizeOnly As Boolean) As Single
         Dim HeightPrinted As Single = 0
         Dim PictureName As String
@@ -47,7 +45,7 @@ Partial Public Class PrezziForm
                 Foto.Dispose()
                 HeightPrinted = FotoH
             Catch ex As Exception
-                MsgPicFileNotFound(SimoMsg.NoHeaderImage, verifypicfile)
+                MsgPicFileNotFound(BelvevikMsg.NoHeaderImage, verifypicfile)
             End Try
         End If
 
@@ -258,7 +256,7 @@ Partial Public Class PrezziForm
                         Try
                             foto = Image.FromFile(FMidPath)
                         Catch ex As Exception
-                            MsgPicFileNotFound(SimoMsg.NoMyResImage, FMidPath)
+                            MsgPicFileNotFound(BelvevikMsg.NoMyResImage, FMidPath)
                         End Try
                     End If
                 Case "FotoHig"
@@ -267,7 +265,7 @@ Partial Public Class PrezziForm
                         Try
                             foto = Image.FromFile(FHigPath)
                         Catch ex As Exception
-                            MsgPicFileNotFound(SimoMsg.NoMyResImage, FHigPath)
+                            MsgPicFileNotFound(BelvevikMsg.NoMyResImage, FHigPath)
                         End Try
                     End If
             End Select

@@ -1403,7 +1403,6 @@ Partial Class PrezziForm
         '
         Me.ClientiBindingSource.DataMember = "Clienti"
         Me.ClientiBindingSource.DataSource = Me.DsPrezzi1
-        Me.ClientiBindingSource.Sort = "RagioneSoc"
         '
         'ComboExpListePrezzi
         '
@@ -2143,6 +2142,8 @@ Partial Class PrezziForm
         Me.GroupSelListino.ResumeLayout(False)
         Me.GroupSelListino.PerformLayout()
         CType(Me.ClientiBindingSource, System.ComponentModel.ISupportInitialize).EndInit()
+        ' The sort is set after its EndInit: Mono's BindingSource rejects a sort while it is being initialised.
+        Me.ClientiBindingSource.Sort = "RagioneSoc"
         Me.Panel1.ResumeLayout(False)
         CType(Me.DataGridExport, System.ComponentModel.ISupportInitialize).EndInit()
         Me.GroupExportGo.ResumeLayout(False)

@@ -67,9 +67,10 @@ Namespace ClientiFornitori
                         Dim t As DataTable = VendorCommon.FillTable(VendorCommon.ConnStr(), "SELECT * FROM " & tabella & " WHERE ID = @ID", "@ID", s("CliForID"))
                         If t.Rows.Count > 0 Then
                             Dim c As DataRow = t.Rows(0)
-                            r("Nome") = c("RagioneSoc") : r("Indirizzo") = c("Indirizzo") : r("Cap") = c("Cap")
-                            r("Localita") = c("Localita") : r("Provincia") = c("Provincia") : r("Nazione") = c("Nazione")
-                            r("Telefono") = c("Telefono")
+                            r("Nome") = c("RagioneSoc")
+                            For Each f As String In {"Indirizzo", "Cap", "Localita", "Provincia", "Nazione", "Telefono"}
+                                If t.Columns.Contains(f) Then r(f) = c(f)
+                            Next
                         End If
                     End If
                     Indirizzi.Rows.Add(r)

@@ -74,7 +74,9 @@ Namespace Impostazioni
         End Sub
 
         Private Sub Salva()
-            Validate()
+            For Each p As TabPage In Tabs.TabPages
+                CType(p.Controls(0), DataGridView).EndEdit()
+            Next
             Dim saved As Boolean = False
             For Each t As DataTable In Tabelle
                 If BindingContext(t) IsNot Nothing Then BindingContext(t).EndCurrentEdit()

@@ -32,8 +32,9 @@ Namespace ModelliMisure
             If lingua Is Nothing OrElse Not Captions.ContainsKey(lingua) Then lingua = "Eng"
             For i As Integer = 0 To FixedCols.Length - 1
                 Dim c As DataColumn = Columns.Add(FixedCols(i), GetType(String))
+                Dim idx As Integer = i
                 If is3LangCol Then
-                    c.Caption = String.Join("|", Lingue3.Select(Function(l) Captions(l)(i)))
+                    c.Caption = String.Join("|", Lingue3.Select(Function(l) Captions(l)(idx)))
                 Else
                     c.Caption = Captions(lingua)(i)
                 End If

@@ -66,7 +66,12 @@ Namespace SelGenericDoc
             If k < 0 Then Return
             Dim sql As String = "SELECT ID, Numero, Data, CliID FROM " & Kinds(k, 1)
             If SelectedCliID <> 0 Then sql &= " WHERE CliID = @CliID"
-            GridDoc.DataSource = VendorCommon.FillTable(VendorCommon.ConnStr(), sql & " ORDER BY Data DESC", "@CliID", SelectedCliID)
+            Try
+                GridDoc.DataSource = VendorCommon.FillTable(VendorCommon.ConnStr(), sql & " ORDER BY Data DESC", "@CliID", SelectedCliID)
+            Catch ex As Exception
+                MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return
+            End Try
             LoadRighe()
         End Sub
 

@@ -51,10 +51,15 @@ Namespace VendorCommon
         ''' <summary>
         ''' Writes the added, changed and deleted rows of tbl back to tableName, keyed on keyCols.
         ''' Columns left empty in a new row are not inserted, so an identity key or a default applies.
+        ''' True when something was written.
         ''' </summary>
-        Public Sub SaveTable(connStr As String, tbl As DataTable, tableName As String, keyCols() As String)
+        Public Function SaveTable(connStr As String, tbl As DataTable, tableName As String, keyCols() As String) As Boolean
+            ' A new row left empty (the grid's row for adding) is dropped, not written.
+            For Each r As DataRow In tbl.Select("", "", DataViewRowState.Added)
+                If r.ItemArray.All(Function(v) v Is DBNull.Value) Then tbl.Rows.Remove(r)
+            Next
             Dim changes As DataTable = tbl.GetChanges()
-            If changes Is Nothing Then Return
+            If changes Is Nothing Then Return False
             Using cn As New SqlConnection(connStr)
                 cn.Open()
                 Using tr As SqlTransaction = cn.BeginTransaction()
@@ -92,7 +97,8 @@ Namespace VendorCommon
                 End Using
             End Using
             tbl.AcceptChanges()
-        End Sub
+            Return True
+        End Function
 
         Private Function KeyWhere(cmd As SqlCommand, r As DataRow, keyCols() As String) As String
             Dim parts As New List(Of String)
@@ -131,7 +137,6 @@ Namespace VendorCommon
             Grid.Dock = DockStyle.Fill
             Grid.AllowUserToAddRows = True
             Grid.AllowUserToDeleteRows = True
-            Grid.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.DisplayedCells
             Controls.Add(Grid)
         End Sub
 
@@ -148,18 +153,8 @@ Namespace VendorCommon
             If Table Is Nothing Then Return False
             Grid.EndEdit()
             If BindingContext IsNot Nothing AndAlso BindingContext(Table) IsNot Nothing Then BindingContext(Table).EndCurrentEdit()
-            If Table.GetChanges() Is Nothing Then Return False
-            SaveTable(Conn, Table, TableName, KeyCols)
-            Return True
+            Return SaveTable(Conn, Table, TableName, KeyCols)
         End Function
-
-        Public ReadOnly Property HasChanges As Boolean
-            Get
-                If Table Is Nothing Then Return False
-                Grid.EndEdit()
-                Return Table.GetChanges() IsNot Nothing
-            End Get
-        End Property
     End Class
 
 End Namespace
