@@ -78,3 +78,7 @@ GO
 -- 006_Ordini: the transport cause the orders preset (VENDITA)
 INSERT INTO TabCauTrasp (ID, DescIta, DescDeu, DescEng, DescEsp, DescFra) VALUES (N'VENDITA', N'Vendita', N'Verkauf', N'Sale', N'Venta', N'Vente')
 GO
+-- 004_Fatture: '-' is the ID the invoices store for no bank and no receipt type
+INSERT INTO TabBanche (ID, BancaDesc) VALUES (N'-', N'-')
+INSERT INTO TabRicevute (ID, DescIta, DescDeu, DescEng) VALUES (N'-', N'-', N'-', N'-')
+GO

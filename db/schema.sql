@@ -955,3 +955,227 @@ FROM OrdiniDetail
     LEFT OUTER JOIN TabColori ON OrdiniDetail.ColID = TabColori.ID
     LEFT OUTER JOIN ArtDetail ON OrdiniDetail.ModID = ArtDetail.ModID AND OrdiniDetail.MisID = ArtDetail.MisID AND OrdiniDetail.ColID = ArtDetail.ColID
 GO
+-- 004_Fatture
+-- Invoices, pro-forma invoices (FATPRO) and receipts (FATRIC): header with up to three VAT codes and
+-- revenue accounts, three instalments, shipping data, the e-invoice state (FE_*), the one-stop-shop
+-- key (OSS) and the billing order it was made from (FA_*). PartiID is its customer ledger row.
+CREATE TABLE Fatture (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CauPartiID nvarchar(10) NOT NULL,
+    Numero int NOT NULL,
+    Data datetime NOT NULL,
+    CliID int NOT NULL,
+    PartiID int NULL,
+    Imponibile1 money NULL, Imponibile2 money NULL, Imponibile3 money NULL,
+    Iva1 money NULL, Iva2 money NULL, Iva3 money NULL,
+    IvaID1 nvarchar(10) NULL, IvaID2 nvarchar(10) NULL, IvaID3 nvarchar(10) NULL,
+    Conto1 money NULL, Conto2 money NULL, Conto3 money NULL,
+    ContoID1 nvarchar(10) NULL, ContoID2 nvarchar(10) NULL, ContoID3 nvarchar(10) NULL,
+    Scad1 money NULL, Scad2 money NULL, Scad3 money NULL,
+    ScadData1 datetime NULL, ScadData2 datetime NULL, ScadData3 datetime NULL,
+    RicBanca1 tinyint NULL, RicBanca2 tinyint NULL, RicBanca3 tinyint NULL,
+    RicevutaID nvarchar(10) NULL,
+    OperatoreID nvarchar(10) NULL,
+    PagamentoID nvarchar(10) NULL,
+    AgenteID nvarchar(10) NULL,
+    BancaID nvarchar(10) NULL,
+    VettoreID nvarchar(10) NULL,
+    Porto nvarchar(10) NULL,
+    Colli nvarchar(10) NULL,
+    Peso nvarchar(10) NULL,
+    SpedNome nvarchar(70) NULL,
+    SpedInd nvarchar(70) NULL,
+    SpedLoc nvarchar(50) NULL,
+    SpedCap nvarchar(10) NULL,
+    SpedProv nvarchar(50) NULL,
+    Contabilizzato bit NOT NULL DEFAULT (0),
+    Evaso bit NOT NULL DEFAULT (0),
+    ScontoPagImp money NULL,
+    ScontoPag money NULL,
+    PoolCliID int NULL,
+    AspettoColli nvarchar(50) NULL,
+    InizioTrasporto datetime NULL,
+    IsFattAcc bit NOT NULL DEFAULT (0),
+    IsCompress bit NOT NULL DEFAULT (0),
+    SpedNaz nvarchar(30) NULL,
+    SpedTel nvarchar(30) NULL,
+    SpedEmail nvarchar(250) NULL,
+    TestoDoc nvarchar(4000) NULL,
+    LayoutInsegna nvarchar(32) NULL,
+    FE_XmlNome nvarchar(50) NULL,
+    FE_trasmesso bit NOT NULL DEFAULT (0),
+    FE_esito nvarchar(250) NULL,
+    OSS nvarchar(20) NULL,
+    NumeroPrefix nvarchar(5) NULL,
+    FA_ContrattoID nvarchar(50) NULL,
+    FA_DataEsecuzione date NULL,
+    FA_trasmesso bit NOT NULL DEFAULT (0)
+)
+GO
+CREATE TABLE FattureDetail (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    FatturaID int NOT NULL,
+    ModID nvarchar(16) NOT NULL,
+    MisID nvarchar(8) NULL,
+    ColID nvarchar(8) NULL,
+    Gruppo nvarchar(50) NULL,
+    DescMod nvarchar(4000) NULL,
+    DescMis nvarchar(100) NULL,
+    DescCol nvarchar(100) NULL,
+    DescUnica nvarchar(255) NULL,
+    Quantita real NULL,
+    Prezzo money NULL,
+    Importo money NULL,
+    Note nvarchar(255) NULL,
+    Sconto smallmoney NULL,
+    Provvigione money NULL,
+    CodControl nvarchar(32) NULL,
+    CodCompress nvarchar(24) NULL,
+    IvaID nvarchar(10) NULL,
+    ContoID nvarchar(10) NULL
+)
+GO
+-- The customer ledger: one row per document (CauID = TabCauParti.ID, DocID its ID) or payment, with
+-- up to three amounts; IsHidden hides the delivery notes an invoice took over.
+CREATE TABLE PartiCli (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Data datetime NOT NULL,
+    CliForID int NOT NULL,
+    CauID nvarchar(10) NOT NULL,
+    DocID int NULL,
+    DocNumero int NULL,
+    DocDesc nvarchar(100) NULL,
+    RifDesc nvarchar(50) NULL,
+    Importo1 money NULL,
+    Importo2 money NULL,
+    Importo3 money NULL,
+    IsManual bit NOT NULL DEFAULT (0),
+    IsHidden bit NOT NULL DEFAULT (0),
+    IsClosed bit NOT NULL DEFAULT (0),
+    RifPag int NULL,
+    RifScad int NULL
+)
+GO
+-- Intrastat data of an EU invoice (the "1" columns hold the correction of a former declaration).
+CREATE TABLE IntraStat (
+    FatturaID int NOT NULL PRIMARY KEY,
+    Piva nvarchar(20) NULL,
+    Imponibile money NULL,
+    Rettifiche money NULL,
+    NaturaTrans char(1) NULL,
+    NomencComb nvarchar(10) NULL,
+    MassaNetta real NULL,
+    UnitaMisura nvarchar(10) NULL,
+    ImponPiuSpese money NULL,
+    CondConsegna char(1) NULL,
+    ModalTrasp char(1) NULL,
+    PaeseDest char(2) NULL,
+    ProvOrig char(2) NULL,
+    DataFattura datetime NULL,
+    Piva1 nvarchar(20) NULL,
+    Imponibile1 money NULL,
+    Rettifiche1 money NULL,
+    NaturaTrans1 char(1) NULL,
+    NomencComb1 nvarchar(10) NULL,
+    MassaNetta1 real NULL,
+    UnitaMisura1 nvarchar(10) NULL,
+    ImponPiuSpese1 money NULL,
+    CondConsegna1 char(1) NULL,
+    ModalTrasp1 char(1) NULL,
+    PaeseDest1 char(2) NULL,
+    ProvOrig1 char(2) NULL,
+    DataFattura1 datetime NULL,
+    PerStampaRett nvarchar(10) NULL,
+    PaeseOrigine char(2) NULL
+)
+GO
+-- Billing plans (contract ContrattoID of customer CliID): start, due days ("TTMM,TTMM,…"), days of
+-- notice, direct debit (RID) and the public-administration order data; their lines; and the billing
+-- orders made from them, one per due date, with the invoice each produced.
+CREATE TABLE PianoFatturazione (
+    CliID int NOT NULL,
+    ContrattoID nvarchar(50) NOT NULL,
+    DataInizio datetime NOT NULL,
+    Periodicita nvarchar(100) NULL,
+    isAttivo bit NOT NULL DEFAULT (0),
+    isRID bit NOT NULL DEFAULT (0),
+    GiorniNotifica int NULL,
+    RidInfo nvarchar(10) NULL,
+    DataUltimo datetime NULL,
+    NumOrdineAcq nvarchar(20) NULL,
+    DataOrdineAcq datetime NULL,
+    CodiceCUP nvarchar(15) NULL,
+    CodiceCIG nvarchar(15) NULL,
+    CONSTRAINT PK_PianoFatturazione PRIMARY KEY (CliID, ContrattoID)
+)
+GO
+CREATE TABLE PianoFattDetail (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CliID int NOT NULL,
+    ContrattoID nvarchar(50) NOT NULL,
+    ModID nvarchar(16) NULL,
+    Quantita real NULL,
+    Prezzo money NULL,
+    Importo money NULL
+)
+GO
+CREATE TABLE FattureAuto (
+    DataEsecuzione date NOT NULL,
+    CliID int NOT NULL,
+    ContrattoID nvarchar(50) NOT NULL,
+    FatturaID int NULL,
+    FatturaNumero int NULL,
+    PartiCliID int NULL,
+    Periodicita nvarchar(100) NULL,
+    Selezionato bit NOT NULL DEFAULT (0),
+    Importo money NULL,
+    CONSTRAINT PK_FattureAuto PRIMARY KEY (DataEsecuzione, CliID, ContrattoID)
+)
+GO
+-- Lookup tables of the invoices: the company's banks (for the payment data and bank receipts), the
+-- receipt types, and the VAT code / revenue account to give a line by supplier (F), model (M) or group (G).
+CREATE TABLE TabBanche (
+    ID nvarchar(10) NOT NULL PRIMARY KEY,
+    BancaDesc nvarchar(70) NULL,
+    BancaDom nvarchar(70) NULL,
+    BancaNaz nvarchar(30) NULL,
+    BancaIBAN nvarchar(50) NULL,
+    BancaBIC nvarchar(20) NULL,
+    RibaABI nvarchar(10) NULL,
+    RibaCAB nvarchar(10) NULL,
+    RibaConto nvarchar(20) NULL,
+    RibaMittente nvarchar(20) NULL
+)
+GO
+CREATE TABLE TabRicevute (
+    ID nvarchar(10) NOT NULL PRIMARY KEY,
+    DescIta nvarchar(50) NULL,
+    DescDeu nvarchar(50) NULL,
+    DescEng nvarchar(50) NULL
+)
+GO
+CREATE TABLE TabAttribConti (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    TipoAttrib nvarchar(1) NOT NULL,
+    ForID int NULL,
+    ModID nvarchar(16) NULL,
+    Gruppo nvarchar(50) NULL,
+    DescAttrib nvarchar(100) NULL,
+    ContoID nvarchar(10) NULL,
+    IvaID nvarchar(10) NULL,
+    Status tinyint NOT NULL DEFAULT (0)
+)
+GO
+-- The pool customers (SpedNome "pool# …") the invoices can be made out for.
+CREATE VIEW SelCliPool AS
+SELECT ID, RagioneSoc, Indirizzo, Localita, Cap, Provincia, SpedNome, Lingua, Listino FROM Clienti
+GO
+
+-- stubs/Vendor (CliForQuery.CliForNote): the customer's or supplier's notes pad
+CREATE TABLE CliForNote (
+    CliForTyp nvarchar(20) NOT NULL,
+    CliForID int NOT NULL,
+    Note nvarchar(max) NULL,
+    CONSTRAINT PK_CliForNote PRIMARY KEY (CliForTyp, CliForID)
+)
+GO

@@ -569,6 +569,8 @@ Partial Class E_FatturaForm
         'ImageSmall
         '
         Me.ImageSmall.ImageStream = CType(resources.GetObject("ImageSmall.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        ' The image strip is not in the repository: blank images stand in for it, so that the key names below have their images.
+        If Me.ImageSmall.Images.Count = 0 Then Me.ImageSmall.Images.AddRange(Enumerable.Repeat(Of Image)(New Bitmap(32, 64), 2).ToArray())
         Me.ImageSmall.TransparentColor = System.Drawing.Color.Transparent
         Me.ImageSmall.Images.SetKeyName(0, "XM_32x64.png")
         Me.ImageSmall.Images.SetKeyName(1, "XML_PDF_32x64.png")
@@ -2568,6 +2570,8 @@ Partial Class E_FatturaForm
         'ImageButtons
         '
         Me.ImageButtons.ImageStream = CType(resources.GetObject("ImageButtons.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        ' The image strip is not in the repository: blank images stand in for it, so that the key names below have their images.
+        If Me.ImageButtons.Images.Count = 0 Then Me.ImageButtons.Images.AddRange(Enumerable.Repeat(Of Image)(New Bitmap(24, 24), 2).ToArray())
         Me.ImageButtons.TransparentColor = System.Drawing.Color.Transparent
         Me.ImageButtons.Images.SetKeyName(0, "Vuoto24.png")
         Me.ImageButtons.Images.SetKeyName(1, "Acrobat_24.png")

@@ -1803,6 +1803,8 @@ Partial Class FattureAutoForm
         'ImageButtons
         '
         Me.ImageButtons.ImageStream = CType(resources.GetObject("ImageButtons.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        ' The image strip is not in the repository: blank images stand in for it, so that the key names below have their images.
+        If Me.ImageButtons.Images.Count = 0 Then Me.ImageButtons.Images.AddRange(Enumerable.Repeat(Of Image)(New Bitmap(35, 24), 2).ToArray())
         Me.ImageButtons.TransparentColor = System.Drawing.Color.Transparent
         Me.ImageButtons.Images.SetKeyName(0, "Vuoto35x24.png")
         Me.ImageButtons.Images.SetKeyName(1, "content35x24.png")

@@ -2329,6 +2329,8 @@ Partial Class FattureForm
         'ImageTools
         '
         Me.ImageTools.ImageStream = CType(resources.GetObject("ImageTools.ImageStream"),System.Windows.Forms.ImageListStreamer)
+        ' The image strip is not in the repository: blank images stand in for it, so that the key names below have their images.
+        If Me.ImageTools.Images.Count = 0 Then Me.ImageTools.Images.AddRange(Enumerable.Repeat(Of Image)(New Bitmap(24, 24), 13).ToArray())
         Me.ImageTools.TransparentColor = System.Drawing.Color.Transparent
         Me.ImageTools.Images.SetKeyName(0, "Salva_24.png")
         Me.ImageTools.Images.SetKeyName(1, "Mostra_24.png")
