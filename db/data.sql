@@ -82,3 +82,7 @@ GO
 INSERT INTO TabBanche (ID, BancaDesc) VALUES (N'-', N'-')
 INSERT INTO TabRicevute (ID, DescIta, DescDeu, DescEng) VALUES (N'-', N'-', N'-', N'-')
 GO
+-- 001_IxriLin: supplier 0 is the company's own production; the legacy article import books the
+-- articles it reads to it and needs its abbreviation (CliForSiglaID)
+INSERT INTO Fornitori (ID, RagioneSoc, CliForSiglaID, Status) VALUES (0, N'Eigenwerk', N'EW', 0)
+GO

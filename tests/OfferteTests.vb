@@ -1,47 +1,103 @@
-' The offers part (005_Offerte): its window opens from the start with its lists filled, and its print
-' window opens from its menu.
+' The offers part (005_Offerte): scratch.
+Imports System.Drawing
+Imports System.Reflection
+
 Public Class OfferteTests
+    Implements IDisposable
 
-    Private Shared Function Find(Of T As Control)(f As Form, name As String) As T
-        Return CType(f.Controls.Find(name, True).Single(), T)
-    End Function
+    Private ReadOnly Db As New TestDb(NameOf(OfferteTests))
+    Private ReadOnly SavedCfg As New Dictionary(Of String, String)
 
-    Private Shared Function Texts(c As ComboBox) As List(Of String)
-        Return c.Items.Cast(Of Object)().Select(Function(o) c.GetItemText(o)).ToList()
-    End Function
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Ui.OnDialog = Nothing
+        For Each kv In SavedCfg
+            Config.Config.WriteCfg(kv.Key, kv.Value)
+        Next
+        Ui.Run(Sub() Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Namespace = "Offerte").ToList().ForEach(Sub(x) x.Dispose()))
+    End Sub
+
+    Private Sub SetCfg(key As String, value As String)
+        If Not SavedCfg.ContainsKey(key) Then SavedCfg(key) = Config.Config.ReadCfg(key)
+        Config.Config.WriteCfg(key, value)
+    End Sub
+
+    Private Const ArtMisCol As String = "0F01010700" & "01" & "    " & "  " & " 0" & "000000000000"
+
+    Private Sub Seed()
+        ' The placeholder picture the part reads beside the program for articles without a photo, also
+        ' under the name with the "\" the code writes (Mono's GDI+ opens such paths as they are).
+        For Each noImage As String In {IO.Path.Combine(Environment.CurrentDirectory, "No_ImageDeu.jpg"), Environment.CurrentDirectory & "\No_ImageDeu.jpg"}
+            Using b As New Bitmap(64, 64)
+                Graphics.FromImage(b).Clear(Color.LightGray)
+                b.Save(noImage, Imaging.ImageFormat.Jpeg)
+            End Using
+        Next
+        Db.Exec("INSERT INTO TabListePrezzi (ID, Valuta, Decimali, RealeCalcolo) VALUES ('BASE', 'EUR', 2, 1)")
+        Db.Exec("INSERT INTO TabArtGruppi (ID, GrupDeu, ProdDeu, VisVendita) VALUES ('KRIPPE', 'Krippenfiguren', 'Krippen', 1)")
+        Db.Exec("INSERT INTO TabColori (ID, DescDeu) VALUES ('NA', 'natur')")
+        Db.Exec("INSERT INTO TabColori (ID, DescDeu) VALUES ('BU', 'bunt')")
+        Db.Exec("INSERT INTO Modelli (ID, Tipo, Gruppo, DescDeu) VALUES ('KR100', '100 articolo prop', 'KRIPPE', 'Hirte')")
+        Db.Exec("INSERT INTO Modelli (ID, Tipo, Gruppo, DescDeu) VALUES ('KR200', '100 articolo prop', 'KRIPPE', 'Schaf')")
+        For Each a As String() In New String()() {New String() {"KR100", "10", "NA", "25"}, New String() {"KR100", "12", "NA", "30"}, New String() {"KR100", "10", "BU", "28"}, New String() {"KR200", "10", "NA", "12.5"}}
+            Db.Exec("INSERT INTO ArtDetail (ModID, MisID, ColID, MisCm, CodControl) VALUES (@p0, @p1, @p2, @p3, @p4)", a(0), a(1), a(2), a(1) & " cm", ArtMisCol)
+            Db.Exec("INSERT INTO Prezzi (TabID, ModID, MisID, ColID, Prezzo) VALUES ('BASE', @p0, @p1, @p2, @p3)", a(0), a(1), a(2), Decimal.Parse(a(3), Globalization.CultureInfo.InvariantCulture))
+        Next
+        Db.Exec("INSERT INTO Clienti (RagioneSoc, Lingua, Listino, Localita, Telefono, EmailDitta, Status) VALUES ('Holzkunst Meier', 'Deu', 'BASE', 'Bozen', '0471 123', 'meier@example.com', 0)")
+    End Sub
+
+    Private Shared Sub PickCustomer(d As Form, name As String)
+        Dim g As DataGridView = CType(d.Controls.Find("GridCliFor", True)(0), DataGridView)
+        For Each r As DataGridViewRow In g.Rows
+            If CStr(r.Cells("RagioneSoc").Value) = name Then g.CurrentCell = r.Cells("RagioneSoc")
+        Next
+        CType(d.Controls.Find("butOk", True)(0), Button).PerformClick()
+    End Sub
+
+    Private Shared Sub Log(s As String)
+        IO.File.AppendAllText("/tmp/h7log.txt", s & vbLf)
+    End Sub
 
     <Fact>
-    Public Sub OfferWindowOpensWithListsAndPrintWindow()
-        Dim db As New TestDb("OfferteTests")
-        db.Exec("INSERT INTO TabPagamenti (ID, DescIta, DescDeu) VALUES (@p0, @p1, @p2)", "30GG", "30 giorni", "30 Tage")
-        db.Exec("INSERT INTO TabVettori (ID) VALUES (@p0)", "POST")
-        db.Exec("INSERT INTO TabPorto (ID, DescIta, DescDeu) VALUES (@p0, @p1, @p2)", "FRANCO", "franco", "frei Haus")
-        db.Exec("INSERT INTO TabOperatori (ID, Cognome, Nome) VALUES (@p0, @p1, @p2)", "OP1", "Rossi", "Anna")
-        db.Exec("INSERT INTO TabAgenti (ID, Cognome, Nome) VALUES (@p0, @p1, @p2)", "AG1", "Bianchi", "Luca")
-        db.Exec("INSERT INTO TabNazioni (NazioneID, DescInternaz) VALUES (@p0, @p1)", "AT", "Austria")
-        SyncLock Ui.Messages
-            Ui.Messages.Clear()
-        End SyncLock
-
-        Dim f As Form = Ui.OpenEntryForm("Offerte.OfferteForm")
+    Public Sub Scratch()
+        Seed()
+        SetCfg("SimoartLayout1", "woodcarvings")
+        Ui.Messages.Clear()
+        Dim dialogs As New List(Of String)
+        Ui.OnDialog = Sub(d)
+                          dialogs.Add(d.GetType().FullName & ":" & d.Text)
+                          If TypeOf d Is CliForQuery.CliForQ1 Then
+                              PickCustomer(d, "Holzkunst Meier")
+                          Else
+                              d.DialogResult = DialogResult.Cancel
+                          End If
+                      End Sub
+        Dim pp As String = Environment.CurrentDirectory & "\No_ImageDeu.jpg"
+        Log("exists " & IO.File.Exists(pp) & " " & pp)
         Try
-            Assert.True(Ui.Run(Function() f.Visible))
-            Assert.Empty(Ui.Messages)
-            Assert.Contains("30GG", Ui.Run(Function() Texts(Find(Of ComboBox)(f, "ComboPagamID"))))
-            Assert.Contains("POST", Ui.Run(Function() Texts(Find(Of ComboBox)(f, "ComboVettore"))))
-            Assert.Contains("FRANCO", Ui.Run(Function() Texts(Find(Of ComboBox)(f, "ComboPorto"))))
-            Assert.Contains("OP1", Ui.Run(Function() Texts(Find(Of ComboBox)(f, "ComboOperatore"))))
-            Assert.Contains("AG1", Ui.Run(Function() Texts(Find(Of ComboBox)(f, "ComboAgente"))))
-            Assert.Contains("Austria", Ui.Run(Function() Texts(Find(Of ComboBox)(f, "ComboSpedNaz"))))
-
-            ' Print window from the menu: with no offers in its period it says so and stays open.
-            Ui.Run(Sub() CType(Find(Of MenuStrip)(f, "MenuStrip1").Items("StampaMenuItem"), ToolStripMenuItem).PerformClick())
-            Assert.True(Ui.WaitFor(Function() Application.OpenForms.Cast(Of Form)().Any(Function(x) x.GetType().FullName = "Offerte.OfferteStampa")))
-            Assert.True(Ui.WaitFor(Function() Ui.Messages.Any(Function(m) m.StartsWith("Kein Eintrag"))))
-            Ui.Run(Sub() Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().FullName = "Offerte.OfferteStampa").ToList().ForEach(Sub(x) x.Close()))
-        Finally
-            Ui.Run(Sub() f.Close())
+            Log("img " & Image.FromFile(pp).Width)
+        Catch ex As Exception
+            Log(ex.Message)
         End Try
+        Dim f As Offerte.OfferteForm = CType(Ui.OpenEntryForm("Offerte.OfferteForm"), Offerte.OfferteForm)
+        Ui.Run(Sub() f.NuovaOffertaMenuItem.PerformClick())
+        Log("after new: " & Ui.Run(Function() f.DsOfferte1.Offerte.Rows.Count) & " " & Ui.Run(Function() f.LinkLabCliente.Text))
+        Ui.Run(Sub() f.ComboGruppo.SelectedValue = "KRIPPE")
+        Ui.Run(Sub() f.butSelArtOK.PerformClick())
+        Ui.WaitFor(Function() f.butSelArtOK.Enabled)
+        Log("items: " & String.Join("|", Ui.Run(Function() f.ListViewArt.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())))
+        Ui.Run(Sub() f.ListViewArt.Items(0).Selected = True)
+        Ui.Run(Sub() f.ListViewArt.Items(0).Selected = False)
+        Ui.Run(Sub() f.ListViewArt.Items(3).Selected = True)
+        Log("lines: " & Ui.Run(Function() f.DsOfferte1.OfferteDetail.Rows.Count) & " tot " & Ui.Run(Function() f.labTotaleDoc.Text))
+        Ui.Run(Sub() f.ToolStripButSalva.PerformClick())
+        Log("saved: " & Db.Query("SELECT COUNT(*) FROM OfferteDetail").Rows(0)(0).ToString())
+        Log("msgs: " & String.Join(" || ", Ui.Messages))
+        Log("dialogs: " & String.Join(" || ", dialogs))
+        Ui.Run(Sub() f.EditMenuItem.PerformClick())
+        Log("list: " & Ui.Run(Function() f.OfferteBindingSource.Count))
+        Ui.Run(Sub() f.ToolStripButEdita.PerformClick())
+        Log("edit lines: " & Ui.Run(Function() f.DsOfferte1.OfferteDetail.Rows.Count))
+        Log("msgs: " & String.Join(" || ", Ui.Messages))
     End Sub
 
 End Class

@@ -8,6 +8,7 @@ Public Module Program
         New KeyValuePair(Of String, Func(Of Form))("EmailPdfDoc.EmailDocForm", Function() New EmailPdfDoc.EmailDocForm("Elriren")),
         New KeyValuePair(Of String, Func(Of Form))("Offerte.OfferteForm", Function() New Offerte.OfferteForm()),
         New KeyValuePair(Of String, Func(Of Form))("Ordini.OrdiniForm", Function() New Ordini.OrdiniForm()),
+        New KeyValuePair(Of String, Func(Of Form))("PackageList.PackageListForm", Function() New PackageList.PackageListForm()),
         New KeyValuePair(Of String, Func(Of Form))("Prezzi.PrezziForm", Function() New Prezzi.PrezziForm()),
         New KeyValuePair(Of String, Func(Of Form))("Stat.StatDocForm", Function() New Stat.StatDocForm())
     }

@@ -398,7 +398,7 @@ Public Class AltriImport
             End Select
 
             ' The next dialog opens in the folder of this file, and the caller can read it back.
-            DefImportPath = OpenFileSource.FileName.Substring(0, OpenFileSource.FileName.LastIndexOf("\"c))
+            DefImportPath = OpenFileSource.FileName.Substring(0, OpenFileSource.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar))
             If aryError(0) <> "" Then
                 MessageBox.Show(aryError(0), aryError(1), MessageBoxButtons.OK, MessageBoxIcon.Error)
             Else

@@ -187,7 +187,7 @@ Partial Public Class BvImportForm
         If Environment.CurrentDirectory.StartsWith(Cfg.DevFolderPath) And Environment.MachineName = Cfg.DevMachineName Then
             NoBild = Cfg.SimoAppDataFolderPath & "\No_Image" & VarCulture & ".jpg"
         Else
-            NoBild = Environment.CurrentDirectory & "\No_Image" & VarCulture & ".jpg"
+            NoBild = IO.Path.Combine(Environment.CurrentDirectory, "No_Image" & VarCulture & ".jpg")
         End If
         ' A SqlConnection only accepts a new connection string while it is closed, so this must
         ' not run while SqlConn is open.

@@ -442,7 +442,7 @@ Partial Public Class BvImportForm
             ProgressBarImp.Value = ProgressBarImp.Maximum
 
             ' The folder of the chosen file becomes the start folder of the next file dialog.
-            Me.DefImportPath = OpenFileSource.FileName.Substring(0, OpenFileSource.FileName.LastIndexOf("\"c))
+            Me.DefImportPath = OpenFileSource.FileName.Substring(0, OpenFileSource.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar))
 
             If hashChange.Count > 0 Then
                 Dim MessageInvChar(1) As String
@@ -585,7 +585,7 @@ Partial Public Class BvImportForm
         If OpenFileSource.FileName.EndsWith(".xls") Or OpenFileSource.FileName.EndsWith(".xlsx") Then
             ExcelFileName = OpenFileSource.FileName
             ExcelData(ExcelFileName)
-            Me.DefImportPath = OpenFileSource.FileName.Substring(0, OpenFileSource.FileName.LastIndexOf("\"c))
+            Me.DefImportPath = OpenFileSource.FileName.Substring(0, OpenFileSource.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar))
         End If
 
     End Sub

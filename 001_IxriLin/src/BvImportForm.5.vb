@@ -429,7 +429,7 @@ Partial Public Class BvImportForm
         If DlgResult = DialogResult.OK AndAlso OpenFileSource.FileName.ToUpper.EndsWith("PREISE.TXT") Then
 
             ' prüft ob es die Datei 'pretab.txt' im selben Ordner gibt
-            Dim PreTabPath As String = OpenFileSource.FileName.Substring(0, OpenFileSource.FileName.LastIndexOf("\"c) + 1)
+            Dim PreTabPath As String = OpenFileSource.FileName.Substring(0, OpenFileSource.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
             PreTabPath += "PRETAB.TXT"
             If Not System.IO.File.Exists(PreTabPath) Then
                 MsgBox("Kann die Datei '" + PreTabPath + "' nicht finden!")
@@ -443,7 +443,7 @@ Partial Public Class BvImportForm
             ' The name ends with PREISE.TXT, so it has at least ten characters and these six
             ' always exist. Example: ITAPREISE.TXT gives ITAPRE, which maps to Ita. A plain
             ' PREISE.TXT matches no language and leaves IxsatraPrezziLingua unchanged.
-            Dim locIxsatraPrezziLingua As String = OpenFileSource.FileName.Substring(OpenFileSource.FileName.LastIndexOf("\"c) + 1, 6)
+            Dim locIxsatraPrezziLingua As String = OpenFileSource.FileName.Substring(OpenFileSource.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1, 6)
             If locIxsatraPrezziLingua.ToUpper.StartsWith("DEU") Or
                 locIxsatraPrezziLingua.ToUpper.StartsWith("ITA") Or
                 locIxsatraPrezziLingua.ToUpper.StartsWith("ENG") Or
@@ -544,7 +544,7 @@ Partial Public Class BvImportForm
                     End If
 
                     ' Stored without the trailing backslash.
-                    DefImportPath = OpenFileSource.FileName.Substring(0, OpenFileSource.FileName.LastIndexOf("\"c))
+                    DefImportPath = OpenFileSource.FileName.Substring(0, OpenFileSource.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar))
 
                     Exit While
 
@@ -743,7 +743,7 @@ Partial Public Class BvImportForm
 
                 End If
 
-                DefImportPath = OpenFileSource.FileName.Substring(0, OpenFileSource.FileName.LastIndexOf("\"c))
+                DefImportPath = OpenFileSource.FileName.Substring(0, OpenFileSource.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar))
 
             Catch ex As Exception
                 MsgBox(ex.Message)

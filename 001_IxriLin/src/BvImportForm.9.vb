@@ -296,7 +296,7 @@ Partial Public Class BvImportForm
                     End If
                 End If
             End If
-            Dim strImmagine() As String = {DefImportPath & "\" & labCliForSiglaID.Text & "\Icons\" & newDescID & ".jpg", DefImportPath & "\" & labCliForSiglaID.Text & "\LowRes\" & newDescID & ".jpg"}
+            Dim strImmagine() As String = {IO.Path.Combine(DefImportPath, labCliForSiglaID.Text, "Icons", newDescID & ".jpg"), IO.Path.Combine(DefImportPath, labCliForSiglaID.Text, "LowRes", newDescID & ".jpg")}
             For i = 0 To 1
                 If System.IO.File.Exists(strImmagine(i)) Then
                     lowIcone(i) = Image.FromFile(strImmagine(i))

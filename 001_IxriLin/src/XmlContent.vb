@@ -33,7 +33,7 @@ Public Class XmlContent
             ' missing.
             NoBild = cfg.BelvevikAppDataFolderPath & "\No_Image" & VarCulture & ".jpg"
         Else
-            NoBild = Environment.CurrentDirectory & "\No_Image" & VarCulture & ".jpg"
+            NoBild = IO.Path.Combine(Environment.CurrentDirectory, "No_Image" & VarCulture & ".jpg")
         End If
         BuildTblArticoli()
     End Sub

@@ -120,7 +120,7 @@ Partial Public Class BolleForm
 
     Private Sub MenuStampaEti_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuStampaEti.Click
 
-        Dim EtiForm As New StampaEtichette.StampaEtiForm
+        Dim EtiForm As New Global.StampaEtichette.StampaEtiForm
         EtiForm.DocumentoTipo = "Bolle"
         EtiForm.Show()
 

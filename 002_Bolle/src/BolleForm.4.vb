@@ -226,7 +226,7 @@ Partial Public Class BolleForm
         Me.MenuTraspDaOrdine.Visible = False
         '
         Dim PkgLevel As String = Cfg.GetPkgLevel(PKGNAME)
-        Dim PkgOptions() As String = Cfg.GetOptions(PKGNAME)
+        Dim PkgOptions As String = Cfg.GetOptions(PKGNAME)
         ' Any other level, including an empty one, leaves these menus hidden.
         If PkgLevel = "standard" Or PkgLevel = "enterprise" Then
             Me.MenuDistinta.Visible = True

@@ -16,7 +16,6 @@ Imports Impostazioni
 
 Partial Public Class BolleForm
     Inherits System.Windows.Forms.Form
-    Const LASTDETAILCOL As Int32 = 11
     Dim CliForLingua As String
     Dim CliForListino As String
     Dim CliForMisDesc As String

@@ -341,7 +341,7 @@ Partial Public Class BolleForm
         End If
     End Sub
 
-    Private Sub SetToolTipChanged(ByVal MyToolTyp As ToolTip, ByVal MyControl As Control, ByVal Msg As String)
+    Private Sub SetToolTipChanged(ByVal MyToolTyp As ToolTip, ByVal MyControl As System.Windows.Forms.Control, ByVal Msg As String)
         ' Setting the same text on every mouse move would restart the tooltip, so it is set only
         ' when the text differs.
         If (String.Compare(MyToolTyp.GetToolTip(MyControl), Msg) = 0) Then

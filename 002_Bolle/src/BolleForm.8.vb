@@ -16,7 +16,6 @@ Partial Public Class BolleForm
 #End Region
 
 #Region "Variables"
-    Private SimoMsg As SimoMessages
     Private PartiCliID As Integer ' 05.02.2010
 #End Region
 
@@ -326,7 +325,7 @@ Partial Public Class BolleForm
     Private Sub StampaEtichette(ByVal sender As Object, ByVal e As System.EventArgs)
         If bmTblMain.Count > 0 Then
             Dim iDocID As Integer = CType(bmTblMain.Current, DataRowView).Row("ID")
-            Dim EtiForm As New StampaEtichette.StampaEtiForm
+            Dim EtiForm As New Global.StampaEtichette.StampaEtiForm
             EtiForm.DocumentoTipo = "Bolle"
             EtiForm.DocumentoID = iDocID
             EtiForm.ShowDialog()
@@ -481,7 +480,7 @@ Partial Public Class BolleForm
             For Each IvaID In ArrIvaID
                 sb.Append(VB.vbCrLf & IvaID)
             Next
-            drD.RowError = SimoMsg.ErrMaxIva & sb.ToString
+            drD.RowError = BelvevikMsg.ErrMaxIva & sb.ToString
             SubEccedenzaIvaConti = True
         End If
         '-----------------------------------
@@ -500,7 +499,7 @@ Partial Public Class BolleForm
             For Each ContoID In ArrContoID
                 sb.Append(VB.vbCrLf & ContoID)
             Next
-            drD.RowError = SimoMsg.ErrMaxConti & sb.ToString
+            drD.RowError = BelvevikMsg.ErrMaxConti & sb.ToString
             SubEccedenzaIvaConti = True
         End If
     End Function

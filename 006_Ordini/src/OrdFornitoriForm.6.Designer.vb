@@ -10,6 +10,7 @@ Partial Class OrdFornitoriForm
         CfgCulture()
         ciEnUs = New System.Globalization.CultureInfo("en-US")
         InitializeComponent()
+        DataGridListReset.Attach(Me)
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode()>

@@ -251,6 +251,7 @@ Partial Class OrdiniWebForm
         CType(Me.DsOrdini1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
+        DataGridListReset.Attach(Me)
     End Sub
 
 End Class

@@ -899,7 +899,16 @@ Partial Class StatDocForm
         'ImageTools
         '
         Me.ImageTools.ImageStream = CType(resources.GetObject("ImageTools.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        ' The image strip is not in the repository: blank images stand in for it, so that the key names below have their images.
+        If Me.ImageTools.Images.Count = 0 Then Me.ImageTools.Images.AddRange(Enumerable.Repeat(Of Image)(New Bitmap(24, 24), 7).ToArray())
         Me.ImageTools.TransparentColor = System.Drawing.Color.Transparent
+        Me.ImageTools.Images.SetKeyName(0, "Mostra_24.png")
+        Me.ImageTools.Images.SetKeyName(1, "Stampa_24.png")
+        Me.ImageTools.Images.SetKeyName(2, "Fine_24.png")
+        Me.ImageTools.Images.SetKeyName(3, "")
+        Me.ImageTools.Images.SetKeyName(4, "")
+        Me.ImageTools.Images.SetKeyName(5, "")
+        Me.ImageTools.Images.SetKeyName(6, "")
         '
         'DataGridFattureDetail
         '

@@ -134,6 +134,20 @@ Namespace Config
         End Function
 
         ''' <summary>
+        ''' The cells of GetLineRectF with the height given; with VCenter the text cells stand in the
+        ''' middle of PrtRect's height (a one-line cell in a two-line row starts half a line down).
+        ''' </summary>
+        Public Function GetLineRectF(ByVal PrtRect As RectangleF, ByVal LinePos() As Single, ByVal RectHeight As Single, ByVal VCenter As Boolean) As RectangleF()
+            Dim cells() As RectangleF = GetLineRectF(PrtRect, LinePos, RectHeight)
+            If VCenter Then
+                For i As Integer = 0 To cells.Length - 1
+                    cells(i).Y += (PrtRect.Height - RectHeight) / 2
+                Next
+            End If
+            Return cells
+        End Function
+
+        ''' <summary>
         ''' The number of lines of PrtFont that the row needs: for each field FieldName(i), its text
         ''' wrapped into the column width FieldWidth(i) on the page's Graphics; the largest count, at
         ''' least 1. Columns of width 0 are hidden and do not count. FieldIdx holds the fields'
