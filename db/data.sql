@@ -52,7 +52,7 @@ INSERT INTO TabArtTipi (ID, CodControl, TipoIta, TipoDeu, TipoEng, TipoEsp, Tipo
 INSERT INTO TabArtTipi (ID, CodControl, TipoIta, TipoDeu, TipoEng, TipoEsp, TipoFra) VALUES (N'831 colleg raggr.proprio', N'0F02000720         0000000000000', N'colleg raggr.proprio', N'colleg raggr.proprio', N'colleg raggr.proprio', N'colleg raggr.proprio', N'colleg raggr.proprio')
 GO
 -- '-' is the ID the documents store for no payment term, agent, carrier or delivery term
-INSERT INTO TabPagamenti (ID, DescIta, DescDeu, DescEng, DescEsp, DescFra) VALUES (N'-', N'-', N'-', N'-', N'-', N'-')
+INSERT INTO TabPagamenti (ID, DescIta, DescDeu, DescEng, DescEsp, DescFra, ScontoCond) VALUES (N'-', N'-', N'-', N'-', N'-', N'-', 0)
 INSERT INTO TabAgenti (ID, Cognome, Nome) VALUES (N'-', N'-', NULL)
 INSERT INTO TabVettori (ID, RagioneSoc) VALUES (N'-', N'-')
 INSERT INTO TabPorto (ID, DescIta, DescDeu, DescEng, DescEsp, DescFra) VALUES (N'-', N'-', N'-', N'-', N'-', N'-')
@@ -78,8 +78,9 @@ GO
 -- 006_Ordini: the transport cause the orders preset (VENDITA)
 INSERT INTO TabCauTrasp (ID, DescIta, DescDeu, DescEng, DescEsp, DescFra) VALUES (N'VENDITA', N'Vendita', N'Verkauf', N'Sale', N'Venta', N'Vente')
 GO
--- 004_Fatture: '-' is the ID the invoices store for no bank and no receipt type
-INSERT INTO TabBanche (ID, BancaDesc) VALUES (N'-', N'-')
+-- 004_Fatture: '-' is the ID the invoices store for no bank and no receipt type (the bank '-' has the
+-- nation '-', so that it is never a customer's default bank)
+INSERT INTO TabBanche (ID, BancaDesc, BancaNaz) VALUES (N'-', N'-', N'-')
 INSERT INTO TabRicevute (ID, DescIta, DescDeu, DescEng) VALUES (N'-', N'-', N'-', N'-')
 GO
 -- 001_IxriLin: supplier 0 is the company's own production; the legacy article import books the

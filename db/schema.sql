@@ -1179,3 +1179,68 @@ CREATE TABLE CliForNote (
     CONSTRAINT PK_CliForNote PRIMARY KEY (CliForTyp, CliForID)
 )
 GO
+
+-- 002_Bolle
+-- Delivery notes (CauPartiID PREDIST, PRECOMM, PRETRASP, PRECASH): header and lines. FatturaID/Fattura
+-- are set by the invoice that took the note over; LayoutInsegna is "sign;layout" or "layout";
+-- OrdID/OrdDetailID link a line to the order (or OrdID to the offer) it was taken from.
+CREATE TABLE Bolle (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Data datetime NOT NULL,
+    Numero int NULL,
+    CliID int NOT NULL,
+    MagID nvarchar(10) NOT NULL,
+    FatturaID int NOT NULL DEFAULT (0),
+    Fattura nvarchar(50) NULL,
+    CauPartiID nvarchar(10) NOT NULL,
+    ConsegnaData datetime NULL,
+    ConsegnaNote nvarchar(50) NULL,
+    OperatoreID nvarchar(10) NULL,
+    PagamentoID nvarchar(10) NULL,
+    AgenteID nvarchar(10) NULL,
+    CausaleTraspID nvarchar(20) NULL,
+    VettoreID nvarchar(10) NULL,
+    Porto nvarchar(10) NULL,
+    Colli nvarchar(20) NULL,
+    Peso nvarchar(20) NULL,
+    SpedNome nvarchar(70) NULL,
+    SpedInd nvarchar(50) NULL,
+    SpedLoc nvarchar(50) NULL,
+    SpedCap nvarchar(10) NULL,
+    SpedProv nvarchar(10) NULL,
+    SpedNaz nvarchar(30) NULL,
+    SpedTel nvarchar(30) NULL,
+    SpedEmail nvarchar(250) NULL,
+    Preparato bit NOT NULL DEFAULT (0),
+    Evaso bit NOT NULL DEFAULT (0),
+    PoolCliID int NULL,
+    TestoDoc nvarchar(4000) NULL,
+    LayoutInsegna nvarchar(100) NOT NULL DEFAULT (N'')
+)
+GO
+CREATE TABLE BolleDetail (
+    ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    BollaID int NOT NULL,
+    ModID nvarchar(16) NOT NULL,
+    MisID nvarchar(8) NULL,
+    ColID nvarchar(8) NULL,
+    Gruppo nvarchar(50) NULL,
+    DescMod nvarchar(4000) NULL,
+    DescMis nvarchar(100) NULL,
+    DescCol nvarchar(100) NULL,
+    Quantita real NULL,
+    Prezzo money NULL,
+    Importo money NULL,
+    Note nvarchar(255) NULL,
+    Sconto smallmoney NULL,
+    Provvigione money NULL,
+    QEvaso real NULL,
+    QPreparato real NULL,
+    CodControl nvarchar(32) NULL,
+    IvaID nvarchar(10) NULL,
+    ContoID nvarchar(10) NULL,
+    OrdDetailID int NOT NULL DEFAULT (0),
+    OrdID int NOT NULL DEFAULT (0),
+    DescUnica nvarchar(255) NULL
+)
+GO

@@ -94,6 +94,35 @@ Public Class IxriLinTests
         a.butAttribuzioniSalva.PerformClick()
     End Sub
 
+    ''' <summary>In the mapping dialog: selects every mapped colour and group and takes them over.</summary>
+    Private Shared Sub MapOk(d As Form)
+        Dim a As AnteprimaImport = CType(d, AnteprimaImport)
+        a.CheckSelectAllColoriAttrib.Checked = True
+        a.CheckSelectAllGruppiAttrib.Checked = True
+        a.butAttribuzioniOk.PerformClick()
+    End Sub
+
+    ''' <summary>Opens the XML price file through toolbar button 0; the mapping dialog gets onMap.</summary>
+    Private Shared Sub LoadXml(f As BvImportForm, onMap As Action(Of Form), Optional file As String = "preise.xml")
+        Answer(Path.Combine(Data, file), onMap)
+        Tool(f, 0)
+    End Sub
+
+    ''' <summary>Selects all listed models and the price list BASE and builds the rows.</summary>
+    Private Shared Sub Build(f As BvImportForm)
+        Ui.Run(Sub()
+                   f.CheckSelArtAll.Checked = True
+                   f.ComboListino.SelectedValue = "BASE"
+               End Sub)
+        Assert.True(Ui.Run(Function() f.butSelectOK.Enabled))
+        Ui.Run(Sub() f.butSelectOK.PerformClick())
+    End Sub
+
+    Private Function Rows(sql As String, ParamArray values As Object()) As String
+        Return String.Join("|", Db.Query(sql, values).Rows.Cast(Of DataRow)().Select(
+                           Function(r) String.Join(" ", r.ItemArray.Select(Function(v) String.Format(Globalization.CultureInfo.InvariantCulture, "{0:0.##}", v)))))
+    End Function
+
     <Fact>
     Public Sub ImportWindowOpensWithItsLists()
         Seed()
@@ -115,34 +144,204 @@ Public Class IxriLinTests
         Seed()
         Dim f As BvImportForm = Open()
         Try
-            Answer(Path.Combine(Data, "preise.xml"), AddressOf MapAndSave)
-            Tool(f, 0)
+            LoadXml(f, AddressOf MapAndSave)
             ' The group name's "/" is dropped; the models are listed with their group; the supplier is found by its abbreviation.
             Assert.Contains("[Krippen/Ställe] -> [KrippenStälle]", String.Join("|", Msgs()))
             Assert.Equal({"K100 Krippe  --> KrippenStälle", "K200 Hirte  --> Figuren"}, Ui.Run(Function() f.ListViewImport.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray()))
             Assert.Equal("Holzwerk Alpin", Ui.Run(Function() f.ComboFornitore.Text))
-            ' The mappings, the new size, colour and group are saved.
-            Assert.Equal("1,2", String.Join(",", Db.Query("SELECT ColID FROM ImportColori WHERE ForID = 1 ORDER BY ColID").Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0)))))
-            Assert.Equal(1, Db.Query("SELECT * FROM TabArtGruppi WHERE ID = @p0 AND GrupIta = @p1", "KrippenStälle", "Presepi").Rows.Count)
-            Assert.Equal(1, Db.Query("SELECT * FROM TabMisure WHERE ID = '20' AND DescEng = '8""'").Rows.Count)
+            ' The mapping dialog saved the mappings and the new size, colour and group.
+            Assert.Equal("Koloriert 2|Natur 1", Rows("SELECT ImportColore, ColID FROM ImportColori WHERE ForID = 1 ORDER BY ImportColore"))
+            Assert.Equal("Figuren FIG|KrippenStälle KrippenStälle", Rows("SELECT ImportGruppo, GruppoID FROM ImportGruppi WHERE ForID = 1 ORDER BY ImportGruppo"))
+            Assert.Equal("Presepi", Rows("SELECT GrupIta FROM TabArtGruppi WHERE ID = @p0", "KrippenStälle"))
+            Assert.Equal("20 cm 8""", Rows("SELECT DescDeu, DescEng FROM TabMisure WHERE ID = '20'"))
 
-            ' Choose all models and the price list, build the rows, then save them.
-            Ui.Run(Sub()
-                       f.CheckSelArtAll.Checked = True
-                       f.ComboListino.SelectedValue = "BASE"
-                   End Sub)
-            Assert.True(Ui.Run(Function() f.butSelectOK.Enabled))
-            Ui.Run(Sub() f.butSelectOK.PerformClick())
+            Build(f)
             Assert.Equal({"2 importierte, geänderte Modelle", "4 importierte, geänderte Artikel", "8 importierte, geänderte  Preise"},
                          Ui.Run(Function() {f.DataGridMod.CaptionText, f.DataGridArt.CaptionText, f.DataGridPrezzi.CaptionText}))
             Ui.Run(Sub() f.butSave.PerformClick())
-            Assert.Equal("1-K100 Krippe 200 articolo for KrippenStälle|1-K200 Hirte 200 articolo for FIG",
-                         String.Join("|", Db.Query("SELECT ID, DescDeu, Tipo, Gruppo FROM Modelli ORDER BY ID").Rows.Cast(Of DataRow)().Select(Function(r) String.Join(" ", r.ItemArray))))
-            Assert.Equal("10 1 12.5|10 2 15|20 1 22", String.Join("|", Db.Query("SELECT MisID, ColID, Prezzo FROM Prezzi WHERE TabID = 'BASE' AND ModID = '1-K100' ORDER BY MisID, ColID").Rows.Cast(Of DataRow)().Select(Function(r) String.Format(Globalization.CultureInfo.InvariantCulture, "{0} {1} {2:0.##}", r(0), r(1), r(2)))))
-            Assert.Equal(4, Db.Query("SELECT * FROM ArtMagaz WHERE MagID = 'MAIN'").Rows.Count)
-            Assert.Equal(4, Db.Query("SELECT * FROM ArtGruppi").Rows.Count)
-            Assert.Equal(Date.Now.Year.ToString(), CStr(Db.Query("SELECT CodControl FROM ArtDetail WHERE ModID = '1-K200'").Rows(0)(0)).Substring(20, 4))
-            Assert.False(IsDBNull(Db.Query("SELECT FotoIco FROM ArtImage WHERE ModID = '1-K100' AND ColID = '1'").Rows(0)(0)))
+            Assert.Equal("1-K100 Krippe 200 articolo for KrippenStälle|1-K200 Hirte 200 articolo for FIG", Rows("SELECT ID, DescDeu, Tipo, Gruppo FROM Modelli ORDER BY ID"))
+            Assert.Equal("10 1 12.5|10 2 15|20 1 22", Rows("SELECT MisID, ColID, Prezzo FROM Prezzi WHERE TabID = 'BASE' AND ModID = '1-K100' ORDER BY MisID, ColID"))
+            Assert.Equal("4 4 4", Rows("SELECT (SELECT COUNT(*) FROM ArtMagaz WHERE MagID = 'MAIN'), (SELECT COUNT(*) FROM ArtGruppi), (SELECT COUNT(*) FROM Prezzi WHERE TabID = 'VEND')"))
+            Assert.Equal(Date.Now.Year.ToString(), Rows("SELECT CodControl FROM ArtDetail WHERE ModID = '1-K200'").Substring(20, 4))
+            Assert.Equal("1", Rows("SELECT COUNT(*) FROM ArtImage WHERE ModID = '1-K100' AND ColID = '1' AND FotoIco IS NOT NULL"))
+            Assert.Equal(0, Ui.Run(Function() f.DsImport1.Modelli.Count))
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub XmlDataVersionIsChecked()
+        Seed()
+        Dim xml As String = File.ReadAllText(Path.Combine(Data, "preise.xml"))
+        Dim f As BvImportForm = Open()
+        Try
+            For Each v As String In {"5", "3.5"}
+                File.WriteAllText(Path.Combine(Path.GetTempPath(), "preise" & v & ".xml"), xml.Replace("<Version>4</Version>", "<Version>" & v & "</Version>"))
+                Answer(Path.Combine(Path.GetTempPath(), "preise" & v & ".xml"), Sub(d) d.Close())
+                Tool(f, 0)
+            Next
+            Dim m As String = String.Join("|", Msgs())
+            Assert.Contains("Diese Datenversion wird von diesem Programm nicht unterstützt.", m)
+            Assert.Contains("Diese Datenversion enthält kurze Artikelbeschreibungen.", m)
+            Assert.Equal(2, Ui.Run(Function() f.ListViewImport.Items.Count))
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CsvFileThroughTheWizardIsBuiltWithPicturesAndSaved()
+        Seed()
+        Dim f As BvImportForm = Open()
+        Try
+            Answer(Path.Combine(Data, "lieferant.csv"),
+                   Sub(d)
+                       Dim a As AltriImport = CType(d, AltriImport)
+                       a.ComboFornitore.SelectedValue = 1
+                       a.butStep2.PerformClick()
+                       Ui.Answers.Enqueue(DialogResult.Yes)
+                       Ui.Answers.Enqueue(DialogResult.Yes)
+                       a.butAddNuoviColori.PerformClick()
+                       a.butAddNuoveMisure.PerformClick()
+                       a.butSalvaImportColori.PerformClick()
+                       a.butStep3.PerformClick()
+                   End Sub)
+            Tool(f, 2)
+            Assert.Equal({"K300|Hirte stehend|10|Natur|8.50", "K300|Hirte stehend|10|Koloriert|11.00", "K310|Schaf liegend|20|Natur|x"},
+                         Ui.Run(Function() f.ListBoxImport.Items.Cast(Of String)().Select(Function(l) l.Replace(vbTab, "|")).ToArray()))
+            Assert.Equal("Koloriert 2|Natur 1", Rows("SELECT ImportColore, ColID FROM ImportColori WHERE ForID = 1 ORDER BY ImportColore"))
+
+            ' One group, the price list and the pictures of colour 1; the line with the price "x" is built with 0 and reported.
+            Ui.Run(Sub()
+                       f.DataViewImportGruppi.Cast(Of DataRowView)().First(Function(r) CStr(r("GruppoID")) = "FIG")("Selez") = True
+                       f.ComboImmaginiColID.SelectedValue = "1"
+                   End Sub)
+            Assert.True(Ui.Run(Function() f.CheckAltriImpImmagini.Checked))
+            Build(f)
+            Assert.Contains("Nicht importiert:" & vbCrLf & "Preis >x< ungültig!", Msgs())
+            Ui.Run(Sub() f.butSave.PerformClick())
+            Assert.Equal("1-K300 Hirte stehend FIG 1 1|1-K310 Schaf liegend FIG 0 0", Rows("SELECT ID, DescDeu, Gruppo, FotoIco IS NOT NULL, FotoLow IS NOT NULL FROM Modelli ORDER BY ID"))
+            Assert.Equal("1-K300 10 1 8.5|1-K300 10 2 11|1-K310 20 1 0", Rows("SELECT ModID, MisID, ColID, Prezzo FROM Prezzi WHERE TabID = 'BASE' ORDER BY ModID, ColID"))
+            Assert.Equal("1-K300 1", Rows("SELECT ModID, ColID FROM ArtImage WHERE FotoIco IS NOT NULL AND FotoLow IS NOT NULL"))
+            Assert.Equal("Koloriert|20 cm", Rows("SELECT DescDeu FROM TabColori WHERE ID = '2' UNION ALL SELECT DescDeu FROM TabMisure WHERE ID = '20'"))
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub XlsxFileIsReadByTheWizard()
+        Seed()
+        Dim campi As String() = Nothing, righe As String = Nothing
+        Dim f As BvImportForm = Open()
+        Try
+            Answer(Path.Combine(Data, "lieferant.xlsx"),
+                   Sub(d)
+                       Dim a As AltriImport = CType(d, AltriImport)
+                       campi = a.DsImport.AImportCampi.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("FieldName"))).ToArray()
+                       righe = a.labRecCount.Text & "|" & a.txbImportFileHead.Text
+                       d.Close()
+                   End Sub)
+            Tool(f, 2)
+            Assert.Equal({"A. Artikelkodex", "D2 Beschreibung (Deu)", "M. Maße-Spalte", "C. Ausführung-Spalte", "P. Preis-Spalte"}, campi)
+            Assert.Equal("3 Einträge|ModelID;DescDeu;SizeID;ColorDeu;Price" & vbCrLf & "K400;Ochs;10;Natur;14.5" & vbCrLf & "K410;Esel;20;Natur;13", righe)
+            Assert.Equal(0, Ui.Run(Function() f.ListBoxImport.Items.Count))
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    ''' <summary>Ticks every import colour and the group FIG and selects every line, as the user does.</summary>
+    Private Shared Sub SelectColoursAndGroup(f As BvImportForm)
+        For Each r As DataRowView In f.DataViewImportColori
+            r("Selez") = True
+        Next
+        f.DataViewImportGruppi.Cast(Of DataRowView)().First(Function(r) CStr(r("GruppoID")) = "FIG")("Selez") = True
+        For i As Integer = 0 To f.ListBoxImport.Items.Count - 1
+            f.ListBoxImport.SetSelected(i, True)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub IxsatraPriceFileBuildsPricesWithSizeRewriting()
+        Seed()
+        Db.Exec("INSERT INTO TabColori (ID, DescIta, DescDeu) VALUES ('2', 'Colorato', 'Koloriert')")
+        Db.Exec("INSERT INTO TabMisure (ID, DescDeu) VALUES ('20', '20 cm')")
+        Dim f As BvImportForm = Open()
+        Try
+            Ui.Run(Sub() f.ToolBarButton13.Pushed = True)
+            Tool(f, 12)
+            Assert.True(Ui.Run(Function() f.ToolBarButton3.Visible))
+            Answer(Path.Combine(Data, "PREISE.TXT"), Sub(d) d.Close())
+            Tool(f, 3)
+            Assert.Equal(3, Ui.Run(Function() f.ListBoxImport.Items.Count))
+            Assert.Equal("Holzwerk Alpin", Ui.Run(Function() f.ComboFornitore.Text))
+            Assert.Equal("Natur 1 0|Koloriert 2 1", String.Join("|", Ui.Run(Function() f.DataViewImportColori.Cast(Of DataRowView)().Select(Function(r) r("ImportColore") & " " & r("ColID") & " " & r("IxsatraID")).ToArray())))
+
+            ' The size stands at positions 5 to 7 of the code and is rewritten from 010 to 10 and 020 to 20.
+            Ui.Run(Sub()
+                       f.NumericUpDownDa.Value = 5
+                       f.NumericUpDownA.Value = 7
+                       f.butSostCarEnable.PerformClick()
+                       f.txbSostMis.Text = "010;10" & vbCrLf & "020;20"
+                       f.ComboListino.SelectedValue = "BASE"
+                       SelectColoursAndGroup(f)
+                   End Sub)
+            Ui.Run(Sub() f.butSelectOK.PerformClick())
+            Assert.Contains("Nicht importiert:" & vbCrLf & "K2: Massbestimmung nicht möglich!", Msgs())
+            Ui.Run(Sub() f.butSave.PerformClick())
+            Assert.Equal("1-K100 Krippe Krippe FIG", Rows("SELECT ID, DescDeu, DescIta, Gruppo FROM Modelli"))
+            Assert.Equal("10 1 12.5|10 2 15|20 1 22|20 2 26", Rows("SELECT MisID, ColID, Prezzo FROM Prezzi WHERE TabID = 'BASE' ORDER BY MisID, ColID"))
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub IxsatraArticleFileBuildsArticlesStockAndPrices()
+        Seed()
+        Db.Exec("INSERT INTO TabColori (ID, DescIta, DescDeu) VALUES ('2', 'Colorato', 'Koloriert')")
+        Db.Exec("INSERT INTO TabMisure (ID, DescDeu) VALUES ('20', '20 cm')")
+        Dim f As BvImportForm = Open()
+        Try
+            Answer(Path.Combine(Data, "ARTIKEL.TXT"), Sub(d) d.Close())
+            Tool(f, 4)
+            Assert.Equal("3 Eigenwerk 5 6", Ui.Run(Function() f.ListBoxImport.Items.Count & " " & f.ComboFornitore.Text & " " & f.NumericUpDownDa.Value & " " & f.NumericUpDownA.Value))
+            Ui.Run(Sub() SelectColoursAndGroup(f))
+            Ui.Run(Sub() f.butSelectOK.PerformClick())
+            Assert.Contains("Nicht importiert:" & vbCrLf & "A60010: Keine Beschreibung!", Msgs())
+            Ui.Run(Sub() f.butSave.PerformClick())
+            Assert.Equal("A500 100 articolo prop 0 St Engel Angelo FIG", Rows("SELECT ID, Tipo, ForID, UnitaMis, DescDeu, DescIta, Gruppo FROM Modelli"))
+            Assert.Equal("10 1 5 1|10 2 2 0|20 1 3 0|20 2 0 0", Rows("SELECT MisID, ColID, QIn, QOut FROM ArtMagaz WHERE ModID = 'A500' ORDER BY MisID, ColID"))
+            Assert.Equal("10 1 11 10|10 2 13.5 12|20 1 19 18|20 2 21.5 20", Rows("SELECT MisID, ColID, Prezzo, PrezzoA1 FROM Prezzi WHERE TabID = 'BASE' ORDER BY MisID, ColID"))
+            Assert.Equal("0 0", Rows("SELECT SUM(Prezzo), COUNT(*) - 4 FROM Prezzi WHERE TabID = 'VEND'"))
+            Assert.Equal("Koloriert 2 1|Natur 1 0", Rows("SELECT ImportColore, ColID, IxsatraID FROM ImportColori WHERE ForID = 0 ORDER BY ImportColore"))
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MainGridsMapAndCreateMissingColoursAndGroups()
+        Seed()
+        Dim f As BvImportForm = Open()
+        Try
+            LoadXml(f, Sub(d) CType(d, AnteprimaImport).butAtrribuzioniCancel.PerformClick())
+            ' Natur and Figuren were matched by their names; the others are created from the file's five languages.
+            Assert.Equal("Koloriert |Natur 1", String.Join("|", Ui.Run(Function() f.DataViewImportColori.Cast(Of DataRowView)().OrderBy(Function(r) r("ImportColore")).Select(Function(r) r("ImportColore") & " " & r("ColID").ToString()).ToArray())))
+            Ui.Answers.Enqueue(DialogResult.Yes)
+            Ui.Run(Sub() f.butCreaColori.PerformClick())
+            Ui.Answers.Enqueue(DialogResult.Yes)
+            Ui.Run(Sub() f.butCreaGruppi.PerformClick())
+            Assert.Equal("2 Colorato Koloriert Coloured", Ui.Run(Function() String.Join(" ", f.DsImport1.TabColori.FindByID("2").ItemArray.Take(4))))
+            Assert.Equal("Presepi Krippen/Ställe", Ui.Run(Function() f.DsImport1.TabArtGruppi.FindByID("KrippenStälle")("GrupIta") & " " & f.DsImport1.TabArtGruppi.FindByID("KrippenStälle")("GrupDeu")))
+            Assert.Equal("Figuren FIG|KrippenStälle KrippenStälle", String.Join("|", Ui.Run(Function() f.DataViewImportGruppi.Cast(Of DataRowView)().Select(Function(r) r("ImportGruppo") & " " & r("GruppoID").ToString()).ToArray())))
+            Assert.Equal(2, Ui.Run(Function() CType(f.DataGridComboBoxColumn1.ColumnComboBox, ComboBox).Items.Count))
+
+            ' Choosing colour 2 for Natur as well is warned about.
+            Ui.Run(Sub() f.DataViewImportColori.Cast(Of DataRowView)().First(Function(r) CStr(r("ImportColore")) = "Natur")("ColIDDesc") = "2")
+            Assert.Contains("Ausführung Nr. '2' schon vorhanden!", Msgs())
         Finally
             Close(f)
         End Try

@@ -9,6 +9,14 @@ Public Class PrezziTests
         Return CType(f.Controls.Find(name, True)(0), T)
     End Function
 
+    Private Shared Function Jpeg() As Byte()
+        Using bmp As New System.Drawing.Bitmap(40, 30), ms As New IO.MemoryStream()
+            System.Drawing.Graphics.FromImage(bmp).Clear(System.Drawing.Color.SaddleBrown)
+            bmp.Save(ms, System.Drawing.Imaging.ImageFormat.Jpeg)
+            Return ms.ToArray()
+        End Using
+    End Function
+
     Private Sub Seed()
         Db.Exec("INSERT INTO Fornitori (RagioneSoc, CliForSiglaID, Status) VALUES (@p0, @p1, 0)", "Holzwerk Alpin", "HWA")
         Db.Exec("INSERT INTO TabListePrezzi (ID, RealeCalcolo, Valuta, Decimali) VALUES (@p0, 1, @p1, 2)", "BASE", "EUR")
@@ -21,6 +29,9 @@ Public Class PrezziTests
             Db.Exec("INSERT INTO ArtDetail (ModID, MisID, ColID, MisCm, CodControl) VALUES (@p0, @p1, @p2, @p3, @p4)", "K100", a(0), a(1), a(0) & " cm", "0F01030F")
             Db.Exec("INSERT INTO Prezzi (TabID, ModID, MisID, ColID, Prezzo, PrezzoA1, PrezzoA2, PrezzoElab) VALUES (@p0, @p1, @p2, @p3, @p4, @p4, @p4, @p4)", "BASE", "K100", a(0), a(1), a(2))
         Next
+        ' Pictures of the model and of its coloured version (the window shows the one of the colour "col…").
+        Db.Exec("UPDATE Modelli SET FotoIco = @p0 WHERE ID = @p1", Jpeg(), "K100")
+        Db.Exec("INSERT INTO ArtImage (ModID, ColID, FotoIco, FotoLow) VALUES (@p0, @p1, @p2, @p2)", "K100", "COL", Jpeg())
         Db.Exec("INSERT INTO Listini (ID, Font, Margini) VALUES (@p0, @p1, @p2)", "STANDARD", "Verdana;8;Regular", "8;8;8;8")
         Db.Exec("INSERT INTO ListiniDetail (ListinoID, Ordine, Gruppo, MisID, FotoColID, FotoResolution, FotoZoom) VALUES (@p0, 1, @p1, @p2, @p2, @p2, 100)", "STANDARD", "KRIPPE", "-")
         SyncLock Ui.Messages
@@ -63,7 +74,7 @@ Public Class PrezziTests
         Dim opened As New List(Of String)
         Ui.OnDialog = Sub(d)
                           Dim lista As ListControl = CType(d.Controls.Find(If(TypeOf d Is Prezzi.Listini, "ListBoxListini", "ComboListini"), True)(0), ListControl)
-                          opened.Add(d.Text & ": " & CType(CType(lista.DataSource, IList)(0), DataRowView)("ID").ToString())
+                          opened.Add(d.Text & ": " & CType(CType(lista.DataSource, System.Collections.IList)(0), DataRowView)("ID").ToString())
                           d.Close()
                       End Sub
         Dim f As Prezzi.PrezziForm = CType(Ui.OpenEntryForm("Prezzi.PrezziForm"), Prezzi.PrezziForm)

@@ -1,20 +1,48 @@
-' 009_Stat, the order and invoice statistics: the statistics window opens from the start and loads
-' the agents' commission rates; the archive analysis and the Excel export, whose menus only the
-' enterprise package shows, open when the test starts them itself.
+' 009_Stat, the statistics: the order and invoice statistics window as the start, the order window
+' (StatOrdini) and the invoice window (StatFatture) open it, with its loads, filters, totals,
+' print and settings; the archive analysis and the Excel export, whose menus only the enterprise
+' package shows, opened by the test itself.
+Imports System.IO
 Imports System.Reflection
 
 Public Class StatTests
 
     Private ReadOnly Db As New TestDb(NameOf(StatTests))
     Private Shared ReadOnly Year As Integer = Date.Today.Year
+    Private Const Art As String = "0F01030700         0000000000000"
+    Private Const Set1 As String = "0F02000700         0000000000000"
+
+#Region " Helpers "
 
     Private Shared Function Find(Of T As Control)(f As Form, name As String) As T
         Return CType(f.Controls.Find(name, True)(0), T)
     End Function
 
-    ' A private member of a form (controls, menu items, the DataSet).
+    ' A private member of a form (controls, menu items, the DataSet, fields).
     Private Shared Function Member(Of T)(f As Form, name As String) As T
-        Return CType(f.GetType().GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), T)
+        Dim flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+        Dim p As PropertyInfo = f.GetType().GetProperty(name, flags)
+        Return CType(If(p IsNot Nothing, p.GetValue(f), f.GetType().GetField(name, flags).GetValue(f)), T)
+    End Function
+
+    Private Shared Sub Click(f As Form, button As String)
+        Ui.Run(Sub() Find(Of Button)(f, button).PerformClick())
+    End Sub
+
+    ' A click on a button of the statistics window's toolbar (0 Pwd, 1 preview, 2 print, 3 end).
+    Private Shared Sub ToolBarClick(f As Form, index As Integer)
+        Dim tb As ToolBar = Member(Of ToolBar)(f, "ToolBar1")
+        Ui.Run(Sub() tb.GetType().GetMethod("OnButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(tb, {New ToolBarButtonClickEventArgs(tb.Buttons(index))}))
+    End Sub
+
+    Private Shared Function Text(f As Form, label As String) As String
+        Return Ui.Run(Function() Find(Of Label)(f, label).Text)
+    End Function
+
+    Private Shared Function Messages() As String
+        SyncLock Ui.Messages
+            Return String.Join(" | ", Ui.Messages)
+        End SyncLock
     End Function
 
     Private Shared Sub ClearMessages()
@@ -23,9 +51,52 @@ Public Class StatTests
         End SyncLock
     End Sub
 
-    ' Two customers (one Italian with agent MR at 8 %, one German), two articles in two groups, and
-    ' for each customer an order and an invoice this year; the Italian customer also had an order a
-    ' year ago. One order line lacks its discount, the slip the load reports and skips.
+    ' Sets a setting for the test and gives back the action that restores it.
+    Private Shared Function Setting(key As String, value As String) As Action
+        Dim old As String = Config.Config.ReadCfg(key)
+        Config.Config.WriteCfg(key, value)
+        Return Sub() Config.Config.WriteCfg(key, old)
+    End Function
+
+    ' The print dialogs are confirmed with their OK button (the PDFCreator printer is the default).
+    Private Shared Sub ConfirmDialogs()
+        Ui.OnDialog = Sub(d) If d.AcceptButton IsNot Nothing Then d.AcceptButton.PerformClick() Else d.DialogResult = DialogResult.OK
+    End Sub
+
+    ' The text of the PDF the PDFCreator printer wrote after since that holds marker.
+    Private Shared Function PrintedPdf(since As Date, marker As String) As String
+        Dim folder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim until As Date = Date.Now.AddSeconds(40)
+        Do
+            If Directory.Exists(folder) Then
+                For Each pdf As String In Directory.GetFiles(folder, "*.pdf")
+                    If File.GetLastWriteTime(pdf) < since.AddSeconds(-1) Then Continue For
+                    Using p As Process = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                        Dim t As String = p.StandardOutput.ReadToEnd()
+                        p.WaitForExit()
+                        If t.Contains(marker) Then Return t
+                    End Using
+                Next
+            End If
+            Threading.Thread.Sleep(500)
+        Loop While Date.Now < until
+        Return ""
+    End Function
+
+    ' The values of a column of the rows shown, numbers as "0.##".
+    Private Shared Function Rows(view As IEnumerable, column As String) As String()
+        Return Ui.Run(Function() view.Cast(Of DataRowView)().Select(
+                          Function(r) If(TypeOf r(column) Is IFormattable, CType(r(column), IFormattable).ToString("0.##", Globalization.CultureInfo.InvariantCulture), r(column).ToString())).ToArray())
+    End Function
+
+#End Region
+
+#Region " Rows made for the try "
+
+    ' Two customers (an Italian one served by agent MR at 8 %, a German one), a crib and a shepherd
+    ' in two groups; this year two orders of the Italian customer around one of the German one, and
+    ' an invoice for each; a year ago one more order. One order line lacks its discount: the load
+    ' reports it and works out nothing for it.
     Private Sub SeedDocuments()
         Db.Exec("INSERT INTO TabAgenti (ID, Cognome, Provvigione1) VALUES (@p0, @p1, @p2)", "MR", "Rossi", 8)
         Db.Exec("INSERT INTO Clienti (RagioneSoc, Nazione, Status) VALUES (@p0, @p1, 0)", "Holzwerk Alpin", "ITALIA")
@@ -40,27 +111,27 @@ Public Class StatTests
         Db.Exec("INSERT INTO TabPagamenti (ID, DescIta, DescDeu, DescEng) VALUES (@p0, @p1, @p2, @p2)", "30GG", "30 giorni", "30 Tage")
         Db.Exec("INSERT INTO TabPagamenti (ID, DescIta, DescDeu, DescEng) VALUES (@p0, @p1, @p2, @p2)", "BAR", "Contanti", "Bar")
 
-        Dim ord1 As Integer = NewOrder(1, New Date(Year, 2, 10), "MR")
-        OrderLine(ord1, "K100", "40", "KRIPPE", 2, 50D, 0D, 2)
-        OrderLine(ord1, "F200", "12", "FIGUR", 3, 20D, 0.1D, 0)
-        Dim ord2 As Integer = NewOrder(2, New Date(Year, 3, 5), Nothing)
-        OrderLine(ord2, "K100", "40", "KRIPPE", 1, 50D, 0D, 1)
-        OrderLine(ord2, "F200", "12", "FIGUR", 4, 20D, Nothing, 0)
-        Dim ord0 As Integer = NewOrder(1, New Date(Year - 1, 11, 20), "MR")
-        OrderLine(ord0, "K100", "40", "KRIPPE", 5, 50D, 0D, 5)
+        Dim ord As Integer = NewOrder(1, New Date(Year, 2, 10), "MR")
+        OrderLine(ord, "K100", "40", "KRIPPE", 2, 50D, 0D, 2)
+        OrderLine(ord, "F200", "12", "FIGUR", 3, 20D, 0.1D, 0)
+        ord = NewOrder(2, New Date(Year, 3, 5), Nothing)
+        OrderLine(ord, "K100", "40", "KRIPPE", 1, 50D, 0D, 1)
+        OrderLine(ord, "F200", "12", "FIGUR", 4, 20D, Nothing, 0)
+        ord = NewOrder(1, New Date(Year, 4, 1), "MR")
+        OrderLine(ord, "F200", "12", "FIGUR", 1, 20D, 0D, 0)
+        ord = NewOrder(1, New Date(Year - 1, 11, 20), "MR")
+        OrderLine(ord, "K100", "40", "KRIPPE", 5, 50D, 0D, 5)
 
-        Dim fat1 As Integer = NewInvoice(1, 1, New Date(Year, 2, 28), "MR", "30GG")
-        InvoiceLine(fat1, "K100", "40", "KRIPPE", 2, 50D, 0D)
-        InvoiceLine(fat1, "F200", "12", "FIGUR", 3, 20D, 0.1D)
-        Dim fat2 As Integer = NewInvoice(2, 2, New Date(Year, 3, 31), Nothing, "BAR")
-        InvoiceLine(fat2, "K100", "40", "KRIPPE", 1, 50D, 0D)
+        Dim fat As Integer = NewInvoice(1, 1, New Date(Year, 2, 28), "MR", "30GG")
+        InvoiceLine(fat, "K100", "40", "KRIPPE", 2, 50D, 0D)
+        InvoiceLine(fat, "F200", "12", "FIGUR", 3, 20D, 0.1D)
+        fat = NewInvoice(2, 2, New Date(Year, 3, 31), Nothing, "BAR")
+        InvoiceLine(fat, "K100", "40", "KRIPPE", 1, 50D, 0D)
         ClearMessages()
     End Sub
 
-    Private Const Art As String = "0F01030700         0000000000000"
-
     Private Function NewOrder(cliID As Integer, data As Date, agente As String) As Integer
-        Db.Exec("INSERT INTO Ordini (Data, Numero, CliID, MagID, AgenteID) VALUES (@p0, @p1, @p2, N'MAIN', @p3)", data, cliID * 10, cliID, agente)
+        Db.Exec("INSERT INTO Ordini (Data, Numero, CliID, MagID, AgenteID) VALUES (@p0, @p1, @p2, N'MAIN', @p3)", data, data.Month, cliID, agente)
         Return CInt(Db.Query("SELECT MAX(ID) FROM Ordini").Rows(0)(0))
     End Function
 
@@ -79,8 +150,51 @@ Public Class StatTests
                 "VALUES (@p0, @p1, @p2, N'NAT', @p3, @p4, @p5, @p6, @p7, 0, @p8)", fatID, modID, misID, gruppo, q, prezzo, q * prezzo, sconto, Art)
     End Sub
 
-    ' The statistics window as the order and invoice windows open it, loaded for this year.
-    Private Function OpenLoaded(ordini As Boolean) As Form
+    ' The sales archive over two years: two customers, the crib K100, the shepherd F200 and the set
+    ' SET1 (two cribs and a shepherd, whose size 40 is the shepherd's 12); the German customer's
+    ' shepherds are in francs (1.1 to the euro), one of his lines is 5.00 short of price times
+    ' quantity, and one has no size, the slip the analyses report and skip.
+    Private Sub SeedArchive()
+        Db.Exec("INSERT INTO Clienti (RagioneSoc, Cap, Nazione, Status) VALUES (@p0, @p1, @p2, 0)", "Holzwerk Alpin", "39100", "ITALIA")
+        Db.Exec("INSERT INTO Clienti (RagioneSoc, Cap, Nazione, Status) VALUES (@p0, @p1, @p2, 0)", "Tischlerei Berg", "80331", "DEUTSCHLAND")
+        Db.Exec("INSERT INTO TabListePrezzi (ID, Valuta, Cambio) VALUES (@p0, @p1, @p2)", "BASE", "EUR", 1D)
+        Db.Exec("INSERT INTO TabListePrezzi (ID, Valuta, Cambio) VALUES (@p0, @p1, @p2)", "CHF", "CHF", 1.1D)
+        Db.Exec("INSERT INTO TabArtGruppi (ID, GrupIta, GrupDeu, GrupEng, GrupEsp, GrupFra) VALUES (@p0, @p1, @p2, @p2, @p2, @p2)", "KRIPPE", "Presepi", "Krippen")
+        Db.Exec("INSERT INTO TabArtGruppi (ID, GrupIta, GrupDeu, GrupEng, GrupEsp, GrupFra) VALUES (@p0, @p1, @p2, @p2, @p2, @p2)", "FIGUR", "Figure", "Figuren")
+        Db.Exec("INSERT INTO TabColori (ID, DescIta, DescDeu, DescEng) VALUES (@p0, @p1, @p2, @p2)", "NAT", "Naturale", "Natur")
+        For Each m As String() In {New String() {"K100", "KRIPPE", "Krippe", "100 articolo prop"}, New String() {"F200", "FIGUR", "Hirte", "100 articolo prop"},
+                                   New String() {"SET1", "KRIPPE", "Krippenset", "310 articolo raggr.proprio"}}
+            Db.Exec("INSERT INTO Modelli (ID, Gruppo, DescIta, DescDeu, DescEng, Tipo) VALUES (@p0, @p1, @p2, @p2, @p2, @p3)", m(0), m(1), m(2), m(3))
+        Next
+        Db.Exec("INSERT INTO ArtDetail (ModID, MisID, ColID, MisCm, CodControl) VALUES (N'K100', N'40', N'NAT', N'40 cm', @p0)", Art)
+        Db.Exec("INSERT INTO ArtDetail (ModID, MisID, ColID, MisCm, CodControl) VALUES (N'F200', N'12', N'NAT', N'12 cm', @p0)", Art)
+        Db.Exec("INSERT INTO TabArtComponenti (ModID, CompoID, QCompo) VALUES (N'SET1', N'K100', 2)")
+        Db.Exec("INSERT INTO TabArtComponenti (ModID, CompoID, QCompo, MisCompo) VALUES (N'SET1', N'F200', 1, N'40=12')")
+
+        ArchiveLine(New Date(Year, 3, 2), 1, 1, "K100", "40", 2, 50D, 100D, "KRIPPE", "BASE", Art)
+        ArchiveLine(New Date(Year, 3, 2), 1, 1, "SET1", "40", 1, 120D, 120D, "KRIPPE", "BASE", Set1)
+        ArchiveLine(New Date(Year, 4, 9), 2, 2, "F200", "12", 6, 22D, 132D, "FIGUR", "CHF", Art)
+        ArchiveLine(New Date(Year, 4, 9), 2, 2, "F200", Nothing, 1, 22D, 22D, "FIGUR", "CHF", Art)
+        ArchiveLine(New Date(Year, 5, 20), 3, 2, "K100", "40", 1, 50D, 45D, "KRIPPE", "BASE", Art)
+        ArchiveLine(New Date(Year - 1, 6, 1), 7, 1, "K100", "40", 4, 50D, 200D, "KRIPPE", "BASE", Art)
+        ArchiveLine(New Date(Year - 1, 6, 1), 8, 2, "F200", "12", 10, 20D, 200D, "FIGUR", "BASE", Art)
+        ClearMessages()
+    End Sub
+
+    Private Sub ArchiveLine(data As Date, numDoc As Integer, cliID As Integer, modID As String, misID As String, q As Single, prezzo As Decimal, importo As Decimal, gruppo As String, tabID As String, cod As String)
+        Db.Exec("INSERT INTO Archivio (DataOperaz, DataDoc, NumDoc, CliID, ModID, MisID, ColID, DescMod, DescMis, DescCol, Quantita, Prezzo, Importo, CodControl, Gruppo, TabID, CauPartiID, Sconto) " &
+                "VALUES (@p0, @p0, @p1, @p2, @p3, @p4, N'NAT', @p5, @p6, N'Natur', @p7, @p8, @p9, @p10, @p11, @p12, N'PRETRASP', 0)",
+                data, numDoc, cliID, modID, misID, If(modID = "K100", "Krippe", If(modID = "F200", "Hirte", "Krippenset")),
+                If(misID Is Nothing, Nothing, misID & " cm"), q, prezzo, importo, cod, gruppo, tabID)
+    End Sub
+
+#End Region
+
+#Region " Windows "
+
+    ' The statistics window as the order window (ordini) or the invoice window opens it, loaded for
+    ' this year.
+    Private Shared Function OpenLoaded(ordini As Boolean) As Form
         Dim f As Form = Ui.Run(Function()
                                    Dim s As New Stat.StatDocForm()
                                    If ordini Then s.StatOrdini = True Else s.StatFatture = True
@@ -90,69 +204,34 @@ Public Class StatTests
         Ui.Run(Sub()
                    Find(Of DateTimePicker)(f, "DateTimeDa").Value = New Date(Year, 1, 1)
                    Find(Of DateTimePicker)(f, "DateTimeA").Value = New Date(Year, 12, 31)
-                   Find(Of Button)(f, "butSelPeriodoOk").PerformClick()
                End Sub)
+        Click(f, "butSelPeriodoOk")
         Return f
     End Function
 
-    <Fact>
-    Public Sub Probe()
-        SeedDocuments()
-        Dim seen As New List(Of String)
-        Ui.OnDialog = Sub(d)
-                          seen.Add(d.GetType().FullName & ": " & d.Text)
-                          Console.WriteLine("ACCEPT " & If(d.AcceptButton Is Nothing, "none", CType(d.AcceptButton, Control).Text))
-                          If d.AcceptButton IsNot Nothing Then d.AcceptButton.PerformClick() Else d.DialogResult = DialogResult.OK
-                      End Sub
-        Dim f As Form = OpenLoaded(True)
-        Try
-            Ui.Run(Sub() Find(Of ComboBox)(f, "ComboCliente").SelectedValue = 1)
-            For Each n In {"labTotQuantita", "labTotImporto", "labTotImportoSco", "labTotProvvQEvaso"}
-                Console.WriteLine(n & " = " & Ui.Run(Function() Find(Of Label)(f, n).Text))
-            Next
-            Dim tb As ToolBar = Member(Of ToolBar)(f, "ToolBar1")
-            Ui.Run(Sub() tb.GetType().GetMethod("OnButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(tb, {New ToolBarButtonClickEventArgs(tb.Buttons(1))}))
-            Dim prev As PrintPreviewDialog = Nothing
-            Ui.WaitFor(Function()
-                           prev = Application.OpenForms.OfType(Of PrintPreviewDialog)().FirstOrDefault()
-                           Return prev IsNot Nothing
-                       End Function, 10)
-            Threading.Thread.Sleep(2000)
-            Ui.Run(Sub() Application.DoEvents())
-            Dim ppc As PrintPreviewControl = Ui.Run(Function() prev.Controls.OfType(Of PrintPreviewControl)().FirstOrDefault())
-            For Each fi In GetType(PrintPreviewControl).GetFields(BindingFlags.NonPublic Or BindingFlags.Instance)
-                Console.WriteLine("PPC field " & fi.Name & " = " & CStr(If(fi.GetValue(ppc), "null").ToString()))
-            Next
-            Ui.Run(Sub() prev.Close())
-            Dim pd0 As Drawing.Printing.PrintDocument = Member(Of Drawing.Printing.PrintDocument)(f, "PrintDoc")
-            Dim cnt As Integer = 0
-            AddHandler pd0.PrintPage, Sub(o, ev) cnt += 1
-            AddHandler pd0.BeginPrint, Sub(o, ev) Console.WriteLine("BEGIN " & ev.PrintAction.ToString() & " " & pd0.PrintController.GetType().FullName)
-            AddHandler pd0.EndPrint, Sub(o, ev) Console.WriteLine("END pages " & cnt)
-            Ui.Run(Sub() tb.GetType().GetMethod("OnButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(tb, {New ToolBarButtonClickEventArgs(tb.Buttons(2))}))
-            Dim pdx As New PrintDialog()
-            pdx.Document = New Drawing.Printing.PrintDocument()
-            Dim tdoc As New Drawing.Printing.PrintDocument()
-            AddHandler tdoc.PrintPage, Sub(o, ev) ev.Graphics.DrawString("HELLO h6", New Drawing.Font("Arial", 12), Drawing.Brushes.Black, 100, 100)
-            Try
-                tdoc.Print()
-                Console.WriteLine("tdoc printed")
-            Catch ex As Exception
-                Console.WriteLine("tdoc ex " & ex.ToString())
-            End Try
-            Console.WriteLine("PD result " & Ui.Run(Function() pdx.ShowDialog()).ToString())
-            Console.WriteLine("CurrPage " & CStr(f.GetType().GetField("CurrPage", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-            Console.WriteLine("CurrRow " & CStr(f.GetType().GetField("CurrRowDetail", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-            Dim pd As Drawing.Printing.PrintDocument = Member(Of Drawing.Printing.PrintDocument)(f, "PrintDoc")
-            Console.WriteLine("Printer " & pd.PrinterSettings.PrinterName & " valid " & pd.PrinterSettings.IsValid)
-            Threading.Thread.Sleep(3000)
-            Console.WriteLine("DIALOGS: " & String.Join(" /// ", seen))
-            Console.WriteLine("MSG: " & String.Join(" /// ", Ui.Messages))
-        Finally
-            Ui.OnDialog = Nothing
-            Ui.Run(Sub() f.Close())
-        End Try
+    Private Shared Function OpenArchive(Optional tab As Integer = 0) As Form
+        Dim f As Form = Ui.Run(Function()
+                                   Dim a As New Stat.ArchivioForm()
+                                   a.Show()
+                                   Return CType(a, Form)
+                               End Function)
+        Ui.Run(Sub() Find(Of TabControl)(f, "TabControl1").SelectedIndex = tab)
+        Return f
+    End Function
+
+    Private Shared Sub Close(f As Form)
+        Ui.OnDialog = Nothing
+        Ui.Run(Sub()
+                   For Each o As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                       If o IsNot f AndAlso (o.GetType().Namespace = "Stat" OrElse TypeOf o Is PrintPreviewDialog) Then o.Close()
+                   Next
+                   If Not f.IsDisposed Then f.Close()
+               End Sub)
     End Sub
+
+#End Region
+
+#Region " Order and invoice statistics "
 
     <Fact>
     Public Sub StatisticsWindowOpensAndLoads()
@@ -165,24 +244,282 @@ Public Class StatTests
             Assert.NotNull(agent)
             Assert.Equal(8D, CDec(agent("Provvigione1")))
             Assert.False(Ui.Run(Function() Find(Of GroupBox)(f, "GroupPeriodo").Enabled))
-            Ui.Run(Sub() Member(Of MenuItem)(f, "MenuOrdini").PerformClick())
-            Assert.True(Ui.Run(Function() Find(Of GroupBox)(f, "GroupPeriodo").Enabled))
             Assert.False(Ui.Run(Function() Member(Of MenuItem)(f, "MenuArchivio").Visible))
             Assert.Empty(Ui.Messages)
         Finally
-            Ui.Run(Sub() f.Close())
+            Close(f)
         End Try
     End Sub
+
+    ' Job 1. A print-width setting one number short names its own key; "Ende" gives the choice back.
+    <Fact>
+    Public Sub ChoosingOrderedOrInvoicedLinesSetsUpTheWindow()
+        Dim restore As Action = Setting("StatOrdProductFieldWidth", "12,10,8,8,30,8,8,6,10")
+        ClearMessages()
+        Dim f As Form = Ui.OpenEntryForm("Stat.StatDocForm")
+        Try
+            Ui.Run(Sub() Member(Of MenuItem)(f, "MenuOrdini").PerformClick())
+            Assert.Equal("Error in Config item 'StatOrdProductFieldWidth': expected 10 numbers", Messages())
+            Assert.True(Ui.Run(Function() Find(Of GroupBox)(f, "GroupPeriodo").Enabled))
+            Assert.False(Ui.Run(Function() Member(Of MenuItem)(f, "MenuFatture").Enabled))
+            Assert.Equal("geliefert", Text(f, "labInfoTotProvvQE"))
+
+            ToolBarClick(f, 3)
+            Ui.Run(Sub() Member(Of MenuItem)(f, "MenuFatture").PerformClick())
+            Assert.Equal("Provvision", Text(f, "labInfoTotProvvQE"))
+            Assert.Equal("Fatture", Member(Of String)(f, "TipoDocumento"))
+        Finally
+            restore()
+            Close(f)
+        End Try
+    End Sub
+
+    ' Job 2. Orders as the order window opens the statistics, in the sportswear category with the
+    ' purchase prices of list EK.
+    <Fact>
+    Public Sub OrderLinesLoadWithCommissionAndPurchasePrice()
+        SeedDocuments()
+        Db.Exec("INSERT INTO TabListePrezzi (ID, Valuta, Cambio, RealeCalcolo) VALUES (N'EK', N'EUR', 1, 1)")
+        Db.Exec("INSERT INTO Prezzi (TabID, ModID, MisID, ColID, Prezzo) VALUES (N'EK', N'K100', N'40', N'NAT', 30)")
+        Db.Exec("INSERT INTO Prezzi (TabID, ModID, MisID, ColID, Prezzo) VALUES (N'EK', N'F200', N'12', N'NAT', 12)")
+        Dim restore As Action = Setting("Category", "sportswear")
+        Dim restore2 As Action = Setting("ImpDefListino", "EK")
+        Dim f As Form = OpenLoaded(True)
+        Try
+            Dim lines As DataTable = Ui.Run(Function() Member(Of Stat.dsStat)(f, "DsStat1").SelOrdFornitori)
+            Assert.Equal(5, lines.Rows.Count)
+            Assert.EndsWith("(5 Einträge)", Ui.Run(Function() Member(Of DataGrid)(f, "DataGridOrdiniDetail").CaptionText))
+            ' Agent MR earns 8 % on the lines of his orders; the other customer's lines earn nothing.
+            Assert.Equal({8D, 4.8D, 0D, 0D, 1.6D}, lines.Rows.Cast(Of DataRow)().Select(Function(r) CDec(If(r("Provvigione") Is DBNull.Value, 0D, r("Provvigione")))).ToArray())
+            Assert.Equal({30D, 12D}, lines.Rows.Cast(Of DataRow)().Take(2).Select(Function(r) CDec(r("PrezzoAcq"))).ToArray())
+            Assert.Equal(60D, CDec(lines.Rows(0)("ImportoAcq")))
+            ' The line without discount is listed, reported, and given no lookups.
+            Assert.Equal(DBNull.Value, lines.Rows(3)("PrezzoAcq"))
+            Assert.Contains("F200 Hirte Natur - Kunde Nr. 2", Messages())
+            Assert.Contains("Zeilen wurden ignoriert", Messages())
+        Finally
+            restore()
+            restore2()
+            Close(f)
+        End Try
+    End Sub
+
+    ' Job 3. Invoices as the invoice window opens the statistics, with their payment conditions.
+    <Fact>
+    Public Sub InvoiceLinesLoadWithPaymentConditions()
+        SeedDocuments()
+        Dim f As Form = OpenLoaded(False)
+        Try
+            Dim ds As Stat.dsStat = Ui.Run(Function() Member(Of Stat.dsStat)(f, "DsStat1"))
+            Assert.Equal(3, ds.SelStatFatture.Rows.Count)
+            Assert.Equal({"ALLPAG", "30GG", "BAR"}, ds.TabPagamenti.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("ID"))).ToArray())
+            Assert.Equal("12.80", Text(f, "labTotProvvQEvaso"))
+            Assert.Empty(Ui.Messages)
+
+            Ui.Run(Sub() Find(Of ComboBox)(f, "ComboPagamenti").SelectedValue = "BAR")
+            Assert.Equal({"Tischlerei Berg"}, Rows(Member(Of DataView)(f, "DataViewFattureDetail"), "RagioneSoc"))
+            Assert.Equal("50.00", Text(f, "labTotImporto"))
+            Assert.Equal("0.00", Text(f, "labTotProvvQEvaso"))
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    ' Job 4. Each filter narrows the lines, and the totals follow the lines shown.
+    <Fact>
+    Public Sub FiltersNarrowTheLinesAndTheirTotals()
+        SeedDocuments()
+        Dim f As Form = OpenLoaded(True)
+        Try
+            Dim view As DataView = Member(Of DataView)(f, "DataViewOrdiniDetail")
+            Ui.Run(Sub() Find(Of ComboBox)(f, "ComboCliente").SelectedValue = 1)
+            Assert.Equal({"K100", "F200", "F200"}, Rows(view, "ModID"))
+            Assert.Equal({"6.00", "180.00", "174.00", "2"}, {Text(f, "labTotQuantita"), Text(f, "labTotImporto"), Text(f, "labTotImportoSco"), Text(f, "labTotProvvQEvaso")})
+
+            Ui.Run(Sub() Find(Of TextBox)(f, "txbModID").Text = "F2")
+            Ui.Run(Sub() Find(Of RadioButton)(f, "RadioDaEvadere").Checked = True)
+            Assert.Equal({"F200", "F200"}, Rows(view, "ModID"))
+            Assert.Equal("80.00", Text(f, "labTotImporto"))
+
+            Ui.Run(Sub() Find(Of ComboBox)(f, "ComboCliente").SelectedIndex = 0)
+            Ui.Run(Sub() Find(Of ComboBox)(f, "ComboNazioneCli").SelectedItem = "DEUTSCHLAND")
+            Assert.Equal({"4"}, Rows(view, "Quantita"))
+            Ui.Run(Sub() Find(Of ComboBox)(f, "ComboNazioneCli").SelectedIndex = 0)
+            Ui.Run(Sub() Find(Of ComboBox)(f, "ComboAgente").SelectedItem = "MR")
+            Assert.Equal({"3", "1"}, Rows(view, "Quantita"))
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    ' Job 5. Listing all customers per customer keeps each customer's lines together.
+    <Fact>
+    Public Sub ListingPerCustomerSortsByCustomer()
+        SeedDocuments()
+        Dim f As Form = OpenLoaded(True)
+        Try
+            Dim view As DataView = Member(Of DataView)(f, "DataViewOrdiniDetail")
+            Ui.Run(Sub() Find(Of ComboBox)(f, "ComboCliente").SelectedIndex = 0)
+            Ui.Run(Sub() Find(Of CheckBox)(f, "CheckPerCliente").Checked = False)
+            Assert.Equal({"1", "1", "2", "2", "1"}, Rows(view, "CliID"))
+            Ui.Run(Sub() Find(Of CheckBox)(f, "CheckPerCliente").Checked = True)
+            Assert.Equal({"1", "1", "1", "2", "2"}, Rows(view, "CliID"))
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    ' Job 6. The report goes to the PDF printer and to the preview.
+    <Fact>
+    Public Sub ReportPrintsToThePdfPrinterAndPreviews()
+        SeedDocuments()
+        ConfirmDialogs()
+        Dim f As Form = OpenLoaded(True)
+        Try
+            Ui.Run(Sub() Find(Of ComboBox)(f, "ComboCliente").SelectedValue = 1)
+            Dim since As Date = Date.Now
+            ToolBarClick(f, 2)
+            Dim pdf As String = PrintedPdf(since, "Auswertung Bestellungen")
+            Assert.Contains("Holzwerk Alpin", pdf)
+            Assert.Contains("K100/40/NAT", pdf)
+            Assert.Contains("Bestellung: 1 - ", pdf)
+            Assert.Matches("Summe\s+6\s+180\.00", pdf)
+            Assert.DoesNotContain("Tischlerei Berg", pdf)
+
+            Dim pages As Integer = 0
+            AddHandler Member(Of Drawing.Printing.PrintDocument)(f, "PrintDoc").PrintPage, Sub(o, e) pages += 1
+            ToolBarClick(f, 1)
+            Assert.True(Ui.WaitFor(Function() Application.OpenForms.OfType(Of PrintPreviewDialog)().Any() AndAlso pages > 0))
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    ' Job 7. Landscape and margins from the page setup, a font from the font dialog; a font above
+    ' 13 points is refused.
+    <Fact>
+    Public Sub PageAndFontSetupChangeTheReport()
+        SeedDocuments()
+        Dim size As String = "16"
+        Ui.OnDialog = Sub(d)
+                          If d.Text = "Page Setup" Then
+                              CType(d.Controls.Find("radio_landscape", True)(0), RadioButton).Checked = True
+                              d.Controls.Find("textbox_left", True)(0).Text = "20"
+                          Else
+                              Dim sizes As ListBox = d.Controls.OfType(Of ListBox)().First(Function(l) l.Items.Cast(Of Object)().Any(Function(i) CStr(i) = "72"))
+                              sizes.SelectedItem = sizes.Items.Cast(Of Object)().First(Function(i) CStr(i) = size)
+                          End If
+                          d.AcceptButton.PerformClick()
+                      End Sub
+        Dim f As Form = OpenLoaded(True)
+        Try
+            Click(f, "butPageSetup")
+            Dim page As Drawing.Printing.PageSettings = Member(Of Drawing.Printing.PrintDocument)(f, "PrintDoc").DefaultPageSettings
+            Assert.True(page.Landscape)
+            Assert.InRange(page.Margins.Left, 78, 79)
+
+            Click(f, "butFontSetup")
+            Assert.Equal(8.0F, Member(Of Drawing.Font)(f, "FontStd").Size)
+            size = "10"
+            Click(f, "butFontSetup")
+            Assert.Equal(10.0F, Member(Of Drawing.Font)(f, "FontStd").Size)
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    ' Job 8. The layout options become the defaults of the next window.
+    <Fact>
+    Public Sub LayoutOptionsAreSavedAsDefaults()
+        SeedDocuments()
+        Dim keys() As String = {"StatOrdFattNbrOfCopies", "StatOrdFattPerCliente", "StatOrdFattSoloImporti", "StatOrdFattSoloRighe", "StatOrdFattRigheImporti"}
+        Dim old() As String = keys.Select(Function(k) Config.Config.ReadCfg(k)).ToArray()
+        Dim f As Form = OpenLoaded(True)
+        Dim g As Form = Nothing
+        Try
+            Ui.Run(Sub()
+                       Find(Of NumericUpDown)(f, "NumericNbrOfCopies").Value = 2
+                       Find(Of CheckBox)(f, "CheckPerCliente").Checked = True
+                       Find(Of RadioButton)(f, "RadioSoloRighe").Checked = True
+                   End Sub)
+            Click(f, "butStandard")
+            Assert.EndsWith("Layout Optionen erfolgreich gespeichert!", Messages())
+            Assert.Equal({"2", "1", "0", "1", "0"}, keys.Select(Function(k) Config.Config.ReadCfg(k)).ToArray())
+
+            g = OpenLoaded(False)
+            Assert.Equal(2D, Ui.Run(Function() Find(Of NumericUpDown)(g, "NumericNbrOfCopies").Value))
+            Assert.True(Ui.Run(Function() Find(Of CheckBox)(g, "CheckPerCliente").Checked))
+            Assert.True(Ui.Run(Function() Find(Of RadioButton)(g, "RadioSoloRighe").Checked))
+        Finally
+            For i As Integer = 0 To keys.Length - 1
+                Config.Config.WriteCfg(keys(i), old(i))
+            Next
+            If g IsNot Nothing Then Close(g)
+            Close(f)
+        End Try
+    End Sub
+
+    ' Jobs 9 and 12. The Pwd button shows the Excel export (the archive only for the enterprise
+    ' package, which this installation has not) and hides them again.
+    <Fact>
+    Public Sub PwdButtonShowsTheExportMenu()
+        Dim f As Form = Ui.OpenEntryForm("Stat.StatDocForm")
+        Try
+            ToolBarClick(f, 0)
+            Assert.True(Ui.Run(Function() Member(Of MenuItem)(f, "MenuExcelexport").Visible))
+            Assert.False(Ui.Run(Function() Member(Of MenuItem)(f, "MenuArchivio").Visible))
+            Ui.Run(Sub() Member(Of MenuItem)(f, "MenuExcelexport").PerformClick())
+            Assert.True(Ui.WaitFor(Function() Application.OpenForms.OfType(Of Stat.StatArcForm)().Any()))
+            ToolBarClick(f, 0)
+            Assert.False(Ui.Run(Function() Member(Of MenuItem)(f, "MenuExcelexport").Visible))
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    ' Job 10. The settings open on their statistics page.
+    <Fact>
+    Public Sub SettingsOpenOnTheStatisticsPage()
+        Dim page As String = ""
+        Ui.OnDialog = Sub(d)
+                          page = CType(d.Controls.Find("TabControl1", True)(0), TabControl).SelectedTab.Name
+                          d.Close()
+                      End Sub
+        Dim f As Form = Ui.OpenEntryForm("Stat.StatDocForm")
+        Try
+            Ui.Run(Sub() Member(Of MenuItem)(f, "MenuImpostazioni").PerformClick())
+            Assert.Equal("TabStat", page)
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    ' Job 11. "Ende" empties the lines and gives back the choice; "Zeitraum ändern" the period.
+    <Fact>
+    Public Sub EndingTheQueryClearsTheLines()
+        SeedDocuments()
+        Dim f As Form = OpenLoaded(True)
+        Try
+            Click(f, "butEndQuery")
+            Assert.True(Ui.Run(Function() Find(Of GroupBox)(f, "GroupPeriodo").Enabled))
+            Assert.False(Ui.Run(Function() Find(Of GroupBox)(f, "GroupSelOptions").Enabled))
+            ToolBarClick(f, 3)
+            Assert.Equal(0, Ui.Run(Function() Member(Of Stat.dsStat)(f, "DsStat1").SelOrdFornitori.Rows.Count))
+            Assert.Equal("", Text(f, "labTotImporto"))
+            Assert.True(Ui.Run(Function() Member(Of MenuItem)(f, "MenuFatture").Enabled))
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+#End Region
+
+#Region " Archive analysis and export "
 
     <Fact>
     Public Sub ArchiveFormsOpenBehindTheCheck()
         ClearMessages()
-
-        Dim arc As Form = Ui.Run(Function()
-                                     Dim a As New Stat.ArchivioForm()
-                                     a.Show()
-                                     Return CType(a, Form)
-                                 End Function)
+        Dim arc As Form = OpenArchive()
         Dim xls As Form = Ui.Run(Function()
                                      Dim x As New Stat.StatArcForm()
                                      x.Show()
@@ -190,17 +527,222 @@ Public Class StatTests
                                  End Function)
         Try
             Assert.Equal(Date.Now.Year, Ui.Run(Function() CInt(Find(Of ComboBox)(arc, "ComboAnnoGen").SelectedItem)))
-            Assert.Equal("ENT", Ui.Run(Function() Find(Of Label)(xls, "labDittaKey").Text))
+            Assert.Equal("ENT", Text(xls, "labDittaKey"))
             ' The settings leave the sales archive off, so the export is locked with its notice.
             Assert.False(Ui.Run(Function() Find(Of GroupBox)(xls, "GroupExcelExport").Enabled))
-            Assert.NotEqual("", Ui.Run(Function() Find(Of Label)(xls, "labInfoStatus").Text))
+            Assert.NotEqual("", Text(xls, "labInfoStatus"))
             Assert.Empty(Ui.Messages)
         Finally
-            Ui.Run(Sub()
-                       arc.Close()
-                       xls.Close()
-                   End Sub)
+            Close(xls)
+            Close(arc)
         End Try
     End Sub
+
+    ' Job 13. A year's lines, narrowed by customer, postcode and price list; amounts in euro.
+    <Fact>
+    Public Sub GeneralAnalysisFiltersTheYearWithTotalsInEuro()
+        SeedArchive()
+        Dim f As Form = OpenArchive()
+        Try
+            Click(f, "butLoadDataGen")
+            Assert.Equal("0", Text(f, "labTotRigheVisualGen"))
+            Ui.Run(Sub() Find(Of ComboBox)(f, "ComboClientiGen").SelectedItem = " alle Kunden")
+            Assert.Equal({"5", "405.00 €", "11"}, {Text(f, "labTotRigheVisualGen"), Text(f, "labTotImportiGen"), Text(f, "labTotQuantitaGen")})
+            Ui.Run(Sub() Find(Of ComboBox)(f, "ComboListePrezziGen").SelectedItem = "CHF")
+            Assert.Equal({"2", "140.00 €"}, {Text(f, "labTotRigheVisualGen"), Text(f, "labTotImportiGen")})
+            Ui.Run(Sub() Find(Of ComboBox)(f, "ComboListePrezziGen").SelectedIndex = 0)
+            Ui.Run(Sub() Find(Of TextBox)(f, "txbCapGen").Text = "39")
+            Assert.Equal({"2", "220.00 €"}, {Text(f, "labTotRigheVisualGen"), Text(f, "labTotImportiGen")})
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    ' Job 14, the ranking: this year's amounts rank the customers, last year's stand beside them;
+    ' the line without size is reported and counted for nothing.
+    <Fact>
+    Public Sub CustomerRankingShowsThePreviousYear()
+        SeedArchive()
+        Dim f As Form = OpenArchive(1)
+        Try
+            Ui.Run(Sub() Find(Of RadioButton)(f, "RadioClientiSomme").Checked = True)
+            Click(f, "butLoadDataClienti")
+            Dim view As BindingSource = Member(Of BindingSource)(f, "SelArcClientiBindingSource")
+            Assert.Equal({"Holzwerk Alpin", "Tischlerei Berg"}, Rows(view, "RagioneSoc"))
+            Assert.Equal({"1", "2"}, Rows(view, "Rank"))
+            Assert.Equal({"220", "177"}, Rows(view, "Importo"))
+            Assert.Equal({"200", "200"}, Rows(view, "ImportoA1"))
+            Assert.Equal({"3", "7"}, Rows(view, "Quantita"))
+            Assert.Contains("Kunde Nr. 2" & vbCrLf & "enthält einen Datenfehler und wurde übersprungen", Messages())
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    ' Job 14, per customer and article: the set is split into its components (the shepherd's size
+    ' mapped), which carry the quantity; the set keeps the amount.
+    <Fact>
+    Public Sub CustomerDetailSplitsSetsIntoComponents()
+        SeedArchive()
+        Dim f As Form = OpenArchive(1)
+        Try
+            Ui.Run(Sub() Find(Of CheckBox)(f, "CheckModelliRaggrArtCli").Checked = True)
+            Click(f, "butLoadDataClienti")
+            Ui.Run(Sub() Find(Of ComboBox)(f, "ComboClientiClienti").SelectedItem = "Holzwerk Alpin")
+            Dim view As BindingSource = Member(Of BindingSource)(f, "SelArcClientiBindingSource")
+            Assert.Equal({"F200 12", "K100 40", "SET1 40"}, Ui.Run(Function() view.Cast(Of DataRowView)().Select(Function(r) r("ModID") & " " & r("MisID")).ToArray()))
+            Assert.Equal({"1", "4", "0"}, Rows(view, "Quantita"))
+            Assert.Equal({"0", "100", "120"}, Rows(view, "Importo"))
+            Assert.Equal({"0", "25", "0"}, Rows(view, "Prezzo"))
+            Assert.Equal({"3", "220.00 EUR", "5"}, {Text(f, "labTotRigheVisualCli"), Text(f, "labTotImportiCli"), Text(f, "labTotQuantitaCli")})
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    ' Job 15. Two years of quantities with this year's change, sets split, finishes merged.
+    <Fact>
+    Public Sub ArticleQuantitiesPerYearWithChange()
+        SeedArchive()
+        Dim f As Form = OpenArchive(2)
+        Try
+            Ui.Run(Sub()
+                       Find(Of NumericUpDown)(f, "NumericNumAnniArt").Value = 2
+                       Find(Of CheckBox)(f, "CheckModelliRaggrArtArt").Checked = True
+                   End Sub)
+            Click(f, "butLoadDataArticoli")
+            Dim view As BindingSource = Member(Of BindingSource)(f, "SelArcArticoliBindingSource")
+            Assert.Equal({"F200", "K100"}, Rows(view, "ModID"))
+            Assert.Equal({"1", "2"}, Rows(view, "Rank"))
+            Assert.Equal({"7", "5"}, Rows(view, "QuantitaA0"))
+            Assert.Equal({"10", "4"}, Rows(view, "QuantitaA1"))
+            Assert.Equal({"-0.3", "0.25"}, Rows(view, "Percent1"))
+            Assert.Equal({"*", "*"}, Rows(view, "ColID"))
+            Assert.Equal("12", Text(f, "labTotQuantitaArt"))
+            Dim grid As DataGridView = Find(Of DataGridView)(f, "DataGridViewArticoli")
+            Assert.Equal("+25%", Ui.Run(Function() CStr(grid.Rows(1).Cells("Percent1DGVArtColumn").FormattedValue)))
+
+            Ui.Run(Sub() Find(Of RadioButton)(f, "RadioArtSortModMisCol").Checked = True)
+            Assert.Equal({"F200", "K100"}, Rows(view, "ModID"))
+            Ui.Run(Sub() Find(Of RadioButton)(f, "RadioArtModColMis").Checked = True)
+            Assert.Equal("ColID, ModID, MisID", Ui.Run(Function() view.Sort))
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    ' Jobs 16 and 17. Each analysis prints to the PDF printer (with the margins of the settings),
+    ' then its tab is cleared.
+    <Fact>
+    Public Sub EachAnalysisPrintsAndClears()
+        SeedArchive()
+        Dim restore As Action = Setting("DefDocMargini", "20;6;6;6")
+        ConfirmDialogs()
+        Dim f As Form = OpenArchive()
+        Try
+            Assert.Equal(79, Member(Of Drawing.Printing.PrintDocument)(f, "PrintDoc").DefaultPageSettings.Margins.Left)
+            Click(f, "butLoadDataGen")
+            Ui.Run(Sub() Find(Of ComboBox)(f, "ComboClientiGen").SelectedItem = " alle Kunden")
+            Dim since As Date = Date.Now
+            Click(f, "butStampaGen")
+            Dim pdf As String = PrintedPdf(since, "Allgemeine Auswertungen")
+            Assert.Contains("Tischlerei Berg", pdf)
+            Assert.Contains("405.00 €", pdf)
+            Click(f, "butCancelGen")
+            Assert.Equal(0, Ui.Run(Function() Member(Of Stat.dsStat)(f, "DsStat1").SelArchivio.Rows.Count))
+
+            Ui.Run(Sub() Find(Of TabControl)(f, "TabControl1").SelectedIndex = 1)
+            Ui.Run(Sub() Find(Of RadioButton)(f, "RadioClientiSomme").Checked = True)
+            Click(f, "butLoadDataClienti")
+            since = Date.Now
+            Click(f, "butStampaClienti")
+            pdf = PrintedPdf(since, "Kunden Auswertungen")
+            Assert.Matches("Holzwerk Alpin.*220\.00", pdf)
+            Click(f, "butCancelClienti")
+            Assert.Equal(0, Ui.Run(Function() Member(Of Stat.dsStat)(f, "DsStat1").SelArcClienti.Rows.Count))
+
+            Ui.Run(Sub() Find(Of TabControl)(f, "TabControl1").SelectedIndex = 2)
+            Ui.Run(Sub() Find(Of NumericUpDown)(f, "NumericNumAnniArt").Value = 2)
+            Click(f, "butLoadDataArticoli")
+            since = Date.Now
+            Click(f, "butStampaArticoli")
+            pdf = PrintedPdf(since, "Artikel Auswertungen")
+            Assert.Matches("K100.*-25%", pdf)
+            Click(f, "butCancelArticoli")
+            Assert.Equal(0, Ui.Run(Function() Member(Of Stat.dsStat)(f, "DsStat1").SelArcArticoli.Rows.Count))
+        Finally
+            restore()
+            Close(f)
+        End Try
+    End Sub
+
+    ' Jobs 18 to 20. Lines whose amount is not price times quantity less discount, and lines
+    ' without quantity but with an amount, are found, repaired (or dropped) and saved.
+    <Fact>
+    Public Sub InconsistentLinesAreFoundRepairedAndSaved()
+        SeedArchive()
+        Db.Exec("UPDATE Archivio SET Sconto = 0.1, Importo = 100 WHERE ID = 1")
+        Db.Exec("UPDATE Archivio SET Quantita = 0 WHERE ID = 7")
+        Db.Exec("UPDATE Archivio SET Sconto = NULL WHERE ID = 6")
+        Dim f As Form = OpenArchive(3)
+        Try
+            Click(f, "butIncongLoad")
+            Dim arc As DataTable = Ui.Run(Function() Member(Of Stat.dsStat)(f, "DsStat1").Archivio)
+            Assert.Equal({1, 5, 7}, arc.Rows.Cast(Of DataRow)().Select(Function(r) CInt(r("ID"))).ToArray())
+            Assert.Equal("3", Text(f, "labRowsCount"))
+
+            Click(f, "butIncongRepair")
+            Assert.Equal("205.00", Text(f, "labDiffImporti"))
+
+            Ui.Answers.Enqueue(DialogResult.Yes)
+            Click(f, "butArchivioSalva")
+            Assert.Contains("erfolgreich gespeichert", Messages())
+            Dim saved As DataTable = Db.Query("SELECT ID, Importo FROM Archivio WHERE ID IN (1, 5, 7) ORDER BY ID")
+            Assert.Equal({"1:90", "5:50"}, saved.Rows.Cast(Of DataRow)().Select(Function(r) r("ID") & ":" & CDec(r("Importo")).ToString("0")).ToArray())
+            Click(f, "butIncongLoad")
+            Assert.Equal("0", Text(f, "labRowsCount"))
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    ' Job 21. The year's archive rows go to the export file, francs also in euro; the line without
+    ' size is listed first and exported after the user agrees.
+    <Fact>
+    Public Sub ExportWritesTheArchiveRowsToTheExcelFile()
+        SeedArchive()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "h6-stat-" & Date.Now.Ticks)
+        Directory.CreateDirectory(folder)
+        Dim restore As Action = Setting("ArchActive", "1")
+        Dim f As Form = Ui.Run(Function()
+                                   Dim x As New Stat.StatArcForm()
+                                   x.Show()
+                                   Return CType(x, Form)
+                               End Function)
+        Try
+            Ui.Run(Sub()
+                       Find(Of TextBox)(f, "txbExcelPath").Text = folder
+                       Find(Of CheckBox)(f, "CheckOpenExcel").Checked = False
+                   End Sub)
+            Dim name As String = Ui.Run(Function() Find(Of TextBox)(f, "txbExcelFileName").Text)
+            Ui.Answers.Enqueue(DialogResult.Yes)
+            Click(f, "butGo")
+            Assert.Contains("Fehler in der Zeile ID = 4", Messages())
+            Assert.Contains("erfolgreich exportiert", Messages())
+
+            Dim lines() As String = File.ReadAllLines(Path.Combine(folder, name & ".xls"))
+            Assert.Equal(6, lines.Length)
+            Assert.StartsWith("Dokument" & vbTab & "Operationsdatum", lines(0))
+            Dim chf() As String = lines(3).Split(ControlChars.Tab)
+            Assert.Equal({"Tischlerei Berg", "F200", "6", "CHF"}, {chf(5), chf(6), chf(9), chf(12)})
+            Assert.Equal({132D, 120D}, {Decimal.Parse(chf(11), Globalization.CultureInfo.InvariantCulture), Decimal.Parse(chf(14), Globalization.CultureInfo.InvariantCulture)})
+        Finally
+            restore()
+            Directory.Delete(folder, True)
+            Close(f)
+        End Try
+    End Sub
+
+#End Region
 
 End Class

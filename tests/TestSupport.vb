@@ -52,11 +52,15 @@ Public Module Ui
         Next
     End Sub
 
-    ''' <summary>Runs the action on the UI thread, as a user's click would run it.</summary>
+    ''' <summary>
+    ''' Runs the action on the UI thread, as a user's click would run it. An action still running after
+    ''' two minutes (a window waiting for an answer no test gives) fails the test, and the next test
+    ''' gets a UI thread of its own.
+    ''' </summary>
     Public Sub Run(action As Action)
         EnsureThread()
         Dim err As Exception = Nothing
-        Host.Invoke(New MethodInvoker(
+        Dim done As IAsyncResult = Host.BeginInvoke(New MethodInvoker(
             Sub()
                 Try
                     action()
@@ -64,6 +68,10 @@ Public Module Ui
                     err = ex
                 End Try
             End Sub))
+        If Not done.AsyncWaitHandle.WaitOne(TimeSpan.FromMinutes(2)) Then
+            Host = Nothing
+            Throw New TimeoutException("The UI thread did not come back within two minutes.")
+        End If
         If err IsNot Nothing Then Throw New TargetInvocationException(err.Message, err)
     End Sub
 

@@ -5,7 +5,10 @@ Public Module Program
     ''' <summary>The entry forms of the parts, by their full class name, in the order of the main window.</summary>
     Public ReadOnly EntryForms As New List(Of KeyValuePair(Of String, Func(Of Form))) From {
         New KeyValuePair(Of String, Func(Of Form))("IxriLin.BvImportForm", Function() New IxriLin.BvImportForm()),
+        New KeyValuePair(Of String, Func(Of Form))("Bolle.BolleForm", Function() New Bolle.BolleForm()),
         New KeyValuePair(Of String, Func(Of Form))("EmailPdfDoc.EmailDocForm", Function() New EmailPdfDoc.EmailDocForm("Elriren")),
+        New KeyValuePair(Of String, Func(Of Form))("Fatture.FattureForm", Function() New Fatture.FattureForm()),
+        New KeyValuePair(Of String, Func(Of Form))("Fatture.FattureAutoForm", Function() New Fatture.FattureAutoForm()),
         New KeyValuePair(Of String, Func(Of Form))("Offerte.OfferteForm", Function() New Offerte.OfferteForm()),
         New KeyValuePair(Of String, Func(Of Form))("Ordini.OrdiniForm", Function() New Ordini.OrdiniForm()),
         New KeyValuePair(Of String, Func(Of Form))("PackageList.PackageListForm", Function() New PackageList.PackageListForm()),

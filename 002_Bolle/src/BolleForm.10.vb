@@ -251,7 +251,7 @@ Partial Public Class BolleForm
         SetTipoBollaFlag("")
     End Sub
 
-    Private Sub butPrezziOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub butPrezziOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butPrezziOK.Click
         GroupSelArt.Enabled = True
         DataGridBolleDetail.Enabled = True
 

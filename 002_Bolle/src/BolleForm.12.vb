@@ -245,7 +245,7 @@ Partial Public Class BolleForm
 
     End Function
 
-    Private Sub butDisplayOrd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub butDisplayOrd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butDisplayOrd.Click
 
         Dim BindingClientiManager As BindingManagerBase
         Dim CliRow As DataRow

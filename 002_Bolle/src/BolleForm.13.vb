@@ -73,7 +73,7 @@ Partial Public Class BolleForm
 
     End Sub
 
-    Private Sub MenuEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuEdit.Click
 
         Call ClearBolleTables(True)
 
@@ -109,7 +109,7 @@ Partial Public Class BolleForm
 
     End Sub
 
-    Private Sub MenuStampa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuStampa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuStampa.Click
 
         Call ControlsShiftUp(False)
 

@@ -499,7 +499,7 @@ Partial Public Class BolleForm
     ''' Only PRETRASP notes have their number checked here. A non-numeric number keeps focus in the
     ''' box.
     ''' </summary>
-    Private Sub txbDocNum_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub txbDocNum_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txbDocNum.Validating
         If Me.TipoBollaID = "PRETRASP" Then
             If IsNumeric(txbDocNum.Text) Then
                 Dim curRow As DataRow = CType(bmTblMain.Current, DataRowView).Row

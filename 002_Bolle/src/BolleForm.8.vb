@@ -158,7 +158,7 @@ Partial Public Class BolleForm
         End If
     End Sub
 
-    Private Sub ContextMenu_Popup(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ContextMenu_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenuBolle.Popup
         ContextMenuBolle.MenuItems.Clear()
         ContextMenuBolle.MenuItems.Add("Dokument anzeigen", New System.EventHandler(AddressOf Edita))
         ContextMenuBolle.MenuItems.Add("Dokument löschen", New System.EventHandler(AddressOf Cancella))
@@ -166,14 +166,14 @@ Partial Public Class BolleForm
         Dim dr As DataRow = CType(bmTblMain.Current, DataRowView).Row
     End Sub
 
-    Private Sub butEnableEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub butEnableEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles butEnableEdit.Click
         Edita(sender, e)
     End Sub
 
-    Private Sub butDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub butDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles butDelete.Click
         Call Cancella(sender, e)
     End Sub
-    Private Sub butClose_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub butClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles butClose.Click
         Me.Close()
     End Sub
 

@@ -604,7 +604,6 @@ Partial Class FattureAutoForm
         '
         Me.ClientiBindingSource2.DataMember = "Clienti"
         Me.ClientiBindingSource2.DataSource = Me.DsFatture1
-        Me.ClientiBindingSource2.Sort = "RagioneSoc"
         '
         'DsFatture1
         '
@@ -707,7 +706,6 @@ Partial Class FattureAutoForm
         '
         Me.ClientiBindingSource1.DataMember = "Clienti"
         Me.ClientiBindingSource1.DataSource = Me.DsFatture1
-        Me.ClientiBindingSource1.Sort = "RagioneSoc"
         '
         'ContrattoIDDataGridViewTextBoxColumn2
         '
@@ -792,7 +790,6 @@ Partial Class FattureAutoForm
         '
         Me.FattureAutoBindingSource.DataMember = "FattureAuto"
         Me.FattureAutoBindingSource.DataSource = Me.DsFatture1
-        Me.FattureAutoBindingSource.Sort = "DataEsecuzione"
         '
         'Label4
         '
@@ -1069,7 +1066,6 @@ Partial Class FattureAutoForm
         Me.ClientiBindingSource.DataMember = "Clienti"
         Me.ClientiBindingSource.DataSource = Me.DsFatture1
         Me.ClientiBindingSource.Filter = ""
-        Me.ClientiBindingSource.Sort = "RagioneSoc"
         '
         'ContrattoIDDataGridViewTextBoxColumn
         '
@@ -1208,7 +1204,6 @@ Partial Class FattureAutoForm
         '
         Me.PianoFatturazioneBindingSource.DataMember = "PianoFatturazione"
         Me.PianoFatturazioneBindingSource.DataSource = Me.DsFatture1
-        Me.PianoFatturazioneBindingSource.Sort = "DataInizio"
         '
         'TabLogFattAuto
         '
@@ -1883,6 +1878,12 @@ Partial Class FattureAutoForm
         Me.GroupImpostRID.ResumeLayout(False)
         Me.GroupImpostRID.PerformLayout()
         CType(Me.NumericRidGiorniDataScadenza, System.ComponentModel.ISupportInitialize).EndInit()
+        ' The sorts are set once the data set and the binding sources are initialised: Mono's BindingSource rejects a sort before.
+        Me.ClientiBindingSource2.Sort = "RagioneSoc"
+        Me.ClientiBindingSource1.Sort = "RagioneSoc"
+        Me.FattureAutoBindingSource.Sort = "DataEsecuzione"
+        Me.ClientiBindingSource.Sort = "RagioneSoc"
+        Me.PianoFatturazioneBindingSource.Sort = "DataInizio"
         Me.ResumeLayout(False)
 
     End Sub

@@ -340,7 +340,7 @@ Partial Public Class FattureForm
         End Try
         Cursor.Current = Cursors.Default
     End Sub
-    Private Sub ComboCodiceIva_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles ComboCodiceIva.SelectedIndexChanged
+    Private Sub ComboCodiceIva_SelectedIndexChanged(sender As Object, e As System.EventArgs)
         If ComboCodiceIva.SelectedValue <> "" Then
             If DataGridFattureDetail.Enabled Then
                 ' Handlers are detached during the bulk update so per-column logic does not run

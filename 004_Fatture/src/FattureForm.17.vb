@@ -86,7 +86,7 @@ Partial Public Class FattureForm
 						'Creo una nuova riga nella tabella Fatture
 						'
 						IsNewMainRow = True
-						Dim Result As Boolean
+						Dim Result As String
 						'Determino l'utlimo numero libero in funzione del tipo reg.IVA e dell'anno
 						Dim DocNumDataLib As New DocDataNumLibero.DocDataNumLibero()
 						Result = DocNumDataLib.TipoFatturaPerNumero(TipoFatturaID)

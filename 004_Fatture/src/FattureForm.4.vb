@@ -242,6 +242,7 @@ Partial Public Class FattureForm
 
         AddHandler DsFatture1.Fatture.ColumnChanged, AddressOf TblMain_ColumnChanged
         AddHandler DsFatture1.IntraStat.ColumnChanged, AddressOf TblIntra_ColumnChanged
+        AddHandler ComboCodiceIva.SelectedIndexChanged, AddressOf ComboCodiceIva_SelectedIndexChanged
         ListViewArt.HeaderStyle = ColumnHeaderStyle.None
         IsInEditMode = False
         SetToolTip()

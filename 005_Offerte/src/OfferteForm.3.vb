@@ -300,7 +300,7 @@ Partial Public Class OfferteForm
         ToolStripButCancella.Enabled = False
         ' Detail lines of the previous offer are discarded whenever the current offer changes.
         DsOfferte1.OfferteDetail.Clear()
-        If OfferteBindingSource.Count > 0 Then
+        If OfferteBindingSource.Position > -1 Then
             ' A fulfilled offer can still be edited but not deleted.
             If CBool(CType(OfferteBindingSource.Current, DataRowView).Item("Evaso")) Then
                 ToolStripButEdita.Enabled = True

@@ -1,9 +1,14 @@
-' Under Mono a DataGrid rebuilds its rows only when its CurrencyManager reports an added or deleted
-' item. An adapter's Fill reports nothing at all, and a Reset of the list (a new RowFilter or Sort)
-' is not passed on to the grid: the grid keeps its old rows, and the first move into it then fails
-' (DataGrid.Edit → GetCellBounds). .NET's grid follows its list in these cases; this makes the grids
-' of a form under Mono do the same, before the grid is entered and whenever its list changes. Under
-' .NET the grid has no such members and nothing is done.
+' Under Mono a CurrencyManager does not pass a Reset of its list (an adapter's Fill or a DataSet's
+' Merge into the table, a new RowFilter or Sort of the DataView) on as .NET's does: it stays at
+' position -1 when the list was empty (Current then fails although Count > 0), it does not show a
+' changed current row in the bound controls (a new order keeps ID -1 after it is saved), and the DataGrid bound
+' to it keeps its old rows (a filled list shows empty, and the first move into the grid fails in
+' DataGrid.Edit → GetCellBounds). And a Mono DataGrid without a window handle throws when its list
+' moves ("CurrentCell cannot be set at this time"); the DataView swallows that exception and stops
+' telling its other listeners (a form that prints without being shown then finds no current row).
+' This does what .NET does for the grids of a form and their lists: the grid gets its handle at once,
+' and follows its list on a change, before it is entered and when the program is idle again after an
+' action. Under .NET the grid has no such members and nothing is done.
 Imports System.ComponentModel
 Imports System.Reflection
 
@@ -14,6 +19,7 @@ Friend Module DataGridListReset
     Private ReadOnly RowsField As FieldInfo = GetType(DataGrid).GetField("rows", Flags)
     Private ReadOnly RowsCount As PropertyInfo = GetType(DataGrid).GetProperty("RowsCount", Flags)
     Private ReadOnly ShowEditRow As PropertyInfo = GetType(DataGrid).GetProperty("ShowEditRow", Flags)
+    Private ReadOnly PushData As MethodInfo = GetType(BindingManagerBase).GetMethod("PushData", Flags, Nothing, Type.EmptyTypes, Nothing)
 
     ''' <summary>Rebuilds the rows of the grid when they no longer match its list.</summary>
     Private Sub Resync(ByVal grid As DataGrid, ByVal cm As CurrencyManager)
@@ -30,8 +36,14 @@ Friend Module DataGridListReset
         For Each c As Control In parent.Controls
             If TypeOf c Is DataGrid Then
                 Dim grid As DataGrid = CType(c, DataGrid)
+                If Not grid.IsHandleCreated Then grid.Handle.ToString()
                 Dim watched As CurrencyManager = Nothing
-                Dim onChange As ListChangedEventHandler = Sub(sender As Object, e As ListChangedEventArgs) Resync(grid, watched)
+                Dim onChange As ListChangedEventHandler =
+                    Sub(sender As Object, e As ListChangedEventArgs)
+                        If e.ListChangedType = ListChangedType.Reset AndAlso watched.Position = -1 AndAlso watched.Count > 0 Then watched.Position = 0
+                        If e.ListChangedType = ListChangedType.ItemChanged AndAlso e.NewIndex = watched.Position AndAlso PushData IsNot Nothing Then PushData.Invoke(watched, Nothing)
+                        Resync(grid, watched)
+                    End Sub
                 Dim watch As EventHandler =
                     Sub(sender As Object, e As EventArgs)
                         Dim cm As CurrencyManager = Nothing
@@ -46,6 +58,9 @@ Friend Module DataGridListReset
                 AddHandler grid.DataSourceChanged, watch
                 AddHandler grid.BindingContextChanged, watch
                 AddHandler grid.Enter, Sub(sender As Object, e As EventArgs) If watched IsNot Nothing Then Resync(grid, watched)
+                Dim onIdle As EventHandler = Sub(sender As Object, e As EventArgs) If watched IsNot Nothing AndAlso grid.IsHandleCreated Then Resync(grid, watched)
+                AddHandler Application.Idle, onIdle
+                AddHandler grid.Disposed, Sub(sender As Object, e As EventArgs) RemoveHandler Application.Idle, onIdle
                 watch(grid, EventArgs.Empty)
             Else
                 Attach(c)

@@ -128,7 +128,7 @@ Partial Public Class OrdFornitoriForm
 			If Environment.CurrentDirectory.StartsWith(Cfg.DevFolderPath) And Environment.MachineName = Cfg.DevMachineName Then
 				NoBild = Cfg.BelvevikAppDataFolderPath & "\No_Image" & VarCulture & ".jpg"
 			Else
-				NoBild = Environment.CurrentDirectory & "\No_Image" & VarCulture & ".jpg"
+				NoBild = IO.Path.Combine(Environment.CurrentDirectory, "No_Image" & VarCulture & ".jpg")
 			End If
 
 			SqlConn.ConnectionString = Cfg.ReadCfg("connection")

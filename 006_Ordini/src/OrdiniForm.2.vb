@@ -80,7 +80,7 @@ Partial Public Class OrdiniForm
         If Environment.CurrentDirectory.StartsWith(Cfg.DevFolderPath) And Environment.MachineName = Cfg.DevMachineName Then
             NoBild = Cfg.SimoAppDataFolderPath & "\No_Image" & VarCulture & ".jpg"
         Else
-            NoBild = Environment.CurrentDirectory & "\No_Image" & VarCulture & ".jpg"
+            NoBild = IO.Path.Combine(Environment.CurrentDirectory, "No_Image" & VarCulture & ".jpg")
         End If
 
         LinkLabCliente.LinkArea = New LinkArea(0, LinkLabCliente.Width)

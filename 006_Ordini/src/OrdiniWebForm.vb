@@ -160,7 +160,7 @@ Partial Public Class OrdiniWebForm
         If Environment.CurrentDirectory.StartsWith(Cfg.DevFolderPath) Then
             NoBild = Cfg.DevFolderPath & "\Dorribexdata\No_Image" & VarCulture & ".jpg"
         Else
-            NoBild = Environment.CurrentDirectory & "\No_Image" & VarCulture & ".jpg"
+            NoBild = IO.Path.Combine(Environment.CurrentDirectory, "No_Image" & VarCulture & ".jpg")
         End If
 
 

@@ -474,9 +474,10 @@ Partial Public Class PackageListForm
 
     Private Sub DataGridVPackList_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs) Handles DataGridVPackList.DataError
         Dim dgv As DataGridView = CType(sender, DataGridView)
-        ' An unparsable VolumeKg entry is replaced with DBNull before the message is shown.
-        If e.ColumnIndex = 10 And TypeOf e.Exception Is FormatException Then
-            'column 10: VolumeKg
+        ' An unparsable VolumeKg entry is replaced with DBNull before the message is shown (the
+        ' parse error may come wrapped, e.g. as an ArgumentException around the FormatException).
+        If e.ColumnIndex = 7 And TypeOf e.Exception.GetBaseException() Is FormatException Then
+            'column 7: VolumeKg
             dgv.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = DBNull.Value
         End If
 

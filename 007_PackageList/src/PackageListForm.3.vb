@@ -357,6 +357,7 @@ Partial Public Class PackageListForm
                 PacchiListaHead(0) = "PAKETLISTE"
                 PacchiListaHead(1) = ""
                 PacchiListaHead(2) = "Druckdatum: "
+                Pagina = "Seite "
 
                 ColStampaHead(0) = "Pos"
                 ColStampaHead(1) = "Empfänger"
@@ -379,6 +380,7 @@ Partial Public Class PackageListForm
                 PacchiListaHead(0) = "LISTA PACCHI"
                 PacchiListaHead(1) = ""
                 PacchiListaHead(2) = "Data stampa: "
+                Pagina = "pagina "
 
                 ColStampaHead(0) = "Pos"
                 ColStampaHead(1) = "Destinatario"
@@ -401,6 +403,7 @@ Partial Public Class PackageListForm
                 PacchiListaHead(0) = "PACKAGELIST"
                 PacchiListaHead(1) = ""
                 PacchiListaHead(2) = "Print date: "
+                Pagina = "Page "
 
                 ColStampaHead(0) = "Pos"
                 ColStampaHead(1) = "Recipient"

@@ -128,6 +128,44 @@ Partial Public Class PackageListForm
         ' becomes its length. An empty name gives 0.
         Dim VarSpaceLocation As Integer = VarSelectedVettore.IndexOf(" ", Math.Min(12, VarSelectedVettore.Length))
         If VarSpaceLocation = -1 Then VarSpaceLocation = VarSelectedVettore.Length
+
+        ' The list is printed on the PDFCreator printer and the job converted to
+        ' <PdfRootDirectory>\PDF_Paketlisten\<carrier>_<list date>.pdf, as the other parts make their PDFs.
+        Dim PdfRootDirectory As String = CStr(New Config.Control().CtlRead(Config.Control.CtlVarNames.StrPdfRootDirectory))
+        If PdfRootDirectory = "" Then PdfRootDirectory = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
+        Dim PdfDirectory As String = PdfRootDirectory & "\PDF_Paketlisten"
+        Dim PdfFileName As String = VarSelectedVettore.Substring(0, VarSpaceLocation) & "_" & VarSelectedDate.ToString("yyyy-MM-dd_HH-mm") & ".pdf"
+        If Not IO.Directory.Exists(PdfDirectory) Then IO.Directory.CreateDirectory(PdfDirectory)
+        If IO.File.Exists(PdfDirectory & "\" & PdfFileName) Then IO.File.Delete(PdfDirectory & "\" & PdfFileName)
+
+        Dim PrintJobs As New pdfforge.PDFCreator.UI.ComWrapper.JobQueue
+        Dim MsgIcon As MessageBoxIcon = MessageBoxIcon.Error
+        Try
+            PrintJobs.Initialize()
+            PrintDoc.PrinterSettings.Copies = 1
+            PrintDoc.PrinterSettings.PrinterName = "PDFCreator"
+            If New Config.Printing().PrintIncludeUnprintableBorders(PrintDoc, VarCulture) Then
+                If Not PrintJobs.WaitForJob(10) Then
+                    MsgTxt(0) = "Erforderter Druckername für PDFCreator = " & Cfg.PdfCreaRequiredPrinterName
+                Else
+                    Dim CreaPdfJob As Object = PrintJobs.NextJob
+                    CreaPdfJob.SetProfileByGuidOrName("DefaultGuid")
+                    CreaPdfJob.ConvertTo(PdfDirectory & "\" & PdfFileName)
+                    If CreaPdfJob.IsFinished And CreaPdfJob.IsSuccessful Then
+                        MsgTxt(0) = PdfFileName & " in " & PdfDirectory & " gespeichert!"
+                        MsgIcon = MessageBoxIcon.Information
+                    Else
+                        MsgTxt(0) = "Die Druckdatei konnte nicht in PDF konvertiert werden."
+                    End If
+                End If
+            End If
+        Catch ex As Exception
+            MsgTxt(0) = "Fehler in der Erstellung der PDF Datei: " & ex.Message
+        Finally
+            PrintJobs.ReleaseCom()
+        End Try
+        Cursor.Current = Cursors.Default
+        If MsgTxt(0) <> "" Then MessageBox.Show(MsgTxt(0), MsgTxt(1), MessageBoxButtons.OK, MsgIcon)
     End Sub
 
     Private Sub ToolStripButPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButPreview.Click
@@ -149,7 +187,12 @@ Partial Public Class PackageListForm
         PrintDialog1.PrinterSettings = PrintDoc.PrinterSettings
         If PrintDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Dim PrintingObj As New Config.Printing
-            PrintingObj.PrintIncludeUnprintableBorders(PrintDoc, VarCulture)
+            If PrintingObj.PrintIncludeUnprintableBorders(PrintDoc, VarCulture) Then
+                ' The parcels of the printed list are marked as printed ("gedruckt").
+                For Each rvw As DataRowView In PacchiListaBindingSource
+                    rvw.Row("Stampato") = True
+                Next
+            End If
         End If
     End Sub
 

@@ -95,7 +95,7 @@ Partial Public Class ArchivioForm
         CheckModelliRaggrArtArt.Checked = CBool(Cfg.ReadCfg("StatModelliRaggrArtDef"))
         CheckNoColoriArt.Checked = True
         Dim Margini As String = "6;6;6;6"
-        Cfg.ReadCfg("DefDocMargini")
+        If Cfg.ReadCfg("DefDocMargini") <> "" Then Margini = Cfg.ReadCfg("DefDocMargini")
         PrintDoc.DefaultPageSettings.Margins = New Config.Printing().SimoMarginiToMargins(Margini)
         FontStd = New Config.Printing().GetFontFromText(Cfg.ReadCfg("StatArchivFont"))
         FormatRight = New StringFormat()

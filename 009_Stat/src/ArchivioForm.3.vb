@@ -138,8 +138,7 @@ Partial Public Class ArchivioForm
         TmpCmd.CommandText = MasterCmd
         TmpReader = TmpCmd.ExecuteReader
         While TmpReader.Read()
-            LoadArcElab(TmpReader, "clienti")
-            SubLoadDataClienti()
+            If LoadArcElab(TmpReader, "clienti") Then SubLoadDataClienti()
             ProgressBarClienti.PerformStep()
         End While
         TmpReader.Close()
@@ -241,8 +240,7 @@ Partial Public Class ArchivioForm
         TmpCmd.CommandText = MasterCmd
         TmpReader = TmpCmd.ExecuteReader
         While TmpReader.Read()
-            LoadArcElab(TmpReader, "articoli")
-            SubLoadDataArticoli()
+            If LoadArcElab(TmpReader, "articoli") Then SubLoadDataArticoli()
             ProgressBarArticoli.PerformStep()
         End While
         TmpReader.Close()
@@ -327,9 +325,9 @@ Partial Public Class ArchivioForm
 #End Region
 
 #Region "LoadArchivioElab"
-    Private Sub LoadArcElab(ByVal ddr As SqlClient.SqlDataReader, ByVal TipoLoad As String)
-        ' A line is used only if all five fields are non-null. Otherwise ArcElab is left unchanged
-        ' and an error is shown for that line.
+    Private Function LoadArcElab(ByVal ddr As SqlClient.SqlDataReader, ByVal TipoLoad As String) As Boolean
+        ' A line is used only if all five fields are non-null. Otherwise ArcElab is left unchanged,
+        ' an error is shown for that line and False tells the caller to skip it.
         If Not (ddr("CodControl") Is DBNull.Value) And Not (ddr("ModID") Is DBNull.Value) And _
         Not (ddr("MisID") Is DBNull.Value) And Not (ddr("ColID") Is DBNull.Value) And _
         Not (ddr("DescMis") Is DBNull.Value) Then
@@ -356,6 +354,7 @@ Partial Public Class ArchivioForm
                     If Not (ddr("DescUnica") Is DBNull.Value) Then .DescUnica = ddr("DescUnica")
                 End If
             End With
+            Return True
         Else
             Dim MsgArr() As String = "enthält einen Datenfehler und wurde übersprungen|Lade Daten".Split("|"c)
             Try
@@ -367,8 +366,8 @@ Partial Public Class ArchivioForm
             End Try
             MessageBox.Show(MsgArr(0), MsgArr(1), MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
-
-    End Sub
+        Return False
+    End Function
 
     ''' <summary>
     ''' For a linked article, this replaces the IDs with those of the link target, then reads the

@@ -552,7 +552,7 @@ Partial Public Class StatDocForm
                 Me.SaveProdFieldWidth(i) = Me.ProdFieldWidth(i)
             Next
         Catch ex As Exception
-            MsgBox("Error in Config item 'FattProductFieldWidth': expected 9 numbers")
+            MsgBox("Error in Config item 'StatOrdProductFieldWidth': expected 10 numbers")
         End Try
 
         DataGridFattureDetail.SendToBack()
@@ -588,7 +588,7 @@ Partial Public Class StatDocForm
                 Me.SaveProdFieldWidth(i) = Me.ProdFieldWidth(i)
             Next
         Catch ex As Exception
-            MsgBox("Error in Config item 'FattProductFieldWidth': expected 9 numbers")
+            MsgBox("Error in Config item 'StatFattProductFieldWidth': expected 10 numbers")
         End Try
 
         DataGridFattureDetail.BringToFront()

@@ -104,17 +104,10 @@ Partial Public Class StatDocForm
             VendPrtCodiceArt = 3
             s = Cfg.ReadCfg("VendPrtCodiceArt")
             If s <> "" Then VendPrtCodiceArt = CInt(s)
+            ' A detail row is one line of the print font high.
             DefDetailLineH = 1
-            s = Cfg.ReadCfg("SalesDetailLineH")
-            If s <> "" Then DefDetailLineH = CInt(s)
             s = Cfg.ReadCfg("StatOrdFattNbrOfCopies")
             If s <> "" Then NumericNbrOfCopies.Value = CInt(s)
-            s = Cfg.ReadCfg("PwdNumber")
-            If s <> "" Then PwdNumber = CInt(s)
-            Pwd1 = Config.Cfg.DeCripta(Cfg.ReadCfg("Pwd1"))
-            Pwd2 = Config.Cfg.DeCripta(Cfg.ReadCfg("Pwd2"))
-            Pwd3 = Config.Cfg.DeCripta(Cfg.ReadCfg("Pwd3"))
-
             Dim Margini As String = "6;6;6;6"
             s = Cfg.ReadCfg("DefDocMargini")
             If s <> "" Then Margini = s
@@ -215,24 +208,6 @@ Partial Public Class StatDocForm
                 FootDesc(0) = "Total"
                 Pagina = "page "
         End Select
-    End Sub
-
-    ''' <summary>
-    ''' The password typed blind into the hidden box does what the password button of the toolbar
-    ''' does: it shows the archive menus the package allows.
-    ''' </summary>
-    Private Sub txbPwd_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txbPwd.TextChanged
-        If PwdNumber > 0 AndAlso ((txbPwd.Text = Pwd1 And Pwd1 <> "") _
-           Or (txbPwd.Text = Pwd2 And Pwd2 <> "") _
-           Or (txbPwd.Text = Pwd3 And Pwd3 <> "")) Then
-            IsPwd = True
-            If isStatLocked Then
-                isStatLocked = False
-                SetupMainButState(True)
-            End If
-            If PkgLevel = "enterprise" Then MenuArchivio.Visible = True
-            MenuExcelexport.Visible = True
-        End If
     End Sub
 
 End Class
