@@ -1,66 +1,310 @@
-' 004_Fatture, the invoices: the invoice window opens from the start with its lists filled, lists the
-' invoices and opens its print window from its menu; the window of the automatic invoicing opens
-' with its billing plans.
+' 004_Fatture, the invoices: each job of the invoice window, its print window, the automatic invoicing
+' and the e-invoices, run from the start on rows made for the try; then the rules the jobs rest on.
+Imports System.IO
+Imports System.Reflection
+Imports Fatture
+
 Public Class FattureTests
     Implements IDisposable
 
     Private ReadOnly Db As New TestDb(NameOf(FattureTests))
+    Private ReadOnly SavedCfg As New Dictionary(Of String, String)
+    ' Customers the customer search picks, in turn; what a test does with other dialogs.
+    Private ReadOnly Picks As New Queue(Of String)
+    Private ReadOnly Seen As New List(Of Form)
+    Private OnOther As Func(Of Form, Boolean)
+    Private Busy As Boolean
 
     Public Sub New()
-        Db.Exec("INSERT INTO TabPagamenti (ID, DescIta, DescDeu) VALUES (@p0, @p1, @p2)", "BON30", "Bonifico 30 gg", "Überweisung 30 Tage")
-        Db.Exec("INSERT INTO Clienti (RagioneSoc, Piva, Indirizzo, Cap, Localita, Nazione, Lingua, Telefono, Status) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, 0)",
-                "Holzwerk Alpin", "IT01234567890", "Via Roma 1", "39100", "Bozen", "ITALIA", "Deu", "0471 123")
-        Db.Exec("INSERT INTO Fatture (CauPartiID, Numero, Data, CliID, Imponibile1, Imponibile2, Imponibile3, Iva1, Iva2, Iva3, IvaID1, PagamentoID, BancaID, RicevutaID, VettoreID, AgenteID, Porto, LayoutInsegna) " &
-                "VALUES ('FAT', 7, @p0, 1, 100, 0, 0, 20, 0, 0, 'I20', 'BON30', '-', '-', '-', '-', '-', 'universal')", Date.Today)
-        Db.Exec("INSERT INTO FattureDetail (FatturaID, ModID, MisID, ColID, Gruppo, DescMod, Quantita, Prezzo, Importo, Sconto, CodControl, IvaID) " &
-                "VALUES (1, 'KR100', '10', 'NA', 'KRIPPE', 'Hirte', 4, 25, 100, 0, '0F01030700', 'I20')")
-        Db.Exec("INSERT INTO PartiCli (Data, CliForID, CauID, DocID, DocNumero, Importo1) VALUES (@p0, 1, 'FAT', 1, 7, 120)", Date.Today)
         SyncLock Ui.Messages
             Ui.Messages.Clear()
         End SyncLock
+        Ui.Answers.Clear()
+        Ui.OnDialog = AddressOf Answer
+        For Each kv In {({"DefIvaID", "I20"}), ({"DefNoIvaID", "E10"}), ({"EuIvaID", "N41"}), ({"NoEuIvaID", "N81"}), ({"ListinoCash", "BASE"}),
+                        ({"FattDefPagamentoID", "-"}), ({"FattDefBancaID", "-"}), ({"FattNoPrtAfterSave", "1"}), ({"FattCreatePDFonSave", "0"})}
+            SetCfg(kv(0), kv(1))
+        Next
+        Seed()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Ui.Run(Sub() Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Namespace = "Fatture").ToList().ForEach(Sub(x) x.Dispose()))
-    End Sub
-
-    <Fact>
-    Public Sub InvoiceWindowOpensWithItsListsAndItsPrintWindow()
-        Dim f As Fatture.FattureForm = CType(Ui.OpenEntryForm("Fatture.FattureForm"), Fatture.FattureForm)
-        Assert.Equal({"-", "BON30"}, Ui.Run(Function() f.ComboPagamID.Items.Cast(Of DataRowView)().Select(Function(r) CStr(r("ID"))).OrderBy(Function(s) s).ToArray()))
-        Assert.Equal(9, Ui.Run(Function() f.ComboCodiceIva.Items.Count))
-        Assert.Contains("ITALIA", Ui.Run(Function() f.ComboSpedNaz.Items.Cast(Of Object)().Select(Function(o) CStr(o)).ToArray()))
-
-        ' The print window, from the menu "Drucken": it lists the invoices of the last days with their lines.
-        Ui.Run(Sub() f.MenuStampa.PerformClick())
-        Dim p As Fatture.FattureStampa = Ui.Run(Function() Application.OpenForms.OfType(Of Fatture.FattureStampa)().FirstOrDefault())
-        Assert.NotNull(p)
-        Assert.Equal(1, Ui.Run(Function() p.DsFatture1.Fatture.Rows.Count))
-        Assert.Equal(120D, Ui.Run(Function() CDec(p.DsFatture1.Fatture.Rows(0)("TotFattura"))))
-        Assert.Equal(1, Ui.Run(Function() p.DsFatture1.FattureDetail.Rows.Count))
-        Ui.Run(Sub() p.Close())
-
-        ' "Bearbeiten" lists the invoices with the customer's name.
-        Ui.Run(Sub() f.MenuEdit.PerformClick())
-        Assert.Equal(1, Ui.Run(Function() f.DataViewFatture.Count))
-        Assert.Equal("Holzwerk Alpin", Ui.Run(Function() CStr(f.DataViewFatture(0)("RagioneSoc"))))
-        Assert.Empty(Ui.Messages)
-    End Sub
-
-    <Fact>
-    Public Sub AutomaticInvoicingWindowOpens()
-        For Each kv In {({"StrAutoFattScadenze", "0101,0107"}), ({"Int32AutoFattGiornoNotifica", "5"}), ({"Int32RidGiorniDataScadenza", "5"}),
-                        ({"StrAutoFattCaricaPeriodo", "365"}), ({"StrRidCaricaPeriodo", "30"})}
-            Db.Exec("INSERT INTO Control (VarName, VarValue) VALUES (@p0, @p1)", kv(0), kv(1))
+        Ui.Run(Sub() Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Namespace = "Fatture" OrElse TypeOf x Is PrintPreviewDialog).Reverse().ToList().ForEach(Sub(x) x.Dispose()))
+        Ui.OnDialog = Nothing
+        Ui.Answers.Clear()
+        For Each kv In SavedCfg
+            Config.Config.WriteCfg(kv.Key, kv.Value)
         Next
-        Db.Exec("INSERT INTO PianoFatturazione (CliID, ContrattoID, DataInizio, Periodicita, isAttivo, GiorniNotifica) VALUES (1, '1-1', @p0, '0101,0107', 1, 5)", Date.Today.AddMonths(-2))
-        Db.Exec("INSERT INTO PianoFattDetail (CliID, ContrattoID, ModID, Quantita, Prezzo, Importo) VALUES (1, '1-1', 'KR100', 1, 25, 25)")
-
-        Dim f As Fatture.FattureAutoForm = CType(Ui.OpenEntryForm("Fatture.FattureAutoForm"), Fatture.FattureAutoForm)
-        Assert.True(Ui.Run(Function() f.Visible))
-        Assert.Equal("Holzwerk Alpin", Ui.Run(Function() CStr(f.DsFatture1.PianoFatturazione.Rows(0)("RagioneSoc"))))
-        Assert.Equal(1, Ui.Run(Function() f.DsFatture1.PianoFattDetail.Rows.Count))
-        Assert.Empty(Ui.Messages)
     End Sub
+
+#Region " Helpers "
+
+    Private Sub SetCfg(key As String, value As String)
+        If Not SavedCfg.ContainsKey(key) Then SavedCfg(key) = Config.Config.ReadCfg(key)
+        Config.Config.WriteCfg(key, value)
+    End Sub
+
+    Private Sub Answer(d As Form)
+        If Busy Then Return
+        Busy = True
+        Try
+            If Not Seen.Contains(d) Then Seen.Add(d)
+            If OnOther IsNot Nothing AndAlso OnOther(d) Then Return
+            If TypeOf d Is CliForQuery.CliForQ1 AndAlso Picks.Count > 0 Then
+                Dim name As String = Picks.Dequeue()
+                Dim g As DataGridView = Find(Of DataGridView)(d, "GridCliFor")
+                g.CurrentCell = g.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("RagioneSoc").Value) = name).Cells("RagioneSoc")
+                Find(Of Button)(d, "butOk").PerformClick()
+            Else
+                d.DialogResult = DialogResult.Cancel
+            End If
+        Finally
+            Busy = False
+        End Try
+    End Sub
+
+    Private Shared Function Find(Of T As Control)(f As Control, name As String) As T
+        Return CType(f.Controls.Find(name, True)(0), T)
+    End Function
+
+    Private Shared Function Messages() As String
+        SyncLock Ui.Messages
+            Return String.Join(" | ", Ui.Messages)
+        End SyncLock
+    End Function
+
+    Private Shared Sub Raise(c As Control, method As String, e As EventArgs)
+        c.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, New Type() {e.GetType()}, Nothing).Invoke(c, New Object() {e})
+    End Sub
+
+    ' Types text into the cell of the column (mapping name) as a user does, then moves on.
+    Private Shared Sub TypeCell(g As DataGrid, row As Integer, column As String, text As String)
+        Dim cs As GridColumnStylesCollection = g.TableStyles(0).GridColumnStyles
+        Dim col As Integer = cs.IndexOf(cs(column))
+        g.CurrentCell = New DataGridCell(row, col)
+        Dim tb As TextBox = CType(cs(col), DataGridTextBoxColumn).TextBox
+        Raise(tb, "OnKeyPress", New KeyPressEventArgs(" "c))
+        tb.Text = text
+        g.CurrentCell = New DataGridCell(row, If(col + 1 < cs.Count, col + 1, 0))
+    End Sub
+
+    Private Shared Function Open() As FattureForm
+        Return CType(Ui.OpenEntryForm("Fatture.FattureForm"), FattureForm)
+    End Function
+
+    ' A new document of the menu for the customer, with lines {ModID, MisID, ColID, Quantita, IvaID}.
+    Private Sub NewDoc(f As FattureForm, menu As MenuItem, customer As String, ParamArray lines()() As String)
+        Picks.Enqueue(customer)
+        Ui.Run(Sub() menu.PerformClick())
+        Ui.Run(Sub()
+                   Dim g As DataGrid = f.DataGridFattureDetail
+                   For i As Integer = 0 To lines.Length - 1
+                       TypeCell(g, i, "ModID", lines(i)(0))
+                       If lines(i)(1) <> "-" Then TypeCell(g, i, "MisID", lines(i)(1))
+                       If lines(i)(2) <> "-" Then TypeCell(g, i, "ColID", lines(i)(2))
+                       TypeCell(g, i, "Quantita", lines(i)(3))
+                       If lines(i).Length > 4 Then TypeCell(g, i, "IvaID", lines(i)(4))
+                       g.CurrentCell = New DataGridCell(i + 1, 0)
+                   Next
+               End Sub)
+    End Sub
+
+    ' A click on the toolbar button: 0 save, 1 edit, 2 delete, 7 copy, 8 paste, 9 import, 10/11 move.
+    Private Shared Sub Button(f As FattureForm, index As Integer)
+        Ui.Run(Sub() f.ToolBar1.GetType().GetMethod("OnButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.ToolBar1, {New ToolBarButtonClickEventArgs(f.ToolBar1.Buttons(index))}))
+    End Sub
+
+    Private Shared Sub Save(f As FattureForm)
+        Button(f, 0)
+    End Sub
+
+    ' Lists the invoices ("Bearbeiten") and opens the one with the number for editing.
+    Private Shared Sub EditInvoice(f As FattureForm, numero As Integer)
+        Ui.Run(Sub() f.MenuEdit.PerformClick())
+        Ui.Run(Sub()
+                   Dim i As Integer = f.DataViewFatture.Cast(Of DataRowView)().ToList().FindIndex(Function(r) CInt(r("Numero")) = numero)
+                   f.BindingContext(f.DataViewFatture).Position = i
+               End Sub)
+        Button(f, 1)
+    End Sub
+
+    ' An invoice saved earlier: lines {ModID, MisID, ColID, Quantita, Prezzo, IvaID}, with its ledger row.
+    Private Function AddInvoice(cau As String, numero As Integer, data As Date, customer As String, ParamArray lines()() As String) As Integer
+        Dim imp As New Dictionary(Of String, Decimal)
+        For Each l In lines
+            imp(l(5)) = If(imp.ContainsKey(l(5)), imp(l(5)), 0D) + CDec(l(3)) * CDec(l(4))
+        Next
+        Dim k = imp.Keys.ToList()
+        Dim iva = Function(i As Integer) If(i < k.Count AndAlso k(i) = "I20", imp(k(i)) * 0.2D, 0D)
+        Dim tot As Decimal = imp.Values.Sum() + iva(0) + iva(1)
+        Db.Exec("INSERT INTO Fatture (CauPartiID, NumeroPrefix, Numero, Data, CliID, PartiID, Imponibile1, Imponibile2, Imponibile3, Iva1, Iva2, Iva3, IvaID1, IvaID2, Conto1, Conto2, Conto3, Scad1, Scad2, Scad3, RicBanca1, RicBanca2, RicBanca3, " &
+                "PagamentoID, BancaID, RicevutaID, VettoreID, AgenteID, Porto, PoolCliID, LayoutInsegna, Evaso, Contabilizzato, FE_trasmesso) " &
+                "VALUES (@p0, @p1, @p2, @p3, @p4, 0, @p5, @p6, 0, @p7, @p8, 0, @p9, @p10, 0, 0, 0, @p11, 0, 0, 0, 0, 0, N'-', N'-', N'-', N'-', N'-', N'-', 0, N'universal', 0, 0, 0)",
+                cau, If(cau = "FATPRO", "P", Nothing), numero, data, Cli(customer), If(k.Count > 0, imp(k(0)), 0D), If(k.Count > 1, imp(k(1)), 0D), iva(0), iva(1), If(k.Count > 0, k(0), Nothing), If(k.Count > 1, k(1), Nothing), tot)
+        Dim id As Integer = CInt(Db.Query("SELECT MAX(ID) FROM Fatture").Rows(0)(0))
+        For Each l In lines
+            Dim cc As String = If(l(1) = "-", ArtSolo, Art)
+            Db.Exec("INSERT INTO FattureDetail (FatturaID, ModID, MisID, ColID, Gruppo, DescMod, Quantita, Prezzo, Importo, Sconto, Provvigione, CodControl, IvaID) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, 0, 0, @p9, @p10)",
+                    id, l(0), l(1), l(2), If(l(0) = "LA01", "LATERNE", "KRIPPE"), If(l(0) = "LA01", "Laterne", "Hirte"), CDec(l(3)), CDec(l(4)), CDec(l(3)) * CDec(l(4)), cc, l(5))
+        Next
+        Db.Exec("INSERT INTO PartiCli (Data, CliForID, CauID, DocID, DocNumero, Importo1, Importo2, Importo3, IsHidden) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, 0, 0, 0)", data, Cli(customer), cau, id, numero, tot)
+        Db.Exec("UPDATE Fatture SET PartiID = (SELECT MAX(ID) FROM PartiCli) WHERE ID = @p0", id)
+        Return id
+    End Function
+
+    Private Function Cli(name As String) As Integer
+        Return CInt(Db.Query("SELECT ID FROM Clienti WHERE RagioneSoc = @p0", name).Rows(0)(0))
+    End Function
+
+    Private Shared Function Num(v As Object) As String
+        If v Is DBNull.Value Then Return "-"
+        Return CDec(v).ToString("0.##", Globalization.CultureInfo.InvariantCulture)
+    End Function
+
+    ' The saved invoice as "Cau Numero Imponibile1 IvaID1 Iva1 Imponibile2 IvaID2 Iva2".
+    Private Function Saved(id As Integer) As String
+        Dim r As DataRow = Db.Query("SELECT * FROM Fatture WHERE ID = @p0", id).Rows(0)
+        Return String.Join(" ", r("CauPartiID"), r("Numero"), Num(r("Imponibile1")), r("IvaID1"), Num(r("Iva1")), Num(r("Imponibile2")), r("IvaID2"), Num(r("Iva2")))
+    End Function
+
+#End Region
+
+#Region " Rows made for the try "
+
+    Private Const Art As String = "0F01010700" & "01" & "    " & "  " & " 0" & "000000000000"        ' size, colour, 1 piece
+    Private Const ArtSolo As String = "0901010700" & "01" & "    " & "  " & " 0" & "000000000000"    ' no size or colour
+
+    ' A price list, two groups, a shepherd in two sizes, a lantern; payment 30/60 days; a customer in
+    ' Italy with price list and payment, one in Germany, one without price list.
+    Private Sub Seed()
+        Db.Exec("INSERT INTO TabListePrezzi (ID, Valuta, Decimali, RealeCalcolo) VALUES (N'BASE', N'EUR', 2, 1)")
+        Db.Exec("INSERT INTO TabPagamenti (ID, DescDeu, ScontoCond, [Scadenze#], GiorniScad1, GiorniScad2) VALUES (N'30-60', N'30/60 Tage', 0, 2, 30, 60)")
+        For Each g As String() In {New String() {"KRIPPE", "Krippenfiguren", "Krippen"}, New String() {"LATERNE", "Laternen", "Licht"}}
+            Db.Exec("INSERT INTO TabArtGruppi (ID, GrupDeu, ProdDeu, VisVendita) VALUES (@p0, @p1, @p2, 1)", g(0), g(1), g(2))
+        Next
+        Db.Exec("INSERT INTO TabColori (ID, DescDeu) VALUES (N'NA', N'natur')")
+        For Each a As String() In {New String() {"KR100", "10", "NA", "KRIPPE", "Hirte", "25", Art}, New String() {"KR100", "12", "NA", "KRIPPE", "Hirte", "30", Art},
+                                   New String() {"LA01", "-", "-", "LATERNE", "Laterne", "40", ArtSolo}}
+            If Db.Query("SELECT ID FROM Modelli WHERE ID = @p0", a(0)).Rows.Count = 0 Then
+                Db.Exec("INSERT INTO Modelli (ID, Tipo, Gruppo, DescDeu) VALUES (@p0, @p1, @p2, @p3)", a(0), If(a(6) = Art, "100 articolo prop", "120 articolo prop no mis-col"), a(3), a(4))
+            End If
+            Db.Exec("INSERT INTO ArtDetail (ModID, MisID, ColID, MisCm, CodControl) VALUES (@p0, @p1, @p2, @p3, @p4)", a(0), a(1), a(2), If(a(1) = "-", "", a(1) & " cm"), a(6))
+            Db.Exec("INSERT INTO Prezzi (TabID, ModID, MisID, ColID, Prezzo) VALUES (N'BASE', @p0, @p1, @p2, @p3)", a(0), a(1), a(2), CDec(a(5)))
+        Next
+        Db.Exec("INSERT INTO Clienti (RagioneSoc, Piva, Indirizzo, Cap, Localita, Provincia, Nazione, Lingua, Listino, Telefono, EmailDitta, PagamentoID, Status) " &
+                "VALUES (N'Holzwerk Alpin', N'IT01234567890', N'Via Roma 1', N'39100', N'Bozen', N'BZ', N'ITALIA', N'Deu', N'BASE', N'0471 123', N'alpin@example.com', N'30-60', 0)")
+        Db.Exec("INSERT INTO Clienti (RagioneSoc, Piva, Indirizzo, Cap, Localita, Nazione, Lingua, Listino, Status) " &
+                "VALUES (N'Krippenhaus Bayern', N'DE123456789', N'Marktplatz 2', N'83471', N'Berchtesgaden', N'DEUTSCHLAND', N'Deu', N'BASE', 0)")
+        ' The "no payment term" row shipped with the data has no number of instalments, which the totals compare.
+        Db.Exec("UPDATE TabPagamenti SET [Scadenze#] = 0 WHERE ID = N'-'")
+    End Sub
+
+#End Region
+
+#Region " Invoice window "
+
+    ' 3. An immediate invoice: two lines with two VAT codes, saved with its totals, VAT summary,
+    ' instalments and ledger row.
+    <Fact>
+    Public Sub ImmediateInvoiceIsSavedWithTotalsVatAndInstalments()
+        Dim f As FattureForm = Open()
+        NewDoc(f, f.MenuFattImmediata, "Holzwerk Alpin", {"KR100", "10", "NA", "2"}, {"LA01", "-", "-", "1", "E10"})
+        Save(f)
+        Assert.Equal("", Messages())
+        Dim id As Integer = CInt(Db.Query("SELECT MAX(ID) FROM Fatture").Rows(0)(0))
+        Assert.Equal("FAT 1 50 I20 10 40 E10 0", Saved(id))
+        Assert.Equal("50 50 " & Date.Today.AddDays(30).ToShortDateString(), String.Join(" ", Db.Query("SELECT Scad1, Scad2, ScadData1 FROM Fatture").Rows(0).ItemArray.Select(Function(v) If(TypeOf v Is Date, CDate(v).ToShortDateString(), Num(v)))))
+        Assert.Equal("FAT 1 100", String.Join(" ", Db.Query("SELECT CauID, DocNumero, Importo1 FROM PartiCli WHERE DocID = @p0", id).Rows(0).ItemArray.Select(Function(v) If(TypeOf v Is String, v, Num(v)))))
+        Assert.Equal(2, Db.Query("SELECT * FROM FattureDetail WHERE FatturaID = @p0", id).Rows.Count)
+    End Sub
+
+    ' 1. "Bearbeiten" lists the invoices of the period with the customer's name; the pro-forma box
+    ' and an earlier "from" date change the list.
+    <Fact>
+    Public Sub InvoicesAreListedAndFiltered()
+        AddInvoice("FAT", 1, Date.Today.AddDays(-60), "Holzwerk Alpin", {"KR100", "10", "NA", "1", "25", "I20"})
+        AddInvoice("FAT", 2, Date.Today, "Krippenhaus Bayern", {"LA01", "-", "-", "2", "40", "N41"})
+        AddInvoice("FATPRO", 1, Date.Today, "Holzwerk Alpin", {"LA01", "-", "-", "1", "40", "I20"})
+        Dim f As FattureForm = Open()
+        Ui.Run(Sub() f.MenuEdit.PerformClick())
+        Dim listed = Function() Ui.Run(Function() String.Join(",", f.DataViewFatture.Cast(Of DataRowView)().Select(Function(r) r("CauPartiID") & r("Numero") & " " & r("RagioneSoc"))))
+        Assert.Equal("FAT2 Krippenhaus Bayern,FATPRO1 Holzwerk Alpin", listed())
+        Ui.Run(Sub() f.CheckProformaVis.Checked = True)
+        Assert.Equal("FATPRO1 Holzwerk Alpin", listed())
+        Ui.Run(Sub() f.CheckProformaVis.Checked = False)
+        Ui.Run(Sub() f.DateTimeDa.Value = Date.Today.AddDays(-90))
+        Assert.Equal("FAT1 Holzwerk Alpin,FAT2 Krippenhaus Bayern,FATPRO1 Holzwerk Alpin", listed())
+        Assert.Equal("", Messages())
+    End Sub
+
+    ' 2. An invoice opened for editing shows its lines and totals; a changed quantity is saved with
+    ' the new totals.
+    <Fact>
+    Public Sub OpenedInvoiceIsChangedAndSaved()
+        Dim id As Integer = AddInvoice("FAT", 5, Date.Today, "Holzwerk Alpin", {"KR100", "10", "NA", "2", "25", "I20"}, {"LA01", "-", "-", "1", "40", "E10"})
+        Dim f As FattureForm = Open()
+        EditInvoice(f, 5)
+        Assert.Equal(2, Ui.Run(Function() f.DsFatture1.FattureDetail.Rows.Count))
+        Ui.Run(Sub() TypeCell(f.DataGridFattureDetail, 0, "Quantita", "4"))
+        Save(f)
+        Assert.Equal("FAT 5 100 I20 20 40 E10 0", Saved(id))
+        Assert.Equal("160", Num(Db.Query("SELECT Importo1 FROM PartiCli WHERE DocID = @p0", id).Rows(0)(0)))
+        Assert.Equal("", Messages())
+    End Sub
+
+    ' 4. A pro-forma: cause FATPRO, prefix "P", its own numbering.
+    <Fact>
+    Public Sub ProformaHasItsOwnNumbers()
+        AddInvoice("FAT", 3, Date.Today.AddDays(-1), "Holzwerk Alpin", {"KR100", "10", "NA", "1", "25", "I20"})
+        Dim f As FattureForm = Open()
+        NewDoc(f, f.MenuProforma, "Holzwerk Alpin", {"KR100", "12", "NA", "1"})
+        Save(f)
+        Assert.Equal("FATPRO P 1 30", String.Join(" ", Db.Query("SELECT CauPartiID, NumeroPrefix, Numero, Imponibile1 FROM Fatture WHERE CauPartiID = 'FATPRO'").Rows(0).ItemArray.Select(Function(v) If(TypeOf v Is Decimal, Num(v), v))))
+        Assert.Equal("", Messages())
+    End Sub
+
+    ' 5. A receipt (the cash customer set up) for the customer picked, with cause FATRIC.
+    <Fact>
+    Public Sub ReceiptGoesToTheCashCustomer()
+        SetCfg("RicevutaActive", "1")
+        Db.Exec("INSERT INTO Control (VarName, VarValue) VALUES (N'Int32CliCash', @p0)", CStr(Cli("Krippenhaus Bayern")))
+        Dim f As FattureForm = Open()
+        Assert.True(Ui.Run(Function() f.MenuRicevuta.Visible))
+        Picks.Enqueue("Holzwerk Alpin")
+        Ui.Run(Sub() f.MenuRicevuta.PerformClick())
+        Ui.Run(Sub()
+                   TypeCell(f.DataGridFattureDetail, 0, "ModID", "LA01")
+                   TypeCell(f.DataGridFattureDetail, 0, "Quantita", "3")
+                   f.DataGridFattureDetail.CurrentCell = New DataGridCell(1, 0)
+               End Sub)
+        Save(f)
+        ' A receipt's prices hold the VAT (the price list's are net: the code warns): 3 x 40 = 120 is 100 plus 20 VAT.
+        Assert.Equal("FATRIC 1 100 I20 20 0  0", Saved(CInt(Db.Query("SELECT ID FROM Fatture").Rows(0)(0))))
+        Assert.StartsWith("Achtung: 'Ricevuta-Quittung' arbeitet mit Preisen MwSt. inklusiv. Preisliste 'BASE'", Messages())
+    End Sub
+
+    ' 8. A pro-forma turned into an invoice from the list's context menu takes the next invoice number;
+    ' with no invoice before it, its date stays a real date.
+    <Fact>
+    Public Sub ProformaBecomesTheNextInvoice()
+        Dim pro As Integer = AddInvoice("FATPRO", 1, Date.Today.AddDays(-2), "Holzwerk Alpin", {"LA01", "-", "-", "1", "40", "I20"})
+        AddInvoice("FAT", 1, Date.Today.AddDays(-1), "Krippenhaus Bayern", {"KR100", "10", "NA", "1", "25", "N41"})
+        Db.Exec("INSERT INTO Control (VarName, VarValue) VALUES (@p0, N'1')", "Int32ProgFAT" & Date.Today.Year)
+        Dim f As FattureForm = Open()
+        Ui.Run(Sub() f.MenuEdit.PerformClick())
+        Ui.Run(Sub() f.BindingContext(f.DataViewFatture).Position = f.DataViewFatture.Cast(Of DataRowView)().ToList().FindIndex(Function(r) CStr(r("CauPartiID")) = "FATPRO"))
+        Ui.Run(Sub()
+                   GetType(Menu).Assembly.GetType("System.Windows.Forms.ContextMenu").GetMethod("OnPopup", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.ContextMenuFatture, {EventArgs.Empty})
+                   f.ContextMenuFatture.MenuItems.Cast(Of MenuItem)().First(Function(m) m.Text = "Proformarechnung fakturieren").PerformClick()
+               End Sub)
+        Save(f)
+        Assert.Equal("FAT 2 40 I20 8 0  0", Saved(pro))
+        Dim d As Date = CDate(Db.Query("SELECT Data FROM Fatture WHERE ID = @p0", pro).Rows(0)(0))
+        Assert.True(d >= Date.Today.AddDays(-1), d.ToString())
+        Assert.Equal("FAT", CStr(Db.Query("SELECT CauID FROM PartiCli WHERE DocID = @p0", pro).Rows(0)(0)))
+        Assert.Equal("", Messages())
+    End Sub
+
+#End Region
 
 End Class

@@ -18,8 +18,8 @@ Public Class PackageListFormTests
     ' for BRT: Rossi with 2 packages, Huber shipped to Munich; one for DHL; one without carrier).
     Public Sub New()
         Setting("PackListDefDocFatture", "1")
-        Setting("PicturePath", Pictures)
-        Logo(Pictures & "\Logo" & New Config.Config().GetDittaKeyNbr() & "\LogoSmall.jpg")
+        Setting("PicturePath", Pictures & "/pics")
+        Logo(Pictures & "/pics\Logo" & New Config.Config().GetDittaKeyNbr() & "\LogoSmall.jpg")
         Setting("PackListDefDocBolle", "0")
         Ui.OnDialog = Nothing
         Ui.Answers.Clear()
@@ -372,8 +372,8 @@ Public Class PackageListFormTests
         Dim since As Date = Date.Now
         Ui.Run(Sub() F.ToolStripButStampa.PerformClick())
         Dim text As String = PdfText(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF"), since, "LISTA PACCHI Bartolini")
-        Assert.Matches("1 +Rossi Srl +Boutique +Via Roma 1 +20100 Milano +IT +02 123 +1\.00 +20\.00", text)
-        Assert.Matches("2 +Huber Lager +Industriestr\. 7 +80331 Muenchen +DE +1\.00", text)
+        Assert.Matches("1 +Rossi Srl +Boutique +Via Roma 1 +20100 Milano +IT +02 123 +1[.,]00 +20[.,]00", text)
+        Assert.Matches("2 +Huber Lager +Industriestr\. 7 +80331 Muenchen +DE +1[.,]00", text)
         Assert.Contains("pagina 1", text)
         Assert.Equal("True,True", Ui.Run(Function() String.Join(",", F.DsPackageList1.PacchiLista.Rows.Cast(Of DataRow)().Select(Function(r) r("Stampato")))))
     End Sub
@@ -392,7 +392,7 @@ Public Class PackageListFormTests
         Ui.Run(Sub() F.ToolStripButPDF.PerformClick())
         Dim name As String = "DHL Express_" & t.ToString("yyyy-MM-dd_HH-mm") & ".pdf"
         Assert.Equal(name & " in " & root & "\PDF_Paketlisten gespeichert!", Messages())
-        Assert.Matches("PAKETLISTE DHL Express(.|\n)*1 +Bianchi Snc +Torino +IT +1\.00", PdfText(Path.Combine(root, "PDF_Paketlisten"), since, "DHL"))
+        Assert.Matches("PAKETLISTE DHL Express(.|\n)*1 +Bianchi Snc +Torino +IT +1[.,]00", PdfText(Path.Combine(root, "PDF_Paketlisten"), since, "DHL"))
         Directory.Delete(root, True)
     End Sub
 

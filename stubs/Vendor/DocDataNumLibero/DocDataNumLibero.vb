@@ -166,7 +166,7 @@ Namespace DocDataNumLibero
         ''' <summary>
         ''' Finds the first free number from drMain("Numero") to maxNumero and a date for it: the
         ''' document's own date when it fits between its neighbours, else one second after the
-        ''' previous number's date. 0 when done, else a RetError value.
+        ''' previous number's date (before the next number's when there is no previous one). 0 when done, else a RetError value.
         ''' </summary>
         Public Function TrovatoNumeroLibero(drMain As DataRow, maxNumero As Integer, progUnivoco As Boolean) As Integer
             ErrMessage = ""
@@ -198,7 +198,8 @@ Namespace DocDataNumLibero
                     Dim d As Date = data
                     If d <= prevDate OrElse d >= nextDate Then
                         If nextDate <> Date.MaxValue AndAlso (nextDate - prevDate).TotalSeconds < 2 Then Return RetError.TimerTooShort
-                        d = prevDate.AddSeconds(1)
+                        ' With no lower neighbour the date goes one second before the next number's.
+                        d = If(prevDate = Date.MinValue, nextDate.AddSeconds(-1), prevDate.AddSeconds(1))
                         If d >= nextDate Then Return RetError.TimerTooShort
                     End If
                     If n <> start Then
