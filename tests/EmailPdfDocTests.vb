@@ -3,6 +3,7 @@
 ' files made for the try, with the mails read back from the local receiver's folder; then the rules
 ' the jobs rest on (address check, template per type and language, PDF path rewriting).
 Imports System.IO
+Imports System.Reflection
 Imports System.Text
 Imports System.Text.RegularExpressions
 Imports EmailPdfDoc
@@ -11,12 +12,15 @@ Public Class EmailPdfDocTests
     Implements IDisposable
 
     Private ReadOnly Db As New TestDb("EmailPdfDoc")
+    Private ReadOnly Ctl As New Config.Control(Db.ConnectionString)
     Private ReadOnly Tag As String = "T" & Date.Now.ToString("HHmmssfff")
     Private ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "EmailPdfDoc" & Date.Now.Ticks)
     Private ReadOnly Started As Date = Date.Now.AddSeconds(-2)
+    Private ReadOnly SavedCfg As New Dictionary(Of String, String)
 
-    ' Two customers (German and Italian) and a supplier (French); the sender account of the settings
-    ' tab (server, port and SSL mode are shipped); templates for invoices and offers.
+    ' Two customers (German with a heading, Italian) and a French supplier; templates for invoices and
+    ' offers; two operators; the sender account as the settings tab stores it (server 127.0.0.1, port
+    ' 2525 and no SSL are shipped).
     Public Sub New()
         SyncLock Ui.Messages
             Ui.Messages.Clear()
@@ -24,30 +28,41 @@ Public Class EmailPdfDocTests
         Ui.Answers.Clear()
         Ui.OnDialog = Nothing
         Directory.CreateDirectory(Dir)
-        Db.Exec("INSERT INTO Clienti (RagioneSoc, Intestazione, Lingua, EmailDitta) VALUES (N'Huber GmbH', N'Firma', N'Deu', N'info@huber.example')")
-        Db.Exec("INSERT INTO Clienti (RagioneSoc, Lingua, EmailDitta) VALUES (N'Rossi Srl', N'Ita', N'rossi@rossi.example')")
-        Db.Exec("INSERT INTO Fornitori (RagioneSoc, Lingua, EmailDitta) VALUES (N'Dupont SA', N'Fra', N'achat@dupont.example')")
-        Db.Exec("INSERT INTO EmailText (CauPartiID, TextIta, TextDeu, TextEng, TextEsp, TextFra) VALUES (N'FAT', N'Spettabile {Firma}, fattura.', N'Sehr geehrte {Firma},' + CHAR(13) + CHAR(10) + N'anbei Ihre Rechnung.', N'Dear {Firma}, invoice.', N'Estimado {Firma}, factura.', N'Madame {Firma}, facture.')")
+        Db.Exec("INSERT INTO Clienti (RagioneSoc, Intestazione, Lingua, EmailDitta) VALUES (N'Huber GmbH', N'Firma', N'Deu', N'info@huber.de')")
+        Db.Exec("INSERT INTO Clienti (RagioneSoc, Lingua, EmailDitta) VALUES (N'Rossi Srl', N'Ita', N'rossi@rossi.it')")
+        Db.Exec("INSERT INTO Fornitori (RagioneSoc, Lingua, EmailDitta) VALUES (N'Dupont SA', N'Fra', N'achat@dupont.fr')")
+        Db.Exec("INSERT INTO EmailText (CauPartiID, TextIta, TextDeu, TextEng, TextEsp, TextFra) VALUES (N'FAT', N'Spettabile {Firma}, fattura.', @p0, N'Dear {Firma}, invoice.', N'Estimado {Firma}, factura.', N'Madame {Firma}, facture.')",
+                "Sehr geehrte {Firma}," & vbCrLf & "anbei Ihre Rechnung.")
         Db.Exec("INSERT INTO EmailText (CauPartiID, TextIta, TextDeu, TextEng, TextEsp, TextFra) VALUES (N'OFF', N'Spettabile {Firma}, offerta.', N'Sehr geehrte {Firma}, Angebot.', N'Dear {Firma}, offer.', N'Estimado {Firma}, oferta.', N'Madame {Firma}, offre.')")
-        Dim ctl As New Config.Control(Db.ConnectionString)
-        ctl.CtlUpdate("StrEmailAccountDesc", "Enterprise Office")
-        ctl.CtlUpdate("StrEmailAccountAddress", "office@enterprise.example")
-        ctl.CtlUpdate("StrEmailAccountUser", "office")
-        ctl.CtlUpdate("StrEmailAccountPwd", "secret")
-        ctl.CtlUpdate("BoolPdfEmailActive", True)
-        ctl.CtlUpdate("StrPdfRootDirectory", Dir)
+        Db.Exec("INSERT INTO TabOperatori (ID, Cognome, Status) VALUES (N'MROSSI', N'Rossi', 0)")
+        Db.Exec("INSERT INTO TabOperatori (ID, Cognome, Status) VALUES (N'ABIANCHI', N'Bianchi', 0)")
+        Ctl.CtlUpdate("StrEmailAccountDesc", "Enterprise Office")
+        Ctl.CtlUpdate("StrEmailAccountAddress", "office@enterprise.it")
+        Ctl.CtlUpdate("StrEmailAccountUser", "office")
+        Ctl.CtlUpdate("StrEmailAccountPwd", "secret")
+        Ctl.CtlUpdate("BoolPdfEmailActive", True)
+        Ctl.CtlUpdate("StrPdfRootDirectory", Dir)
+        Ctl.CtlUpdate("StrDittaRagioneSoc", "Enterprise Srl")
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Ui.Run(Sub() Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Namespace = "EmailPdfDoc").Reverse().ToList().ForEach(Sub(x) x.Dispose()))
         Ui.OnDialog = Nothing
         Ui.Answers.Clear()
+        For Each kv In SavedCfg
+            Config.Config.WriteCfg(kv.Key, kv.Value)
+        Next
         Directory.Delete(Dir, True)
     End Sub
 
 #Region " Helpers "
 
-    ''' <summary>A PDF file of the document, in a PDF_ folder under the root, named as the printing forms name it.</summary>
+    Private Sub SetCfg(key As String, value As String)
+        If Not SavedCfg.ContainsKey(key) Then SavedCfg(key) = Config.Config.ReadCfg(key)
+        Config.Config.WriteCfg(key, value)
+    End Sub
+
+    ''' <summary>A PDF of a document in a folder under the PDF root, with the path as the printing forms build it.</summary>
     Private Function MakePdf(folder As String, name As String) As String
         Directory.CreateDirectory(Path.Combine(Dir, folder))
         Dim p As String = Dir & "\" & folder & "\" & name
@@ -55,13 +70,20 @@ Public Class EmailPdfDocTests
         Return p
     End Function
 
+    ''' <summary>A row of the outbox log, sent the given days ago.</summary>
+    Private Sub Logged(cliForTable As String, cliForID As Integer, cauPartiID As String, docID As Integer, daysAgo As Integer, recipient As String, subject As String, pdf As String, Optional body As String = "Guten Tag")
+        Db.Exec("INSERT INTO EmailDoc (IndirizzoDa, IndirizzoA, Oggetto, DataTrasmesso, AllegatoPath, Body, CliForID, CliForTable, CauPartiID, DocID, Letto, IsHtmlBody) " &
+                "VALUES (N'office@enterprise.it', @p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, 0, 0)",
+                recipient, subject, Date.Now.AddDays(-daysAgo).AddMinutes(-daysAgo - 1), pdf, body, cliForID, cliForTable, cauPartiID, docID)
+    End Sub
+
     ''' <summary>The e-mail form as the printing forms open it with a document.</summary>
-    Private Function Doc(cauPartiID As String, cliForTable As String, cliForID As Integer, pdfPath As String) As EmailTextForm
+    Private Function Doc(cauPartiID As String, cliForTable As String, cliForID As Integer, pdfPath As String, Optional insegna As String = "") As EmailTextForm
         Return Ui.Run(Function()
                           Dim m As New EmailTextForm("Elriren")
                           m.CauPartiID = cauPartiID
                           m.DocID = 7
-                          m.DocInsegna = ""
+                          m.DocInsegna = insegna
                           m.CliForTable = cliForTable
                           m.CliForID = cliForID
                           m.Subject = cauPartiID & " 7 " & Tag
@@ -71,7 +93,7 @@ Public Class EmailPdfDocTests
                       End Function)
     End Function
 
-    ''' <summary>Shows the form modally, as the callers do, and runs the user's steps in it once it is up.</summary>
+    ''' <summary>Shows the form modally, as the printing forms do, and runs the user's steps in it once it is up.</summary>
     Private Shared Sub ShowDialog(f As Form, steps As Action)
         Dim done As Boolean
         Dim err As Exception = Nothing
@@ -89,18 +111,63 @@ Public Class EmailPdfDocTests
                       End Sub
         Ui.Run(Sub() f.ShowDialog())
         Ui.OnDialog = Nothing
-        If err IsNot Nothing Then Throw New Exception(err.Message, err)
+        If err IsNot Nothing Then Throw New TargetInvocationException(err.Message, err)
     End Sub
 
-    Private Shared Function Find(Of T As Control)(f As Control, name As String) As T
-        Return CType(f.Controls.Find(name, True)(0), T)
+    ''' <summary>The outbox, as the start opens it.</summary>
+    Private Shared Function Outbox() As EmailDocForm
+        Return CType(OpenEntryForm("EmailPdfDoc.EmailDocForm"), EmailDocForm)
     End Function
+
+    ''' <summary>The template and settings form, opened with the outbox's toolbar button.</summary>
+    Private Shared Function Templates() As EmailTextForm
+        Dim o As EmailDocForm = Outbox()
+        Return Run(Function()
+                       o.ToolStripButton1.PerformClick()
+                       Application.DoEvents()
+                       Return Application.OpenForms.OfType(Of EmailTextForm)().Last()
+                   End Function)
+    End Function
+
+    Private Shared Function Items(o As EmailDocForm) As String()
+        Return Run(Function() o.ListViewEmails.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text & " " & i.SubItems(2).Text).ToArray())
+    End Function
+
+    Private Shared Sub Choose(o As EmailDocForm, ParamArray subjects As String())
+        Run(Sub()
+                For Each i As ListViewItem In o.ListViewEmails.Items
+                    i.Selected = subjects.Contains(i.SubItems(2).Text)
+                Next
+            End Sub)
+    End Sub
+
+    ''' <summary>Calls a protected event raiser (OnMouseDown, OnLinkClicked, …), as the user's mouse would.</summary>
+    Private Shared Sub Raise(c As Control, name As String, e As EventArgs)
+        c.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
+    End Sub
+
+    ''' <summary>Answers the next file dialog with the file typed in and "Open" clicked.</summary>
+    Private Shared Sub AnswerFileDialog(file As String)
+        Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+        Ui.OnDialog = Sub(d)
+                          If d.GetType().Name <> "DialogForm" Then Return
+                          Dim dlg As Object = d.GetType().GetField("owner", Flags).GetValue(d)
+                          CType(GetType(FileDialog).GetField("fileNameComboBox", Flags).GetValue(dlg), ComboBox).Text = file
+                          GetType(FileDialog).GetMethod("OnClickOpenSaveButton", Flags).Invoke(dlg, {Nothing, EventArgs.Empty})
+                      End Sub
+    End Sub
 
     Private Shared Function Messages() As String
         SyncLock Ui.Messages
             Return String.Join(" | ", Ui.Messages)
         End SyncLock
     End Function
+
+    Private Shared Sub ClearMessages()
+        SyncLock Ui.Messages
+            Ui.Messages.Clear()
+        End SyncLock
+    End Sub
 
     ''' <summary>The folder the mail receiver writes to (.data/mail at the root of the work tree).</summary>
     Private Shared Function MailDir() As String
@@ -111,47 +178,434 @@ Public Class EmailPdfDocTests
         Return Path.Combine(d.FullName, ".data", "mail")
     End Function
 
-    ''' <summary>The raw messages received since the test began whose text (headers decoded) holds all the words.</summary>
-    Private Function Mails(ParamArray words As String()) As List(Of String)
-        Dim found As New List(Of String)
-        For Each file As String In Directory.GetFiles(MailDir())
-            If IO.File.GetLastWriteTime(file) < Started Then Continue For
-            Dim text As String = Decode(IO.File.ReadAllText(file))
-            If words.All(Function(w) text.Contains(w)) Then found.Add(text)
-        Next
-        Return found
-    End Function
-
-    Private Function WaitMails(count As Integer, ParamArray words As String()) As List(Of String)
+    ''' <summary>
+    ''' The messages received since the test began whose text (base64 parts decoded) holds all the
+    ''' words, waiting until as many as expected are in.
+    ''' </summary>
+    Private Function Mails(count As Integer, ParamArray words As String()) As List(Of String)
         Dim until As Date = Date.Now.AddSeconds(10)
         Do
-            Dim m As List(Of String) = Mails(words)
-            If m.Count >= count OrElse Date.Now > until Then Return m
+            Dim found As New List(Of String)
+            For Each file As String In Directory.GetFiles(MailDir())
+                If IO.File.GetLastWriteTime(file) < Started Then Continue For
+                Dim text As String = Regex.Replace(IO.File.ReadAllText(file), "(content-transfer-encoding: base64\r?\n(?:[^\r\n]+\r?\n)*\r?\n)([A-Za-z0-9+/=\r\n]+)",
+                                                   Function(m) m.Groups(1).Value & Encoding.UTF8.GetString(Convert.FromBase64String(m.Groups(2).Value)) & vbCrLf, RegexOptions.IgnoreCase)
+                If words.All(Function(w) text.Contains(w)) Then found.Add(text)
+            Next
+            If found.Count >= count OrElse Date.Now > until Then Return found
             Threading.Thread.Sleep(200)
         Loop
     End Function
 
-    ''' <summary>The message with its encoded words and base64 parts decoded, so that its text can be searched.</summary>
-    Private Shared Function Decode(raw As String) As String
-        Dim s As String = Regex.Replace(raw, "=\?utf-8\?B\?([^?]*)\?=", Function(m) Encoding.UTF8.GetString(Convert.FromBase64String(m.Groups(1).Value)), RegexOptions.IgnoreCase)
-        Return s
-    End Function
+#End Region
+
+#Region " Jobs of the e-mail form "
+
+    ' Job 1: an invoice to a German customer and an order to a French supplier (with its XML); each mail
+    ' has the template of its type and language, the PDF, and a row in the outbox.
+    <Fact>
+    Public Sub SendsTheDocumentPdfWithTheTemplateOfItsTypeAndLanguage()
+        Dim pdf As String = MakePdf("PDF_Rechnungen", "Rechnung_2026-3-5_#7_KN1.pdf")
+        Db.Exec("INSERT INTO EmailText (CauPartiID, TextDeu, TextFra) VALUES (N'ORDFOR', N'Bestellung', N'Madame {Firma}, voici notre commande.')")
+        Dim order As String = MakePdf("PDF_Lief_Bestellungen", "OrdineFor_2026-3-5_#9_NF1.pdf")
+        File.WriteAllText(order.Replace(".pdf", ".xml"), "<Ordine/>")
+
+        Dim f As EmailTextForm = Doc("FAT", "Clienti", 1, pdf)
+        ShowDialog(f, Sub()
+                          Assert.Equal("info@huber.de", f.txbIndirizzoA.Text)
+                          f.butSelectOk.PerformClick()
+                      End Sub)
+        Dim s As EmailTextForm = Doc("ORDFOR", "Fornitori", 1, order)
+        ShowDialog(s, Sub() s.butSelectOk.PerformClick())
+
+        Dim mail As String = Mails(1, "Subject: FAT 7 " & Tag).Single()
+        Assert.Contains("To: info@huber.de", mail)
+        Assert.Contains("From: office@enterprise.it", mail)
+        Assert.Contains("Sehr geehrte Firma Huber GmbH," & vbCrLf & "anbei Ihre Rechnung.", mail)
+        Assert.Contains("filename=Rechnung_2026-3-5_#7_KN1.pdf", mail)
+        Assert.Contains("% Rechnung_2026-3-5_#7_KN1.pdf", mail)
+        Dim mail2 As String = Mails(1, "Subject: ORDFOR 7 " & Tag).Single()
+        Assert.Contains("To: achat@dupont.fr", mail2)
+        Assert.Contains("Madame Dupont SA, voici notre commande.", mail2)
+        Assert.Contains("filename=OrdineFor_2026-3-5_#9_NF1.xml", mail2)
+        Assert.Contains("E-Mail gesendet an info@huber.de", Messages())
+        Assert.False(Run(Function() f.Visible OrElse s.Visible))
+        Assert.Contains("1-Huber GmbH (info@huber.de) FAT 7 " & Tag, Items(Outbox()))
+    End Sub
+
+    ' Job 2: the PDF button hands the document's path to the shell (no PDF viewer here, so Mono reports
+    ' that it cannot start one); without a document it stays off.
+    <Fact>
+    Public Sub OpensThePdfToBeAttached()
+        Dim pdf As String = MakePdf("PDF_Angebote", "Angebot_2026-3-5_#7_KN2.pdf")
+        Dim f As EmailTextForm = Doc("OFF", "Clienti", 2, pdf)
+        ShowDialog(f, Sub()
+                          Assert.True(f.butShowPdf.Enabled)
+                          f.butShowPdf.PerformClick()
+                      End Sub)
+        Assert.Single(Ui.Messages)
+        Dim t As EmailTextForm = Templates()
+        Assert.False(Run(Function() t.butShowPdf.Enabled))
+    End Sub
+
+    ' Job 3: a template text edited in the grid's editor and saved.
+    <Fact>
+    Public Sub EditsTheTemplatesOfEachDocumentType()
+        Dim t As EmailTextForm = Templates()
+        Run(Sub()
+                Dim row As Integer = t.DataGridVEmailText.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(0).Value) = "OFF").Index
+                t.DataGridVEmailText.CurrentCell = t.DataGridVEmailText(3, row)
+                Assert.Equal("Dear {Firma}, offer.", t.txbCurrentText.Text)
+                t.txbCurrentText.Text = "Dear {Firma}, please find our offer attached."
+                t.ToolStripButSalva.PerformClick()
+            End Sub)
+        Assert.Equal("Dear {Firma}, please find our offer attached.", Db.Query("SELECT TextEng FROM EmailText WHERE CauPartiID = N'OFF'").Rows(0)(0))
+        Assert.Equal("Spettabile {Firma}, offerta.", Db.Query("SELECT TextIta FROM EmailText WHERE CauPartiID = N'OFF'").Rows(0)(0))
+    End Sub
+
+    ' Job 4: with no templates at all, an offer to the Italian customer gets the standard text in five
+    ' languages; the Italian one is ready to send, and the row is saved.
+    <Fact>
+    Public Sub CreatesTheStandardTemplateInFiveLanguages()
+        Db.Exec("DELETE FROM EmailText")
+        Dim f As EmailTextForm = Doc("OFF", "Clienti", 2, MakePdf("PDF_offerte", "Offerta_2026-3-5_#7_KN2.pdf"))
+        ShowDialog(f, Sub()
+                          Console.WriteLine("STD before rows=" & f.DataGridVEmailText.Rows.Count & " cur=" & (f.DataGridVEmailText.CurrentCell Is Nothing) & " pos=" & f.EmailTextBindingSource.Position)
+                          Try
+                              f.butStandardText.PerformClick()
+                          Catch ex As Exception
+                              Console.WriteLine("STD after rows=" & f.DataGridVEmailText.Rows.Count & " cur=" & (f.DataGridVEmailText.CurrentCell Is Nothing) & " pos=" & f.EmailTextBindingSource.Position & " table=" & f.DsEmail1.EmailText.Rows.Count & " bs=" & f.EmailTextBindingSource.Count)
+                              Throw
+                          End Try
+                          Assert.Equal("Spettabile {Firma}," & vbCrLf & vbCrLf & "In allegato trasmettiamo Vs. Offerta." & vbCrLf & vbCrLf & "Cordiali saluti," & vbCrLf & "Enterprise Srl", f.txbCurrentText.Text)
+                          Assert.True(f.butSelectOk.Enabled)
+                          f.ToolStripButSalva.PerformClick()
+                      End Sub)
+        Assert.Contains("Es wurden keine Email Texte gefunden!", Messages())
+        Dim row As DataRow = Db.Query("SELECT * FROM EmailText").Rows.Cast(Of DataRow)().Single()
+        Assert.Equal("OFF", row("CauPartiID"))
+        Assert.StartsWith("Sehr geehrte {Firma}," & vbCrLf & vbCrLf & "In der Anlage übermitteln wir Ihnen Ihr(e) Angebot.", CStr(row("TextDeu")))
+        Assert.StartsWith("Madame, Monsieur, {Firma},", CStr(row("TextFra")))
+        Assert.StartsWith("Dear {Firma},", CStr(row("TextEng")))
+        Assert.StartsWith("Estimado/a  {Firma},", CStr(row("TextEsp")))
+    End Sub
+
+    ' Job 5: the account of the shop sign "Sud" stored under its own keys; a document of that sign then
+    ' uses it. Saving with an invalid address switches e-mailing off.
+    <Fact>
+    Public Sub SetsTheSettingsAndTheSenderAccountOfEachShopSign()
+        SetCfg("EnableInsegnaLayout" & New Config.Config().GetDittaKeyNbr(), "1")
+        Ctl.CtlUpdate("StrInsegnaLayoutCombinaz", "Nord;classic;|Sud;modern;")
+        Dim t As EmailTextForm = Templates()
+        Run(Sub()
+                t.TabControl1.SelectedIndex = 1
+                t.ComboInsegnaLayout.SelectedIndex = t.ComboInsegnaLayout.FindStringExact("Sud")
+                Assert.Equal("2525", t.txbEmailPort.Text)
+                t.txbEmailAccountDesc.Text = "Negozio Sud"
+                t.txbEmailAccountAddress.Text = "sud@enterprise.it"
+                t.txbEmailAccountServer.Text = "127.0.0.1"
+                t.txbEmailAccountUser.Text = "sud"
+                t.txbEmailAccountPwd.Text = "pw"
+                t.CheckSollecitiAddPdfFatture.Checked = True
+                t.butSalvaImpost.PerformClick()
+            End Sub)
+        Assert.Contains("Einstellungen wurden erfolgreich gespeichert!", Messages())
+        Assert.Equal("sud@enterprise.it", Ctl.CtlRead("StrEmailAccountAddressSud"))
+        Assert.Equal("None", Ctl.CtlRead("StrEmailAccountSslTypeSud"))
+        Assert.Equal("2525", Ctl.CtlRead("StrEmailAccountPortSud"))
+        Assert.Equal("office@enterprise.it", Ctl.CtlRead("StrEmailAccountAddress"))
+        Assert.True(CBool(Ctl.CtlRead("BoolSollecitiAddPdfFatture")))
+
+        Dim f As EmailTextForm = Doc("FAT", "Clienti", 1, MakePdf("PDF_Rechnungen", "Rechnung_2026-3-5_#7_KN1.pdf"), "Sud")
+        ShowDialog(f, Sub() Assert.Equal("sud@enterprise.it", f.txbEmailAccountAddress.Text))
+
+        ClearMessages()
+        Run(Sub()
+                t.txbEmailAccountAddress.Text = "sud@enterprise"
+                t.butSalvaImpost.PerformClick()
+            End Sub)
+        Assert.Contains("Emailversand wurde deaktiviert", Messages())
+        Assert.False(CBool(Ctl.CtlRead("BoolPdfEmailActive")))
+    End Sub
+
+    ' Job 6: the test mail goes from the account to itself; with no password it is not sent.
+    <Fact>
+    Public Sub SendsATestMailToTheOwnAddress()
+        Dim t As EmailTextForm = Templates()
+        Dim own As String = "test" & Tag.ToLower() & "@enterprise.it"
+        Run(Sub()
+                t.TabControl1.SelectedIndex = 1
+                t.txbEmailAccountAddress.Text = own
+                t.butEmailTest.PerformClick()
+            End Sub)
+        Assert.Contains("PDF Email test success", Messages())
+        Dim mail As String = Mails(1, "To: " & own).Single()
+        Assert.Contains("From: " & own, mail)
+        Assert.Contains("Subject: PDF emails test", mail)
+        Assert.Contains("From: Enterprise Office  (" & own & ")", mail)
+
+        ClearMessages()
+        Run(Sub()
+                t.txbEmailAccountPwd.Text = ""
+                t.butEmailTest.PerformClick()
+            End Sub)
+        Assert.Equal("Fehler in den Emailkonto Daten!", Messages())
+        Assert.Single(Mails(1, "To: " & own))
+    End Sub
+
+    ' Job 7: after the PDFs were moved, the stored attachment paths point into the new root folder.
+    <Fact>
+    Public Sub MovesThePdfRootFolderRewritingTheStoredPaths()
+        Logged("Clienti", 1, "FAT", 3, 1, "info@huber.de", "Rechnung 3", "C:\Alt\PDF\PDF_Rechnungen\Rechnung_2026-3-5_#3_KN1.pdf")
+        Dim t As EmailTextForm = Templates()
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        Run(Sub()
+                t.TabControl1.SelectedIndex = 1
+                t.txbPdfNewDirectory.Text = Dir
+                t.butPdfNewDirOk.PerformClick()
+            End Sub)
+        Assert.Contains("erfolgreich nachgetragen", Messages())
+        Assert.Equal(Dir & "\PDF_Rechnungen\Rechnung_2026-3-5_#3_KN1.pdf", Db.Query("SELECT AllegatoPath FROM EmailDoc").Rows(0)(0))
+    End Sub
+
+    ' Job 8: a signature image chosen for operator MROSSI of shop sign "Nord" is stored as PNG, switches
+    ' the HTML body on when the operator is chosen again, and is deleted with the right mouse button.
+    <Fact>
+    Public Sub ManagesTheSignatureImageOfEachOperatorAndShopSign()
+        SetCfg("EnableInsegnaLayout" & New Config.Config().GetDittaKeyNbr(), "1")
+        SetCfg("PicturePath", Dir)
+        Directory.CreateDirectory(Path.Combine(Dir, "Email"))
+        Ctl.CtlUpdate("StrInsegnaLayoutCombinaz", "Nord;classic;|Sud;modern;")
+        Dim source As String = Path.Combine(Dir, "firma.png")
+        Using b As New Drawing.Bitmap(40, 20)
+            b.Save(source, Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Dim stored As String = Path.Combine(Dir, "Email", "SignatureImage_Nord_MROSSI.png")
+        Dim t As EmailTextForm = Templates()
+        AnswerFileDialog(source)
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        Run(Sub()
+                t.TabControl1.SelectedIndex = 2
+                t.ComboInsegnaLayoutSignature.SelectedIndex = t.ComboInsegnaLayoutSignature.FindStringExact("Nord")
+                t.ComboOperatore.SelectedIndex = t.ComboOperatore.FindStringExact("MROSSI")
+                Raise(t.PibSignatureImage, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+                Assert.NotNull(t.PibSignatureImage.Image)
+                t.butSaveSignatureImage.PerformClick()
+                Assert.True(File.Exists(stored))
+                t.ComboOperatore.SelectedIndex = t.ComboOperatore.FindStringExact("ABIANCHI")
+                Assert.False(t.CheckSigantureImage.Checked)
+                t.ComboOperatore.SelectedIndex = t.ComboOperatore.FindStringExact("MROSSI")
+                Assert.True(t.CheckSigantureImage.Checked)
+                Raise(t.PibSignatureImage, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+            End Sub)
+        Assert.Contains("wurde erfolgreich gespeichert", Messages())
+        Assert.Contains("wiklich gelöscht werden?", Messages())
+        Assert.False(File.Exists(stored))
+    End Sub
+
+    ' Job 10: the PDFCreator download link hands its address to the shell; with no browser here Mono
+    ' reports that it cannot start one (the address itself is not exposed).
+    <Fact>
+    Public Sub FollowsThePdfCreatorDownloadLink()
+        Dim t As EmailTextForm = Templates()
+        ClearMessages()
+        Run(Sub() Raise(t.LinkPDFCreator, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(t.LinkPDFCreator.Links(0))))
+        Assert.Single(Ui.Messages)
+    End Sub
 
 #End Region
 
+#Region " Jobs of the outbox "
+
+    ' Job 9: the outbox as the start opens it lists the mails of the last year, newest first, each with
+    ' its customer, subject and attachment file name.
     <Fact>
-    Public Sub SendsTheDocumentPdfToTheCustomerWithTheTemplateOfItsTypeAndLanguage()
-        Dim pdf As String = MakePdf("PDF_Rechnungen", "Rechnung_2026-3-5_#7_KN1.pdf")
-        Dim f As EmailTextForm = Doc("FAT", "Clienti", 1, pdf)
-        Ui.Run(Sub() AddHandler f.EmailTextBindingSource.AddingNew, Sub(s, e) Console.WriteLine("ADDNEW " & Environment.StackTrace))
+    Public Sub OpensTheOutbox()
+        Logged("Clienti", 1, "FAT", 7, 0, "info@huber.de", "Rechnung 7", "C:\PDF\PDF_Rechnungen\Rechnung_2026-3-5_#7_KN1.pdf")
+        Logged("Clienti", 2, "OFF", 8, 2, "rossi@rossi.it", "Offerta 8", "C:\PDF\PDF_offerte\Offerta_2026-3-3_#8_KN2.pdf")
+        Logged("Clienti", 2, "OFF", 5, 400, "rossi@rossi.it", "Offerta 5", "C:\PDF\PDF_offerte\Offerta_2025-3-3_#5_KN2.pdf")
+        Dim o As EmailDocForm = Outbox()
+        Assert.Equal({"1-Huber GmbH (info@huber.de) Rechnung 7", "2-Rossi Srl (rossi@rossi.it) Offerta 8"}, Items(o))
+        Assert.Equal("Rechnung_2026-3-5_#7_KN1.pdf", Run(Function() o.ListViewEmails.Items(0).SubItems(3).Text))
+        Assert.Empty(Messages())
+    End Sub
+
+    ' Job 11: the list narrowed to one recipient, then to one document type, then (after a reload) to
+    ' the last ten days.
+    <Fact>
+    Public Sub ListsSentMailsByDateRecipientAndDocumentType()
+        Logged("Clienti", 1, "FAT", 7, 3, "info@huber.de", "Rechnung 7", "C:\PDF\PDF_Rechnungen\a.pdf")
+        Logged("Clienti", 2, "OFF", 8, 1, "rossi@rossi.it", "Offerta 8", "C:\PDF\PDF_offerte\b.pdf")
+        Logged("Clienti", 2, "FAT", 6, 40, "rossi@rossi.it", "Fattura 6", "C:\PDF\PDF_fatture\c.pdf")
+        Dim o As EmailDocForm = Outbox()
+        Assert.Equal(3, Items(o).Length)
+        Run(Sub() o.ComboA.SelectedIndex = o.ComboA.FindStringExact("2-Rossi Srl"))
+        Assert.Equal({"2-Rossi Srl (rossi@rossi.it) Offerta 8", "2-Rossi Srl (rossi@rossi.it) Fattura 6"}, Items(o))
+        Run(Sub() o.ComboCausale.SelectedValue = "FAT")
+        Assert.Equal({"2-Rossi Srl (rossi@rossi.it) Fattura 6"}, Items(o))
+        Run(Sub()
+                o.DateTimeDa.Value = Date.Today.AddDays(-10)
+                o.butReload.PerformClick()
+            End Sub)
+        Assert.Equal({"1-Huber GmbH (info@huber.de) Rechnung 7"}, Items(o))
+    End Sub
+
+    ' Jobs 12 and 13: one sent mail opened shows its recipient, subject, date and body (Mono has no HTML
+    ' preview, so the body shows as text); its PDF, gone from the disk, is reported with its path.
+    <Fact>
+    Public Sub ViewsOneSentMailAndItsPdf()
+        Logged("Clienti", 1, "FAT", 7, 2, "info@huber.de", "Rechnung 7", Dir & "\PDF_Rechnungen\weg.pdf", "Sehr geehrte Firma Huber GmbH," & vbCrLf & "anbei.")
+        Dim o As EmailDocForm = Outbox()
+        Choose(o, "Rechnung 7")
+        Run(Sub()
+                o.ToolStripMenuApri.PerformClick()
+                Assert.True(o.PanelEmailDetail.Visible)
+                Assert.False(o.GroupSeleziona.Enabled)
+                Assert.Equal("info@huber.de", o.txbIndirizzoA.Text)
+                Assert.Equal("Rechnung 7", o.txbSubject.Text)
+                Assert.Equal(Date.Today.AddDays(-2).ToShortDateString(), o.labDataTrasmesso.Text)
+                Console.WriteLine("JOB12 visible=" & o.txbCurrentText.Visible & " text=" & o.txbCurrentText.Text)
+                o.butShowPdf.PerformClick()
+            End Sub)
+        Assert.Equal("PDF Datei """ & Dir & "\PDF_Rechnungen\weg.pdf"" nicht mehr vorhanden!", Messages())
+    End Sub
+
+    ' Job 14: a reminder resent to two new addresses under a new subject: both get it, with the
+    ' reminder's PDF and again the PDF of the reminded invoice of this customer; a new log row is added.
+    <Fact>
+    Public Sub ResendsAMailWithTheRemindedInvoicesAddedAgain()
+        Ctl.CtlUpdate("BoolSollecitiAddPdfFatture", True)
+        Db.Exec("INSERT INTO SollecitiDetail (SollecitiID, FattNumero, FattData) VALUES (5, 61, @p0)", New Date(2026, 2, 1))
+        Dim reminder As String = MakePdf("PDF_Mahnungen", "Mahnung_2026-3-5_#5_KN2.pdf")
+        MakePdf("PDF_Rechnungen", "Rechnung_2026-2-1_#61_KN2.pdf")
+        MakePdf("PDF_Rechnungen", "Rechnung_2026-2-1_#61_KN1.pdf")
+        MakePdf("PDF_Rechnungen", "Rechnung_2026-2-1_#62_KN2.pdf")
+        Logged("Clienti", 2, "SOLLEC", 5, 1, "rossi@rossi.it", "Mahnung 5", reminder, "Gentili Rossi Srl, sollecito.")
+        Dim subject As String = "Sollecito 5 " & Tag
+        Dim o As EmailDocForm = Outbox()
+        Choose(o, "Mahnung 5")
+        Run(Sub()
+                o.ToolStripMenuApri.PerformClick()
+                o.txbIndirizzoA.Text = ""
+                Assert.False(o.butEmailSend.Enabled)
+                o.txbIndirizzoA.Text = "amministrazione@rossi.it;contabilita@rossi.it"
+                o.txbSubject.Text = subject
+                o.butEmailSend.PerformClick()
+            End Sub)
+        Dim mail As String = Mails(1, "Subject: " & subject).Single()
+        Assert.Contains("To: amministrazione@rossi.it, contabilita@rossi.it", mail)
+        Assert.Contains("Gentili Rossi Srl, sollecito.", mail)
+        Assert.Contains("filename=Mahnung_2026-3-5_#5_KN2.pdf", mail)
+        Assert.Contains("filename=Rechnung_2026-2-1_#61_KN2.pdf", mail)
+        Assert.DoesNotContain("KN1.pdf", mail)
+        Assert.DoesNotContain("#62", mail)
+        Assert.Equal(2, Db.Query("SELECT ID FROM EmailDoc").Rows.Count)
+        Assert.Equal(1, Db.Query("SELECT ID FROM EmailDoc WHERE Oggetto = @p0 AND IndirizzoA = @p1", subject, "amministrazione@rossi.it;contabilita@rossi.it").Rows.Count)
+        Assert.True(Run(Function() o.IsDisposed))
+    End Sub
+
+    ' Job 15: two of three log entries deleted after the question; answered No, nothing goes.
+    <Fact>
+    Public Sub DeletesLogEntries()
+        Logged("Clienti", 1, "FAT", 7, 1, "info@huber.de", "Rechnung 7", "C:\PDF\PDF_Rechnungen\a.pdf")
+        Logged("Clienti", 2, "OFF", 8, 2, "rossi@rossi.it", "Offerta 8", "C:\PDF\PDF_offerte\b.pdf")
+        Logged("Clienti", 2, "FAT", 6, 3, "rossi@rossi.it", "Fattura 6", "C:\PDF\PDF_fatture\c.pdf")
+        Dim o As EmailDocForm = Outbox()
+        Choose(o, "Rechnung 7", "Fattura 6")
+        Ui.Answers.Enqueue(DialogResult.No)
+        Run(Sub() o.ToolStripMenuCancella.PerformClick())
+        Assert.Equal(3, Db.Query("SELECT ID FROM EmailDoc").Rows.Count)
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        Run(Sub() o.ToolStripMenuCancella.PerformClick())
+        Assert.Contains("Sollen wirklich 2 Emails unwiederruflich gelöscht werden?", Messages())
+        Assert.Equal({"2-Rossi Srl (rossi@rossi.it) Offerta 8"}, Items(o))
+        Assert.Equal("Offerta 8", Db.Query("SELECT Oggetto FROM EmailDoc").Rows.Cast(Of DataRow)().Single()(0))
+    End Sub
+
+    ' Job 16: the outbox's button opens the template and settings form without a document: nothing to
+    ' send, the templates listed, and the settings tab first while no PDF root folder is set.
+    <Fact>
+    Public Sub OpensTheTemplateAndSettingsFormFromTheOutbox()
+        Db.Exec("DELETE FROM Control WHERE VarName = N'StrPdfRootDirectory'")
+        Dim t As EmailTextForm = Templates()
+        Run(Sub()
+                Assert.True(t.Visible)
+                Assert.False(t.butSelectOk.Enabled)
+                Assert.False(t.txbIndirizzoA.Enabled)
+                Assert.Equal(2, t.DataGridVEmailText.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
+                Assert.Equal(1, t.TabControl1.SelectedIndex)
+                Assert.Equal(Environment.GetFolderPath(Environment.SpecialFolder.Personal), t.txbPdfRootDirectory.Text)
+            End Sub)
+    End Sub
+
+#End Region
+
+#Region " Rules "
+
+    ' Recipients: each ";"-separated address must be valid; an empty recipient (and a space after
+    ' ";", an unknown form) refuses the send in the e-mail form and in the outbox alike.
+    <Fact>
+    Public Sub RefusesASendToAnInvalidOrEmptyRecipient()
+        Logged("Clienti", 1, "FAT", 7, 1, "info@huber.de", "Rechnung 7", "C:\PDF\PDF_Rechnungen\a.pdf")
+        Dim cases As New Dictionary(Of String, Boolean) From {
+            {"info@huber.de", True}, {"a.b@mail.huber.de;c-d@rossi.co.uk", True}, {"", False},
+            {"info@huber.de; c@rossi.it", False}, {"info@huber", False}, {"info huber@huber.de", False}}
+        Dim o As EmailDocForm = Outbox()
+        Choose(o, "Rechnung 7")
+        Run(Sub()
+                o.ToolStripMenuApri.PerformClick()
+            End Sub)
+        Dim f As EmailTextForm = Doc("FAT", "Clienti", 1, MakePdf("PDF_Rechnungen", "Rechnung_2026-3-5_#7_KN1.pdf"))
         ShowDialog(f, Sub()
-                          Assert.Equal("info@huber.example", f.txbIndirizzoA.Text)
-                          Assert.True(f.butSelectOk.Enabled)
+                          For Each c In cases
+                              f.txbIndirizzoA.Text = c.Key
+                              o.txbIndirizzoA.Text = c.Key
+                              Assert.True(c.Value = f.butSelectOk.Enabled, "f " & c.Key)
+                              Assert.True(c.Value = o.butEmailSend.Enabled, "o " & c.Key)
+                          Next
                           f.butSelectOk.PerformClick()
                       End Sub)
-        Dim m = WaitMails(1, Tag)
-        Console.WriteLine(String.Join(vbLf & "=========" & vbLf, m))
-        Console.WriteLine(Messages())
+        Assert.False(Run(Function() f.IsDisposed))
+        Assert.Empty(Mails(1, "Subject: FAT 7 " & Tag))
     End Sub
+
+    ' Template choice: the row of the document's type, the column of the recipient's language (German
+    ' when the language is missing); a type without a template is reported.
+    <Fact>
+    Public Sub PicksTheTemplateByDocumentTypeAndLanguage()
+        Db.Exec("INSERT INTO Clienti (RagioneSoc, EmailDitta) VALUES (N'Ohne Sprache', N'x@ohne.de')")
+        Dim cases = {("OFF", "Clienti", 2, "Spettabile {Firma}, offerta."), ("FAT", "Fornitori", 1, "Madame {Firma}, facture."),
+                     ("OFF", "Clienti", 3, "Sehr geehrte {Firma}, Angebot."), ("ORDCLI", "Clienti", 2, "")}
+        For Each c In cases
+            Dim f As EmailTextForm = Doc(c.Item1, c.Item2, c.Item3, MakePdf("PDF_x", "d.pdf"))
+            ShowDialog(f, Sub() If c.Item4 <> "" Then Assert.Equal(c.Item4, f.txbCurrentText.Text))
+        Next
+        Assert.Equal("Für dieses Dokument konnte der geeignete Text nicht ausgewählt werden. Nehmen Sie die Auswahl selber vor!", Messages())
+    End Sub
+
+    ' Path rewriting: only the part from the last "\PDF_" on is kept; paths without one stay; a folder
+    ' that does not exist, or a No to the question, changes nothing.
+    <Fact>
+    Public Sub RewritesOnlyPdfFolderPaths()
+        Logged("Clienti", 1, "FAT", 3, 1, "info@huber.de", "A", "C:\PDF_Archiv\2025\PDF_Rechnungen\a.pdf")
+        Logged("Clienti", 1, "FAT", 4, 1, "info@huber.de", "B", "C:\Dokumente\b.pdf")
+        Dim t As EmailTextForm = Templates()
+        Run(Sub()
+                t.TabControl1.SelectedIndex = 1
+                t.txbPdfNewDirectory.Text = Dir & "\fehlt"
+                t.butPdfNewDirOk.PerformClick()
+                t.txbPdfNewDirectory.Text = Dir
+                Ui.Answers.Enqueue(DialogResult.No)
+                t.butPdfNewDirOk.PerformClick()
+            End Sub)
+        Assert.Equal("C:\PDF_Archiv\2025\PDF_Rechnungen\a.pdf", Db.Query("SELECT AllegatoPath FROM EmailDoc WHERE Oggetto = N'A'").Rows(0)(0))
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        Run(Sub() t.butPdfNewDirOk.PerformClick())
+        Assert.Equal(Dir & "\PDF_Rechnungen\a.pdf", Db.Query("SELECT AllegatoPath FROM EmailDoc WHERE Oggetto = N'A'").Rows(0)(0))
+        Assert.Equal("C:\Dokumente\b.pdf", Db.Query("SELECT AllegatoPath FROM EmailDoc WHERE Oggetto = N'B'").Rows(0)(0))
+        Assert.StartsWith("Der neue Stammordner ist ungültig.", Messages())
+    End Sub
+
+#End Region
 
 End Class

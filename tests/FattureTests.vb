@@ -152,6 +152,22 @@ Public Class FattureTests
         Return id
     End Function
 
+    ' The text of the PDF file.
+    Private Shared Function PdfText(pdf As String) As String
+        Using p As Process = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Dim t As String = p.StandardOutput.ReadToEnd()
+            p.WaitForExit()
+            Return t
+        End Using
+    End Function
+
+    ' A folder of its own for the PDF files of the invoices (StrPdfRootDirectory).
+    Private Function PdfRoot() As String
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "FattureTests_" & Guid.NewGuid().ToString("N").Substring(0, 8))
+        Db.Exec("INSERT INTO Control (VarName, VarValue) VALUES (N'StrPdfRootDirectory', @p0)", dir)
+        Return dir
+    End Function
+
     Private Function Cli(name As String) As Integer
         Return CInt(Db.Query("SELECT ID FROM Clienti WHERE RagioneSoc = @p0", name).Rows(0)(0))
     End Function
@@ -174,7 +190,7 @@ Public Class FattureTests
     Private Const Art As String = "0F01010700" & "01" & "    " & "  " & " 0" & "000000000000"        ' size, colour, 1 piece
     Private Const ArtSolo As String = "0901010700" & "01" & "    " & "  " & " 0" & "000000000000"    ' no size or colour
 
-    ' A price list, two groups, a shepherd in two sizes, a lantern; payment 30/60 days; a customer in
+    ' A price list, two groups, a shepherd in two sizes, a lantern exempt from VAT; payment 30/60 days; a customer in
     ' Italy with price list and payment, one in Germany, one without price list.
     Private Sub Seed()
         Db.Exec("INSERT INTO TabListePrezzi (ID, Valuta, Decimali, RealeCalcolo) VALUES (N'BASE', N'EUR', 2, 1)")
@@ -186,7 +202,7 @@ Public Class FattureTests
         For Each a As String() In {New String() {"KR100", "10", "NA", "KRIPPE", "Hirte", "25", Art}, New String() {"KR100", "12", "NA", "KRIPPE", "Hirte", "30", Art},
                                    New String() {"LA01", "-", "-", "LATERNE", "Laterne", "40", ArtSolo}}
             If Db.Query("SELECT ID FROM Modelli WHERE ID = @p0", a(0)).Rows.Count = 0 Then
-                Db.Exec("INSERT INTO Modelli (ID, Tipo, Gruppo, DescDeu) VALUES (@p0, @p1, @p2, @p3)", a(0), If(a(6) = Art, "100 articolo prop", "120 articolo prop no mis-col"), a(3), a(4))
+                Db.Exec("INSERT INTO Modelli (ID, Tipo, Gruppo, DescDeu, IvaID) VALUES (@p0, @p1, @p2, @p3, @p4)", a(0), If(a(6) = Art, "100 articolo prop", "120 articolo prop no mis-col"), a(3), a(4), If(a(0) = "LA01", "E10", Nothing))
             End If
             Db.Exec("INSERT INTO ArtDetail (ModID, MisID, ColID, MisCm, CodControl) VALUES (@p0, @p1, @p2, @p3, @p4)", a(0), a(1), a(2), If(a(1) = "-", "", a(1) & " cm"), a(6))
             Db.Exec("INSERT INTO Prezzi (TabID, ModID, MisID, ColID, Prezzo) VALUES (N'BASE', @p0, @p1, @p2, @p3)", a(0), a(1), a(2), CDec(a(5)))
@@ -195,6 +211,10 @@ Public Class FattureTests
                 "VALUES (N'Holzwerk Alpin', N'IT01234567890', N'Via Roma 1', N'39100', N'Bozen', N'BZ', N'ITALIA', N'Deu', N'BASE', N'0471 123', N'alpin@example.com', N'30-60', 0)")
         Db.Exec("INSERT INTO Clienti (RagioneSoc, Piva, Indirizzo, Cap, Localita, Nazione, Lingua, Listino, Status) " &
                 "VALUES (N'Krippenhaus Bayern', N'DE123456789', N'Marktplatz 2', N'83471', N'Berchtesgaden', N'DEUTSCHLAND', N'Deu', N'BASE', 0)")
+        ' The Intrastat settings an EU customer's invoice reads.
+        For Each kv In {({"StrIntraTransazCess", "1 Kauf/Verkauf"}), ({"StrIntraProvCess", "BZ"}), ({"StrIntraPaeseOrigine", "IT"}), ({"StrIntraNomCombCess", "44201000"})}
+            Db.Exec("INSERT INTO Control (VarName, VarValue) VALUES (@p0, @p1)", kv(0), kv(1))
+        Next
         ' The "no payment term" row shipped with the data has no number of instalments, which the totals compare.
         Db.Exec("UPDATE TabPagamenti SET [Scadenze#] = 0 WHERE ID = N'-'")
     End Sub
@@ -208,7 +228,7 @@ Public Class FattureTests
     <Fact>
     Public Sub ImmediateInvoiceIsSavedWithTotalsVatAndInstalments()
         Dim f As FattureForm = Open()
-        NewDoc(f, f.MenuFattImmediata, "Holzwerk Alpin", {"KR100", "10", "NA", "2"}, {"LA01", "-", "-", "1", "E10"})
+        NewDoc(f, f.MenuFattImmediata, "Holzwerk Alpin", {"KR100", "10", "NA", "2"}, {"LA01", "-", "-", "1"})
         Save(f)
         Assert.Equal("", Messages())
         Dim id As Integer = CInt(Db.Query("SELECT MAX(ID) FROM Fatture").Rows(0)(0))
@@ -273,30 +293,303 @@ Public Class FattureTests
         Picks.Enqueue("Holzwerk Alpin")
         Ui.Run(Sub() f.MenuRicevuta.PerformClick())
         Ui.Run(Sub()
-                   TypeCell(f.DataGridFattureDetail, 0, "ModID", "LA01")
-                   TypeCell(f.DataGridFattureDetail, 0, "Quantita", "3")
+                   TypeCell(f.DataGridFattureDetail, 0, "ModID", "KR100")
+                   TypeCell(f.DataGridFattureDetail, 0, "MisID", "12")
+                   TypeCell(f.DataGridFattureDetail, 0, "ColID", "NA")
+                   TypeCell(f.DataGridFattureDetail, 0, "Quantita", "4")
                    f.DataGridFattureDetail.CurrentCell = New DataGridCell(1, 0)
                End Sub)
         Save(f)
-        ' A receipt's prices hold the VAT (the price list's are net: the code warns): 3 x 40 = 120 is 100 plus 20 VAT.
+        ' A receipt's prices hold the VAT (the price list's are net: the code warns): 4 x 30 = 120 is 100 plus 20 VAT.
         Assert.Equal("FATRIC 1 100 I20 20 0  0", Saved(CInt(Db.Query("SELECT ID FROM Fatture").Rows(0)(0))))
         Assert.StartsWith("Achtung: 'Ricevuta-Quittung' arbeitet mit Preisen MwSt. inklusiv. Preisliste 'BASE'", Messages())
+    End Sub
+
+    ' A delivery note or an order ("Bolle"/"Ordini") of the customer with lines {ModID, MisID, ColID, Quantita, Prezzo, IvaID}.
+    Private Function AddSource(table As String, numero As Integer, customer As String, ParamArray lines()() As String) As Integer
+        If table = "Bolle" Then
+            Db.Exec("INSERT INTO Bolle (Data, Numero, CliID, MagID, FatturaID, CauPartiID, PagamentoID, AgenteID, VettoreID, Porto, PoolCliID, LayoutInsegna) VALUES (@p0, @p1, @p2, N'MAIN', 0, N'PRETRASP', N'30-60', N'-', N'-', N'-', 0, N'universal')", Date.Today.AddDays(-3), numero, Cli(customer))
+        Else
+            Db.Exec("INSERT INTO Ordini (Data, CliID, MagID, BollaID, PagamentoID, AgenteID, VettoreID, Porto, PoolCliID, LayoutInsegna) VALUES (@p0, @p1, N'MAIN', 0, N'30-60', N'-', N'-', N'-', 0, N'universal')", Date.Today.AddDays(-3), Cli(customer))
+        End If
+        Dim id As Integer = CInt(Db.Query("SELECT MAX(ID) FROM " & table).Rows(0)(0))
+        For Each l In lines
+            Db.Exec("INSERT INTO " & table & "Detail (" & If(table = "Bolle", "BollaID", "OrdineID") & ", ModID, MisID, ColID, Gruppo, DescMod, Quantita, Prezzo, Importo, Sconto, Provvigione, QEvaso, QPreparato, CodControl, IvaID) " &
+                    "VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, 0, 0, 0, 0, @p9, @p10)",
+                    id, l(0), l(1), l(2), If(l(0) = "LA01", "LATERNE", "KRIPPE"), If(l(0) = "LA01", "Laterne", "Hirte"), CDec(l(3)), CDec(l(4)), CDec(l(3)) * CDec(l(4)), If(l(1) = "-", ArtSolo, Art), l(5))
+        Next
+        Return id
+    End Function
+
+    ' 6. An invoice from two delivery notes (SelBolle): their lines, and the invoice written on the notes.
+    <Fact>
+    Public Sub InvoiceFromDeliveryNotesIsWrittenOnTheNotes()
+        Dim b1 As Integer = AddSource("Bolle", 11, "Holzwerk Alpin", {"KR100", "10", "NA", "2", "25", "I20"})
+        Dim b2 As Integer = AddSource("Bolle", 12, "Holzwerk Alpin", {"LA01", "-", "-", "1", "40", "E10"})
+        Dim f As FattureForm = Open()
+        Picks.Enqueue("Holzwerk Alpin")
+        OnOther = Function(d)
+                      Dim s As SelBolle = TryCast(d, SelBolle)
+                      If s Is Nothing Then Return False
+                      s.CheckSelezAll.Checked = True
+                      s.butRiporta.PerformClick()
+                      Return True
+                  End Function
+        Ui.Run(Sub() f.MenuFattDaBolla.PerformClick())
+        Assert.Equal(2, Ui.Run(Function() f.DsFatture1.FattureDetail.Rows.Count))
+        Save(f)
+        Dim id As Integer = CInt(Db.Query("SELECT ID FROM Fatture").Rows(0)(0))
+        Assert.Equal("FAT 1 50 I20 10 40 E10 0", Saved(id))
+        For Each b In {b1, b2}
+            Assert.Equal(id & " 1-" & Date.Today.Year, String.Join(" ", Db.Query("SELECT FatturaID, Fattura FROM Bolle WHERE ID = @p0", b).Rows(0).ItemArray))
+        Next
+        Assert.Equal("", Messages())
+    End Sub
+
+    ' 7. An invoice from an order (SelOrdiniOfferte): the order is marked done with the invoice.
+    <Fact>
+    Public Sub InvoiceFromAnOrderMarksTheOrder()
+        SetCfg("SelDocFattureDaOrdini", "1")
+        SetCfg("MagActive", "0")
+        Dim o As Integer = AddSource("Ordini", 0, "Holzwerk Alpin", {"KR100", "12", "NA", "1", "30", "I20"}, {"LA01", "-", "-", "2", "40", "I20"})
+        Dim f As FattureForm = Open()
+        Picks.Enqueue("Holzwerk Alpin")
+        OnOther = Function(d)
+                      Dim s As SelOrdiniOfferte = TryCast(d, SelOrdiniOfferte)
+                      If s Is Nothing Then Return False
+                      s.butRiporta.PerformClick()
+                      Return True
+                  End Function
+        Ui.Run(Sub() f.MenuFattDaOrdineOfferta.PerformClick())
+        Save(f)
+        Dim id As Integer = CInt(Db.Query("SELECT ID FROM Fatture").Rows(0)(0))
+        Assert.Equal("FAT 1 30 I20 6 80 E10 0", Saved(id))
+        Assert.Equal(id & " True", String.Join(" ", Db.Query("SELECT BollaID, Evaso FROM Ordini WHERE ID = @p0", o).Rows(0).ItemArray))
+        Assert.Equal("", Messages())
+    End Sub
+
+    ' Picks the article of the group's list whose sub-items are ModID and MisID, as a click on it.
+    Private Shared Sub PickArticle(f As FattureForm, gruppo As String, modID As String, misID As String)
+        Ui.Run(Sub()
+                   If CStr(f.ComboGruppo.SelectedValue) <> gruppo Then f.ComboGruppo.SelectedValue = gruppo
+                   f.butSelArtOK.PerformClick()
+               End Sub)
+        Assert.True(Ui.WaitFor(Function() f.butSelArtOK.Enabled))
+        Ui.Run(Sub() f.ListViewArt.Items.Cast(Of ListViewItem)().First(Function(i) i.SubItems(1).Text = modID AndAlso i.SubItems(2).Text = misID).Selected = True)
+    End Sub
+
+    ' 9. Lines from the article picker at the quantity of the keypad; the "universal" layout refuses
+    ' an article with sizes.
+    <Fact>
+    Public Sub ArticlePickerAddsLines()
+        Dim f As FattureForm = Open()
+        NewDoc(f, f.MenuFattImmediata, "Holzwerk Alpin")
+        PickArticle(f, "KRIPPE", "KR100", "10")
+        Assert.Equal("Dieser Artikel ist im Dokumentlayout ""universal"" nicht erlaubt!", Messages())
+        Ui.Run(Sub() f.BelvevikNumPad1.Result = "3")
+        PickArticle(f, "LATERNE", "LA01", "-")
+        Assert.Equal("LA01 3 40 120 E10", Ui.Run(Function() String.Join(",", f.DsFatture1.FattureDetail.Rows.Cast(Of DataRow)().Select(Function(r) r("ModID") & " " & Num(r("Quantita")) & " " & Num(r("Prezzo")) & " " & Num(r("Importo")) & " " & CStr(r("IvaID"))))))
+    End Sub
+
+    ' 10. Lines typed in the grid: the list price, the amount after a changed price, the totals; an
+    ' unknown code offers the articles starting with it.
+    <Fact>
+    Public Sub GridLinesTakeListPricesAndRecalculate()
+        Dim f As FattureForm = Open()
+        NewDoc(f, f.MenuFattImmediata, "Holzwerk Alpin", {"KR100", "12", "NA", "2"})
+        Assert.Equal("30 60", Ui.Run(Function() Num(f.DsFatture1.FattureDetail.Rows(0)("Prezzo")) & " " & Num(f.DsFatture1.FattureDetail.Rows(0)("Importo"))))
+        Ui.Run(Sub()
+                   TypeCell(f.DataGridFattureDetail, 0, "Prezzo", "28")
+                   f.DataGridFattureDetail.CurrentCell = New DataGridCell(1, 0)
+               End Sub)
+        Assert.Equal("56 56 11.2", Ui.Run(Function() Num(f.DsFatture1.FattureDetail.Rows(0)("Importo")) & " " & Num(f.DsFatture1.Fatture.Rows(0)("Imponibile1")) & " " & Num(f.DsFatture1.Fatture.Rows(0)("Iva1"))))
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        Ui.Run(Sub() TypeCell(f.DataGridFattureDetail, 1, "ModID", "KR"))
+        Assert.StartsWith("Kodex KR nicht vorhanden!", Messages())
+        Assert.Equal(2, Ui.Run(Function() f.ListViewArt.Items.Count))
+        Assert.Equal(1, Ui.Run(Function() f.DsFatture1.FattureDetail.Rows.Count))
+    End Sub
+
+    ' 11. Lines copied and pasted, a line moved down, a line imported from a delivery note (by column
+    ' position); saved.
+    <Fact>
+    Public Sub LinesAreCopiedMovedAndImported()
+        AddSource("Bolle", 11, "Holzwerk Alpin", {"KR100", "12", "NA", "1", "30", "I20"})
+        Dim f As FattureForm = Open()
+        NewDoc(f, f.MenuFattImmediata, "Holzwerk Alpin", {"KR100", "10", "NA", "2"}, {"LA01", "-", "-", "1"})
+        Ui.Run(Sub() f.DataGridFattureDetail.CurrentCell = New DataGridCell(0, 0))
+        Button(f, 7)
+        Button(f, 8)
+        Ui.Run(Sub()
+                   f.DataGridFattureDetail.CurrentCell = New DataGridCell(0, 0)
+                   f.DataGridFattureDetail.Select(0)
+               End Sub)
+        Button(f, 11)
+        OnOther = Function(d)
+                      If TypeOf d IsNot SelGenericDoc.SelGenericForm Then Return False
+                      Find(Of ComboBox)(d, "ComboTipo").SelectedIndex = 2
+                      Find(Of Button)(d, "butOk").PerformClick()
+                      Return True
+                  End Function
+        Button(f, 9)
+        Dim lines = Function() Ui.Run(Function() String.Join(",", f.DataViewDetail.Cast(Of DataRowView)().Select(Function(r) r("ModID") & "/" & r("MisID") & " " & Num(r("Importo")))))
+        Assert.Equal("LA01/- 40,KR100/10 50,KR100/10 50,LA01/- 40,KR100/12 30", lines())
+        Save(f)
+        ' Pasted lines take the header's VAT code (I20), also the lantern.
+        Assert.Equal("FAT 1 40 E10 0 170 I20 34", Saved(CInt(Db.Query("SELECT ID FROM Fatture").Rows(0)(0))))
+        Assert.Equal("", Messages())
+    End Sub
+
+    ' 12. Header edits: a customer discount re-prices the lines, a payment term splits the total into
+    ' instalments with due dates, the header VAT code "N…" goes on every line.
+    <Fact>
+    Public Sub HeaderEditsRepriceAndSplit()
+        SetCfg("ScontoActive", "1")
+        Dim f As FattureForm = Open()
+        NewDoc(f, f.MenuFattImmediata, "Krippenhaus Bayern", {"KR100", "10", "NA", "2"}, {"KR100", "12", "NA", "1"})
+        Ui.Run(Sub()
+                   f.txbSconto.Text = "10"
+                   Raise(f.txbSconto, "OnValidating", New System.ComponentModel.CancelEventArgs())
+                   f.ComboPagamID.SelectedValue = "30-60"
+                   f.ComboCodiceIva.SelectedValue = "N81"
+               End Sub)
+        Save(f)
+        Dim r As DataRow = Db.Query("SELECT * FROM Fatture").Rows(0)
+        Assert.Equal("72 N81 0 36 36 30-60", String.Join(" ", Num(r("Imponibile1")), r("IvaID1"), Num(r("Iva1")), Num(r("Scad1")), Num(r("Scad2")), r("PagamentoID")))
+        Assert.Equal(Date.Today.AddDays(60), CDate(r("ScadData2")).Date)
+        Assert.Equal("0.1 N81,0.1 N81", String.Join(",", Db.Query("SELECT Sconto, IvaID FROM FattureDetail").Rows.Cast(Of DataRow)().Select(Function(x) Num(x(0)) & " " & CStr(x(1)))))
+        Assert.Equal("", Messages())
+    End Sub
+
+    ' Waits for the file the PDFCreator job moves into place.
+    Private Shared Function WaitFile(file As String) As Boolean
+        Dim until As Date = Date.Now.AddSeconds(40)
+        Do While Not IO.File.Exists(file) AndAlso Date.Now < until
+            Threading.Thread.Sleep(250)
+        Loop
+        Return IO.File.Exists(file)
+    End Function
+
+    ' 13. A saved invoice opens the print window on itself; its PDF holds the lines and the total.
+    <Fact>
+    Public Sub SavedInvoiceIsPrintedToPdf()
+        SetCfg("FattNoPrtAfterSave", "0")
+        Dim root As String = PdfRoot()
+        OnOther = Function(d)
+                      Dim st = TryCast(d, FattureStampa)
+                      If st Is Nothing Then Return False
+                      If Not Seen.Contains(d) OrElse st.Tag IsNot Nothing Then Return True
+                      st.Tag = "PDF"
+                      st.BeginInvoke(Sub()
+                                         st.butPdfPdf.PerformClick()
+                                         st.Close()
+                                     End Sub)
+                      Return True
+                  End Function
+        Dim f As FattureForm = Open()
+        NewDoc(f, f.MenuFattImmediata, "Holzwerk Alpin", {"KR100", "10", "NA", "2"}, {"LA01", "-", "-", "1"})
+        Save(f)
+        Dim pdf As String = Path.Combine(root, "PDF_Rechnungen", "Rechnung_" & Date.Today.Year & "-" & Date.Today.Month & "-" & Date.Today.Day & "_#1_KN" & Cli("Holzwerk Alpin") & ".pdf")
+        Assert.True(WaitFile(pdf), Messages())
+        Dim t As String = PdfText(pdf)
+        Assert.Matches("KR100/10/NA +Hirte +2 +25[.,]00 +50[.,]00 EUR +I20", t)
+        Assert.Matches("LA01 +Laterne +1 +40[.,]00 +40[.,]00 EUR +E10", t)
+        Assert.Matches("100[.,]00 EUR", t)
+    End Sub
+
+    ' A picture folder of its own (PicturePath) with the folder of the issued XML files; gives that folder.
+    Private Function XmlFolder() As String
+        Dim pic As String = Path.Combine(Path.GetTempPath(), "FattureTests_" & Guid.NewGuid().ToString("N").Substring(0, 8))
+        SetCfg("PicturePath", pic)
+        Dim dir As String = Path.Combine(pic, "XmlFiles" & Config.Config.GetDittaKeyNbr(), "FattureEle_Emesse")
+        Directory.CreateDirectory(dir)
+        Return dir
+    End Function
+
+    ' 14. Deleting: an invoice whose e-invoice the SDI accepted is refused; another one goes with its
+    ' lines and ledger row.
+    <Fact>
+    Public Sub AcceptedEInvoiceIsNotDeleted()
+        Dim xml As String = XmlFolder()
+        Dim accepted As Integer = AddInvoice("FAT", 1, Date.Today.AddDays(-1), "Holzwerk Alpin", {"KR100", "10", "NA", "1", "25", "I20"})
+        Db.Exec("UPDATE Fatture SET FE_XmlNome = N'IT01234567890_00001.xml', FE_trasmesso = 1, FE_Esito = N'IT01234567890_00001_RC_001.xml' WHERE ID = @p0", accepted)
+        File.WriteAllText(Path.Combine(xml, "IT01234567890_00001.xml"), "<FatturaElettronica/>")
+        Dim other As Integer = AddInvoice("FAT", 2, Date.Today, "Holzwerk Alpin", {"LA01", "-", "-", "1", "40", "E10"})
+        Dim f As FattureForm = Open()
+        For Each n In {1, 2}
+            Ui.Answers.Enqueue(DialogResult.Yes)
+            Ui.Run(Sub() f.MenuEdit.PerformClick())
+            Ui.Run(Sub() f.BindingContext(f.DataViewFatture).Position = f.DataViewFatture.Cast(Of DataRowView)().ToList().FindIndex(Function(r) CInt(r("Numero")) = n))
+            Button(f, 2)
+        Next
+        Assert.Contains("kann sie nicht mehr gelöscht werden", Messages())
+        Assert.Equal(1, Db.Query("SELECT * FROM Fatture WHERE ID = @p0", accepted).Rows.Count)
+        Assert.Equal(0, Db.Query("SELECT * FROM Fatture WHERE ID = @p0", other).Rows.Count)
+        Assert.Equal(0, Db.Query("SELECT * FROM FattureDetail WHERE FatturaID = @p0", other).Rows.Count)
+        Assert.Equal(0, Db.Query("SELECT * FROM PartiCli WHERE DocID = @p0", other).Rows.Count)
+    End Sub
+
+    ' A billing plan of the customer with lines {ModID, Quantita, Prezzo, Importo} and its billing order for the day.
+    Private Sub AddPlan(customer As String, contratto As String, day As Date, ParamArray lines()() As String)
+        Db.Exec("INSERT INTO PianoFatturazione (CliID, ContrattoID, DataInizio, Periodicita, isAttivo, isRID, GiorniNotifica) VALUES (@p0, @p1, @p2, @p3, 1, 0, 5)",
+                Cli(customer), contratto, day.AddYears(-1), day.ToString("ddMM"))
+        For Each l In lines
+            Db.Exec("INSERT INTO PianoFattDetail (CliID, ContrattoID, ModID, Quantita, Prezzo, Importo) VALUES (@p0, @p1, @p2, @p3, @p4, @p5)", Cli(customer), contratto, l(0), CSng(l(1)), CDec(l(2)), CDec(l(3)))
+        Next
+        Db.Exec("INSERT INTO FattureAuto (DataEsecuzione, CliID, ContrattoID, Periodicita, Selezionato) VALUES (@p0, @p1, @p2, @p3, 1)", day.Date, Cli(customer), contratto, day.ToString("ddMM"))
+    End Sub
+
+    ' 15. Direct invoicing of the day's billing orders (the invoice window run as the automatic
+    ' invoicing runs it): the invoice from the plan's lines, the order marked with it, its PDF.
+    <Fact>
+    Public Sub BillingOrderIsInvoicedDirectly()
+        Dim root As String = PdfRoot()
+        AddPlan("Holzwerk Alpin", "W-1", Date.Today, {"KR100", "2", "25", "50"}, {"LA01", "1", "40", "40"})
+        Db.Exec("INSERT INTO Control (VarName, VarValue) VALUES (N'BoolAutoFattCreaPdf', N'True')")
+        Dim f As FattureForm = Ui.Run(Function() New FattureForm With {.isFattDiretta = True, .isFattDirettaTestOk = True, .FattDirettaDataEsecuzione = Date.Today})
+        Ui.Run(Sub() f.ShowDialog())
+        Assert.Empty(f.msgBloccoFattDiretta)
+        Dim id As Integer = CInt(Db.Query("SELECT ID FROM Fatture").Rows(0)(0))
+        Assert.Equal("FAT 1 50 I20 10 40 E10 0", Saved(id))
+        Assert.Equal(id & " 1 False", String.Join(" ", Db.Query("SELECT FatturaID, FatturaNumero, Selezionato FROM FattureAuto").Rows(0).ItemArray))
+        Assert.True(WaitFile(Path.Combine(root, "PDF_Rechnungen", "Rechnung_" & Date.Today.Year & "-" & Date.Today.Month & "-" & Date.Today.Day & "_#1_KN" & Cli("Holzwerk Alpin") & ".pdf")), String.Join(vbLf, f.msgAvvisoFattDiretta))
+    End Sub
+
+    ' Opens the invoice list's context menu on the invoice with the number and clicks the item.
+    Private Shared Sub ListMenu(f As FattureForm, numero As Integer, item As String)
+        Ui.Run(Sub() f.MenuEdit.PerformClick())
+        Ui.Run(Sub()
+                   f.BindingContext(f.DataViewFatture).Position = f.DataViewFatture.Cast(Of DataRowView)().ToList().FindIndex(Function(r) CInt(r("Numero")) = numero)
+                   GetType(ContextMenu).GetMethod("OnPopup", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.ContextMenuFatture, {EventArgs.Empty})
+                   f.ContextMenuFatture.MenuItems.Cast(Of MenuItem)().First(Function(m) m.Text = item).PerformClick()
+               End Sub)
+    End Sub
+
+    ' 16. "Etikettendruck" from the list: the label window with one label per piece of the invoice's lines.
+    <Fact>
+    Public Sub LabelsOfAnInvoice()
+        AddInvoice("FAT", 4, Date.Today, "Holzwerk Alpin", {"KR100", "10", "NA", "2", "25", "I20"}, {"LA01", "-", "-", "1", "40", "E10"})
+        Dim labels As String = Nothing
+        OnOther = Function(d)
+                      If TypeOf d IsNot StampaEtichette.StampaEtiForm Then Return False
+                      labels = String.Join(",", Find(Of DataGridView)(d, "GridEtichette").Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells("ModID").Value & " " & r.Cells("Anzahl").Value))
+                      d.Close()
+                      Return True
+                  End Function
+        Dim f As FattureForm = Open()
+        ListMenu(f, 4, "Etikettendruck")
+        Assert.Equal("KR100 2,LA01 1", labels)
     End Sub
 
     ' 8. A pro-forma turned into an invoice from the list's context menu takes the next invoice number;
     ' with no invoice before it, its date stays a real date.
     <Fact>
     Public Sub ProformaBecomesTheNextInvoice()
-        Dim pro As Integer = AddInvoice("FATPRO", 1, Date.Today.AddDays(-2), "Holzwerk Alpin", {"LA01", "-", "-", "1", "40", "I20"})
+        Dim pro As Integer = AddInvoice("FATPRO", 7, Date.Today.AddDays(-2), "Holzwerk Alpin", {"LA01", "-", "-", "1", "40", "I20"})
         AddInvoice("FAT", 1, Date.Today.AddDays(-1), "Krippenhaus Bayern", {"KR100", "10", "NA", "1", "25", "N41"})
         Db.Exec("INSERT INTO Control (VarName, VarValue) VALUES (@p0, N'1')", "Int32ProgFAT" & Date.Today.Year)
         Dim f As FattureForm = Open()
-        Ui.Run(Sub() f.MenuEdit.PerformClick())
-        Ui.Run(Sub() f.BindingContext(f.DataViewFatture).Position = f.DataViewFatture.Cast(Of DataRowView)().ToList().FindIndex(Function(r) CStr(r("CauPartiID")) = "FATPRO"))
-        Ui.Run(Sub()
-                   GetType(Menu).Assembly.GetType("System.Windows.Forms.ContextMenu").GetMethod("OnPopup", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.ContextMenuFatture, {EventArgs.Empty})
-                   f.ContextMenuFatture.MenuItems.Cast(Of MenuItem)().First(Function(m) m.Text = "Proformarechnung fakturieren").PerformClick()
-               End Sub)
+        ListMenu(f, 7, "Proformarechnung fakturieren")
         Save(f)
         Assert.Equal("FAT 2 40 I20 8 0  0", Saved(pro))
         Dim d As Date = CDate(Db.Query("SELECT Data FROM Fatture WHERE ID = @p0", pro).Rows(0)(0))

@@ -27,6 +27,7 @@ Public Class IxriLinTests
         Db.Exec("INSERT INTO TabListePrezzi (ID, RealeCalcolo) VALUES (@p0, 0)", "CALC")
         Db.Exec("INSERT INTO TabColori (ID, DescIta, DescDeu) VALUES (@p0, @p1, @p2)", "1", "Naturale", "Natur")
         Db.Exec("INSERT INTO TabArtGruppi (ID, GrupIta, GrupDeu) VALUES (@p0, @p1, @p2)", "FIG", "Figure", "Krippenfiguren")
+        Db.Exec("INSERT INTO TabArtGruppi (ID, GrupIta, GrupDeu) VALUES (@p0, @p1, @p2)", "ZUB", "Accessori", "Zubehör")
         Db.Exec("INSERT INTO TabMisure (ID, DescIta, DescDeu, DescEng) VALUES (@p0, @p1, @p1, @p2)", "10", "10 cm", "4""")
         SyncLock Ui.Messages
             Ui.Messages.Clear()
@@ -48,7 +49,9 @@ Public Class IxriLinTests
 
     ''' <summary>Clicks a toolbar button of the import window (by its index, as the window dispatches it).</summary>
     Private Shared Sub Tool(f As BvImportForm, index As Integer)
+        DialogErrors.Clear()
         Ui.Run(Sub() GetType(ToolBar).GetMethod("OnButtonClick", Flags).Invoke(f.ToolBar1, {New ToolBarButtonClickEventArgs(f.ToolBar1.Buttons(index))}))
+        Assert.Empty(DialogErrors)
     End Sub
 
     ''' <summary>
@@ -58,21 +61,31 @@ Public Class IxriLinTests
     Private Shared Sub Answer(file As String, Optional onForm As Action(Of Form) = Nothing)
         Dim seen As New HashSet(Of Form)
         Ui.OnDialog = Sub(d)
-                          If Not seen.Add(d) Then Return
+                          ' A window that opened another modal one (a file dialog in its Load, a message) waits for it.
+                          Dim open As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
+                          If open.Skip(open.IndexOf(d) + 1).Any(Function(o) o.Modal AndAlso Not o.IsDisposed) OrElse Not seen.Add(d) Then Return
                           d.BeginInvoke(New MethodInvoker(
                               Sub()
-                                  If d.GetType().Name = "DialogForm" Then
-                                      Dim dlg As Object = d.GetType().GetField("owner", Flags).GetValue(d)
-                                      CType(GetType(FileDialog).GetField("fileNameComboBox", Flags).GetValue(dlg), ComboBox).Text = file
-                                      GetType(FileDialog).GetMethod("OnClickOpenSaveButton", Flags).Invoke(dlg, {Nothing, EventArgs.Empty})
-                                  ElseIf onForm IsNot Nothing Then
-                                      onForm(d)
-                                  Else
+                                  Try
+                                      If d.GetType().Name = "DialogForm" Then
+                                          Dim dlg As Object = d.GetType().GetField("owner", Flags).GetValue(d)
+                                          CType(GetType(FileDialog).GetField("fileNameComboBox", Flags).GetValue(dlg), ComboBox).Text = file
+                                          GetType(FileDialog).GetMethod("OnClickOpenSaveButton", Flags).Invoke(dlg, {Nothing, EventArgs.Empty})
+                                      ElseIf onForm IsNot Nothing Then
+                                          onForm(d)
+                                      Else
+                                          d.Close()
+                                      End If
+                                  Catch ex As Exception
+                                      DialogErrors.Add(d.GetType().Name & ": " & ex.ToString())
                                       d.Close()
-                                  End If
+                                  End Try
                               End Sub))
                       End Sub
     End Sub
+
+    ''' <summary>What went wrong while answering a dialog (the dialog is then closed).</summary>
+    Private Shared ReadOnly DialogErrors As New List(Of String)
 
     Private Shared Function Msgs() As String()
         SyncLock Ui.Messages
@@ -126,7 +139,6 @@ Public Class IxriLinTests
     <Fact>
     Public Sub ImportWindowOpensWithItsLists()
         Seed()
-        Db.Exec("INSERT INTO TabArtGruppi (ID, GrupIta, GrupDeu) VALUES (@p0, @p1, @p2)", "KRIPPE", "Presepi", "Krippen")
         Dim f As BvImportForm = Open()
         Try
             Assert.Equal({"Eigenwerk", "Holzwerk Alpin"}, Ui.Run(Function() f.ComboFornitore.Items.Cast(Of DataRowView)().Select(Function(r) CStr(r("RagioneSoc"))).ToArray()))

@@ -39,7 +39,26 @@ Public Class OrdiniExplore
                       End Sub
         Dim f As Ordini.OrdiniForm = CType(Ui.OpenEntryForm("Ordini.OrdiniForm"), Ordini.OrdiniForm)
         Try
+            Ui.Run(Sub()
+                       Dim fldL = GetType(DataView).GetField("_onListChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                       Dim cur = CType(fldL.GetValue(f.DataViewOrdini), [Delegate])
+                       Dim wrapped As System.ComponentModel.ListChangedEventHandler =
+                           Sub(s2, e2)
+                               Dim rowsF = CType(GetType(DataGrid).GetField("rows", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f.DataGridOrdini), Array)
+                               log.Add("DV " & e2.ListChangedType.ToString & " " & e2.NewIndex & " pos=" & f.BindingContext(f.DataViewOrdini).Position & " rows=" & If(rowsF Is Nothing, -1, rowsF.Length) & " cur=" & f.DataGridOrdini.CurrentCell.ToString & " enabled=" & f.DataGridOrdini.Enabled & " visible=" & f.DataGridOrdini.Visible)
+                               For Each h In cur.GetInvocationList()
+                                   Try
+                                       h.DynamicInvoke(s2, e2)
+                                   Catch ex As Exception
+                                       log.Add("  handler " & h.Method.Name & " threw " & ex.InnerException.Message & vbLf & String.Join(vbLf, ex.InnerException.StackTrace.Split(vbLf).Take(30)))
+                                   End Try
+                               Next
+                               log.Add("  -> pos=" & f.BindingContext(f.DataViewOrdini).Position)
+                           End Sub
+                       fldL.SetValue(f.DataViewOrdini, wrapped)
+                   End Sub)
             Ui.Run(Sub() f.MenuOrdineDaWebshop.PerformClick())
+            log.Add("pos " & Ui.Run(Function() f.BindingContext(f.DataViewOrdini).Position) & " count " & Ui.Run(Function() f.BindingContext(f.DataViewOrdini).Count) & " filter " & Ui.Run(Function() f.DataViewOrdini.RowFilter))
             log.Add("orders " & Ui.Run(Function() f.DsOrdini1.Ordini.Count) & " lines " & Ui.Run(Function() f.DataViewOrdiniDetail.Count) & " testo " & Ui.Run(Function() f.txbTestoDoc.Text) & " total " & Ui.Run(Function() f.labTotaleOrdine.Text))
             Ui.Run(Sub() Press(f.ToolBar1, 0))
             Ui.WaitFor(Function() False, 2)

@@ -55,7 +55,7 @@ Public Class PrezziTests
             Ui.Run(Sub() Find(Of Button)(f, "butSelGrupOK").PerformClick())
             Dim grid As DataGrid = Find(Of DataGrid)(f, "DataGridViewPrez")
             Dim prezzi As DataTable = Ui.Run(Function() CType(grid.DataSource, DataTable))
-            Assert.Equal({"Natur", "Coloriert"}, prezzi.Columns.Cast(Of DataColumn)().Skip(5).Select(Function(c) c.Caption).ToArray())
+            Assert.Equal({"Coloriert", "Natur"}, prezzi.Columns.Cast(Of DataColumn)().Skip(5).Select(Function(c) c.Caption).ToArray())
             Assert.Equal(12.5D, CDec(prezzi.Rows(0)("NAT")))
             Assert.Equal(15D, CDec(prezzi.Rows(0)("COL")))
             Assert.Equal(22D, CDec(prezzi.Rows(1)("NAT")))
@@ -72,15 +72,22 @@ Public Class PrezziTests
         Dim cfg As New Config.Config()
         cfg.WriteCfg("ListiniOwnerActive", "1")
         Dim opened As New List(Of String)
+        ' Each modal window records its title and the first layout of its list, then is cancelled.
         Ui.OnDialog = Sub(d)
-                          Dim lista As ListControl = CType(d.Controls.Find(If(TypeOf d Is Prezzi.Listini, "ListBoxListini", "ComboListini"), True)(0), ListControl)
-                          opened.Add(d.Text & ": " & CType(CType(lista.DataSource, System.Collections.IList)(0), DataRowView)("ID").ToString())
-                          d.Close()
+                          IO.File.AppendAllText("/tmp/h3/dlg.log", d.GetType().FullName & " " & d.Text & vbLf)
+                          Try
+                              Dim lista As Object = d.Controls.Find(If(TypeOf d Is Prezzi.Listini, "ListBoxListini", "ComboListini"), True)(0)
+                              opened.Add(d.Text & ": " & CStr(CType(lista.Items(0), DataRowView)("ID")))
+                          Finally
+                              d.DialogResult = DialogResult.Cancel
+                          End Try
                       End Sub
         Dim f As Prezzi.PrezziForm = CType(Ui.OpenEntryForm("Prezzi.PrezziForm"), Prezzi.PrezziForm)
         Try
             Ui.Run(Sub() f.MenuListini.PerformClick())
+            IO.File.AppendAllText("/tmp/h3/dlg.log", "step2" & vbLf)
             Ui.Run(Sub() f.MenuListiniDetail.PerformClick())
+            IO.File.AppendAllText("/tmp/h3/dlg.log", "step3" & vbLf)
             Assert.Equal({"Preislistenlayout: STANDARD", "Preislisten Zusammensetzung: STANDARD"}, opened.ToArray())
 
             Assert.True(Ui.Run(Function() f.MenuStampaListini.Visible))

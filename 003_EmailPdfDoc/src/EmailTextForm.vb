@@ -257,7 +257,11 @@ Public Class EmailTextForm
 
         TabCauPartiTableAdapter.Fill(DsEmail1.TabCauParti)
 
+        ' Mono's grid follows the list position before it shows the filled rows, lands on its new-row
+        ' line and starts an empty row (CauPartiID null); without that line during the fill it starts none.
+        DataGridVEmailText.AllowUserToAddRows = False
         EmailTextTableAdapter.Fill(DsEmail1.EmailText)
+        DataGridVEmailText.AllowUserToAddRows = True
 
         ' An empty PDF root marks IsControlDataEmpty, and My Documents is only proposed; it is
         ' stored when settings are saved.
@@ -623,7 +627,10 @@ Public Class EmailTextForm
 
         ' A new row is added to the table only after it is filled.
         If row.RowState = DataRowState.Detached Then
+            ' As in LoadData: without the new-row line while the row goes in, Mono's grid starts no empty row.
+            DataGridVEmailText.AllowUserToAddRows = False
             DsEmail1.EmailText.Rows.Add(row)
+            DataGridVEmailText.AllowUserToAddRows = True
         End If
         If CliForInfo(1) <> "" Then
             Dim currRow As Integer = 1
@@ -638,7 +645,8 @@ Public Class EmailTextForm
                     currRow = 5
             End Select
             SetupControlsEnableState()
-            DataGridVEmailText.CurrentCell = DataGridVEmailText(currRow, DataGridVEmailText.CurrentCell.RowIndex)
+            ' The list position is the row: Mono's grid has no current cell when the list was empty.
+            DataGridVEmailText.CurrentCell = DataGridVEmailText(currRow, EmailTextBindingSource.Position)
         End If
 
     End Sub

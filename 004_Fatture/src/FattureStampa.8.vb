@@ -473,9 +473,8 @@ Partial Public Class FattureStampa
 
             ' In base all'attributo rigo per controllo possono essere omessi i campi
             Dim sSep As String = "/"
-            ' A row that is not a text code hides the code, quantity, price, discount, amount and
-            ' VAT.
-            Dim EscludiCodice As Boolean = Not DirectCast(CurRow("rigo"), CodControl).CodTesto
+            ' A text row hides the code, quantity, price, discount, amount and VAT.
+            Dim EscludiCodice As Boolean = DirectCast(CurRow("rigo"), CodControl).CodTesto
             Dim EscludiCancArt As Boolean = DirectCast(CurRow("rigo"), CodControl).CancArticolo
             Dim EscludiQuantita As Boolean = DirectCast(CurRow("rigo"), CodControl).CodNoQtyPrezzo
             Dim EscludiPrezzo As Boolean = DirectCast(CurRow("rigo"), CodControl).CodNoPrezzo

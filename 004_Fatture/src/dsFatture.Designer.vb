@@ -262,7 +262,8 @@ Partial Public Class dsFatture
     End Class
 
     ' The columns of a document line (invoice, delivery note, order and offer lines).
-    Private Const LineCols As String = "ModID, MisID, ColID, Gruppo, DescMod, DescMis, DescCol, DescUnica, Quantita:f, Prezzo:m, Importo:m, Note, Sconto:m, Provvigione:m, CodControl"
+    ' The order counts: the lines imported from other documents are copied by position, 2 to 15 (CodControl).
+    Private Const LineCols As String = "ModID, MisID, ColID, Gruppo, DescMod, DescMis, DescCol, Quantita:f, Prezzo:m, Importo:m, Note, Sconto:m, Provvigione:m, CodControl, DescUnica"
     ' The header columns delivery notes, orders and offers share.
     Private Const DocCols As String = "ID:i, Data:d, Numero:i, CliID:i, MagID, ConsegnaData:d, ConsegnaNote, OperatoreID, PagamentoID, AgenteID, CausaleTraspID, VettoreID, Porto, Colli, Peso, " &
         "SpedNome, SpedInd, SpedLoc, SpedCap, SpedProv, SpedNaz, SpedTel, SpedEmail, Preparato:b, Evaso:b, PoolCliID:i, TestoDoc, LayoutInsegna"
