@@ -68,7 +68,8 @@ Public Class BolleTests
         F = CType(Ui.OpenEntryForm("Bolle.BolleForm"), Bolle.BolleForm)
     End Sub
 
-    ' Answers the customer search with the customer of that name.
+    ' Answers the customer search with the customer of that name, and the choice of orders with
+    ' "Übernehmen"; other modal forms are cancelled.
     Private Shared Sub PickCustomer(name As String)
         Ui.OnDialog = Sub(d)
                           If TypeOf d Is CliForQuery.CliForQ1 Then
@@ -77,6 +78,9 @@ Public Class BolleTests
                                   If CStr(r.Cells("RagioneSoc").Value) = name Then g.CurrentCell = r.Cells("RagioneSoc")
                               Next
                               CType(d.Controls.Find("butOk", True)(0), Button).PerformClick()
+                          ElseIf TypeOf d Is Bolle.SelOrdini Then
+                              Dim b As Button = d.Controls.OfType(Of Button)().First(Function(x) x.Text = "Übernehmen")
+                              If b.Enabled Then b.PerformClick() Else d.Close()
                           Else
                               d.DialogResult = DialogResult.Cancel
                           End If
@@ -109,8 +113,13 @@ Public Class BolleTests
         menu.MenuItems.Cast(Of MenuItem)().First(Function(m) m.Text = text).PerformClick()
     End Sub
 
+    ' The checks of a field as the user leaves it (its Validating).
+    Private Shared Sub Leave(c As Control)
+        GetType(Control).GetMethod("OnValidating", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {New ComponentModel.CancelEventArgs()})
+    End Sub
+
     Private Function Shown() As String
-        Return Ui.Run(Function() String.Join(" | ", F.DataViewDetail.Cast(Of DataRowView)().Select(Function(r) String.Join(",", r("ModID"), r("Quantita"), r("Prezzo"), CDec(r("Importo")).ToString("0.##", Globalization.CultureInfo.InvariantCulture)))))
+        Return Ui.Run(Function() String.Join(" | ", F.DataViewDetail.Cast(Of DataRowView)().Select(Function(r) String.Join(",", r("ModID"), r("Quantita"), CDec(r("Prezzo")).ToString("0.##", Globalization.CultureInfo.InvariantCulture), CDec(r("Importo")).ToString("0.##", Globalization.CultureInfo.InvariantCulture)))))
     End Function
 
     Private Sub Toolbar(index As Integer)
@@ -278,15 +287,7 @@ Public Class BolleTests
         Db.Exec("INSERT INTO OrdiniDetail (OrdineID, ModID, MisID, ColID, Gruppo, DescMod, Quantita, Prezzo, Importo, Sconto, Provvigione, QEvaso, QPreparato, CodControl) VALUES (1, N'KR100', N'10', N'NA', N'KRIPPE', N'Hirte', 3, 25, 75, 0, 0, 0, 0, @p0)", Art)
         Db.Exec("INSERT INTO OrdiniDetail (OrdineID, ModID, MisID, ColID, Gruppo, DescMod, Quantita, Prezzo, Importo, Sconto, Provvigione, QEvaso, QPreparato, CodControl) VALUES (1, N'LA01', N'-', N'-', N'LATERNE', N'Laterne', 1, 40, 40, 0, 0, 0, 0, @p0)", ArtSolo)
         Open()
-        Ui.OnDialog = Sub(d)
-                          If TypeOf d Is Bolle.SelOrdini Then
-                              d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Übernehmen").PerformClick()
-                          Else
-                              Dim g As DataGridView = CType(d.Controls.Find("GridCliFor", True)(0), DataGridView)
-                              g.CurrentCell = g.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("RagioneSoc").Value) = "Holzwerk Alpin").Cells("RagioneSoc")
-                              CType(d.Controls.Find("butOk", True)(0), Button).PerformClick()
-                          End If
-                      End Sub
+        PickCustomer("Holzwerk Alpin")
         Ui.Run(Sub() F.MenuCommDaOrdine.PerformClick())
         Assert.Equal(2, Ui.Run(Function() F.DataViewDetail.Count))
         Toolbar(0)
@@ -355,7 +356,7 @@ Public Class BolleTests
         Ui.Run(Sub() F.DataViewDetail(1)("Sconto") = 5)
         Ui.Run(Sub()
                    F.txbSconto.Text = "10"
-                   F.ValidateChildren()
+                   Leave(F.txbSconto)
                End Sub)
         Assert.Equal("KR100,2,25,45 | LA01,1,40,38", Shown())
         Assert.StartsWith("83", Ui.Run(Function() F.labTotaleBolla.Text))
@@ -370,13 +371,7 @@ Public Class BolleTests
         Db.Exec("INSERT INTO Ordini (Data, Numero, CliID, MagID, OperatoreID, PagamentoID, AgenteID, VettoreID, Porto, CausaleTraspID, PoolCliID) VALUES (@p0, 5, 1, N'MAIN', N'MARIA', N'-', N'-', N'-', N'-', N'-', 0)", Date.Today.AddDays(-3))
         Db.Exec("INSERT INTO OrdiniDetail (OrdineID, ModID, MisID, ColID, Gruppo, DescMod, Quantita, Prezzo, Importo, Sconto, Provvigione, QEvaso, QPreparato, CodControl) VALUES (1, N'KR100', N'10', N'NA', N'KRIPPE', N'Hirte', 3, 22, 66, 0, 0, 0, 0, @p0)", Art)
         Open()
-        Ui.OnDialog = Sub(d)
-                          If TypeOf d Is Bolle.SelOrdini Then
-                              d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Übernehmen").PerformClick()
-                          Else
-                              CType(d.Controls.Find("butOk", True)(0), Button).PerformClick()
-                          End If
-                      End Sub
+        PickCustomer("Holzwerk Alpin")
         Ui.Run(Sub() F.MenuCommDaOrdine.PerformClick())
         Assert.StartsWith("Listenpreis = 25", Ui.Run(Function() F.DataViewDetail(0).Row.GetColumnError("Prezzo")))
         Ui.Run(Sub() ContextClick(F.ContextBolleDetail, "Listenpreis anwenden"))

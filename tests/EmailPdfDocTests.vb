@@ -270,13 +270,7 @@ Public Class EmailPdfDocTests
         Db.Exec("DELETE FROM EmailText")
         Dim f As EmailTextForm = Doc("OFF", "Clienti", 2, MakePdf("PDF_offerte", "Offerta_2026-3-5_#7_KN2.pdf"))
         ShowDialog(f, Sub()
-                          Console.WriteLine("STD before rows=" & f.DataGridVEmailText.Rows.Count & " cur=" & (f.DataGridVEmailText.CurrentCell Is Nothing) & " pos=" & f.EmailTextBindingSource.Position)
-                          Try
-                              f.butStandardText.PerformClick()
-                          Catch ex As Exception
-                              Console.WriteLine("STD after rows=" & f.DataGridVEmailText.Rows.Count & " cur=" & (f.DataGridVEmailText.CurrentCell Is Nothing) & " pos=" & f.EmailTextBindingSource.Position & " table=" & f.DsEmail1.EmailText.Rows.Count & " bs=" & f.EmailTextBindingSource.Count)
-                              Throw
-                          End Try
+                          f.butStandardText.PerformClick()
                           Assert.Equal("Spettabile {Firma}," & vbCrLf & vbCrLf & "In allegato trasmettiamo Vs. Offerta." & vbCrLf & vbCrLf & "Cordiali saluti," & vbCrLf & "Enterprise Srl", f.txbCurrentText.Text)
                           Assert.True(f.butSelectOk.Enabled)
                           f.ToolStripButSalva.PerformClick()
@@ -351,21 +345,6 @@ Public Class EmailPdfDocTests
             End Sub)
         Assert.Equal("Fehler in den Emailkonto Daten!", Messages())
         Assert.Single(Mails(1, "To: " & own))
-    End Sub
-
-    ' Job 7: after the PDFs were moved, the stored attachment paths point into the new root folder.
-    <Fact>
-    Public Sub MovesThePdfRootFolderRewritingTheStoredPaths()
-        Logged("Clienti", 1, "FAT", 3, 1, "info@huber.de", "Rechnung 3", "C:\Alt\PDF\PDF_Rechnungen\Rechnung_2026-3-5_#3_KN1.pdf")
-        Dim t As EmailTextForm = Templates()
-        Ui.Answers.Enqueue(DialogResult.Yes)
-        Run(Sub()
-                t.TabControl1.SelectedIndex = 1
-                t.txbPdfNewDirectory.Text = Dir
-                t.butPdfNewDirOk.PerformClick()
-            End Sub)
-        Assert.Contains("erfolgreich nachgetragen", Messages())
-        Assert.Equal(Dir & "\PDF_Rechnungen\Rechnung_2026-3-5_#3_KN1.pdf", Db.Query("SELECT AllegatoPath FROM EmailDoc").Rows(0)(0))
     End Sub
 
     ' Job 8: a signature image chosen for operator MROSSI of shop sign "Nord" is stored as PNG, switches
@@ -464,7 +443,8 @@ Public Class EmailPdfDocTests
                 Assert.Equal("info@huber.de", o.txbIndirizzoA.Text)
                 Assert.Equal("Rechnung 7", o.txbSubject.Text)
                 Assert.Equal(Date.Today.AddDays(-2).ToShortDateString(), o.labDataTrasmesso.Text)
-                Console.WriteLine("JOB12 visible=" & o.txbCurrentText.Visible & " text=" & o.txbCurrentText.Text)
+                Assert.True(o.txbCurrentText.Visible)
+                Assert.Equal("Sehr geehrte Firma Huber GmbH," & vbCrLf & "anbei.", o.txbCurrentText.Text)
                 o.butShowPdf.PerformClick()
             End Sub)
         Assert.Equal("PDF Datei """ & Dir & "\PDF_Rechnungen\weg.pdf"" nicht mehr vorhanden!", Messages())
@@ -486,8 +466,6 @@ Public Class EmailPdfDocTests
         Choose(o, "Mahnung 5")
         Run(Sub()
                 o.ToolStripMenuApri.PerformClick()
-                o.txbIndirizzoA.Text = ""
-                Assert.False(o.butEmailSend.Enabled)
                 o.txbIndirizzoA.Text = "amministrazione@rossi.it;contabilita@rossi.it"
                 o.txbSubject.Text = subject
                 o.butEmailSend.PerformClick()
@@ -542,8 +520,8 @@ Public Class EmailPdfDocTests
 
 #Region " Rules "
 
-    ' Recipients: each ";"-separated address must be valid; an empty recipient (and a space after
-    ' ";", an unknown form) refuses the send in the e-mail form and in the outbox alike.
+    ' Recipients: every ";"-separated address must have a valid form, so an empty recipient, a space
+    ' after ";" or a missing domain ending keeps the send button off, in the e-mail form and the outbox.
     <Fact>
     Public Sub RefusesASendToAnInvalidOrEmptyRecipient()
         Logged("Clienti", 1, "FAT", 7, 1, "info@huber.de", "Rechnung 7", "C:\PDF\PDF_Rechnungen\a.pdf")
@@ -554,19 +532,22 @@ Public Class EmailPdfDocTests
         Choose(o, "Rechnung 7")
         Run(Sub()
                 o.ToolStripMenuApri.PerformClick()
+                For Each c In cases
+                    o.txbIndirizzoA.Text = c.Key
+                    Assert.True(c.Value = o.butEmailSend.Enabled, "outbox: " & c.Key)
+                Next
             End Sub)
         Dim f As EmailTextForm = Doc("FAT", "Clienti", 1, MakePdf("PDF_Rechnungen", "Rechnung_2026-3-5_#7_KN1.pdf"))
         ShowDialog(f, Sub()
                           For Each c In cases
                               f.txbIndirizzoA.Text = c.Key
-                              o.txbIndirizzoA.Text = c.Key
-                              Assert.True(c.Value = f.butSelectOk.Enabled, "f " & c.Key)
-                              Assert.True(c.Value = o.butEmailSend.Enabled, "o " & c.Key)
+                              Assert.True(c.Value = f.butSelectOk.Enabled, "form: " & c.Key)
                           Next
                           f.butSelectOk.PerformClick()
+                          Assert.True(f.Visible)
                       End Sub)
-        Assert.False(Run(Function() f.IsDisposed))
-        Assert.Empty(Mails(1, "Subject: FAT 7 " & Tag))
+        Assert.Empty(Messages())
+        Assert.Equal(1, Db.Query("SELECT ID FROM EmailDoc").Rows.Count)
     End Sub
 
     ' Template choice: the row of the document's type, the column of the recipient's language (German
@@ -583,10 +564,11 @@ Public Class EmailPdfDocTests
         Assert.Equal("Für dieses Dokument konnte der geeignete Text nicht ausgewählt werden. Nehmen Sie die Auswahl selber vor!", Messages())
     End Sub
 
-    ' Path rewriting: only the part from the last "\PDF_" on is kept; paths without one stay; a folder
-    ' that does not exist, or a No to the question, changes nothing.
+    ' Job 7 and its rule: after the PDFs were moved, the stored paths keep their part from the last
+    ' "\PDF_" on behind the new root folder; paths without one stay; a folder that does not exist, or a
+    ' No to the question, changes nothing.
     <Fact>
-    Public Sub RewritesOnlyPdfFolderPaths()
+    Public Sub MovesThePdfRootFolderRewritingOnlyPdfFolderPaths()
         Logged("Clienti", 1, "FAT", 3, 1, "info@huber.de", "A", "C:\PDF_Archiv\2025\PDF_Rechnungen\a.pdf")
         Logged("Clienti", 1, "FAT", 4, 1, "info@huber.de", "B", "C:\Dokumente\b.pdf")
         Dim t As EmailTextForm = Templates()

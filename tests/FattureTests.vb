@@ -144,8 +144,9 @@ Public Class FattureTests
         Dim id As Integer = CInt(Db.Query("SELECT MAX(ID) FROM Fatture").Rows(0)(0))
         For Each l In lines
             Dim cc As String = If(l(1) = "-", ArtSolo, Art)
-            Db.Exec("INSERT INTO FattureDetail (FatturaID, ModID, MisID, ColID, Gruppo, DescMod, Quantita, Prezzo, Importo, Sconto, Provvigione, CodControl, IvaID) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, 0, 0, @p9, @p10)",
-                    id, l(0), l(1), l(2), If(l(0) = "LA01", "LATERNE", "KRIPPE"), If(l(0) = "LA01", "Laterne", "Hirte"), CDec(l(3)), CDec(l(4)), CDec(l(3)) * CDec(l(4)), cc, l(5))
+            Db.Exec("INSERT INTO FattureDetail (FatturaID, ModID, MisID, ColID, Gruppo, DescMod, DescMis, DescCol, Quantita, Prezzo, Importo, Sconto, Provvigione, CodControl, IvaID) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9, @p10, 0, 0, @p11, @p12)",
+                    id, l(0), l(1), l(2), If(l(0) = "LA01", "LATERNE", "KRIPPE"), If(l(0) = "LA01", "Laterne", "Hirte"), If(l(1) = "-", "", l(1) & " cm"), If(l(2) = "-", "", "natur"),
+                    CDec(l(3)), CDec(l(4)), CDec(l(3)) * CDec(l(4)), cc, l(5))
         Next
         Db.Exec("INSERT INTO PartiCli (Data, CliForID, CauID, DocID, DocNumero, Importo1, Importo2, Importo3, IsHidden) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, 0, 0, 0)", data, Cli(customer), cau, id, numero, tot)
         Db.Exec("UPDATE Fatture SET PartiID = (SELECT MAX(ID) FROM PartiCli) WHERE ID = @p0", id)
@@ -167,6 +168,16 @@ Public Class FattureTests
         Db.Exec("INSERT INTO Control (VarName, VarValue) VALUES (N'StrPdfRootDirectory', @p0)", dir)
         Return dir
     End Function
+
+    ' The company's registry data the e-invoices need (the Control table).
+    Private Sub SeedCompany()
+        For Each kv In {({"StrDittaPartitaIva", "IT09876543210"}), ({"StrDittaRagioneSoc", "Krippenwerk Gröden"}), ({"StrDittaSedeIndirizzo", "Via Dante 5"}),
+                        ({"StrDittaSedeCap", "39046"}), ({"StrDittaSedeComune", "Ortisei"}), ({"StrDittaSedeProvincia", "BZ"}), ({"StrDittaSedeNazione", "IT"}),
+                        ({"StrDittaCodiceFiscale", "09876543210"}), ({"StrDittaPECEmail", "krippenwerk@pec.example.com"}), ({"StrFE_RegimeFiscale", "RF01"}),
+                        ({"Int32FE_ProgInvio", "1"}), ({"Int32FE_MaxAttachments", "10"}), ({"Int32FE_CommMaxAttachments", "10"})}
+            Db.Exec("INSERT INTO Control (VarName, VarValue) VALUES (@p0, @p1)", kv(0), kv(1))
+        Next
+    End Sub
 
     Private Function Cli(name As String) As Integer
         Return CInt(Db.Query("SELECT ID FROM Clienti WHERE RagioneSoc = @p0", name).Rows(0)(0))
@@ -497,12 +508,14 @@ Public Class FattureTests
         Assert.Matches("100[.,]00 EUR", t)
     End Sub
 
-    ' A picture folder of its own (PicturePath) with the folder of the issued XML files; gives that folder.
+    ' A picture folder of its own (PicturePath) with the folders of the issued XML files and of the SDI
+    ' receipts; gives the first.
     Private Function XmlFolder() As String
         Dim pic As String = Path.Combine(Path.GetTempPath(), "FattureTests_" & Guid.NewGuid().ToString("N").Substring(0, 8))
         SetCfg("PicturePath", pic)
         Dim dir As String = Path.Combine(pic, "XmlFiles" & Config.Config.GetDittaKeyNbr(), "FattureEle_Emesse")
         Directory.CreateDirectory(dir)
+        Directory.CreateDirectory(Path.Combine(pic, "XmlFiles" & Config.Config.GetDittaKeyNbr(), "FattureEle_Esiti"))
         Return dir
     End Function
 
@@ -579,6 +592,253 @@ Public Class FattureTests
         Dim f As FattureForm = Open()
         ListMenu(f, 4, "Etikettendruck")
         Assert.Equal("KR100 2,LA01 1", labels)
+    End Sub
+
+    ' 17. "Drucken" opens the print window with the invoices of the last days, their lines and totals.
+    <Fact>
+    Public Sub PrintWindowListsTheInvoices()
+        AddInvoice("FAT", 7, Date.Today, "Holzwerk Alpin", {"KR100", "10", "NA", "4", "25", "I20"})
+        Dim f As FattureForm = Open()
+        Dim p As FattureStampa = OpenPrint(f)
+        Assert.Equal("7 120", Ui.Run(Function() p.DsFatture1.Fatture.Rows(0)("Numero") & " " & Num(p.DsFatture1.Fatture.Rows(0)("TotFattura"))))
+        Assert.Equal(1, Ui.Run(Function() p.DsFatture1.FattureDetail.Rows.Count))
+        Assert.Equal("", Messages())
+    End Sub
+
+    ' 18. The e-invoice window (its menu hidden without the licence option; the test begins behind
+    ' the check) opens with the company data and lists the period's invoices.
+    <Fact>
+    Public Sub EInvoiceWindowOpens()
+        SeedCompany()
+        XmlFolder()
+        AddInvoice("FAT", 1, Date.Today, "Holzwerk Alpin", {"KR100", "10", "NA", "1", "25", "I20"})
+        Dim f As FattureForm = Open()
+        Assert.False(Ui.Run(Function() f.MenuFatturaElettronica.Visible))
+        Ui.Run(Sub() f.MenuFatturaElettronica.PerformClick())
+        Dim e As E_FatturaForm = Ui.Run(Function() Application.OpenForms.OfType(Of E_FatturaForm)().FirstOrDefault())
+        Assert.NotNull(e)
+        Assert.Equal(1, Ui.Run(Function() e.DsFatture1.Fatture.Rows.Count))
+        Assert.Equal("", Messages())
+    End Sub
+
+    ' 19. The sales tables: a payment term added there is offered by the invoice window at once.
+    <Fact>
+    Public Sub NewPaymentTermIsOffered()
+        OnOther = Function(d)
+                      If TypeOf d IsNot TabVendite.TabVenditeForm Then Return False
+                      Dim t As DataTable = CType(Find(Of Control)(d, "GridTabPagamenti").Controls.OfType(Of DataGridView)().First().DataSource, DataTable)
+                      t.Rows.Add(t.NewRow())
+                      t.Rows(t.Rows.Count - 1)("ID") = "VORAUS"
+                      t.Rows(t.Rows.Count - 1)("DescDeu") = "Vorauskasse"
+                      Find(Of Button)(d, "butSalva").PerformClick()
+                      d.Close()
+                      Return True
+                  End Function
+        Dim f As FattureForm = Open()
+        Ui.Run(Sub() f.MenuTabVendite.PerformClick())
+        Assert.Contains("VORAUS", Ui.Run(Function() f.ComboPagamID.Items.Cast(Of DataRowView)().Select(Function(r) CStr(r("ID"))).ToArray()))
+        Assert.Equal("", Messages())
+    End Sub
+
+    ' 20. The invoice statistics (menu hidden without the licence level; the test begins behind the
+    ' check) open on the invoices.
+    <Fact>
+    Public Sub InvoiceStatisticsOpen()
+        Dim f As FattureForm = Open()
+        Assert.False(Ui.Run(Function() f.MenuStatFatture.Visible))
+        Ui.Run(Sub() f.MenuStatFatture.PerformClick())
+        Dim st As Stat.StatDocForm = Ui.Run(Function() Application.OpenForms.OfType(Of Stat.StatDocForm)().FirstOrDefault())
+        Assert.NotNull(st)
+        Assert.True(Ui.Run(Function() st.StatFatture))
+        Ui.Run(Sub() st.Close())
+    End Sub
+
+    ' 21. Posting to accounting (menu hidden without the licence level): the stand-in of the
+    ' accounting program opens.
+    <Fact>
+    Public Sub AccountingPostingOpens()
+        Dim f As FattureForm = Open()
+        Assert.False(Ui.Run(Function() f.MenuContabFatture.Visible))
+        Ui.Run(Sub() f.MenuContabFatture.PerformClick())
+        Dim c As Form = Ui.Run(Function() Application.OpenForms.OfType(Of ContabFatture.ContabFattForm)().FirstOrDefault())
+        Assert.NotNull(c)
+        Ui.Run(Sub() c.Close())
+    End Sub
+
+    ' 22. The settings, on the invoices' page: switching receipts on shows their menu.
+    <Fact>
+    Public Sub SettingsSwitchReceiptsOn()
+        SetCfg("RicevutaActive", "0")
+        OnOther = Function(d)
+                      If TypeOf d IsNot Impostazioni.ImpostazioniForm Then Return False
+                      Dim t As DataTable = CType(Find(Of DataGridView)(d, "GridTabFattura").DataSource, DataTable)
+                      t.Select("Name = 'RicevutaActive'")(0)("Wert") = "1"
+                      Find(Of Button)(d, "butSalva").PerformClick()
+                      d.Close()
+                      Return True
+                  End Function
+        Dim f As FattureForm = Open()
+        Assert.False(Ui.Run(Function() f.MenuRicevuta.Visible))
+        Ui.Run(Sub() f.MenuImpostazioni.PerformClick())
+        Assert.True(Ui.Run(Function() f.MenuRicevuta.Visible))
+        Assert.Equal("", Messages())
+    End Sub
+
+    Private Function OpenPrint(f As FattureForm) As FattureStampa
+        Ui.Run(Sub() f.MenuStampa.PerformClick())
+        Return Ui.Run(Function() Application.OpenForms.OfType(Of FattureStampa)().First())
+    End Function
+
+    Private Shared Function Listed(p As FattureStampa) As String
+        Return Ui.Run(Function() String.Join(",", p.DataViewFatture.Cast(Of DataRowView)().Select(Function(r) CStr(r("Numero")))))
+    End Function
+
+    ' 23. The print window lists the invoices of a period, of a customer, of a number.
+    <Fact>
+    Public Sub PrintWindowSelectsByPeriodCustomerNumber()
+        AddInvoice("FAT", 1, Date.Today.AddDays(-400), "Holzwerk Alpin", {"KR100", "10", "NA", "1", "25", "I20"})
+        AddInvoice("FAT", 2, Date.Today, "Holzwerk Alpin", {"LA01", "-", "-", "1", "40", "E10"})
+        AddInvoice("FAT", 3, Date.Today, "Krippenhaus Bayern", {"KR100", "12", "NA", "1", "30", "N41"})
+        Dim p As FattureStampa = OpenPrint(Open())
+        Assert.Equal("2,3", Listed(p))
+        Ui.Run(Sub()
+                   p.butSelData.PerformClick()
+                   p.DateTimeDa.Value = Date.Today.AddDays(-500)
+                   p.butSelDataOk.PerformClick()
+               End Sub)
+        Assert.Equal("1,2,3", Listed(p))
+        Ui.Run(Sub() p.txbSelFatNum.Text = "2")
+        Assert.Equal("2", Listed(p))
+        Ui.Run(Sub() p.txbSelFatNum.Text = "")
+        Picks.Enqueue("Krippenhaus Bayern")
+        Ui.Run(Sub() p.CheckCliente.Checked = True)
+        Assert.Equal("3", Listed(p))
+        Assert.Equal("", Messages())
+    End Sub
+
+    ' Confirms the print dialogs with their OK button (the PDFCreator printer is the default one).
+    Private Shared Function ConfirmPrint(d As Form) As Boolean
+        If d.GetType().FullName <> "System.Windows.Forms.CommonDialog+DialogForm" OrElse d.AcceptButton Is Nothing Then Return False
+        d.AcceptButton.PerformClick()
+        Return True
+    End Function
+
+    ' The text of the PDF the PDFCreator printer wrote since then that holds the marker.
+    Private Shared Function PrintedPdf(since As Date, marker As String) As String
+        Dim folder As String = PDFCreator.ComWrapper.Installation.OutputFolder
+        Dim until As Date = Date.Now.AddSeconds(40)
+        Do
+            If Directory.Exists(folder) Then
+                For Each pdf As String In Directory.GetFiles(folder, "*.pdf")
+                    If File.GetLastWriteTime(pdf) < since.AddSeconds(-1) Then Continue For
+                    Dim t As String = PdfText(pdf)
+                    If t.Contains(marker) Then Return t
+                Next
+            End If
+            Threading.Thread.Sleep(500)
+        Loop While Date.Now < until
+        Return ""
+    End Function
+
+    ' 24. Two invoices selected: the print (to the PDFCreator printer) holds both, the preview shows
+    ' a page for each.
+    <Fact>
+    Public Sub SelectedInvoicesArePrintedAndPreviewed()
+        AddInvoice("FAT", 5, Date.Today, "Holzwerk Alpin", {"KR100", "10", "NA", "2", "25", "I20"}, {"LA01", "-", "-", "1", "40", "E10"})
+        AddInvoice("FAT", 6, Date.Today, "Krippenhaus Bayern", {"KR100", "12", "NA", "3", "30", "N41"})
+        Dim p As FattureStampa = OpenPrint(Open())
+        OnOther = AddressOf ConfirmPrint
+        Dim since As Date = Date.Now
+        Ui.Run(Sub()
+                   p.DataGridFatture.Select(0)
+                   p.DataGridFatture.Select(1)
+                   p.butStampa.PerformClick()
+               End Sub)
+        Dim t As String = PrintedPdf(since, "Krippenhaus Bayern")
+        Assert.Contains("Holzwerk Alpin", t)
+        Assert.Matches("KR100/12/NA +Hirte +12 cm +natur +3 +30[.,]00 +90[.,]00 EUR +N41", t)
+        ' The preview in a window of its own: under Mono a preview leaves its controller on the document.
+        Ui.Run(Sub() p.Close())
+        p = OpenPrint(Application.OpenForms.OfType(Of FattureForm)().First())
+        Ui.Run(Sub()
+                   p.DataGridFatture.Select(0)
+                   p.DataGridFatture.Select(1)
+                   p.butPreview.PerformClick()
+               End Sub)
+        Dim pv As PrintPreviewDialog = Ui.Run(Function() Application.OpenForms.OfType(Of PrintPreviewDialog)().First())
+        Dim ppc As PrintPreviewControl = Ui.Run(Function() pv.Controls.OfType(Of PrintPreviewControl)().First())
+        Dim pages As FieldInfo = GetType(PrintPreviewControl).GetField("page_infos", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Ui.WaitFor(Function() pages.GetValue(ppc) IsNot Nothing AndAlso CType(pages.GetValue(ppc), Drawing.Printing.PreviewPageInfo()).Length > 0, 10)
+        Assert.Equal(2, Ui.Run(Function() CType(pages.GetValue(ppc), Drawing.Printing.PreviewPageInfo()).Length))
+    End Sub
+
+    ' 25. PDF files of the two invoices selected in the print window, each with its lines.
+    <Fact>
+    Public Sub PdfsOfTheSelectedInvoices()
+        Dim root As String = PdfRoot()
+        AddInvoice("FAT", 5, Date.Today, "Holzwerk Alpin", {"KR100", "10", "NA", "2", "25", "I20"})
+        AddInvoice("FAT", 6, Date.Today, "Krippenhaus Bayern", {"KR100", "12", "NA", "3", "30", "N41"})
+        Dim p As FattureStampa = OpenPrint(Open())
+        Ui.Run(Sub()
+                   p.DataGridFatture.Select(0)
+                   p.DataGridFatture.Select(1)
+                   p.butPdfPdf.PerformClick()
+               End Sub)
+        Dim name = Function(n As Integer, c As String) Path.Combine(root, "PDF_Rechnungen", "Rechnung_" & Date.Today.Year & "-" & Date.Today.Month & "-" & Date.Today.Day & "_#" & n & "_KN" & Cli(c) & ".pdf")
+        Assert.True(WaitFile(name(5, "Holzwerk Alpin")), Messages())
+        Assert.True(WaitFile(name(6, "Krippenhaus Bayern")), Messages())
+        Assert.Matches("KR100/10/NA +Hirte +10 cm +natur +2 +25[.,]00 +50[.,]00 EUR +I20", PdfText(name(5, "Holzwerk Alpin")))
+        Assert.Matches("KR100/12/NA +Hirte +12 cm +natur +3 +30[.,]00 +90[.,]00 EUR +N41", PdfText(name(6, "Krippenhaus Bayern")))
+    End Sub
+
+    ' The messages the mail receiver got since then whose text holds the words.
+    Private Shared Function Mails(since As Date, ParamArray words As String()) As List(Of String)
+        Dim d As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        Do Until d Is Nothing OrElse Directory.Exists(Path.Combine(d.FullName, ".data", "mail"))
+            d = d.Parent
+        Loop
+        Dim found As New List(Of String)
+        Dim until As Date = Date.Now.AddSeconds(15)
+        Do
+            found.Clear()
+            For Each file As String In Directory.GetFiles(Path.Combine(d.FullName, ".data", "mail"))
+                If IO.File.GetLastWriteTime(file) < since.AddSeconds(-1) Then Continue For
+                Dim text As String = IO.File.ReadAllText(file)
+                If words.All(Function(w) text.Contains(w)) Then found.Add(text)
+            Next
+            If found.Count > 0 OrElse Date.Now > until Then Return found
+            Threading.Thread.Sleep(250)
+        Loop
+    End Function
+
+    ' 26. PDF and e-mail of one invoice: the e-mail window opens on the customer and sends the PDF
+    ' to the local mail receiver.
+    <Fact>
+    Public Sub InvoicePdfIsMailed()
+        PdfRoot()
+        For Each kv In {({"BoolPdfEmailActive", "True"}), ({"StrEmailAccountAddress", "office@krippenwerk.example.com"}), ({"StrEmailAccountDesc", "Krippenwerk"})}
+            Db.Exec("INSERT INTO Control (VarName, VarValue) VALUES (@p0, @p1)", kv(0), kv(1))
+        Next
+        Db.Exec("INSERT INTO EmailText (CauPartiID, TextDeu) VALUES (N'FAT', N'Sehr geehrte Damen und Herren, anbei Ihre Rechnung.')")
+        AddInvoice("FAT", 8, Date.Today, "Holzwerk Alpin", {"KR100", "10", "NA", "2", "25", "I20"})
+        OnOther = Function(d)
+                      Dim m As EmailPdfDoc.EmailTextForm = TryCast(d, EmailPdfDoc.EmailTextForm)
+                      If m Is Nothing Then Return False
+                      If m.Tag Is Nothing Then
+                          m.Tag = "sent"
+                          m.BeginInvoke(Sub() m.butSelectOk.PerformClick())
+                      End If
+                      Return True
+                  End Function
+        Dim p As FattureStampa = OpenPrint(Open())
+        Dim since As Date = Date.Now
+        Ui.Run(Sub()
+                   p.DataGridFatture.Select(0)
+                   p.butPdfMail.PerformClick()
+               End Sub)
+        Dim mail As String = Mails(since, "To: alpin@example.com").FirstOrDefault()
+        Assert.True(mail IsNot Nothing, Messages())
+        Assert.Contains("Rechnung_" & Date.Today.Year & "-" & Date.Today.Month & "-" & Date.Today.Day & "_#8_KN" & Cli("Holzwerk Alpin") & ".pdf", mail)
     End Sub
 
     ' 8. A pro-forma turned into an invoice from the list's context menu takes the next invoice number;

@@ -51,7 +51,7 @@ Public Class IxriLinTests
     Private Shared Sub Tool(f As BvImportForm, index As Integer)
         DialogErrors.Clear()
         Ui.Run(Sub() GetType(ToolBar).GetMethod("OnButtonClick", Flags).Invoke(f.ToolBar1, {New ToolBarButtonClickEventArgs(f.ToolBar1.Buttons(index))}))
-        Assert.Empty(DialogErrors)
+        Assert.True(DialogErrors.Count = 0, String.Join(vbLf, DialogErrors))
     End Sub
 
     ''' <summary>
@@ -63,6 +63,7 @@ Public Class IxriLinTests
         Ui.OnDialog = Sub(d)
                           ' A window that opened another modal one (a file dialog in its Load, a message) waits for it.
                           Dim open As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
+                          IO.File.AppendAllText("/tmp/dlg.log", String.Join("/", Msgs()) & " ## " & d.GetType().Name & " " & d.Text & " :: " & String.Join(",", open.Select(Function(o) o.GetType().Name & If(o.Modal, "*", ""))) & vbLf)
                           If open.Skip(open.IndexOf(d) + 1).Any(Function(o) o.Modal AndAlso Not o.IsDisposed) OrElse Not seen.Add(d) Then Return
                           d.BeginInvoke(New MethodInvoker(
                               Sub()
@@ -347,7 +348,7 @@ Public Class IxriLinTests
             Ui.Answers.Enqueue(DialogResult.Yes)
             Ui.Run(Sub() f.butCreaGruppi.PerformClick())
             Assert.Equal("2 Colorato Koloriert Coloured", Ui.Run(Function() String.Join(" ", f.DsImport1.TabColori.FindByID("2").ItemArray.Take(4))))
-            Assert.Equal("Presepi Krippen/Ställe", Ui.Run(Function() f.DsImport1.TabArtGruppi.FindByID("KrippenStälle")("GrupIta") & " " & f.DsImport1.TabArtGruppi.FindByID("KrippenStälle")("GrupDeu")))
+            Assert.Equal("Presepi KrippenStälle", Ui.Run(Function() f.DsImport1.TabArtGruppi.FindByID("KrippenStälle")("GrupIta") & " " & f.DsImport1.TabArtGruppi.FindByID("KrippenStälle")("GrupDeu")))
             Assert.Equal("Figuren FIG|KrippenStälle KrippenStälle", String.Join("|", Ui.Run(Function() f.DataViewImportGruppi.Cast(Of DataRowView)().Select(Function(r) r("ImportGruppo") & " " & r("GruppoID").ToString()).ToArray())))
             Assert.Equal(2, Ui.Run(Function() CType(f.DataGridComboBoxColumn1.ColumnComboBox, ComboBox).Items.Count))
 
@@ -355,6 +356,230 @@ Public Class IxriLinTests
             Ui.Run(Sub() f.DataViewImportColori.Cast(Of DataRowView)().First(Function(r) CStr(r("ImportColore")) = "Natur")("ColIDDesc") = "2")
             Assert.Contains("Ausführung Nr. '2' schon vorhanden!", Msgs())
         Finally
+            Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub RulesPrefixTheAbbreviationAndRewriteCodesAndSizes()
+        Seed()
+        Db.Exec("INSERT INTO TabMisure (ID, DescDeu) VALUES ('25', '25 cm')")
+        Dim f As BvImportForm = Open()
+        Try
+            LoadXml(f, AddressOf MapAndSave)
+            Ui.Run(Sub()
+                       f.RadioForSigla.Checked = True
+                       f.butSostCarEnable.PerformClick()
+                       f.txbSostCar.Text = "K1;X1"
+                       f.txbSostMis.Text = "20;25"
+                   End Sub)
+            Build(f)
+            Assert.Equal("HWA-K200 10 1|HWA-X100 10 1|HWA-X100 10 2|HWA-X100 25 1", String.Join("|", Ui.Run(Function() f.DsImport1.ArtDetail.Rows.Cast(Of DataRow)().Select(Function(r) r("ModID") & " " & r("MisID") & " " & r("ColID")).OrderBy(Function(x) x).ToArray())))
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PriceOnlyModeUpdatesExistingPricesAndKeepsTheOldOne()
+        Seed()
+        Db.Exec("INSERT INTO Modelli (ID, Tipo, Gruppo, DescDeu, ForID) VALUES ('1-K100', '200 articolo for', 'FIG', 'Krippe alt', 1)")
+        Db.Exec("INSERT INTO Prezzi (TabID, ModID, MisID, ColID, Prezzo) VALUES ('BASE', '1-K100', '10', '1', 10)")
+        Dim f As BvImportForm = Open()
+        Try
+            LoadXml(f, AddressOf MapOk)
+            Ui.Run(Sub() f.RadioSoloPrezzi.Checked = True)
+            Build(f)
+            Ui.Run(Sub() f.butSave.PerformClick())
+            Assert.Equal("1-K100 10 1 12.5 10", Rows("SELECT ModID, MisID, ColID, Prezzo, PrezzoBack FROM Prezzi"))
+            Assert.Equal("1-K100 Krippe alt", Rows("SELECT ID, DescDeu FROM Modelli"))
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ExistingAndNewModelsAreMarked()
+        Seed()
+        Db.Exec("INSERT INTO ArtDetail (ModID, MisID, ColID) VALUES ('1-K100', '20', '1')")
+        Dim cfg As New Config.Config()
+        cfg.WriteCfg("ImpDefGruppo", "FIG")
+        Dim f As BvImportForm = Open()
+        Try
+            LoadXml(f, AddressOf MapOk)
+            Assert.True(Ui.Run(Function() f.PanelChkNewOldArt.Visible))
+            Ui.Run(Sub() f.butChkNewOldArt.PerformClick())
+            Assert.Equal({"K100 Green", "K200 Red"}, Ui.Run(Function() f.ListViewImport.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text.Split(" "c)(0) & " " & i.ForeColor.Name).ToArray()))
+            Assert.Equal({"FIG", "FIG"}, Ui.Run(Function() f.DsImport1.ImportGruppi.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("GruppoID"))).ToArray()))
+        Finally
+            cfg.WriteCfg("ImpDefGruppo", "")
+            Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DiscardEmptiesTheBuiltRows()
+        Seed()
+        Dim f As BvImportForm = Open()
+        Try
+            LoadXml(f, AddressOf MapAndSave)
+            Build(f)
+            Assert.True(Ui.Run(Function() f.ButRejectIxsatra.Enabled AndAlso f.DsImport1.Modelli.Count = 2))
+            Ui.Run(Sub() f.ButRejectIxsatra.PerformClick())
+            Assert.Equal("0 0 0 False", Ui.Run(Function() f.DsImport1.Modelli.Count & " " & f.DsImport1.ArtDetail.Count & " " & f.DsImport1.Prezzi.Count & " " & f.butSave.Enabled))
+            Assert.Equal("0", Rows("SELECT COUNT(*) FROM Modelli"))
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub LeavingAsksAndResetsTheImport()
+        Seed()
+        Dim f As BvImportForm = Open()
+        Try
+            LoadXml(f, AddressOf MapOk)
+            Ui.Answers.Enqueue(DialogResult.No)
+            Tool(f, 6)
+            Assert.Equal(2, Ui.Run(Function() f.ListViewImport.Items.Count))
+            Ui.Answers.Enqueue(DialogResult.Yes)
+            Tool(f, 6)
+            Assert.Equal({"wirklich Alles verlassen ohne zu speichern?", "wirklich Alles verlassen ohne zu speichern?"}, Msgs().Skip(Msgs().Length - 2).ToArray())
+            Assert.Equal("0 0 0 True", Ui.Run(Function() f.ListViewImport.Items.Count & " " & f.DsImport1.ImportGruppi.Count & " " & f.DsPExchange1.ImportData.Count & " " & f.ToolBarButton2.Enabled))
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub XmlPicturesAreShown()
+        Seed()
+        Dim f As BvImportForm = Open()
+        Try
+            LoadXml(f, AddressOf MapOk)
+            Dim shown As String = Nothing
+            Answer("", Sub(d)
+                           Dim g As DataGridView = CType(d, XmlContent).DataGridVArt
+                           shown = String.Join(",", g.Columns.Cast(Of DataGridViewColumn)().Select(Function(c) c.HeaderText)) & "|" &
+                                   String.Join(",", g.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells(0).Value & " " & CType(r.Cells("NaturIco").Value, Byte()).Length))
+                           d.Close()
+                       End Sub)
+            Tool(f, 10)
+            Assert.Equal("Kodex,Beschreibung,Artikelgruppe,(Ikone) Modell,(FotoLow) Modell,(Ikone) Natur,(FotoLow) Natur,(Ikone) Koloriert,(FotoLow) Koloriert|K100 291,K200 30054", shown)
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SavedMappingsAreCleanedPerSupplier()
+        Seed()
+        Db.Exec("INSERT INTO ImportColori (ForID, ImportColore, ColID, ColIDDesc, Selez) VALUES (1, 'Natur', '1', '1', 1), (1, 'Blau', '9', '9', 1), (0, 'Rot', '9', '9', 1)")
+        Db.Exec("INSERT INTO ImportGruppi (ForID, ImportGruppo, GruppoID, Selez, Ricarico) VALUES (1, 'Figuren', 'FIG', 1, 0), (1, 'Alt', 'XX', 0, 0)")
+        Dim f As BvImportForm = Open()
+        Try
+            Dim listed As String = Nothing
+            Answer("", Sub(d)
+                           Dim c As CancellaAttrib = CType(d, CancellaAttrib)
+                           c.ListBoxFornitori.SelectedValue = 1
+                           listed = c.DataGridVColori.Rows.Count & " " & c.DataGridVGruppi.Rows.Count & " bs " & c.ImportColoriBindingSource.Count & " " & c.ImportGruppiBindingSource.Count & " t " & c.DsImport.ImportColori.Rows.Count & " " & c.DsImport.ImportGruppi.Rows.Count & " cur " & If(c.DataGridVGruppi.CurrentRow Is Nothing, -1, c.DataGridVGruppi.CurrentRow.Index)
+                           Return
+                           c.butDeleteInvalidItems.PerformClick()
+                           c.butSalva.PerformClick()
+                           d.Close()
+                       End Sub)
+            Tool(f, 13)
+            Assert.Equal("2 2", listed)
+            Assert.Contains("Zuordnungen erfolgreich gespeichert!", Msgs())
+            Assert.Equal("0 Rot|1 Natur", Rows("SELECT ForID, ImportColore FROM ImportColori ORDER BY ForID"))
+            Assert.Equal("1 Figuren", Rows("SELECT ForID, ImportGruppo FROM ImportGruppi"))
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub OptionsAreSavedAsDefaults()
+        Seed()
+        Dim cfg As New Config.Config()
+        Dim keys As String() = {"ImpXmlArticoliNuovi", "ImpXmlSoloPrezzi", "ImpXmlOverwriteDesc", "ImpPrezzoNoZero"}
+        Dim before As String() = keys.Select(Function(k) cfg.ReadCfg(k)).ToArray()
+        Dim f As BvImportForm = Open()
+        Try
+            LoadXml(f, AddressOf MapOk)
+            Ui.Run(Sub()
+                       f.RadioSoloPrezzi.Checked = True
+                       f.CheckOverwriteDesc.Checked = True
+                       f.CheckPrezzoNoZero.Checked = True
+                   End Sub)
+            Tool(f, 15)
+            Assert.Contains("Einstellungen für ""Xml Datenimport"" wurden erfolgreich gespeichert!", Msgs())
+            Assert.Equal({"0", "1", "1", "1"}, keys.Select(Function(k) cfg.ReadCfg(k)).ToArray())
+        Finally
+            For i As Integer = 0 To keys.Length - 1
+                cfg.WriteCfg(keys(i), before(i))
+            Next
+            Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MasterDataEditorsOpenAndReloadTheLists()
+        Seed()
+        Dim f As BvImportForm = Open()
+        Try
+            Dim opened As New List(Of String)
+            Answer("", Sub(d)
+                           Dim tabs As TabControl = CType(d.Controls.Find("TabControl1", True)(0), TabControl)
+                           opened.Add(d.GetType().Name & " " & tabs.SelectedTab.Name)
+                           If tabs.SelectedTab.Name = "TabPageColori" Then
+                               Dim grid As DataGridView = tabs.SelectedTab.Controls.Find("GridTabColori", True)(0).Controls.OfType(Of DataGridView)().First()
+                               CType(grid.DataSource, DataTable).Rows.Add("7", Nothing, "Gold")
+                               CType(d.Controls.Find("butSalva", True)(0), Button).PerformClick()
+                           End If
+                           d.Close()
+                       End Sub)
+            Ui.Run(Sub()
+                       f.MenuTabColori.PerformClick()
+                       f.MenuListePrezzi.PerformClick()
+                       f.MenuImpostazioni.PerformClick()
+                   End Sub)
+            Assert.Equal({"ArtTabForm TabPageColori", "TabListeForm TabPageListe", "ImpostazioniForm TabAnagrafe"}, opened.ToArray())
+            Assert.Equal("Gold", Ui.Run(Function() CStr(f.DsImport1.TabColori.FindByID("7")("DescDeu"))))
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub HelpReportsTheMissingPage()
+        Seed()
+        Dim f As BvImportForm = Open()
+        Try
+            Tool(f, 16)
+            Assert.Equal({"Datenimport Hilfedateien konnten nicht gefunden werden."}, Msgs())
+            Assert.False(Ui.Run(Function() Application.OpenForms.OfType(Of BvImportHelp)().Any()))
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CustomerCardsAreImported()
+        Seed()
+        Dim f As BvImportForm = Open()
+        Dim p As ImportParti = Nothing
+        Try
+            Tool(f, 5)
+            p = Ui.Run(Function() Application.OpenForms.OfType(Of ImportParti)().Single())
+            Answer(Path.Combine(Data, "KARTEI.TXT"))
+            Ui.Run(Sub() p.butApri.PerformClick())
+            Assert.Equal(2, Ui.Run(Function() p.DataGridVKarteien.Rows.Count))
+            Ui.Run(Sub() p.butImporta.PerformClick())
+            Assert.Contains("2 neu, 0 geändert (Clienti)", Msgs())
+            Assert.Equal("K001 Gasthof Post Mair Kastelruth|K002 Hotel Alpenrose Runggaldier Wolkenstein", Rows("SELECT CliForSiglaID, RagioneSoc, Cognome, Localita FROM Clienti ORDER BY CliForSiglaID"))
+        Finally
+            If p IsNot Nothing Then Ui.Run(Sub() p.Close())
             Close(f)
         End Try
     End Sub

@@ -23,6 +23,9 @@ Public Class OfferteTests
         End SyncLock
         Ui.Answers.Clear()
         Ui.OnDialog = AddressOf Answer
+        ' A line of the printout is this many font heights high (the 18 of the settings shipped fits three
+        ' lines on a page).
+        SetCfg("OrdiniDetailLineH", "1")
         Seed()
     End Sub
 
@@ -42,23 +45,33 @@ Public Class OfferteTests
         Config.Config.WriteCfg(key, value)
     End Sub
 
+    ' Answers a dialog after the timer tick that found it, so that message boxes it shows are answered.
     Private Sub Answer(d As Form)
         If Busy Then Return
         Busy = True
-        Try
-            If Not Seen.Contains(d) Then Seen.Add(d)
-            If OnOther IsNot Nothing AndAlso OnOther(d) Then Return
-            If TypeOf d Is CliForQuery.CliForQ1 AndAlso Picks.Count > 0 Then
-                Dim name As String = Picks.Dequeue()
-                Dim g As DataGridView = Find(Of DataGridView)(d, "GridCliFor")
-                g.CurrentCell = g.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("RagioneSoc").Value) = name).Cells("RagioneSoc")
-                Find(Of Button)(d, "butOk").PerformClick()
-            Else
-                d.DialogResult = DialogResult.Cancel
-            End If
-        Finally
-            Busy = False
-        End Try
+        d.BeginInvoke(New MethodInvoker(
+            Sub()
+                Try
+                    If d.IsDisposed OrElse Not d.Visible Then Return
+                    If Not Seen.Contains(d) Then Seen.Add(d)
+                    If OnOther IsNot Nothing AndAlso OnOther(d) Then Return
+                    If TypeOf d Is CliForQuery.CliForQ1 AndAlso Picks.Count > 0 Then
+                        Dim name As String = Picks.Dequeue()
+                        Dim g As DataGridView = Find(Of DataGridView)(d, "GridCliFor")
+                        g.CurrentCell = g.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("RagioneSoc").Value) = name).Cells("RagioneSoc")
+                        Find(Of Button)(d, "butOk").PerformClick()
+                    Else
+                        d.DialogResult = DialogResult.Cancel
+                    End If
+                Catch ex As Exception
+                    SyncLock Ui.Messages
+                        Ui.Messages.Add("ERROR " & ex.ToString())
+                    End SyncLock
+                    d.DialogResult = DialogResult.Cancel
+                Finally
+                    Busy = False
+                End Try
+            End Sub))
     End Sub
 
     ' Confirms the print dialogs with their OK button (the PDFCreator printer is the default one).
@@ -128,9 +141,10 @@ Public Class OfferteTests
         Ui.Run(Sub() Raise(f.ListViewArt, "OnMouseClick", New MouseEventArgs(button, 1, 5, 5, 0)))
     End Sub
 
-    ' The lines of the form as "ModID MisID ColID Quantita Prezzo Sconto Importo".
+    ' The lines of the form as "ModID MisID ColID Quantita Prezzo Sconto Importo" (not the empty new
+    ' line Mono's grid adds to its list when the cursor is on the grid's last line).
     Private Shared Function Lines(f As OfferteForm) As String()
-        Return Ui.Run(Function() f.OfferteDetailBindingSource.Cast(Of DataRowView)().Select(
+        Return Ui.Run(Function() f.OfferteDetailBindingSource.Cast(Of DataRowView)().Where(Function(r) Not (r.IsNew AndAlso r("ModID") Is DBNull.Value)).Select(
                           Function(r) String.Join(" ", r("ModID"), r("MisID"), r("ColID"), Num(r("Quantita")), Num(r("Prezzo")), Num(r("Sconto")), Num(r("Importo")))).ToArray())
     End Function
 
@@ -175,8 +189,9 @@ Public Class OfferteTests
         End Using
     End Function
 
-    ' The text of the PDF the PDFCreator printer wrote since that holds marker.
-    Private Shared Function PrintedPdf(since As Date, marker As String) As String
+    ' The text of the PDF the PDFCreator printer wrote since that holds all the markers (other tests,
+    ' also of other parts, print to the same printer).
+    Private Shared Function PrintedPdf(since As Date, ParamArray markers() As String) As String
         Dim folder As String = PDFCreator.ComWrapper.Installation.OutputFolder
         Dim until As Date = Date.Now.AddSeconds(40)
         Do
@@ -184,7 +199,7 @@ Public Class OfferteTests
                 For Each pdf As String In Directory.GetFiles(folder, "*.pdf")
                     If File.GetLastWriteTime(pdf) < since.AddSeconds(-1) Then Continue For
                     Dim t As String = PdfText(pdf)
-                    If t.Contains(marker) Then Return t
+                    If markers.All(Function(m) t.Contains(m)) Then Return t
                 Next
             End If
             Threading.Thread.Sleep(500)
@@ -198,7 +213,7 @@ Public Class OfferteTests
 
     Private Const Art As String = "0F01010700" & "01" & "    " & "  " & " 0" & "000000000000"        ' size, colour, stock, 1 piece
     Private Const ArtSolo As String = "0901010700" & "01" & "    " & "  " & " 0" & "000000000000"    ' no size or colour
-    Private Const Spese As String = "0920000700" & "  " & "    " & "  " & " 1" & "000000000000"      ' surcharge, no quantity and price
+    Private Const Spese3 As String = "0920000700" & "  " & "0003" & "  " & " 1" & "000000000000"     ' 3 % of the total, added
     Private Const Sconto5 As String = "0920000700" & "  " & "0005" & "  " & "-1" & "000000000000"    ' 5 % of the total, deducted
     Private Const Testo As String = "0180000700" & "  " & "    " & "  " & " 0" & "000000000000"      ' text block
 
@@ -209,13 +224,13 @@ Public Class OfferteTests
         New String() {"KR100", "10", "BU", "KRIPPE", "Hirte", "28", Art},
         New String() {"KR200", "10", "NA", "KRIPPE", "Schaf", "12.5", Art},
         New String() {"LA01", "-", "-", "LATERNE", "Laterne", "40", ArtSolo},
-        New String() {"VS01", "-", "-", "SPESE", "Versand", "8", Spese},
+        New String() {"ZU03", "-", "-", "SPESE", "Transport 3 %", "", Spese3},
         New String() {"RA05", "-", "-", "SPESE", "Rabatt 5 %", "", Sconto5},
         New String() {"TX01", "-", "-", "SPESE", "Lieferzeit 4 Wochen", "", Testo},
         New String() {"TX02", "-", "-", "SPESE", "Preise ohne MwSt.", "", Testo}}
 
     ' A price list; three groups; a shepherd in two sizes and colours, a sheep, a lantern, a shipping
-    ' charge, a 5 % discount and two text blocks; a customer with list, shipping address, payment and
+    ' surcharge of 3 % and a discount of 5 % on the total, two text blocks; a customer with list, shipping address, payment and
     ' discount, one without price list, and a pool owner with one pool customer.
     Private Sub Seed()
         SavePicture(Environment.CurrentDirectory & "\No_ImageDeu.jpg", Color.LightGray)
@@ -227,7 +242,7 @@ Public Class OfferteTests
         Db.Exec("INSERT INTO TabColori (ID, DescDeu) VALUES (N'NA', N'natur')")
         Db.Exec("INSERT INTO TabColori (ID, DescDeu) VALUES (N'BU', N'bunt')")
         For Each a As String() In Articoli
-            Dim tipo As String = If(a(6) = Art, "100 articolo prop", If(a(6) = ArtSolo, "120 articolo prop no mis-col", If(a(6) = Spese, "720 spese imponib iva", If(a(6) = Sconto5, "750 sconto imponib Iva", "790 blocco testo"))))
+            Dim tipo As String = If(a(6) = Art, "100 articolo prop", If(a(6) = ArtSolo, "120 articolo prop no mis-col", If(a(6) = Spese3, "720 spese imponib iva", If(a(6) = Sconto5, "750 sconto imponib Iva", "790 blocco testo"))))
             If Db.Query("SELECT ID FROM Modelli WHERE ID = @p0", a(0)).Rows.Count = 0 Then
                 Db.Exec("INSERT INTO Modelli (ID, Tipo, Gruppo, DescDeu) VALUES (@p0, @p1, @p2, @p3)", a(0), tipo, a(3), a(4))
             End If
@@ -302,8 +317,10 @@ Public Class OfferteTests
         NewOffer(f, "Alpenkrippen")
         Assert.True(Ui.Run(Function() f.ComboPoolCli.Enabled))
         Assert.Equal({"-", "Krippenhof Ritten"}, Ui.Run(Function() f.ComboPoolCli.Items.Cast(Of DataRowView)().Select(Function(r) CStr(r("RagioneSoc"))).ToArray()))
-        Ui.Run(Sub() f.ComboPoolCli.SelectedValue = Cli("Krippenhof Ritten"))
-        Ui.Run(Sub() f.OfferteBindingSource.EndEdit())
+        Ui.Run(Sub()
+                   f.ComboPoolCli.SelectedValue = Cli("Krippenhof Ritten")
+                   Raise(f.ComboPoolCli, "OnValidating", New ComponentModel.CancelEventArgs())
+               End Sub)
         Assert.Equal(Cli("Krippenhof Ritten"), Ui.Run(Function() CInt(f.DsOfferte1.Offerte.Rows(0)("PoolCliID"))))
     End Sub
 
@@ -374,6 +391,7 @@ Public Class OfferteTests
                    TypeCell(g, 0, 2, "NA")
                    TypeCell(g, 0, 6, "3")
                    TypeCell(g, 1, 0, "LA01")
+                   g.CurrentCell = New DataGridCell(2, 0)
                End Sub)
         Assert.Equal({"KR100 12 NA 3 30 0 90", "LA01 - - 1 40 0 40"}, Lines(f))
         Assert.Equal({"Hirte", "12 cm", "natur"}, Ui.Run(Function() New String() {CStr(g(0, 3)), CStr(g(0, 4)), CStr(g(0, 5))}))
@@ -399,17 +417,17 @@ Public Class OfferteTests
         Assert.Equal("Preise ohne MwSt.Lieferzeit 4 Wochen" & vbCrLf, CStr(Db.Query("SELECT TestoDoc FROM Offerte").Rows(0)(0)))
     End Sub
 
-    ' 8. A surcharge line takes its price as amount; a discount line of 5 % of the total deducts it.
+    ' 8. A surcharge line adds 3 % of the total, a discount line then deducts 5 % of the new total.
     <Fact>
     Public Sub AddsSurchargeAndDiscountLines()
         Dim f As OfferteForm = Open()
         NewOffer(f, "Holzkunst Meier")
         PickArticle(f, "LATERNE", "LA01")
         Ui.Run(Sub() f.OfferteDetailBindingSource.Current("Quantita") = 2)
-        PickArticle(f, "SPESE", "VS01")
+        PickArticle(f, "SPESE", "ZU03")
         PickArticle(f, "SPESE", "RA05")
-        Assert.Equal({"LA01 - - 2 40 0 80", "VS01 - - 0 0 0 8", "RA05 - - 0 0 0 -4.4"}, Lines(f))
-        Assert.Equal("83.60 EUR", Ui.Run(Function() f.labTotaleDoc.Text))
+        Assert.Equal({"LA01 - - 2 40 0 80", "ZU03 - - 0 0 0 2.4", "RA05 - - 0 0 0 -4.12"}, Lines(f))
+        Assert.Equal("78.28 EUR", Ui.Run(Function() f.labTotaleDoc.Text))
     End Sub
 
     ' 9. The customer's discount is the global discount of the lines; a new one typed applies to the
@@ -468,12 +486,12 @@ Public Class OfferteTests
         Dim f As OfferteForm = Open()
         NewOffer(f, "Holzkunst Meier")
         PickArticle(f, "LATERNE", "LA01")
-        PickArticle(f, "SPESE", "VS01")
+        PickArticle(f, "SPESE", "ZU03")
         Ui.Run(Sub()
                    f.ToolStripButCopia.PerformClick()
                    f.ToolStripButIncolla.PerformClick()
                End Sub)
-        Assert.Equal({"LA01 - - 1 40 0 40", "VS01 - - 0 0 0 8", "LA01 - - 1 40 0 40", "VS01 - - 0 0 0 8"}, Lines(f))
+        Assert.Equal({"LA01 - - 1 40 0 40", "ZU03 - - 0 0 0 1.2", "LA01 - - 1 40 0 40", "ZU03 - - 0 0 0 1.2"}, Lines(f))
         Ui.Run(Sub() f.ToolStripButSalva.PerformClick())
         Assert.Equal(4, Db.Query("SELECT ID FROM OfferteDetail").Rows.Count)
     End Sub
@@ -484,7 +502,7 @@ Public Class OfferteTests
         Dim f As OfferteForm = Open()
         NewOffer(f, "Holzkunst Meier")
         PickArticle(f, "LATERNE", "LA01")
-        PickArticle(f, "SPESE", "VS01")
+        PickArticle(f, "SPESE", "ZU03")
         Ui.Run(Sub() f.ToolStripButSpostaSu.PerformClick())
         Assert.Contains("Zum verschieben von Zeilen", Messages())
         Ui.Run(Sub()
@@ -492,9 +510,9 @@ Public Class OfferteTests
                    f.DataGridOfferteDetail.Select(1)
                    f.ToolStripButSpostaSu.PerformClick()
                End Sub)
-        Assert.Equal({"VS01 - - 0 0 0 8", "LA01 - - 1 40 0 40"}, Lines(f))
+        Assert.Equal({"ZU03 - - 0 0 0 1.2", "LA01 - - 1 40 0 40"}, Lines(f))
         Ui.Run(Sub() f.ToolStripButSpostaGiu.PerformClick())
-        Assert.Equal({"LA01 - - 1 40 0 40", "VS01 - - 0 0 0 8"}, Lines(f))
+        Assert.Equal({"LA01 - - 1 40 0 40", "ZU03 - - 0 0 0 1.2"}, Lines(f))
     End Sub
 
     ' 13. Lines imported from another document of the customer.
@@ -567,11 +585,393 @@ Public Class OfferteTests
         Dim h As DataRow = Db.Query("SELECT ID, CliID FROM Offerte").Rows(0)
         Assert.Equal(CObj(Cli("Holzkunst Meier")), h("CliID"))
         Assert.Equal({"KR100 30 1", "KR200 25 2"}, Db.Query("SELECT ModID, Importo, Quantita FROM OfferteDetail WHERE OffertaID = @p0 ORDER BY ID", h("ID")).Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString() & " " & Num(r(1)) & " " & Num(r(2))).ToArray())
-        Dim pdf As String = PrintedPdf(since, "Holzkunst Meier")
-        Assert.Contains("Hirte", pdf)
+        Dim pdf As String = PrintedPdf(since, "Holzkunst Meier", "Hirte")
         Assert.Contains("Schaf", pdf)
-        Assert.Contains("55.00", pdf)
+        Assert.Matches("Summe \(ohne MwSt\)\s+3\s+55\.00 EUR", pdf)
         Assert.True(Ui.Run(Function() f.NuovaOffertaMenuItem.Enabled AndAlso f.DsOfferte1.Offerte.Rows.Count = 0))
+    End Sub
+
+    <Fact>
+    Public Sub ScratchFilter()
+        AddOffer("Holzkunst Meier", Date.Today, False, "LA01/-/-", 1)
+        AddOffer("Holzkunst Meier", Date.Today.AddDays(-10), True, "LA01/-/-", 2)
+        Dim f As OfferteForm = Open()
+        Dim log As New List(Of String)
+        Dim st = Function(g As DataGrid) As String
+                     Dim rows = CType(GetType(DataGrid).GetField("rows", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(g), Array)
+                     Dim cm = CType(g.BindingContext(g.DataSource, g.DataMember), CurrencyManager)
+                     Return "rows=" & If(rows Is Nothing, -1, rows.Length) & " cm=" & cm.Count & " pos=" & cm.Position & " cell=" & g.CurrentCell.RowNumber
+                 End Function
+        Ui.Run(Sub() f.EditMenuItem.PerformClick())
+        Ui.Run(Sub()
+                   Dim cm = CType(f.DataGridOfferte.BindingContext(f.DataGridOfferte.DataSource, f.DataGridOfferte.DataMember), CurrencyManager)
+                   AddHandler cm.ListChanged, Sub(o, e) log.Add("  LC " & e.ListChangedType.ToString() & " " & e.NewIndex & " " & st(f.DataGridOfferte))
+                   AddHandler cm.PositionChanged, Sub(o, e) log.Add("  PC " & st(f.DataGridOfferte))
+                   AddHandler cm.ItemChanged, Sub(o, e) log.Add("  IC " & e.Index & " " & st(f.DataGridOfferte))
+                   AddHandler f.OfferteBindingSource.PositionChanged, Sub(o, e) log.Add("  BSPC " & f.OfferteBindingSource.Position & " " & st(f.DataGridOfferte))
+                   AddHandler f.OfferteBindingSource.ListChanged, Sub(o, e) log.Add("  BSLC " & e.ListChangedType.ToString() & " " & st(f.DataGridOfferte))
+               End Sub)
+        Ui.Run(Sub() f.OfferteBindingSource.Position = 1)
+        log.Add("start " & Ui.Run(Function() st(f.DataGridOfferte)))
+        Ui.Answers.Enqueue(DialogResult.No)
+        Ui.Run(Sub() f.ToolStripButCancella.PerformClick())
+        log.Add("after no " & Ui.Run(Function() st(f.DataGridOfferte)))
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        Try
+            Ui.Run(Sub() f.ToolStripButCancella.PerformClick())
+        Catch ex As Exception
+            log.Add("EXC " & ex.InnerException.Message)
+        End Try
+        log.Add("end " & Ui.Run(Function() st(f.DataGridOfferte)))
+        IO.File.WriteAllText("/tmp/h7trace.txt", String.Join(vbLf, log))
+    End Sub
+
+    ' 17. The offers of the last days listed, and searched by state and customer.
+    <Fact>
+    Public Sub ListsAndSearchesOffers()
+        Dim o1 As Integer = AddOffer("Holzkunst Meier", Date.Today, False, "LA01/-/-", 1)
+        Dim o2 As Integer = AddOffer("Holzkunst Meier", Date.Today.AddDays(-10), True, "LA01/-/-", 2)
+        Dim o3 As Integer = AddOffer("Alpenkrippen", Date.Today.AddDays(-200), False, "LA01/-/-", 3)
+        Dim o4 As Integer = AddOffer("Alpenkrippen", Date.Today.AddDays(-5), False, "LA01/-/-", 4)
+        Dim f As OfferteForm = Open()
+        Dim shown = Function() Ui.Run(Function() f.OfferteBindingSource.Cast(Of DataRowView)().Select(Function(r) CInt(r("ID"))).ToArray())
+        Ui.Run(Sub() f.EditMenuItem.PerformClick())
+        Assert.Equal({o2, o4, o1}, shown())
+        Ui.Run(Sub() f.RadioDaEvadere.Checked = True)
+        Assert.Equal({o4, o1}, shown())
+        Ui.Run(Sub() f.RadioEvaso.Checked = True)
+        Assert.Equal({o2}, shown())
+        Ui.Run(Sub() f.RadioAll.Checked = True)
+        Picks.Enqueue("Alpenkrippen")
+        Ui.Run(Sub() f.CheckCliente.Checked = True)
+        Assert.Equal({o3, o4}, shown())
+        Ui.Run(Sub() f.CheckCliente.Checked = False)
+        Assert.Equal({o2, o4, o1}, shown())
+    End Sub
+
+    ' Moves the list of offers to the offer id.
+    Private Shared Sub MoveTo(bs As BindingSource, id As Integer)
+        Ui.Run(Sub() bs.Position = bs.Cast(Of DataRowView)().ToList().FindIndex(Function(r) CInt(r("ID")) = id))
+    End Sub
+
+    ' 18. An offer opened for editing shows its lines and total and saves the change; a fulfilled
+    ' one only shows its lines.
+    <Fact>
+    Public Sub OpensOfferForEditing()
+        SetCfg("OrdNoPrtAfterSave", "1")
+        Dim o1 As Integer = AddOffer("Holzkunst Meier", Date.Today, False, "LA01/-/-", 1, "KR200/10/NA", 2)
+        Dim o2 As Integer = AddOffer("Holzkunst Meier", Date.Today.AddDays(-1), True, "LA01/-/-", 5)
+        Dim f As OfferteForm = Open()
+        Ui.Run(Sub() f.EditMenuItem.PerformClick())
+        MoveTo(f.OfferteBindingSource, o1)
+        Ui.Run(Sub() f.ToolStripButEdita.PerformClick())
+        Assert.Equal({"LA01 - - 1 40 0 40", "KR200 10 NA 2 12.5 0 25"}, Lines(f))
+        Assert.Equal("65.00 EUR", Ui.Run(Function() f.labTotaleDoc.Text))
+        Assert.Equal("Angebot " & o1 & " - " & Date.Today.ToShortDateString() & " - Holzkunst Meier", Ui.Run(Function() f.DataGridOfferteDetail.CaptionText))
+        Ui.Run(Sub()
+                   TypeCell(f.DataGridOfferteDetail, 0, 6, "3")
+                   f.ToolStripButSalva.PerformClick()
+               End Sub)
+        Assert.Equal({"120", "25"}, Db.Query("SELECT Importo FROM OfferteDetail WHERE OffertaID = @p0 ORDER BY ID", o1).Rows.Cast(Of DataRow)().Select(Function(r) Num(r(0))).ToArray())
+
+        MoveTo(f.OfferteBindingSource, o2)
+        Ui.Run(Sub() f.ToolStripButEdita.PerformClick())
+        Assert.Equal({"LA01 - - 5 40 0 200"}, Lines(f))
+        Assert.False(Ui.Run(Function() f.DataGridOfferteDetail.Enabled))
+        Assert.Equal("", Messages())
+    End Sub
+
+    ' 19. An offer deleted after the question (not on No); a fulfilled one cannot be deleted.
+    <Fact>
+    Public Sub DeletesOfferButNotFulfilledOne()
+        Dim o1 As Integer = AddOffer("Holzkunst Meier", Date.Today, False, "LA01/-/-", 1)
+        Dim o2 As Integer = AddOffer("Holzkunst Meier", Date.Today.AddDays(-1), True, "LA01/-/-", 5)
+        Dim f As OfferteForm = Open()
+        Ui.Run(Sub() f.EditMenuItem.PerformClick())
+        MoveTo(f.OfferteBindingSource, o1)
+        Ui.Answers.Enqueue(DialogResult.No)
+        Ui.Run(Sub() f.ToolStripButCancella.PerformClick())
+        Assert.Contains("Wird der Löschvorgang bestätigt ?", Messages())
+        Assert.Equal(2, Db.Query("SELECT ID FROM Offerte").Rows.Count)
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        Ui.Run(Sub() f.ToolStripButCancella.PerformClick())
+        Assert.Equal({CObj(o2)}, Db.Query("SELECT ID FROM Offerte").Rows.Cast(Of DataRow)().Select(Function(r) r(0)).ToArray())
+        Assert.Equal(1, Db.Query("SELECT ID FROM OfferteDetail").Rows.Count)
+
+        MoveTo(f.OfferteBindingSource, o2)
+        Assert.False(Ui.Run(Function() f.ToolStripButCancella.Enabled OrElse f.ToolStripMenuCancella.Visible))
+    End Sub
+
+    ' 20. Editing cancelled: after the question the lines typed are dropped, on No they stay.
+    <Fact>
+    Public Sub CancelsEditing()
+        Dim f As OfferteForm = Open()
+        NewOffer(f, "Holzkunst Meier")
+        PickArticle(f, "LATERNE", "LA01")
+        Ui.Answers.Enqueue(DialogResult.No)
+        Ui.Run(Sub() f.ToolStripButEndEdit.PerformClick())
+        Assert.Contains("Eingaben gehen verloren", Messages())
+        Assert.Single(Lines(f))
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        Ui.Run(Sub() f.ToolStripButEndEdit.PerformClick())
+        Assert.Empty(Lines(f))
+        Assert.True(Ui.Run(Function() f.NuovaOffertaMenuItem.Enabled AndAlso Not f.DataGridOfferteDetail.Enabled))
+        Assert.Equal(0, Db.Query("SELECT ID FROM Offerte").Rows.Count)
+    End Sub
+
+    ' 21. The customer's notes pad: opened with the new offer when the customer has notes, and from
+    ' the customer's name.
+    <Fact>
+    Public Sub OpensCustomerNotesPad()
+        Db.Exec("INSERT INTO CliForNote (CliForTyp, CliForID, Note) VALUES (N'Clienti', @p0, N'Zahlt pünktlich')", Cli("Holzkunst Meier"))
+        Dim f As OfferteForm = Open()
+        NewOffer(f, "Holzkunst Meier")
+        Ui.Run(Sub() ClickLink(f.LinkLabCliente))
+        Dim pads As CliForQuery.CliForNote() = Ui.Run(Function() Application.OpenForms.OfType(Of CliForQuery.CliForNote)().ToArray())
+        Assert.Equal(2, pads.Length)
+        Assert.All(pads, Sub(p) Assert.Equal("Zahlt pünktlich", Ui.Run(Function() Find(Of TextBox)(p, "txbNote").Text)))
+        Assert.All(pads, Sub(p) Assert.Equal(Cli("Holzkunst Meier"), p.CliForID))
+    End Sub
+
+    ' 22. The settings open on the page of orders and offers.
+    <Fact>
+    Public Sub OpensTheSettings()
+        Dim page As String = ""
+        OnOther = Function(d)
+                      If Not TypeOf d Is Impostazioni.ImpostazioniForm Then Return False
+                      page = Find(Of TabControl)(d, "TabControl1").SelectedTab.Name
+                      d.Close()
+                      Return True
+                  End Function
+        Dim f As OfferteForm = Open()
+        Ui.Run(Sub() f.ImpostazioniMenuItem.PerformClick())
+        Assert.Equal("TabOrdini", page)
+    End Sub
+
+    ' 23. A payment term added in the sales tables is in the list of the offer at once.
+    <Fact>
+    Public Sub MaintainsSalesTables()
+        OnOther = Function(d)
+                      If Not TypeOf d Is TabVendite.TabVenditeForm Then Return False
+                      Dim t As DataTable = Find(Of VendorCommon.TableEditPanel)(d, "GridTabPagamenti").Table
+                      Dim r As DataRow = t.NewRow()
+                      r("ID") = "60GG"
+                      r("DescDeu") = "60 Tage netto"
+                      t.Rows.Add(r)
+                      Find(Of Button)(d, "butSalva").PerformClick()
+                      d.Close()
+                      Return True
+                  End Function
+        Dim f As OfferteForm = Open()
+        Ui.Run(Sub() f.TabVenditeMenuItem.PerformClick())
+        Assert.Contains("60GG", Ui.Run(Function() f.ComboPagamID.Items.Cast(Of DataRowView)().Select(Function(r) CStr(r("ID"))).ToArray()))
+        Assert.Equal("", Messages())
+    End Sub
+
+#End Region
+
+#Region " The offer list and print window "
+
+    ' Opens the list and print window from the offer window's menu.
+    Private Shared Function OpenStampa() As OfferteStampa
+        Dim f As OfferteForm = Open()
+        Ui.Run(Sub() f.StampaMenuItem.PerformClick())
+        Dim s As OfferteStampa = Nothing
+        Assert.True(Ui.WaitFor(Function()
+                                   s = Application.OpenForms.OfType(Of OfferteStampa)().FirstOrDefault()
+                                   Return s IsNot Nothing AndAlso s.Visible
+                               End Function))
+        Return s
+    End Function
+
+    Private Shared Function Shown(s As OfferteStampa) As Integer()
+        Return Ui.Run(Function() s.OfferteBindingSource.Cast(Of DataRowView)().Select(Function(r) CInt(r("ID"))).ToArray())
+    End Function
+
+    ' Selects the offer id in the list, as a click on its row header.
+    Private Shared Sub SelectOffer(s As OfferteStampa, id As Integer)
+        Ui.Run(Sub()
+                   For Each r As DataGridViewRow In s.DataGridOfferte.Rows
+                       r.Selected = CInt(CType(r.DataBoundItem, DataRowView)("ID")) = id
+                   Next
+               End Sub)
+    End Sub
+
+    ' 24. The list and print window lists the offers of its period, the newest with its lines.
+    <Fact>
+    Public Sub OpensOfferListAndPrintWindow()
+        Dim o1 As Integer = AddOffer("Holzkunst Meier", Date.Today, False, "LA01/-/-", 1, "KR200/10/NA", 2)
+        Dim o2 As Integer = AddOffer("Alpenkrippen", Date.Today.AddDays(-10), True, "LA01/-/-", 2)
+        Dim s As OfferteStampa = OpenStampa()
+        Assert.Equal({o2, o1}, Shown(s))
+        Assert.Equal("Angebot Nr. " & o1 & " " & Date.Today.ToShortDateString() & " Holzkunst Meier", Ui.Run(Function() s.LabCaptionOfferteDetail.Text))
+        Assert.Equal({"LA01", "KR200"}, Ui.Run(Function() s.FKOfferteDetailOfferteBindingSource.Cast(Of DataRowView)().Select(Function(r) CStr(r("ModID"))).ToArray()))
+        Assert.Equal("", Messages())
+    End Sub
+
+    ' 25. The window loads the offers of the period chosen, or only the offer OffertaID names.
+    <Fact>
+    Public Sub LoadsPeriodOrOneOffer()
+        Dim o1 As Integer = AddOffer("Holzkunst Meier", Date.Today, False, "LA01/-/-", 1)
+        Dim o2 As Integer = AddOffer("Holzkunst Meier", Date.Today.AddDays(-200), False, "LA01/-/-", 2)
+        Dim s As OfferteStampa = OpenStampa()
+        Assert.Equal({o1}, Shown(s))
+        Ui.Run(Sub()
+                   s.butSelData.PerformClick()
+                   s.DateTimeDa.Value = Date.Today.AddDays(-300)
+                   s.butSelDataOk.PerformClick()
+               End Sub)
+        Assert.Equal({o2, o1}, Shown(s))
+
+        Dim one As OfferteStampa = Ui.Run(Function()
+                                              Dim x As New OfferteStampa With {.OffertaID = o2}
+                                              x.Show()
+                                              Return x
+                                          End Function)
+        Assert.Equal({o2}, Shown(one))
+        Assert.Equal(1, Ui.Run(Function() one.FKOfferteDetailOfferteBindingSource.Count))
+        Assert.False(Ui.Run(Function() one.butSelData.Enabled))
+    End Sub
+
+    ' 26. The list filtered by state and by a customer (over all dates).
+    <Fact>
+    Public Sub FiltersListByStateAndCustomer()
+        Dim o1 As Integer = AddOffer("Holzkunst Meier", Date.Today, False, "LA01/-/-", 1)
+        Dim o2 As Integer = AddOffer("Holzkunst Meier", Date.Today.AddDays(-10), True, "LA01/-/-", 2)
+        Dim o3 As Integer = AddOffer("Alpenkrippen", Date.Today.AddDays(-5), False, "LA01/-/-", 3)
+        Dim o4 As Integer = AddOffer("Alpenkrippen", Date.Today.AddDays(-400), False, "LA01/-/-", 4)
+        Dim s As OfferteStampa = OpenStampa()
+        Ui.Run(Sub() s.RadioDaEvadere.Checked = True)
+        Assert.Equal({o3, o1}, Shown(s))
+        Ui.Run(Sub() s.RadioEvaso.Checked = True)
+        Assert.Equal({o2}, Shown(s))
+        Ui.Run(Sub() s.RadioAll.Checked = True)
+        Picks.Enqueue("Alpenkrippen")
+        Ui.Run(Sub() s.CheckCliente.Checked = True)
+        Assert.Equal({o4, o3}, Shown(s))
+        Ui.Run(Sub() s.CheckCliente.Checked = False)
+        Assert.Equal({o4, o2, o3, o1}, Shown(s))
+    End Sub
+
+    ' 27. The order of the lines of the printout.
+    <Fact>
+    Public Sub ChoosesLineOrderOfPrintout()
+        AddOffer("Holzkunst Meier", Date.Today, False, "LA01/-/-", 1, "KR200/10/NA", 2, "KR100/12/NA", 1)
+        Dim s As OfferteStampa = OpenStampa()
+        Dim order = Function() Ui.Run(Function() s.FKOfferteDetailOfferteBindingSource.Cast(Of DataRowView)().Select(Function(r) CStr(r("ModID"))).ToArray())
+        Ui.Run(Sub() s.RadioSortGruppoMod.Checked = True)
+        Assert.Equal({"KR100", "KR200", "LA01"}, order())
+        Ui.Run(Sub() s.RadioNoSortRighe.Checked = True)
+        Assert.Equal({"LA01", "KR200", "KR100"}, order())
+    End Sub
+
+    ' 28. The print preview of an offer long enough for two pages; without an offer selected the
+    ' user is asked to select one.
+    <Fact>
+    Public Sub PreviewsTheOffer()
+        Dim lines As New List(Of Object)
+        For i As Integer = 1 To 45
+            lines.Add("LA01/-/-")
+            lines.Add(i)
+        Next
+        Dim o1 As Integer = AddOffer("Holzkunst Meier", Date.Today, False, lines.ToArray())
+        Dim s As OfferteStampa = OpenStampa()
+        Ui.Run(Sub() s.DataGridOfferte.ClearSelection())
+        Ui.Run(Sub() s.butPreview.PerformClick())
+        Assert.Contains("bitte ein oder mehere Dokumente wählen", Messages())
+        Dim pages As Integer = 0
+        Dim printed As Boolean = False
+        Dim doc As Printing.PrintDocument = CType(GetType(OfferteStampa).GetField("_PrintDoc", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(s), Printing.PrintDocument)
+        AddHandler doc.PrintPage, Sub(o, e) pages += 1
+        AddHandler doc.EndPrint, Sub(o, e) printed = True
+        SelectOffer(s, o1)
+        Ui.Run(Sub() s.butPreview.PerformClick())
+        Assert.True(Ui.WaitFor(Function() printed))
+        IO.File.WriteAllText("/tmp/h7trace2.txt", pages.ToString())
+        Assert.Equal(2, pages)
+        Assert.True(Ui.Run(Function() Application.OpenForms.OfType(Of PrintPreviewDialog)().Any(Function(p) p.Visible)))
+    End Sub
+
+    ' 29. The offer printed on the printer chosen, with its lines and its own total, also when the
+    ' window has loaded other offers.
+    <Fact>
+    Public Sub PrintsTheOfferWithItsOwnTotal()
+        Dim o1 As Integer = AddOffer("Holzkunst Meier", Date.Today, False, "LA01/-/-", 1, "KR200/10/NA", 2)
+        AddOffer("Alpenkrippen", Date.Today.AddDays(-1), False, "LA01/-/-", 7)
+        OnOther = AddressOf ConfirmPrint
+        Dim s As OfferteStampa = OpenStampa()
+        SelectOffer(s, o1)
+        Dim since As Date = Date.Now
+        Ui.Run(Sub() s.butStampa.PerformClick())
+        Dim pdf As String = PrintedPdf(since, "Holzkunst Meier", "Laterne", "Schaf")
+        Assert.Matches("Summe \(ohne MwSt\)\s+3\s+65\.00 EUR", pdf)
+        Assert.DoesNotContain("Alpenkrippen", pdf)
+    End Sub
+
+    ' 30. The offer's PDF made with the PDFCreator printer and handed to the e-mail form; a customer
+    ' without e-mail address is told; a PDF that fails is reported and not mailed.
+    <Fact>
+    Public Sub CreatesPdfAndMailsIt()
+        Dim root As String = Path.Combine(Path.GetTempPath(), "h7pdf" & Date.Now.Ticks)
+        Dim ctl As New Config.Control()
+        ctl.CtlUpdate("BoolPdfEmailActive", True)
+        ctl.CtlUpdate("StrPdfRootDirectory", root)
+        Dim o1 As Integer = AddOffer("Holzkunst Meier", Date.Today, False, "LA01/-/-", 1, "KR200/10/NA", 2)
+        Dim o2 As Integer = AddOffer("Alpenkrippen", Date.Today.AddDays(-1), False, "LA01/-/-", 7)
+        Dim mailed As String = ""
+        OnOther = Function(d)
+                      If Not TypeOf d Is EmailPdfDoc.EmailTextForm Then Return False
+                      mailed = CType(d, EmailPdfDoc.EmailTextForm).PdfFilePath
+                      d.Close()
+                      Return True
+                  End Function
+        Dim s As OfferteStampa = OpenStampa()
+        SelectOffer(s, o1)
+        Ui.Run(Sub() s.butPDF.PerformClick())
+        Dim expected As String = root & "\PDF_Angebote\Angebot_" & Date.Today.Year & "-" & Date.Today.Month & "-" & Date.Today.Day & "_#" & o1 & "_KN" & Cli("Holzkunst Meier") & ".pdf"
+        Assert.Equal(expected, mailed)
+        Assert.Contains("Schaf", PdfText(expected.Replace("\", "/")))
+
+        SelectOffer(s, o2)
+        Ui.Run(Sub() s.butPDF.PerformClick())
+        Assert.Contains("Alpenkrippen: ungültige oder fehlende Emailadresse!", Messages())
+
+        SetCfg("VendMargini", "90;6;90;6")
+        mailed = ""
+        Ui.Run(Sub()
+                   s.Close()
+                   Application.OpenForms.OfType(Of OfferteForm)().First().Close()
+               End Sub)
+        s = OpenStampa()
+        SelectOffer(s, o1)
+        Ui.Run(Sub() s.butPDF.PerformClick())
+        IO.File.WriteAllText("/tmp/h7trace.txt", Messages())
+        Assert.Contains("Die eingestellte Druckfläche ist zu klein!", Messages())
+        Assert.Contains("Erforderter Druckername für PDFCreator", Messages())
+        Assert.Equal("", mailed)
+    End Sub
+
+    ' 31. Page setup, font and layout options: the page and font dialogs are taken, and with
+    ' "name only" the printout shows the customer's name and number without the address.
+    <Fact>
+    Public Sub SetsPageFontAndLayoutOptions()
+        Dim o1 As Integer = AddOffer("Holzkunst Meier", Date.Today, False, "LA01/-/-", 1)
+        OnOther = Function(d)
+                      If d.GetType().FullName <> "System.Windows.Forms.CommonDialog+DialogForm" OrElse d.AcceptButton Is Nothing Then Return False
+                      d.AcceptButton.PerformClick()
+                      Return True
+                  End Function
+        Dim s As OfferteStampa = OpenStampa()
+        Ui.Run(Sub() s.butPageSetup.PerformClick())
+        Ui.Run(Sub() s.butFontSetup.PerformClick())
+        Assert.Equal(2, Seen.Count)
+        Ui.Run(Sub() s.CheckCliOnlyName.Checked = True)
+        SelectOffer(s, o1)
+        Dim since As Date = Date.Now
+        Ui.Run(Sub() s.butStampa.PerformClick())
+        Dim pdf As String = PrintedPdf(since, "Holzkunst Meier", "(#" & Cli("Holzkunst Meier") & ")")
+        Assert.NotEqual("", pdf)
+        Assert.DoesNotContain("Lauben 5", pdf)
     End Sub
 
 #End Region

@@ -74,7 +74,6 @@ Public Class PrezziTests
         Dim opened As New List(Of String)
         ' Each modal window records its title and the first layout of its list, then is cancelled.
         Ui.OnDialog = Sub(d)
-                          IO.File.AppendAllText("/tmp/h3/dlg.log", d.GetType().FullName & " " & d.Text & vbLf)
                           Try
                               Dim lista As Object = d.Controls.Find(If(TypeOf d Is Prezzi.Listini, "ListBoxListini", "ComboListini"), True)(0)
                               opened.Add(d.Text & ": " & CStr(CType(lista.Items(0), DataRowView)("ID")))
@@ -85,9 +84,7 @@ Public Class PrezziTests
         Dim f As Prezzi.PrezziForm = CType(Ui.OpenEntryForm("Prezzi.PrezziForm"), Prezzi.PrezziForm)
         Try
             Ui.Run(Sub() f.MenuListini.PerformClick())
-            IO.File.AppendAllText("/tmp/h3/dlg.log", "step2" & vbLf)
             Ui.Run(Sub() f.MenuListiniDetail.PerformClick())
-            IO.File.AppendAllText("/tmp/h3/dlg.log", "step3" & vbLf)
             Assert.Equal({"Preislistenlayout: STANDARD", "Preislisten Zusammensetzung: STANDARD"}, opened.ToArray())
 
             Assert.True(Ui.Run(Function() f.MenuStampaListini.Visible))

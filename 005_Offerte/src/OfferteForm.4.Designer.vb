@@ -1,6 +1,8 @@
 ' The Windows Forms designer part of OfferteForm that came without its file: InitializeComponent creates
 ' the controls and components that OfferteForm.Designer.vb, .2.Designer.vb and .3.Designer.vb declare
-' (texts from OfferteForm.resx), binds them to dsOfferte and joins the grids' table styles.
+' (texts from OfferteForm.resx), binds them to dsOfferte and joins the grids' table styles. The text
+' boxes of the offer write to it as they change: under Mono a BindingSource's EndEdit, which the save
+' calls, does not take the controls' values as .NET's does.
 Partial Class OfferteForm
     Inherits System.Windows.Forms.Form
 
@@ -87,7 +89,7 @@ Partial Class OfferteForm
         Me.RadioAll = New System.Windows.Forms.RadioButton()
         Me.RadioDaEvadere = New System.Windows.Forms.RadioButton()
         Me.RadioEvaso = New System.Windows.Forms.RadioButton()
-        Me.DataGridOfferte = New System.Windows.Forms.DataGrid()
+        Me.DataGridOfferte = New ControlsDorribex.SimoDataGrid()
         Me.GroupSpedizione = New System.Windows.Forms.GroupBox()
         Me.labSpedCli = New System.Windows.Forms.Label()
         Me.ComboPoolCli = New System.Windows.Forms.ComboBox()
@@ -591,7 +593,7 @@ Partial Class OfferteForm
         Me.txbDocNum.Location = New System.Drawing.Point(266, 40)
         Me.txbDocNum.Size = New System.Drawing.Size(118, 21)
         Me.txbDocNum.Name = "txbDocNum"
-        Me.txbDocNum.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.OfferteBindingSource, "Numero", True))
+        Me.txbDocNum.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.OfferteBindingSource, "Numero", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         '
         'labDocData
         '
@@ -653,7 +655,7 @@ Partial Class OfferteForm
         Me.txbConsNote.Location = New System.Drawing.Point(94, 112)
         Me.txbConsNote.Size = New System.Drawing.Size(290, 21)
         Me.txbConsNote.Name = "txbConsNote"
-        Me.txbConsNote.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.OfferteBindingSource, "ConsegnaNote", True))
+        Me.txbConsNote.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.OfferteBindingSource, "ConsegnaNote", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         '
         'labPagamID
         '
@@ -843,7 +845,7 @@ Partial Class OfferteForm
         Me.txbSpedNome.Location = New System.Drawing.Point(78, 16)
         Me.txbSpedNome.Size = New System.Drawing.Size(300, 21)
         Me.txbSpedNome.Name = "txbSpedNome"
-        Me.txbSpedNome.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.OfferteBindingSource, "SpedNome", True))
+        Me.txbSpedNome.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.OfferteBindingSource, "SpedNome", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         '
         'labSpedInd
         '
@@ -858,7 +860,7 @@ Partial Class OfferteForm
         Me.txbSpedInd.Location = New System.Drawing.Point(78, 40)
         Me.txbSpedInd.Size = New System.Drawing.Size(300, 21)
         Me.txbSpedInd.Name = "txbSpedInd"
-        Me.txbSpedInd.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.OfferteBindingSource, "SpedInd", True))
+        Me.txbSpedInd.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.OfferteBindingSource, "SpedInd", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         '
         'labSpedCap
         '
@@ -873,7 +875,7 @@ Partial Class OfferteForm
         Me.txbSpedCap.Location = New System.Drawing.Point(78, 64)
         Me.txbSpedCap.Size = New System.Drawing.Size(60, 21)
         Me.txbSpedCap.Name = "txbSpedCap"
-        Me.txbSpedCap.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.OfferteBindingSource, "SpedCap", True))
+        Me.txbSpedCap.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.OfferteBindingSource, "SpedCap", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         '
         'labSpedLoc
         '
@@ -888,7 +890,7 @@ Partial Class OfferteForm
         Me.txbSpedLoc.Location = New System.Drawing.Point(190, 64)
         Me.txbSpedLoc.Size = New System.Drawing.Size(190, 21)
         Me.txbSpedLoc.Name = "txbSpedLoc"
-        Me.txbSpedLoc.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.OfferteBindingSource, "SpedLoc", True))
+        Me.txbSpedLoc.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.OfferteBindingSource, "SpedLoc", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         '
         'labSpedProv
         '
@@ -903,7 +905,7 @@ Partial Class OfferteForm
         Me.txbSpedProv.Location = New System.Drawing.Point(428, 64)
         Me.txbSpedProv.Size = New System.Drawing.Size(40, 21)
         Me.txbSpedProv.Name = "txbSpedProv"
-        Me.txbSpedProv.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.OfferteBindingSource, "SpedProv", True))
+        Me.txbSpedProv.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.OfferteBindingSource, "SpedProv", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         '
         'labSpedTel
         '
@@ -918,7 +920,7 @@ Partial Class OfferteForm
         Me.txbSpedTel.Location = New System.Drawing.Point(78, 88)
         Me.txbSpedTel.Size = New System.Drawing.Size(150, 21)
         Me.txbSpedTel.Name = "txbSpedTel"
-        Me.txbSpedTel.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.OfferteBindingSource, "SpedTel", True))
+        Me.txbSpedTel.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.OfferteBindingSource, "SpedTel", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         '
         'labSpedEmail
         '
@@ -933,7 +935,7 @@ Partial Class OfferteForm
         Me.txbSpedEmail.Location = New System.Drawing.Point(288, 88)
         Me.txbSpedEmail.Size = New System.Drawing.Size(288, 21)
         Me.txbSpedEmail.Name = "txbSpedEmail"
-        Me.txbSpedEmail.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.OfferteBindingSource, "SpedEmail", True))
+        Me.txbSpedEmail.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.OfferteBindingSource, "SpedEmail", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         '
         'labSpedNaz
         '
@@ -1001,7 +1003,7 @@ Partial Class OfferteForm
         Me.txbColli.Location = New System.Drawing.Point(80, 198)
         Me.txbColli.Size = New System.Drawing.Size(60, 21)
         Me.txbColli.Name = "txbColli"
-        Me.txbColli.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.OfferteBindingSource, "Colli", True))
+        Me.txbColli.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.OfferteBindingSource, "Colli", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         '
         'labPeso
         '
@@ -1016,7 +1018,7 @@ Partial Class OfferteForm
         Me.txbPeso.Location = New System.Drawing.Point(290, 198)
         Me.txbPeso.Size = New System.Drawing.Size(80, 21)
         Me.txbPeso.Name = "txbPeso"
-        Me.txbPeso.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.OfferteBindingSource, "Peso", True))
+        Me.txbPeso.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.OfferteBindingSource, "Peso", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         '
         'GroupSelArt
         '
@@ -1147,7 +1149,7 @@ Partial Class OfferteForm
         'txbTestoDoc
         '
         Me.txbTestoDoc.Name = "txbTestoDoc"
-        Me.txbTestoDoc.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.OfferteBindingSource, "TestoDoc", True))
+        Me.txbTestoDoc.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.OfferteBindingSource, "TestoDoc", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.txbTestoDoc.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txbTestoDoc.Multiline = True
         Me.txbTestoDoc.MaxLength = 4000

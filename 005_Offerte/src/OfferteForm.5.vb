@@ -644,6 +644,10 @@ Partial Public Class OfferteForm
         ' carries a time. Dates are formatted with ciEnUs, so the #...# literals do not depend on
         ' the user's culture.
         strFilter &= "(Data >= #" & DateTimeDa.Value.ToString("d", ciEnUs) & "# AND Data <= #" & DateTimeA.Value.AddDays(1).ToString("d", ciEnUs) & "#)"
+        ' Under Mono a filter that leaves fewer offers than the current position fails in the bound
+        ' text boxes (they read the current offer before the position is moved back), so the filter
+        ' is applied from the first offer.
+        If OfferteBindingSource.Count > 0 Then OfferteBindingSource.Position = 0
         OfferteBindingSource.Filter = strFilter
         If OfferteBindingSource.Count > 0 Then
             ' The last row in the filtered view becomes current.

@@ -348,9 +348,9 @@ Partial Public Class OfferteStampa
         Dim Importo As Decimal = 0S
         Dim Quantita As Single = 0S
 
-        ' Totals cover every detail row in the dataset. Quantity leaves out rows flagged
+        ' Totals cover the lines of the offer printed. Quantity leaves out rows flagged
         ' CodNoQtyPrezzo, but their amount is still added.
-        For Each drv As dsOfferte.OfferteDetailRow In Me.DsOfferte1.OfferteDetail
+        For Each drv As dsOfferte.OfferteDetailRow In drM.GetChildRows("FK_OfferteDetail_Offerte")
             Importo += drv.Importo
             If Not New Config.CodControl(CStr(drv.CodControl)).CodNoQtyPrezzo Then
                 Quantita += drv.Quantita

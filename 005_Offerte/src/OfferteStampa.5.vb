@@ -606,10 +606,8 @@ Partial Public Class OfferteStampa
             Finally
                 ' Releasing here runs on every path, including the timeout and any exception.
                 PrintJobs.ReleaseCom()
-                ' Ret is set in Finally, so once the version and printer checks pass the result is
-                ' True whatever happens in the Try; conversion errors only reach the user through
-                ' the message box below.
-                Ret = True
+                ' The PDF is done only when no step reported an error.
+                Ret = (StrError = "")
             End Try
             If StrError <> "" Then
                 MessageBox.Show(StrError, StrMsg(0), MessageBoxButtons.OK, MessageBoxIcon.Error)

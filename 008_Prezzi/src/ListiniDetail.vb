@@ -193,7 +193,9 @@ Public Class ListiniDetail
         End If
     End Sub
     Private Sub ComboListini_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboListini.SelectedIndexChanged
-        RetriveListiniDetail()
+        ' Filling the layouts in Load already selects the first one, before BmDet is set; Load
+        ' loads that layout itself once BmDet is there.
+        If BmDet IsNot Nothing Then RetriveListiniDetail()
     End Sub
     Private Sub RowPosChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         If BmDet.Count > 0 Then

@@ -352,7 +352,7 @@ Partial Public Class PrezziForm
                 WordApp = Nothing
             End If
             GC.Collect() ' Cause garbage collection to run.
-            GC.WaitForFullGCComplete() ' Wait for the finalize methods to run.
+            GC.WaitForPendingFinalizers() ' Wait for the finalize methods to run.
         Catch ex As Exception
             ' A non-Nothing WordApp means Word was running before this failure, so the "open"
             ' message, which says Word may have been closed, is shown. Otherwise the "new" message

@@ -303,7 +303,7 @@ Namespace dsOfferteTableAdapters
                 " = @TestoDoc, [LayoutInsegna] = @LayoutInsegna WHERE (([ID] = @Original_ID) AND (["& _ 
                 "Data] = @Original_Data) AND ((@IsNull_Numero = 1 AND [Numero] IS NULL) OR ([Nume"& _ 
                 "ro] = @Original_Numero)) AND ([CliID] = @Original_CliID) AND ([MagID] = @Original"& _ 
-                "_MagID) AND ((@IsNull_OrdineID = 1 AND [OrdineID] IS NULL) OR ([OrdineID] = @Org"& _ 
+                "_MagID) AND ((@IsNull_OrdineID = 1 AND [OrdineID] IS NULL) OR ([OrdineID] = @Orig"& _ 
                 "inal_OrdineID)) AND ((@IsNull_ConsegnaData = 1 AND [ConsegnaData] IS NULL) OR (["& _ 
                 "ConsegnaData] = @Original_ConsegnaData)) AND ((@IsNull_ConsegnaNote = 1 AND [Con"& _ 
                 "segnaNote] IS NULL) OR ([ConsegnaNote] = @Original_ConsegnaNote)) AND ((@IsNull_"& _ 
