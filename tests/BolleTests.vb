@@ -1,5 +1,6 @@
 ' 002_Bolle, the delivery notes: each job of the window as the start opens it (Bolle.BolleForm) and of
 ' its print window (Bolle.BolleStampa), on notes made for the try; then the rules the jobs rest on.
+Imports System.Drawing
 Imports System.IO
 
 Public Class BolleTests
@@ -165,12 +166,16 @@ Public Class BolleTests
         Db.Exec("INSERT INTO Bolle (Data, CliID, MagID, CauPartiID, FatturaID, Preparato, Evaso, PoolCliID, LayoutInsegna, OperatoreID, CausaleTraspID, PagamentoID, AgenteID, VettoreID, Porto) " &
                 "VALUES (@p0, @p1, N'MAIN', @p2, 0, 0, 0, 0, N'universal', N'MARIA', N'-', N'-', N'-', N'-', N'-')", data, cliID, cau)
         Dim id As Integer = CInt(Db.Query("SELECT MAX(ID) FROM Bolle").Rows(0)(0))
+        ' A cash sale keeps its language and price list in ConsegnaNote, as the window writes it.
+        If cau = "PRECASH" Then Db.Exec("UPDATE Bolle SET ConsegnaNote = N'Deu;BASE' WHERE ID = @p0", id)
         Db.Exec("INSERT INTO PartiCli (CliForID, DocID, CauID, Data, Importo1, Importo2, Importo3) VALUES (@p0, @p1, @p2, @p3, 0, 0, 0)", cliID, id, cau, data)
         For Each l As String In lines
             Dim v As String() = l.Split(","c)
             Dim q As Decimal = CDec(v(3)), pr As Decimal = CDec(v(4))
-            Db.Exec("INSERT INTO BolleDetail (BollaID, ModID, MisID, ColID, Gruppo, DescMod, Quantita, Prezzo, Importo, Sconto, QEvaso, QPreparato, OrdID, OrdDetailID, Provvigione, CodControl) " &
-                    "VALUES (@p0, @p1, @p2, @p3, N'KRIPPE', @p1, @p4, @p5, @p6, 0, 0, 0, 0, 0, 0, @p7)", id, v(0), v(1), v(2), q, pr, q * pr, If(v(1) = "-", ArtSolo, Art))
+            ' The descriptions as a typed line has them (size and colour "" where the article has none).
+            Db.Exec("INSERT INTO BolleDetail (BollaID, ModID, MisID, ColID, Gruppo, DescMod, DescMis, DescCol, Quantita, Prezzo, Importo, Sconto, QEvaso, QPreparato, OrdID, OrdDetailID, Provvigione, CodControl) " &
+                    "VALUES (@p0, @p1, @p2, @p3, N'KRIPPE', @p8, @p9, @p10, @p4, @p5, @p6, 0, 0, 0, 0, 0, 0, @p7)", id, v(0), v(1), v(2), q, pr, q * pr, If(v(1) = "-", ArtSolo, Art),
+                    If(v(0) = "LA01", "Laterne", "Hirte"), If(v(1) = "-", "", v(1) & " cm"), If(v(2) = "-", "", "natur"))
         Next
         Return id
     End Function
@@ -378,5 +383,599 @@ Public Class BolleTests
         Assert.Equal("KR100,3,25,75", Shown())
         Assert.False(Ui.Run(Function() F.DataViewDetail(0).Row.HasErrors))
     End Sub
+
+    ' Job 13: the lines copied and pasted come back as new lines of the note (without order references).
+    <Fact>
+    Public Sub Job13_CopiesAndPastesLines()
+        Open()
+        NewCommissione("Holzwerk Alpin")
+        TypeLine("KR100", "10", "NA", 2)
+        TypeLine("LA01", "-", "-", 1)
+        Toolbar(5)
+        Toolbar(6)
+        Assert.Equal("KR100,2,25,50 | LA01,1,40,40 | KR100,2,25,50 | LA01,1,40,40", Shown())
+        Assert.StartsWith("180", Ui.Run(Function() F.labTotaleBolla.Text))
+        Toolbar(0)
+        Assert.Equal(4, Db.Query("SELECT ID FROM BolleDetail").Rows.Count)
+    End Sub
+
+    ' Job 14: the selected line moves up and down.
+    <Fact>
+    Public Sub Job14_MovesALineUpAndDown()
+        Open()
+        NewCommissione("Holzwerk Alpin")
+        TypeLine("KR100", "10", "NA", 2)
+        TypeLine("LA01", "-", "-", 1)
+        TypeLine("KR100", "12", "NA", 1)
+        Ui.Run(Sub()
+                   F.BindingContext(F.DataViewDetail).Position = 2
+                   F.DataGridBolleDetail.Select(2)
+               End Sub)
+        Toolbar(8)
+        Assert.Equal("KR100,2,25,50 | KR100,1,30,30 | LA01,1,40,40", Shown())
+        Toolbar(9)
+        Assert.Equal("KR100,2,25,50 | LA01,1,40,40 | KR100,1,30,30", Shown())
+    End Sub
+
+    ' Job 15: the ticked lines of another delivery note are taken over.
+    <Fact>
+    Public Sub Job15_ImportsLinesFromAnotherDocument()
+        Note(1, "PRECOMM", Date.Today.AddDays(-5), "KR100,12,NA,2,28", "LA01,-,-,1,40")
+        Open()
+        NewCommissione("Holzwerk Alpin")
+        TypeLine("LA01", "-", "-", 1)
+        Ui.OnDialog = Sub(d)
+                          CType(d.Controls.Find("ComboTipo", True)(0), ComboBox).SelectedIndex = 2
+                          CType(d.Controls.Find("butOk", True)(0), Button).PerformClick()
+                      End Sub
+        Toolbar(7)
+        Assert.Equal("LA01,1,40,40 | KR100,2,28,56 | LA01,1,40,40", Shown())
+        Assert.StartsWith("136", Ui.Run(Function() F.labTotaleBolla.Text))
+    End Sub
+
+    ' Job 16: the customer's shipping address comes into the note, the button clears it and takes it
+    ' again; a pool owner's note names one of the pool's customers.
+    <Fact>
+    Public Sub Job16_ShippingAddressAndPoolCustomer()
+        Db.Exec("UPDATE Clienti SET SpedNome = N'pool#' WHERE ID = 1")
+        Db.Exec("UPDATE Clienti SET SpedNome = N'Lager Nord', SpedInd = N'Hafenstr. 3', SpedLoc = N'Rosenheim' WHERE ID = 2")
+        Db.Exec("INSERT INTO Clienti (RagioneSoc, Localita, Lingua, Listino, SpedNome, Status) VALUES (N'Krippenfreunde Meran', N'Meran', N'Deu', N'BASE', N'pool# 1', 0)")
+        Open()
+        NewCommissione("Krippenhaus Bayern")
+        Assert.Equal("Lager Nord", Ui.Run(Function() F.txbSpedNome.Text))
+        Ui.Run(Sub() F.butAnaSpedizione.PerformClick())
+        Assert.Equal("", Ui.Run(Function() F.DataViewBolle(0)("SpedNome").ToString() & F.DataViewBolle(0)("SpedInd").ToString()))
+        Ui.Run(Sub() F.butAnaSpedizione.PerformClick())
+        Assert.Equal("Hafenstr. 3", Ui.Run(Function() F.DataViewBolle(0)("SpedInd")))
+        TypeLine("LA01", "-", "-", 1)
+        Toolbar(0)
+        Assert.Equal("Lager Nord,Rosenheim", String.Join(",", Db.Query("SELECT SpedNome, SpedLoc FROM Bolle").Rows(0).ItemArray))
+
+        NewCommissione("Holzwerk Alpin")
+        Assert.True(Ui.Run(Function() F.ComboPoolCli.Enabled))
+        Ui.Run(Sub()
+                   F.ComboPoolCli.SelectedValue = 4
+                   Leave(F.ComboPoolCli)
+               End Sub)
+        TypeLine("LA01", "-", "-", 2)
+        Toolbar(0)
+        Assert.Equal("1,4,Krippenfreunde Meran", String.Join(",", Db.Query("SELECT CliID, PoolCliID, SpedNome FROM Bolle WHERE ID = 2").Rows(0).ItemArray))
+        Assert.Equal("", Messages())
+    End Sub
+
+    ' Job 17: the document text opened with its link, typed, and saved with the note.
+    <Fact>
+    Public Sub Job17_DocumentTextIsSaved()
+        Open()
+        NewCommissione("Holzwerk Alpin")
+        Ui.Run(Sub() F.LinkTestoDoc.Links(0).Enabled = True)
+        Ui.Run(Sub() GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F.LinkTestoDoc, {New LinkLabelLinkClickedEventArgs(F.LinkTestoDoc.Links(0))}))
+        Assert.True(Ui.Run(Function() F.PanelTestoDoc.Visible))
+        Ui.Run(Sub()
+                   F.txbTestoDoc.Text = "Lieferung frei Haus"
+                   F.BindingContext(F.DataViewBolle).EndCurrentEdit()
+               End Sub)
+        TypeLine("LA01", "-", "-", 1)
+        Toolbar(0)
+        Assert.Equal("Lieferung frei Haus", CStr(Db.Query("SELECT TestoDoc FROM Bolle").Rows(0)(0)))
+    End Sub
+
+    ' Job 18: the shop sign chosen before the note gives the note its layout.
+    <Fact>
+    Public Sub Job18_ShopSignGivesTheLayout()
+        Dim key As String = New Config.Config().GetDittaKeyNbr()
+        Dim pics As String = Path.Combine(Path.GetTempPath(), "BollePics" & Date.Now.Ticks)
+        Setting("PicturePath", pics)
+        Setting("EnableInsegnaLayout" & key, "1")
+        For Each sign As String In {"WOOD", "UNI"}
+            Dim file As String = pics & "\Logo" & key & "\LogoInsegna" & sign & ".jpg"
+            Using b As New Bitmap(60, 20)
+                Directory.CreateDirectory(Path.GetDirectoryName(file.Replace("\", "/")))
+                b.Save(file.Replace("\", "/"), Imaging.ImageFormat.Jpeg)
+                b.Save(file, Imaging.ImageFormat.Jpeg)
+            End Using
+        Next
+        Db.Exec("INSERT INTO Control (VarName, VarValue) VALUES (N'StrInsegnaLayoutCombinaz', N'WOOD;woodcarvings|UNI;universal')")
+        Open()
+        Assert.Equal(2, Ui.Run(Function() F.ComboInsegnaLayout.Items.Count))
+        Ui.Run(Sub() F.ComboInsegnaLayout.SelectedIndex = 0)
+        NewCommissione("Holzwerk Alpin")
+        TypeLine("KR100", "10", "NA", 1)
+        Toolbar(0)
+        Assert.Equal("WOOD;woodcarvings", CStr(Db.Query("SELECT LayoutInsegna FROM Bolle").Rows(0)(0)))
+        Directory.Delete(pics, True)
+    End Sub
+
+    ' Job 19: a saved note books its lines out of stock and into the archive, and is printed.
+    <Fact>
+    Public Sub Job19_SaveBooksStockAndArchiveAndPrints()
+        Setting("MagActive", "1")
+        Setting("ArchActive", "1")
+        Setting("BolNoPrtAfterSave", "0")
+        Open()
+        NewCommissione("Holzwerk Alpin")
+        TypeLine("KR100", "10", "NA", 2)
+        TypeLine("LA01", "-", "-", 3)
+        PrintOk()
+        Dim since As Date = Date.Now
+        Toolbar(0)
+        Assert.Equal("", Messages())
+        Assert.Equal("KR100,10,NA,2 | LA01,-,-,3", String.Join(" | ", Db.Query("SELECT ModID, MisID, ColID, QOut FROM ArtMagaz ORDER BY ModID").Rows.Cast(Of DataRow)().Select(Function(r) String.Join(",", r.ItemArray))))
+        Assert.Equal("PRECOMM,1,KR100,2,50 | PRECOMM,1,LA01,3,120", String.Join(" | ", Db.Query("SELECT CauPartiID, CliID, ModID, Quantita, Importo FROM Archivio ORDER BY ModID").Rows.Cast(Of DataRow)().Select(Function(r) String.Join(",", r.ItemArray.Select(Function(v) If(TypeOf v Is Decimal OrElse TypeOf v Is Single OrElse TypeOf v Is Double, CDec(v).ToString("0.##"), CStr(v)))))))
+        Dim text As String = PdfText(PdfFolder, since, "Laterne")
+        Assert.Matches("Holzwerk Alpin(.|\n)*KR100/10/NA +Hirte(.|\n)*LA01 +Laterne +3 +40[.,]00 +120[.,]00(.|\n)*170[.,]00", text)
+    End Sub
+
+    ' Job 20: a note deleted after the question is gone with its lines, and its stock comes back.
+    <Fact>
+    Public Sub Job20_DeletesANote()
+        Setting("MagActive", "1")
+        Dim id As Integer = Note(1, "PRECOMM", Date.Today, "KR100,10,NA,2,25", "LA01,-,-,3,40")
+        Note(2, "PRECOMM", Date.Today, "LA01,-,-,1,40")
+        Db.Exec("INSERT INTO ArtMagaz (ModID, MisID, ColID, MagID, QOut) VALUES (N'LA01', N'-', N'-', N'MAIN', 4)")
+        Open()
+        Ui.Run(Sub() F.MenuEdit.PerformClick())
+        Ui.Run(Sub() F.BindingContext(F.DataViewBolle).Position = F.DataViewBolle.Cast(Of DataRowView)().ToList().FindIndex(Function(r) CInt(r("ID")) = id))
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        Toolbar(2)
+        Assert.Contains("Holzwerk Alpin", Messages())
+        Assert.Equal(1, Db.Query("SELECT ID FROM Bolle").Rows.Count)
+        Assert.Equal("LA01,-,-,1,40,40", Lines())
+        Assert.Equal(0, Db.Query("SELECT ID FROM PartiCli WHERE DocID = @p0", id).Rows.Count)
+        Assert.Equal("1", CStr(Db.Query("SELECT QOut FROM ArtMagaz WHERE ModID = N'LA01'").Rows(0)(0)))
+    End Sub
+
+    ' Job 21: cancelling an edit with typed lines asks first: "No" keeps the lines, "Yes" drops them;
+    ' closing the form with typed lines asks the same.
+    <Fact>
+    Public Sub Job21_CancelAndCloseAskAboutChanges()
+        Open()
+        NewCommissione("Holzwerk Alpin")
+        TypeLine("LA01", "-", "-", 1)
+        Ui.Answers.Enqueue(DialogResult.No)
+        Toolbar(4)
+        Assert.Equal("Eingaben gehen verloren, fortfahren?!", Messages())
+        Assert.Equal(1, Ui.Run(Function() F.DataViewDetail.Count))
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        Toolbar(4)
+        Assert.Equal("Eingaben gehen verloren, fortfahren?!", Messages())
+        Assert.Equal(0, Ui.Run(Function() F.DataViewDetail.Count))
+        NewCommissione("Holzwerk Alpin")
+        TypeLine("LA01", "-", "-", 1)
+        Ui.Answers.Enqueue(DialogResult.No)
+        Ui.Run(Sub() F.Close())
+        Assert.Equal("Änderungen gehen verloren, fortfahren?", Messages())
+        Assert.True(Ui.Run(Function() F.Visible))
+        Assert.Equal(0, Db.Query("SELECT ID FROM Bolle").Rows.Count)
+    End Sub
+
+    ' Job 22: the orders a note was made from are shown from the opened note.
+    <Fact>
+    Public Sub Job22_ShowsTheSourceOrders()
+        Dim id As Integer = Note(1, "PRECOMM", Date.Today, "KR100,10,NA,2,25")
+        Db.Exec("INSERT INTO Ordini (Data, Numero, CliID, MagID, BollaID, PoolCliID, Evaso) VALUES (@p0, 5, 1, N'MAIN', @p1, 0, 1)", Date.Today.AddDays(-3), id)
+        Db.Exec("INSERT INTO OrdiniDetail (OrdineID, ModID, MisID, ColID, Quantita, Prezzo, Importo, QEvaso, CodControl) VALUES (1, N'KR100', N'10', N'NA', 2, 25, 50, 2, @p0)", Art)
+        Db.Exec("UPDATE BolleDetail SET OrdID = 1, OrdDetailID = 1")
+        Open()
+        Ui.Run(Sub() F.MenuEdit.PerformClick())
+        Toolbar(1)
+        Dim shown As String = Nothing
+        Ui.OnDialog = Sub(d)
+                          Dim g As DataGridView = d.Controls.OfType(Of DataGridView)().First()
+                          shown = d.GetType().Name & ":" & String.Join(",", g.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CType(r.DataBoundItem, DataRowView)("Numero")))
+                          d.Close()
+                      End Sub
+        Ui.Run(Sub() F.butDisplayOrd.PerformClick())
+        Assert.Equal("SelOrdini:5", shown)
+    End Sub
+
+    ' Job 23: the customer's notes pad opens from the customer link of the note.
+    <Fact>
+    Public Sub Job23_OpensTheCustomerNotesPad()
+        Open()
+        NewCommissione("Holzwerk Alpin")
+        Ui.Run(Sub() GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F.LinkLabCliente, {New LinkLabelLinkClickedEventArgs(New LinkLabel.Link())}))
+        Dim pad As CliForQuery.CliForNote = Ui.Run(Function() Application.OpenForms.OfType(Of CliForQuery.CliForNote)().FirstOrDefault())
+        Assert.NotNull(pad)
+        Assert.Equal(1, Ui.Run(Function() pad.CliForID))
+        Ui.Run(Sub() pad.Close())
+    End Sub
+
+    ' Job 24: the label window opens for delivery notes and loads a note's lines, one label per piece.
+    <Fact>
+    Public Sub Job24_LabelsForANote()
+        Dim id As Integer = Note(1, "PRETRASP", Date.Today, "KR100,10,NA,2,25", "LA01,-,-,3,40")
+        Db.Exec("UPDATE Bolle SET Numero = 17 WHERE ID = @p0", id)
+        Open()
+        Ui.Run(Sub() F.MenuStampaEti.PerformClick())
+        Dim eti As StampaEtichette.StampaEtiForm = Ui.Run(Function() Application.OpenForms.OfType(Of StampaEtichette.StampaEtiForm)().First())
+        Assert.Equal("Bolle", eti.DocumentoTipo)
+        Ui.Run(Sub()
+                   eti.Controls.Find("txbDocNum", True)(0).Text = "17"
+                   CType(eti.Controls.Find("butCarica", True)(0), Button).PerformClick()
+               End Sub)
+        Assert.Equal("KR100:2,LA01:3", Ui.Run(Function() String.Join(",", CType(eti.Controls.Find("GridEtichette", True)(0), DataGridView).Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells("ModID").Value & ":" & r.Cells("Anzahl").Value))))
+        Ui.Run(Sub() eti.Close())
+    End Sub
+
+    ' Job 25: "Drucken" opens the print window with the notes and their totals.
+    <Fact>
+    Public Sub Job25_OpensThePrintWindow()
+        Note(1, "PRECOMM", Date.Today, "KR100,10,NA,2,25", "LA01,-,-,1,40")
+        Open()
+        Ui.Run(Sub() F.MenuStampa.PerformClick())
+        Dim p As Bolle.BolleStampa = Ui.Run(Function() Application.OpenForms.OfType(Of Bolle.BolleStampa)().First())
+        Assert.Equal(1, Ui.Run(Function() p.DataViewBolle.Count))
+        Assert.Equal(90D, Ui.Run(Function() CDec(p.DataViewBolle(0)("TotBolla"))))
+        Assert.Equal("", Messages())
+    End Sub
+
+    ' Jobs 26 and 27: the sales tables and the settings (on their sales page) open from the menu.
+    <Fact>
+    Public Sub Job26_27_OpenTheSalesTablesAndTheSettings()
+        Dim opened As New List(Of String)
+        Ui.OnDialog = Sub(d)
+                          opened.Add(d.GetType().FullName & If(TypeOf d Is Impostazioni.ImpostazioniForm, ":" & CType(d, Impostazioni.ImpostazioniForm).TabControlName, ""))
+                          d.Close()
+                      End Sub
+        Open()
+        Ui.Run(Sub() F.MenuTabVendite.PerformClick())
+        Ui.Run(Sub() F.MenuImpostazioni.PerformClick())
+        Assert.Equal("TabVendite.TabVenditeForm,Impostazioni.ImpostazioniForm:TabVendita", String.Join(",", opened))
+    End Sub
+
+    ' Job 28: the chosen open notes up to a date are closed.
+    <Fact>
+    Public Sub Job28_ClosesDeliveryNotes()
+        Note(1, "PRECOMM", Date.Today.AddDays(-2), "LA01,-,-,1,40")
+        Note(2, "PRECOMM", Date.Today.AddDays(-1), "LA01,-,-,1,40")
+        Open()
+        Ui.Run(Sub() F.MenuCloseBolle.PerformClick())
+        Dim c As Bolle.CloseBolle = Ui.Run(Function() Application.OpenForms.OfType(Of Bolle.CloseBolle)().First())
+        Ui.Run(Sub()
+                   Dim g As DataGridView = c.Controls.OfType(Of DataGridView)().First()
+                   CType(g.DataSource, DataTable).Rows(0)("Selez") = True
+                   c.Controls.OfType(Of Button)().First(Function(b) b.Text = "Abschliessen").PerformClick()
+               End Sub)
+        Assert.Equal("1 Dokumente abgeschlossen", Messages())
+        Assert.Equal("True,False", String.Join(",", Db.Query("SELECT Evaso FROM Bolle ORDER BY ID").Rows.Cast(Of DataRow)().Select(Function(r) r(0))))
+        Ui.Run(Sub() c.Close())
+    End Sub
+
+    ' Job 29: with "no stock booking" ticked, a saved note books neither stock nor archive rows.
+    <Fact>
+    Public Sub Job29_SkipsStockAndArchiveBooking()
+        Setting("MagActive", "1")
+        Setting("ArchActive", "1")
+        Open()
+        Ui.Run(Sub() F.CheckMagaz.Checked = True)
+        NewCommissione("Holzwerk Alpin")
+        TypeLine("LA01", "-", "-", 2)
+        Toolbar(0)
+        Assert.Equal(1, Db.Query("SELECT ID FROM BolleDetail").Rows.Count)
+        Assert.Equal(0, Db.Query("SELECT ModID FROM ArtMagaz").Rows.Count)
+        Assert.Equal(0, Db.Query("SELECT ID FROM Archivio").Rows.Count)
+    End Sub
+
+    ' The print window as the menu of the delivery-note window opens it.
+    Private Function OpenPrintWindow() As Bolle.BolleStampa
+        Open()
+        Ui.Run(Sub() F.MenuStampa.PerformClick())
+        Return Ui.Run(Function() Application.OpenForms.OfType(Of Bolle.BolleStampa)().First())
+    End Function
+
+    ' Job 30: the print window lists the notes of the last days; "erledigt" shows the closed ones, and
+    ' a wider date range the older ones.
+    <Fact>
+    Public Sub Job30_ListsNotesForPrinting()
+        Note(1, "PRECOMM", Date.Today, "KR100,10,NA,2,25")
+        Dim closed As Integer = Note(2, "PRETRASP", Date.Today.AddDays(-1), "LA01,-,-,1,40")
+        Db.Exec("UPDATE Bolle SET Evaso = 1 WHERE ID = @p0", closed)
+        Note(2, "PRECOMM", Date.Today.AddDays(-200), "LA01,-,-,2,40")
+        Dim p As Bolle.BolleStampa = OpenPrintWindow()
+        Dim listed As Func(Of String) = Function() Ui.Run(Function() String.Join(",", p.DataViewBolle.Cast(Of DataRowView)().Select(Function(r) r("ID") & ":" & CDec(r("TotBolla")).ToString("0"))))
+        Assert.Equal("1:50", listed())
+        Ui.Run(Sub() p.RadioEvaso.Checked = True)
+        Assert.Equal("2:40", listed())
+        Ui.Run(Sub()
+                   p.butSelData.PerformClick()
+                   p.DateTimeDa.Value = Date.Today.AddDays(-365)
+                   p.butSelDataOk.PerformClick()
+                   p.RadioAll.Checked = True
+               End Sub)
+        Assert.Equal("3:80,2:40,1:50", listed())
+        Assert.Equal("", Messages())
+    End Sub
+
+    ' Job 31: the preview of the chosen note shows its page; a customer without phone, province or
+    ' address previews as well.
+    <Fact>
+    Public Sub Job31_PreviewsTheNote()
+        Note(2, "PRECOMM", Date.Today, "KR100,10,NA,2,25", "LA01,-,-,1,40")
+        Dim p As Bolle.BolleStampa = OpenPrintWindow()
+        Ui.Run(Sub() p.butPreview.PerformClick())
+        Dim pv As PrintPreviewDialog = Ui.Run(Function() Application.OpenForms.OfType(Of PrintPreviewDialog)().First())
+        Dim pages As Integer = -1
+        Ui.WaitFor(Function()
+                       Dim infos = CType(GetType(PrintPreviewControl).GetField("page_infos", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(pv.PrintPreviewControl), Array)
+                       If infos IsNot Nothing Then pages = infos.Length
+                       Return infos IsNot Nothing
+                   End Function)
+        Ui.Run(Sub() pv.Close())
+        Assert.Equal(1, pages)
+    End Sub
+
+    ' Job 32: the chosen note printed on the printer of the print dialog (PDFCreator) holds its lines and total.
+    <Fact>
+    Public Sub Job32_PrintsTheNote()
+        Note(1, "PRECOMM", Date.Today, "KR100,10,NA,2,25", "LA01,-,-,3,40")
+        Dim p As Bolle.BolleStampa = OpenPrintWindow()
+        PrintOk()
+        Dim since As Date = Date.Now
+        Ui.Run(Sub() p.butStampa.PerformClick())
+        Dim text As String = PdfText(PdfFolder, since, "Laterne")
+        Assert.Matches("Holzwerk Alpin(.|\n)*Kommissionsschein(.|\n)*KR100/10/NA +Hirte +10 cm +natur +2 +25[.,]00 +50[.,]00(.|\n)*LA01 +Laterne +3 +40[.,]00 +120[.,]00(.|\n)*170[.,]00", text)
+    End Sub
+
+    ' Job 33: a saved transport document opens the print window on that note alone.
+    <Fact>
+    Public Sub Job33_TransportDocumentOpensItsPrintAfterSave()
+        Setting("BolNoPrtAfterSave", "0")
+        Db.Exec("INSERT INTO Control (VarName, VarValue) VALUES (@p0, N'7')", "Int32ProgPRETRASP" & Date.Today.Year)
+        Note(2, "PRECOMM", Date.Today, "LA01,-,-,1,40")
+        Open()
+        PickCustomer("Holzwerk Alpin")
+        Ui.Run(Sub() F.MenuTrasporto.PerformClick())
+        TypeLine("LA01", "-", "-", 2)
+        Dim shown As String = Nothing
+        Ui.OnDialog = Sub(d)
+                          Dim p As Bolle.BolleStampa = TryCast(d, Bolle.BolleStampa)
+                          If p IsNot Nothing AndAlso p.DataViewBolle.Count > 0 Then
+                              shown = p.BollaID & ":" & String.Join(",", p.DataViewBolle.Cast(Of DataRowView)().Select(Function(r) r("Numero")))
+                          End If
+                          d.Close()
+                      End Sub
+        Toolbar(0)
+        Assert.Equal("2:8", shown)
+    End Sub
+
+    ' Job 34: the note's PDF is written under the PDF folder of the settings and handed to the e-mail form.
+    <Fact>
+    Public Sub Job34_PdfHandedToTheEmailForm()
+        Dim root As String = Path.Combine(Path.GetTempPath(), "BollePdf" & Date.Now.Ticks)
+        Db.Exec("INSERT INTO Control (VarName, VarValue) VALUES (N'StrPdfRootDirectory', @p0)", root)
+        Db.Exec("INSERT INTO Control (VarName, VarValue) VALUES (N'BoolPdfEmailActive', N'True')")
+        Db.Exec("UPDATE Clienti SET EmailDitta = N'alpin@example.com' WHERE ID = 1")
+        Note(1, "PRECOMM", Date.Today, "KR100,10,NA,2,25", "LA01,-,-,3,40")
+        Dim p As Bolle.BolleStampa = OpenPrintWindow()
+        Dim mail As String = Nothing
+        Ui.OnDialog = Sub(d)
+                          Dim m As EmailPdfDoc.EmailTextForm = TryCast(d, EmailPdfDoc.EmailTextForm)
+                          If m IsNot Nothing Then mail = m.Subject & "|" & m.PdfFilePath
+                          d.Close()
+                      End Sub
+        Ui.Run(Sub()
+                   p.DataGridBolle.Select(0)
+                   p.butPDF.PerformClick()
+               End Sub)
+        Dim name As String = "Kommissionsschein_" & Date.Today.Year & "-" & Date.Today.Month & "-" & Date.Today.Day & "_#1_KN1.pdf"
+        Assert.Equal("Kommissionsschein vom " & Date.Today.ToShortDateString() & " Nr. |" & root & "\PDF_Aftraege\" & name, mail)
+        Assert.Matches("KR100/10/NA +Hirte(.|\n)*170[.,]00", PdfText(Path.Combine(root, "PDF_Aftraege"), Date.Now.AddMinutes(-1), "Laterne"))
+        Directory.Delete(root, True)
+    End Sub
+
+    ' Job 35: landscape chosen in the page setup is kept for the preview; the font dialog starts from the
+    ' font of the settings (SalesFont "Verdana;8;Regular"; the family is the machine's stand-in font).
+    <Fact>
+    Public Sub Job35_PageAndFontSetup()
+        Note(1, "PRECOMM", Date.Today, "LA01,-,-,1,40")
+        Dim p As Bolle.BolleStampa = OpenPrintWindow()
+        Ui.OnDialog = Sub(d)
+                          Dim all As New List(Of Control)
+                          Dim walk As Action(Of Control) = Sub(c)
+                                                               all.Add(c)
+                                                               For Each x As Control In c.Controls
+                                                                   walk(x)
+                                                               Next
+                                                           End Sub
+                          walk(d)
+                          Dim r As RadioButton = all.OfType(Of RadioButton)().FirstOrDefault(Function(x) x.Text.Replace("&", "").ToLower().Contains("landscape") OrElse x.Text.Replace("&", "").Contains("Quer"))
+                          If r IsNot Nothing Then r.Checked = True
+                          d.AcceptButton.PerformClick()
+                      End Sub
+        Ui.Run(Sub() p.butPageSetup.PerformClick())
+        Ui.OnDialog = Nothing
+        Ui.Run(Sub() p.butPreview.PerformClick())
+        Dim pv As PrintPreviewDialog = Ui.Run(Function() Application.OpenForms.OfType(Of PrintPreviewDialog)().First())
+        Assert.True(Ui.Run(Function() pv.Document.DefaultPageSettings.Landscape))
+        Ui.Run(Sub() pv.Close())
+        Messages()
+        Dim font As String = Nothing
+        Ui.OnDialog = Sub(d)
+                          font = p.FontDialog1.Font.Size & " " & p.FontDialog1.Font.Style.ToString()
+                          d.AcceptButton.PerformClick()
+                      End Sub
+        Ui.Run(Sub() p.butFontSetup.PerformClick())
+        Assert.Equal("8 Regular", font)
+        Assert.Equal("", Messages())
+    End Sub
+
+    ' Job 36: the shipping addresses of the chosen notes go to the address print, one per customer.
+    <Fact>
+    Public Sub Job36_AddressListOfTheChosenNotes()
+        Db.Exec("UPDATE Clienti SET SpedNome = N'Lager Nord', SpedLoc = N'Rosenheim' WHERE ID = 2")
+        Dim a As Integer = Note(1, "PRECOMM", Date.Today, "LA01,-,-,1,40")
+        Dim b As Integer = Note(2, "PRECOMM", Date.Today, "LA01,-,-,1,40")
+        Db.Exec("UPDATE Bolle SET SpedNome = N'Lager Nord', SpedLoc = N'Rosenheim' WHERE ID = @p0", b)
+        Dim p As Bolle.BolleStampa = OpenPrintWindow()
+        Ui.Run(Sub()
+                   p.DataGridBolle.Select(0)
+                   p.DataGridBolle.Select(1)
+                   p.butStampaIndirizzi.PerformClick()
+               End Sub)
+        Dim st As ClientiFornitori.CliForStampa = Ui.Run(Function() Application.OpenForms.OfType(Of ClientiFornitori.CliForStampa)().First())
+        Assert.Equal("1:,2:Lager Nord", Ui.Run(Function() String.Join(",", st.TblIndirizzi.Rows.Cast(Of DataRow)().OrderBy(Function(r) r("CliForID")).Select(Function(r) r("CliForID") & ":" & r("SpedNome").ToString()))))
+        Ui.Run(Sub() st.Close())
+    End Sub
+
+    ' Job 37: the labels of the chosen notes (not of cash sales) go to the label print.
+    <Fact>
+    Public Sub Job37_LabelsOfTheChosenNotes()
+        Note(1, "PRECOMM", Date.Today, "KR100,10,NA,2,25")
+        Note(3, "PRECASH", Date.Today, "LA01,-,-,1,40")
+        Dim p As Bolle.BolleStampa = OpenPrintWindow()
+        Ui.Run(Sub()
+                   p.DataGridBolle.Select(0)
+                   p.DataGridBolle.Select(1)
+                   p.butStampaEtichette.PerformClick()
+               End Sub)
+        Dim eti As StampaEtichette.StampaEtiForm = Ui.Run(Function() Application.OpenForms.OfType(Of StampaEtichette.StampaEtiForm)().First())
+        Assert.Equal("1", Ui.Run(Function() String.Join(",", eti.TblDocumenti.Rows.Cast(Of DataRow)().Select(Function(r) r("DocID")))))
+        Assert.Equal("KR100:2", Ui.Run(Function() String.Join(",", CType(eti.Controls.Find("GridEtichette", True)(0), DataGridView).Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells("ModID").Value & ":" & r.Cells("Anzahl").Value))))
+        Ui.Run(Sub() eti.Close())
+    End Sub
+
+    ' Job 38: the package list opens from the print window.
+    <Fact>
+    Public Sub Job38_OpensThePackageList()
+        Dim p As Bolle.BolleStampa = OpenPrintWindow()
+        Ui.Run(Sub() p.butPackageList.PerformClick())
+        Dim pl As PackageList.PackageListForm = Ui.Run(Function() Application.OpenForms.OfType(Of PackageList.PackageListForm)().FirstOrDefault())
+        Assert.NotNull(pl)
+        Ui.Run(Sub() pl.Dispose())
+    End Sub
+
+    ' Job 39: a typed password does not unlock the "Preparato" flags (the settings ship none); behind
+    ' the unlock, the notes of the chosen period are marked prepared and saved.
+    <Fact>
+    Public Sub Job39_PreparatoFlagBehindItsPassword()
+        Dim old As Integer = Note(1, "PRECOMM", Date.Today.AddDays(-40), "LA01,-,-,1,40")
+        Note(2, "PRECOMM", Date.Today, "LA01,-,-,1,40")
+        Dim p As Bolle.BolleStampa = OpenPrintWindow()
+        Ui.Run(Sub() p.txbPwd.Text = "geheim")
+        Assert.False(Ui.Run(Function() p.ButSavePreparato.Visible))
+        ' Behind the unlock: what its button does.
+        Ui.Run(Sub() GetType(Bolle.BolleStampa).GetMethod("butPwd_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(p, {p, EventArgs.Empty}))
+        Ui.Run(Sub() p.RadioPreparatoSetAll.Checked = True)
+        Ui.Run(Sub() p.ButSavePreparato.PerformClick())
+        Assert.Equal("Auftragseinstellungen wurden gespeichert; das Programm wird nun geschlossen", Messages())
+        Assert.Equal("True,False", String.Join(",", Db.Query("SELECT Preparato FROM Bolle ORDER BY ID").Rows.Cast(Of DataRow)().Select(Function(r) r(0))))
+    End Sub
+
+    ' Job 40: the order a line came from opens from the line's context menu.
+    <Fact>
+    Public Sub Job40_OpensTheSourceOrderOfALine()
+        Dim id As Integer = Note(1, "PRECOMM", Date.Today, "KR100,10,NA,2,25")
+        Db.Exec("INSERT INTO Ordini (Data, Numero, CliID, MagID, BollaID, PoolCliID, Evaso) VALUES (@p0, 5, 1, N'MAIN', @p1, 0, 1)", Date.Today.AddDays(-3), id)
+        Db.Exec("UPDATE BolleDetail SET OrdID = 1, OrdDetailID = 1")
+        Dim p As Bolle.BolleStampa = OpenPrintWindow()
+        Dim shown As Integer = -1
+        Ui.OnDialog = Sub(d)
+                          If TypeOf d Is Ordini.OrdiniStampa Then shown = CType(d, Ordini.OrdiniStampa).OrdineID
+                          d.Close()
+                      End Sub
+        Ui.Run(Sub()
+                   p.BindingContext(p.DataViewBolle).Position = 0
+                   p.DataViewBolleDetail.RowFilter = "BollaID=" & id
+                   ContextClick(p.ContextMenuBolleSta, "Bestellung Abrufen-Drucken")
+               End Sub)
+        Assert.Equal(1, shown)
+    End Sub
+
+#Region " Rules the jobs rest on "
+
+    Private Function Rows(sql As String) As String
+        Return String.Join(" | ", Db.Query(sql).Rows.Cast(Of DataRow)().Select(Function(r) String.Join(",", r.ItemArray.Select(Function(v) If(TypeOf v Is Decimal OrElse TypeOf v Is Single OrElse TypeOf v Is Double, CDec(v).ToString("0.##", Globalization.CultureInfo.InvariantCulture), CStr(v))))))
+    End Function
+
+    ' A saved note edited again books only the differences: a changed amount, a deleted line back into
+    ' stock; the archive gets the old line negative and the new one.
+    <Fact>
+    Public Sub StockAndArchiveFollowTheEditsOfASavedNote()
+        Setting("MagActive", "1")
+        Setting("ArchActive", "1")
+        Open()
+        NewCommissione("Holzwerk Alpin")
+        TypeLine("KR100", "10", "NA", 2)
+        TypeLine("LA01", "-", "-", 3)
+        Toolbar(0)
+        Ui.Run(Sub() F.MenuEdit.PerformClick())
+        Toolbar(1)
+        Ui.Run(Sub()
+                   F.DataViewDetail(0)("Quantita") = 5
+                   F.DataViewDetail(1).Delete()
+               End Sub)
+        Toolbar(0)
+        Assert.Equal("", Messages())
+        Assert.Equal("KR100,10,NA,5,25,125", Lines())
+        Assert.Equal("KR100,5 | LA01,0", Rows("SELECT ModID, QOut FROM ArtMagaz ORDER BY ModID"))
+        Assert.Equal("KR100,5,125 | LA01,0,0", Rows("SELECT ModID, SUM(Quantita), SUM(Importo) FROM Archivio GROUP BY ModID ORDER BY ModID"))
+        Assert.Equal("125", Rows("SELECT Importo3 FROM PartiCli"))
+    End Sub
+
+    ' Transport documents are numbered one after the other; a date after the editing period is refused.
+    <Fact>
+    Public Sub TransportDocumentsAreNumberedInTurnAndCheckTheirDate()
+        Db.Exec("INSERT INTO Control (VarName, VarValue) VALUES (@p0, N'41')", "Int32ProgPRETRASP" & Date.Today.Year)
+        Open()
+        For Each c As String In {"Holzwerk Alpin", "Krippenhaus Bayern"}
+            PickCustomer(c)
+            Ui.Run(Sub() F.MenuTrasporto.PerformClick())
+            TypeLine("LA01", "-", "-", 1)
+            If c = "Krippenhaus Bayern" Then
+                Ui.Run(Sub()
+                           F.txbDocData.Text = Date.Today.AddDays(10).ToShortDateString()
+                           Leave(F.txbDocData)
+                       End Sub)
+                Assert.StartsWith("Die Eingabe muss zwischen", Messages())
+            End If
+            Toolbar(0)
+        Next
+        Assert.Equal("42,1 | 43,2", Rows("SELECT Numero, CliID FROM Bolle ORDER BY ID"))
+        Assert.Equal(Date.Today, CDate(Db.Query("SELECT MAX(Data) FROM Bolle").Rows(0)(0)).Date)
+        Assert.Equal("43", Rows("SELECT VarValue FROM Control WHERE VarName = N'Int32ProgPRETRASP" & Date.Today.Year & "'"))
+    End Sub
+
+    ' A note from an order books the delivered amounts on the order lines; the next note from the same
+    ' order offers only the rest, and the order keeps the first note as its reference.
+    <Fact>
+    Public Sub OrderLinesCountTheDeliveredAmounts()
+        Setting("BolleDaOrdini", "1")
+        Db.Exec("INSERT INTO Ordini (Data, Numero, CliID, MagID, OperatoreID, PagamentoID, AgenteID, VettoreID, Porto, CausaleTraspID, PoolCliID) VALUES (@p0, 5, 1, N'MAIN', N'MARIA', N'-', N'-', N'-', N'-', N'-', 0)", Date.Today.AddDays(-3))
+        Db.Exec("INSERT INTO OrdiniDetail (OrdineID, ModID, MisID, ColID, Gruppo, DescMod, Quantita, Prezzo, Importo, Sconto, Provvigione, QEvaso, QPreparato, CodControl) VALUES (1, N'KR100', N'10', N'NA', N'KRIPPE', N'Hirte', 3, 25, 75, 0, 0, 0, 0, @p0)", Art)
+        Open()
+        PickCustomer("Holzwerk Alpin")
+        Ui.Run(Sub() F.MenuCommDaOrdine.PerformClick())
+        Ui.Run(Sub() F.DataViewDetail(0)("Quantita") = 2)
+        Toolbar(0)
+        Assert.Equal("2,False", Rows("SELECT OrdiniDetail.QEvaso, Ordini.Evaso FROM OrdiniDetail INNER JOIN Ordini ON Ordini.ID = OrdiniDetail.OrdineID"))
+        Ui.Run(Sub() F.MenuCommDaOrdine.PerformClick())
+        Assert.Equal("KR100,1,25,25", Shown())
+        Toolbar(0)
+        Assert.Equal("3,1", Rows("SELECT OrdiniDetail.QEvaso, Ordini.BollaID FROM OrdiniDetail INNER JOIN Ordini ON Ordini.ID = OrdiniDetail.OrdineID"))
+        Assert.Equal("", Messages())
+    End Sub
+
+#End Region
 
 End Class

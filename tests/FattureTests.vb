@@ -171,6 +171,9 @@ Public Class FattureTests
 
     ' The company's registry data the e-invoices need (the Control table).
     Private Sub SeedCompany()
+        Db.Exec("UPDATE Clienti SET CliForSiglaID = N'ABC1234' WHERE RagioneSoc = N'Holzwerk Alpin'")
+        ' The taxed VAT codes the data ship have no NaturaIva; the e-invoice reads "- " for none.
+        Db.Exec("UPDATE TabIva SET NaturaIva = N'- ' WHERE NaturaIva IS NULL")
         For Each kv In {({"StrDittaPartitaIva", "IT09876543210"}), ({"StrDittaRagioneSoc", "Krippenwerk Gröden"}), ({"StrDittaSedeIndirizzo", "Via Dante 5"}),
                         ({"StrDittaSedeCap", "39046"}), ({"StrDittaSedeComune", "Ortisei"}), ({"StrDittaSedeProvincia", "BZ"}), ({"StrDittaSedeNazione", "IT"}),
                         ({"StrDittaCodiceFiscale", "09876543210"}), ({"StrDittaPECEmail", "krippenwerk@pec.example.com"}), ({"StrFE_RegimeFiscale", "RF01"}),
@@ -544,12 +547,16 @@ Public Class FattureTests
 
     ' A billing plan of the customer with lines {ModID, Quantita, Prezzo, Importo} and its billing order for the day.
     Private Sub AddPlan(customer As String, contratto As String, day As Date, ParamArray lines()() As String)
+        AddPlanOnly(customer, contratto, day, lines)
+        Db.Exec("INSERT INTO FattureAuto (DataEsecuzione, CliID, ContrattoID, Periodicita, Selezionato) VALUES (@p0, @p1, @p2, @p3, 1)", day.Date, Cli(customer), contratto, day.ToString("ddMM"))
+    End Sub
+
+    Private Sub AddPlanOnly(customer As String, contratto As String, day As Date, ParamArray lines()() As String)
         Db.Exec("INSERT INTO PianoFatturazione (CliID, ContrattoID, DataInizio, Periodicita, isAttivo, isRID, GiorniNotifica) VALUES (@p0, @p1, @p2, @p3, 1, 0, 5)",
                 Cli(customer), contratto, day.AddYears(-1), day.ToString("ddMM"))
         For Each l In lines
             Db.Exec("INSERT INTO PianoFattDetail (CliID, ContrattoID, ModID, Quantita, Prezzo, Importo) VALUES (@p0, @p1, @p2, @p3, @p4, @p5)", Cli(customer), contratto, l(0), CSng(l(1)), CDec(l(2)), CDec(l(3)))
         Next
-        Db.Exec("INSERT INTO FattureAuto (DataEsecuzione, CliID, ContrattoID, Periodicita, Selezionato) VALUES (@p0, @p1, @p2, @p3, 1)", day.Date, Cli(customer), contratto, day.ToString("ddMM"))
     End Sub
 
     ' 15. Direct invoicing of the day's billing orders (the invoice window run as the automatic
@@ -609,14 +616,10 @@ Public Class FattureTests
     ' the check) opens with the company data and lists the period's invoices.
     <Fact>
     Public Sub EInvoiceWindowOpens()
-        SeedCompany()
-        XmlFolder()
         AddInvoice("FAT", 1, Date.Today, "Holzwerk Alpin", {"KR100", "10", "NA", "1", "25", "I20"})
-        Dim f As FattureForm = Open()
-        Assert.False(Ui.Run(Function() f.MenuFatturaElettronica.Visible))
-        Ui.Run(Sub() f.MenuFatturaElettronica.PerformClick())
-        Dim e As E_FatturaForm = Ui.Run(Function() Application.OpenForms.OfType(Of E_FatturaForm)().FirstOrDefault())
-        Assert.NotNull(e)
+        Dim e As E_FatturaForm = Nothing
+        OpenEInvoice(e)
+        Assert.False(Ui.Run(Function() Application.OpenForms.OfType(Of FattureForm)().First().MenuFatturaElettronica.Visible))
         Assert.Equal(1, Ui.Run(Function() e.DsFatture1.Fatture.Rows.Count))
         Assert.Equal("", Messages())
     End Sub
@@ -816,7 +819,7 @@ Public Class FattureTests
     <Fact>
     Public Sub InvoicePdfIsMailed()
         PdfRoot()
-        For Each kv In {({"BoolPdfEmailActive", "True"}), ({"StrEmailAccountAddress", "office@krippenwerk.example.com"}), ({"StrEmailAccountDesc", "Krippenwerk"})}
+        For Each kv In {({"BoolPdfEmailActive", "True"}), ({"StrEmailAccountAddress", "office@krippenwerk.example.com"}), ({"StrEmailAccountDesc", "Krippenwerk"}), ({"StrEmailAccountUser", "office"}), ({"StrEmailAccountPwd", "secret"})}
             Db.Exec("INSERT INTO Control (VarName, VarValue) VALUES (@p0, @p1)", kv(0), kv(1))
         Next
         Db.Exec("INSERT INTO EmailText (CauPartiID, TextDeu) VALUES (N'FAT', N'Sehr geehrte Damen und Herren, anbei Ihre Rechnung.')")
@@ -826,7 +829,10 @@ Public Class FattureTests
                       If m Is Nothing Then Return False
                       If m.Tag Is Nothing Then
                           m.Tag = "sent"
-                          m.BeginInvoke(Sub() m.butSelectOk.PerformClick())
+                          m.BeginInvoke(Sub()
+                                            m.butSelectOk.PerformClick()
+                                            If m.Visible Then m.Close()
+                                        End Sub)
                       End If
                       Return True
                   End Function
@@ -839,6 +845,101 @@ Public Class FattureTests
         Dim mail As String = Mails(since, "To: alpin@example.com").FirstOrDefault()
         Assert.True(mail IsNot Nothing, Messages())
         Assert.Contains("Rechnung_" & Date.Today.Year & "-" & Date.Today.Month & "-" & Date.Today.Day & "_#8_KN" & Cli("Holzwerk Alpin") & ".pdf", mail)
+    End Sub
+
+    ' 27. "Warenbegleitrechnung" shows the transport data; typed there, they are saved with the print.
+    <Fact>
+    Public Sub TransportDataAreSavedWithThePrint()
+        Dim id As Integer = AddInvoice("FAT", 5, Date.Today, "Holzwerk Alpin", {"KR100", "10", "NA", "2", "25", "I20"})
+        Dim p As FattureStampa = OpenPrint(Open())
+        OnOther = AddressOf ConfirmPrint
+        Ui.Run(Sub() p.CheckFattAcc.Checked = True)
+        Assert.True(Ui.Run(Function() p.GroupSpedizione.Visible))
+        Ui.Run(Sub()
+                   p.txbColli.Text = "3"
+                   p.txbColli.DataBindings("Text").WriteValue()
+                   p.txbSpedNome.Text = "Lager Alpin"
+                   p.txbSpedNome.DataBindings("Text").WriteValue()
+                   p.DataGridFatture.Select(0)
+                   p.butStampa.PerformClick()
+               End Sub)
+        Assert.Equal("3 Lager Alpin True", String.Join(" ", Db.Query("SELECT Colli, SpedNome, IsFattAcc FROM Fatture WHERE ID = @p0", id).Rows(0).ItemArray))
+    End Sub
+
+    ' 28. Print layout "woodcarvings": compressed by code (without size and colour) the two shepherd
+    ' lines print as one; by price they stay two.
+    <Fact>
+    Public Sub LinesAreCompressedByCode()
+        SetCfg("SimoartLayout" & Config.Config.GetDittaKeyNbr(), "woodcarvings")
+        Dim id As Integer = AddInvoice("FAT", 5, Date.Today, "Holzwerk Alpin", {"KR100", "10", "NA", "2", "25", "I20"}, {"KR100", "12", "NA", "1", "30", "I20"}, {"LA01", "-", "-", "1", "40", "E10"})
+        Db.Exec("UPDATE Fatture SET LayoutInsegna = N'woodcarvings' WHERE ID = @p0", id)
+        Db.Exec("UPDATE FattureDetail SET CodCompress = N'KR100' WHERE ModID = N'KR100'")
+        Dim p As FattureStampa = OpenPrint(Open())
+        Dim tbl As FieldInfo = GetType(FattureStampa).GetField("TblCompressa", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Dim printed = Function() Ui.Run(Function() String.Join(",", CType(tbl.GetValue(p), DataTable).Rows.Cast(Of DataRow)().Select(Function(r) r("ModID") & "/" & r("MisID") & " " & Num(r("Quantita")) & " " & Num(r("Importo")))))
+        Ui.Run(Sub()
+                   p.CheckCompressione.Checked = True
+                   p.RadioCompSenzaMisCol.Checked = True
+               End Sub)
+        Assert.Equal("KR100/* 3 80,LA01/- 1 40", printed())
+        Ui.Run(Sub() p.RadioCompPrezzo.Checked = True)
+        Assert.Equal("KR100/10 2 50,KR100/12 1 30,LA01/- 1 40", printed())
+    End Sub
+
+    ' 29. Address labels of the selected invoices: the label window gets each customer's shipping
+    ' address and the number of parcels.
+    <Fact>
+    Public Sub AddressLabelsOfTheSelectedInvoices()
+        Dim id As Integer = AddInvoice("FAT", 5, Date.Today, "Holzwerk Alpin", {"KR100", "10", "NA", "2", "25", "I20"})
+        Db.Exec("UPDATE Fatture SET SpedNome = N'Lager Alpin', SpedInd = N'Industriestr. 4', SpedLoc = N'Leifers', SpedCap = N'39055', Colli = 2 WHERE ID = @p0", id)
+        Dim p As FattureStampa = OpenPrint(Open())
+        Ui.Run(Sub()
+                   p.CheckFattAcc.Checked = True
+                   p.DataGridFatture.Select(0)
+                   p.butStampaIndirizzi.PerformClick()
+               End Sub)
+        Dim l As ClientiFornitori.CliForStampa = Ui.Run(Function() Application.OpenForms.OfType(Of ClientiFornitori.CliForStampa)().First())
+        Assert.Equal("Lager Alpin Industriestr. 4 39055 Leifers 2", Ui.Run(Function() String.Join(" ", l.TblIndirizzi.Rows(0)("SpedNome"), l.TblIndirizzi.Rows(0)("SpedInd"), l.TblIndirizzi.Rows(0)("SpedCap"), l.TblIndirizzi.Rows(0)("SpedLoc"), l.NumColli)))
+        Ui.Run(Sub() l.Close())
+    End Sub
+
+    ' 30. Product labels of the selected invoices: one label per piece of their lines.
+    <Fact>
+    Public Sub ProductLabelsOfTheSelectedInvoices()
+        AddInvoice("FAT", 5, Date.Today, "Holzwerk Alpin", {"KR100", "10", "NA", "2", "25", "I20"})
+        AddInvoice("FAT", 6, Date.Today, "Krippenhaus Bayern", {"LA01", "-", "-", "3", "40", "N41"})
+        Dim p As FattureStampa = OpenPrint(Open())
+        Ui.Run(Sub()
+                   p.DataGridFatture.Select(0)
+                   p.DataGridFatture.Select(1)
+                   p.butStampaEtichette.PerformClick()
+               End Sub)
+        Dim l As StampaEtichette.StampaEtiForm = Ui.Run(Function() Application.OpenForms.OfType(Of StampaEtichette.StampaEtiForm)().First())
+        Assert.Equal("KR100 2,LA01 3", Ui.Run(Function() String.Join(",", Find(Of DataGridView)(l, "GridEtichette").Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells("ModID").Value & " " & r.Cells("Anzahl").Value))))
+        Ui.Run(Sub() l.Close())
+    End Sub
+
+    ' 31. The package list from the print window (its button is hidden in the designer and nothing
+    ' shows it: the test begins behind it).
+    <Fact>
+    Public Sub PackageListOpens()
+        AddInvoice("FAT", 5, Date.Today, "Holzwerk Alpin", {"KR100", "10", "NA", "2", "25", "I20"})
+        Dim p As FattureStampa = OpenPrint(Open())
+        Assert.False(Ui.Run(Function() p.butPacchiLista.Visible))
+        Ui.Run(Sub() Raise(p.butPacchiLista, "OnClick", EventArgs.Empty))
+        Dim l As PackageList.PackageListForm = Ui.Run(Function() Application.OpenForms.OfType(Of PackageList.PackageListForm)().FirstOrDefault())
+        Assert.True(l IsNot Nothing, Messages())
+        Ui.Run(Sub() l.Close())
+        Assert.Equal("", Messages())
+    End Sub
+
+    ' 32. The help button explains the print window's buttons.
+    <Fact>
+    Public Sub PrintHelp()
+        AddInvoice("FAT", 5, Date.Today, "Holzwerk Alpin", {"KR100", "10", "NA", "2", "25", "I20"})
+        Dim p As FattureStampa = OpenPrint(Open())
+        Ui.Run(Sub() p.butHelpStampa.PerformClick())
+        Assert.StartsWith("PDF-Button: erzeugt eine PDF-Datei der gewählten Rechnungen", Messages())
     End Sub
 
     ' 8. A pro-forma turned into an invoice from the list's context menu takes the next invoice number;
@@ -856,6 +957,298 @@ Public Class FattureTests
         Assert.True(d >= Date.Today.AddDays(-1), d.ToString())
         Assert.Equal("FAT", CStr(Db.Query("SELECT CauID FROM PartiCli WHERE DocID = @p0", pro).Rows(0)(0)))
         Assert.Equal("", Messages())
+    End Sub
+
+#End Region
+
+#Region " Automatic invoicing "
+
+    ' Brings the tab page of the control to the front, as a click on its tab.
+    Private Shared Sub ShowTab(c As Control)
+        Dim p As Control = c
+        Do Until p Is Nothing OrElse TypeOf p Is TabPage
+            p = p.Parent
+        Loop
+        If p IsNot Nothing Then CType(p.Parent, TabControl).SelectedTab = CType(p, TabPage)
+    End Sub
+
+    ' The automatic invoicing's window, its settings made (due days, notice, periods).
+    Private Function OpenAuto() As FattureAutoForm
+        For Each kv In {({"StrAutoFattScadenze", "0101,0107"}), ({"Int32AutoFattGiornoNotifica", "5"}), ({"Int32RidGiorniDataScadenza", "5"}),
+                        ({"StrAutoFattCaricaPeriodo", "365"}), ({"StrRidCaricaPeriodo", "30"})}
+            Db.Exec("INSERT INTO Control (VarName, VarValue) VALUES (@p0, @p1)", kv(0), kv(1))
+        Next
+        Return CType(Ui.OpenEntryForm("Fatture.FattureAutoForm"), FattureAutoForm)
+    End Function
+
+    ' 33. A billing plan with a line: a due day in the wrong format is refused, corrected it is saved
+    ' with the line's amount.
+    <Fact>
+    Public Sub BillingPlanIsCheckedAndSaved()
+        Dim a As FattureAutoForm = OpenAuto()
+        Ui.Run(Sub()
+                   Dim r As DataRow = a.DsFatture1.PianoFatturazione.NewRow()
+                   r("CliID") = Cli("Holzwerk Alpin")
+                   r("ContrattoID") = "W-7"
+                   r("DataInizio") = Date.Today
+                   r("Periodicita") = "0106,0112"
+                   r("isAttivo") = True
+                   r("isRID") = False
+                   r("GiorniNotifica") = 5
+                   a.DsFatture1.PianoFatturazione.Rows.Add(r)
+                   ' A click on the plan's fourth cell opens its lines; a line of three lanterns.
+                   a.PianoFatturazioneBindingSource.CancelEdit()
+                   a.PianoFatturazioneBindingSource.Position = a.PianoFatturazioneBindingSource.Find("ContrattoID", "W-7")
+                   Raise(a.DataGridVPianoFatt, "OnCellClick", New DataGridViewCellEventArgs(3, a.PianoFatturazioneBindingSource.Position))
+                   Dim d As DataRow = a.DsFatture1.PianoFattDetail.NewRow()
+                   d("ModID") = "LA01"
+                   a.DsFatture1.PianoFattDetail.Rows.Add(d)
+                   d("Prezzo") = 40D
+                   d("Quantita") = 3
+                   r("Periodicita") = "1.6"
+                   a.butSalvaPiano.PerformClick()
+               End Sub)
+        Assert.StartsWith("Es wurden Fehler in den Pläne-Zeilen gefunden", Messages())
+        Assert.Equal(0, Db.Query("SELECT * FROM PianoFatturazione").Rows.Count)
+        Ui.Run(Sub()
+                   a.DsFatture1.PianoFatturazione.Rows(0)("Periodicita") = "0106,0112"
+                   a.butSalvaPiano.PerformClick()
+               End Sub)
+        Assert.Contains("Fakturierungsplan erfolgreich gespeichert!", Messages())
+        Assert.Equal("W-7 0106,0112", String.Join(" ", Db.Query("SELECT ContrattoID, Periodicita FROM PianoFatturazione").Rows(0).ItemArray))
+        Assert.Equal("W-7 LA01 120", String.Join(" ", Db.Query("SELECT ContrattoID, ModID, Importo FROM PianoFattDetail").Rows(0).ItemArray.Select(Function(v) If(TypeOf v Is Decimal, Num(v), v))))
+    End Sub
+
+    ' 34. Billing orders for the second of two due dates within the notice days: one per plan due then,
+    ' with the plan's amount, saved.
+    <Fact>
+    Public Sub BillingOrdersForADueDate()
+        Dim due As Date = Date.Today.AddDays(3)
+        AddPlanOnly("Holzwerk Alpin", "W-1", due, {"KR100", "2", "25", "50"}, {"LA01", "1", "40", "40"})
+        AddPlanOnly("Krippenhaus Bayern", "W-2", due, {"LA01", "2", "40", "80"})
+        AddPlanOnly("Krippenhaus Bayern", "W-3", due.AddDays(-1), {"LA01", "1", "40", "40"})
+        Dim a As FattureAutoForm = OpenAuto()
+        Dim i As Integer = Ui.Run(Function() a.ComboNuoveScadenze.Items.Cast(Of Object)().ToList().FindIndex(Function(o) CDate(o) = due))
+        Assert.True(i >= 0)
+        Ui.Run(Sub()
+                   ShowTab(a.ComboNuoveScadenze)
+                   a.ComboNuoveScadenze.SelectedIndex = i
+                   a.butCreaNuoveFattureAuto.PerformClick()
+                   a.butSalvaFattureAuto.PerformClick()
+               End Sub)
+        Assert.Equal({"W-1 90 True", "W-2 80 True"}, Db.Query("SELECT ContrattoID, Importo, Selezionato FROM FattureAuto WHERE DataEsecuzione = @p0 ORDER BY ContrattoID", due).Rows.Cast(Of DataRow)().Select(Function(r) r(0) & " " & Num(r(1)) & " " & CStr(r(2))).ToArray())
+    End Sub
+
+    ' 35. The test run of the day's billing orders lists the invoice it would make and the order
+    ' whose line is wrong (amount not quantity x price), and saves nothing; the execution then
+    ' invoices the good order only after the wrong one is unselected.
+    <Fact>
+    Public Sub TestRunReportsAndExecutionInvoices()
+        AddPlan("Holzwerk Alpin", "W-1", Date.Today, {"KR100", "2", "25", "50"})
+        AddPlan("Krippenhaus Bayern", "W-2", Date.Today, {"LA01", "2", "40", "90"})
+        Dim a As FattureAutoForm = OpenAuto()
+        Dim pick = Sub()
+                       ShowTab(a.ComboScadenze)
+                       a.RadioFattAutoAperte.Checked = True
+                       a.ComboScadenze.SelectedIndex = a.ComboScadenze.Items.Cast(Of Object)().ToList().FindIndex(Function(o) IsDate(o) AndAlso CDate(o) = Date.Today)
+                   End Sub
+        Ui.Run(Sub()
+                   pick()
+                   a.butFattureDirectTest.PerformClick()
+               End Sub)
+        Dim result As String = Ui.Run(Function() String.Join(vbLf, a.ListBoxResult.Items.Cast(Of Object)()))
+        Assert.Contains("Artikel LA01: Fehler in der Rechnungszeile", result)
+        Assert.Contains("Holzwerk Alpin", result)
+        Assert.Equal(0, Db.Query("SELECT * FROM Fatture").Rows.Count)
+        Db.Exec("UPDATE FattureAuto SET Selezionato = 0 WHERE ContrattoID = N'W-2'")
+        Ui.Run(Sub()
+                   a.butReloadData.PerformClick()
+                   pick()
+                   a.butFattureDirectExecute.PerformClick()
+               End Sub)
+        Assert.Equal("FAT 1 50 I20 10 0  0", Saved(CInt(Db.Query("SELECT ID FROM Fatture").Rows(0)(0))))
+    End Sub
+
+    ' 36. The automatic invoicing's log (written by the scheduled run): the lines of the period, and
+    ' its errors alone.
+    <Fact>
+    Public Sub LogOfTheAutomaticInvoicing()
+        Dim log As String = Path.Combine(Config.Config.BelvevikAppDataFolderPath, "ElrirenAutoFatt" & Config.Config.GetDittaKeyNbr() & ".log")
+        Dim t As String = Date.Now.AddHours(-1).ToString("G").PadRight(19).Substring(0, 19)
+        Dim saved As String = If(File.Exists(log), File.ReadAllText(log), Nothing)
+        File.WriteAllLines(log, {t & "  > Automatische Fakturierung mit Datum heute -------->  AUSFÜHRUNG.",
+                                 t & "  ! Kunde Nr. 2, Artikel LA01: Fehler in der Rechnungszeile",
+                                 t & "  - Holzwerk Alpin - Re. 1 ausgestellt, gespeichert und PDF-Datei erzeugt."})
+        Try
+            Dim a As FattureAutoForm = OpenAuto()
+            Ui.Run(Sub()
+                       ShowTab(a.butLoadLogs)
+                       a.DateTimeProtDa.Value = Date.Today.AddDays(-1)
+                       a.DateTimeProtA.Value = Date.Today.AddDays(1)
+                       a.butLoadLogs.PerformClick()
+                   End Sub)
+            Assert.Equal(3, Ui.Run(Function() a.ListBoxLogs.Items.Count))
+            Ui.Run(Sub() a.RadioProtErrors.Checked = True)
+            Assert.Equal({t & "  ! Kunde Nr. 2, Artikel LA01: Fehler in der Rechnungszeile"}, Ui.Run(Function() a.ListBoxLogs.Items.Cast(Of String)().ToArray()))
+        Finally
+            If saved Is Nothing Then File.Delete(log) Else File.WriteAllText(log, saved)
+        End Try
+    End Sub
+
+    ' 37. The settings of the automatic invoicing: the defaults, saved to the settings table.
+    <Fact>
+    Public Sub AutomaticInvoicingSettingsAreSaved()
+        Dim a As FattureAutoForm = OpenAuto()
+        Ui.Run(Sub()
+                   ShowTab(a.butSalvaImpost)
+                   a.butSetDefaultImpost.PerformClick()
+                   a.NumericAutoFattGiornoNotifica.Value = 10
+                   a.butSalvaImpost.PerformClick()
+               End Sub)
+        Assert.Equal("Einstellungen wurden erfolgreich gespeichert!", Messages())
+        Dim ctl As New Config.Control(Db.ConnectionString)
+        Assert.Equal("1601,1602,1603,1604,1605,1606,1607,1608,1609,1610,1611,1612 10 True", ctl.CtlRead("StrAutoFattScadenze") & " " & ctl.CtlRead("Int32AutoFattGiornoNotifica") & " " & ctl.CtlRead("BoolAutoFattEsecuzioneAuto"))
+    End Sub
+
+#End Region
+
+#Region " E-invoices "
+
+    ' The e-invoice window as the invoice window opens it (behind the licence option), the company
+    ' data and the XML folders made; gives the folder of the issued files.
+    Private Function OpenEInvoice(ByRef e As E_FatturaForm) As String
+        SeedCompany()
+        Dim xml As String = XmlFolder()
+        Dim f As FattureForm = Open()
+        Ui.Run(Sub() f.MenuFatturaElettronica.PerformClick())
+        e = Ui.Run(Function() Application.OpenForms.OfType(Of E_FatturaForm)().First())
+        Return xml
+    End Function
+
+    ' 38. The invoices of the period (no pro-formas) with their SDI state, read from the receipt files.
+    <Fact>
+    Public Sub EInvoicesWithTheirSdiState()
+        Dim id As Integer = AddInvoice("FAT", 1, Date.Today, "Holzwerk Alpin", {"KR100", "10", "NA", "1", "25", "I20"})
+        AddInvoice("FAT", 2, Date.Today, "Krippenhaus Bayern", {"LA01", "-", "-", "1", "40", "N41"})
+        AddInvoice("FATPRO", 1, Date.Today, "Holzwerk Alpin", {"LA01", "-", "-", "1", "40", "I20"})
+        Db.Exec("UPDATE Fatture SET FE_XmlNome = N'IT09876543210_00001.xml', FE_trasmesso = 1 WHERE ID = @p0", id)
+        SeedCompany()
+        Dim xml As String = XmlFolder()
+        File.WriteAllText(Path.Combine(Path.GetDirectoryName(xml), "FattureEle_Esiti", "IT09876543210_00001_RC_001.xml"), "<RicevutaConsegna/>")
+        Dim f As FattureForm = Open()
+        Ui.Run(Sub() f.MenuFatturaElettronica.PerformClick())
+        Dim e As E_FatturaForm = Ui.Run(Function() Application.OpenForms.OfType(Of E_FatturaForm)().First())
+        Assert.Equal("1 RC_001,2 ", Ui.Run(Function() String.Join(",", e.DsFatture1.Fatture.Rows.Cast(Of DataRow)().OrderBy(Function(r) r("Numero")).Select(Function(r) r("Numero") & " " & r("FE_Esito").ToString))))
+        Assert.Equal("RC_001", CStr(Db.Query("SELECT FE_Esito FROM Fatture WHERE ID = @p0", id).Rows(0)(0)))
+    End Sub
+
+    ' 39. The FatturaPA XML file of an invoice: refused while the customer's price list has a currency
+    ' the code does not know ("EUR" for "€"); then written with its number, lines, VAT summary and
+    ' total, and the invoice notes the file's name.
+    <Fact>
+    Public Sub EInvoiceXmlIsWritten()
+        Dim id As Integer = AddInvoice("FAT", 1, Date.Today, "Holzwerk Alpin", {"KR100", "10", "NA", "2", "25", "I20"}, {"LA01", "-", "-", "1", "40", "E10"})
+        Dim e As E_FatturaForm = Nothing
+        Dim xml As String = OpenEInvoice(e)
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        Ui.Run(Sub() e.butCreaFattureXml.PerformClick())
+        Assert.Contains("! Dati Generali: manca la Divisa.", Ui.Run(Function() String.Join(vbLf, e.ListBoxResult.Items.Cast(Of Object)())))
+        Assert.Equal(DBNull.Value, Db.Query("SELECT FE_XmlNome FROM Fatture WHERE ID = @p0", id).Rows(0)(0))
+        Db.Exec("UPDATE TabListePrezzi SET Valuta = N'€' WHERE ID = N'BASE'")
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        Ui.Answers.Enqueue(DialogResult.No)
+        Ui.Run(Sub() e.butCreaFattureXml.PerformClick())
+        Dim name As String = CStr(Db.Query("SELECT FE_XmlNome FROM Fatture WHERE ID = @p0", id).Rows(0)(0))
+        Dim t As String = File.ReadAllText(Path.Combine(xml, name))
+        Assert.Contains("<Numero>1</Numero>", t)
+        Assert.Contains("<CodiceDestinatario>ABC1234</CodiceDestinatario>", t)
+        Assert.Contains("<ImportoTotaleDocumento>100.00</ImportoTotaleDocumento>", t)
+        Assert.Matches("<AliquotaIVA>20.00</AliquotaIVA>\s*<ImponibileImporto>50.00</ImponibileImporto>\s*<Imposta>10.00</Imposta>", t)
+        Assert.Matches("<Descrizione>Laterne", t)
+    End Sub
+
+    ' Makes the XML files of the invoices of the e-invoice window (no sending).
+    Private Shared Sub CreateXml(e As E_FatturaForm)
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        Ui.Answers.Enqueue(DialogResult.No)
+        Ui.Run(Sub() e.butCreaFattureXml.PerformClick())
+    End Sub
+
+    ' 40. The XML file sent to the SDI's certified-mail address: the mail holds the file, the invoice
+    ' is marked as transmitted.
+    <Fact>
+    Public Sub EInvoiceIsSentToTheSdi()
+        Db.Exec("UPDATE TabListePrezzi SET Valuta = N'€'")
+        For Each kv In {({"StrDittaPECUsername", "krippenwerk"}), ({"StrDittaPECPassword", "secret"}), ({"StrFE_PecSdi", "sdi01@pec.example.com"})}
+            Db.Exec("INSERT INTO Control (VarName, VarValue) VALUES (@p0, @p1)", kv(0), kv(1))
+        Next
+        Dim id As Integer = AddInvoice("FAT", 1, Date.Today, "Holzwerk Alpin", {"KR100", "10", "NA", "2", "25", "I20"})
+        Dim e As E_FatturaForm = Nothing
+        OpenEInvoice(e)
+        CreateXml(e)
+        Dim name As String = CStr(Db.Query("SELECT FE_XmlNome FROM Fatture WHERE ID = @p0", id).Rows(0)(0))
+        Dim since As Date = Date.Now
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        Ui.Run(Sub() e.butMailFileXml.PerformClick())
+        Dim mail As String = Mails(since, name).FirstOrDefault()
+        Assert.True(mail IsNot Nothing, Ui.Run(Function() String.Join(vbLf, e.ListBoxResult.Items.Cast(Of Object)())) & Messages())
+        Assert.Contains("To: " & Ui.Run(Function() e.txbFE_PecSdi.Text), mail)
+        Assert.True(CBool(Db.Query("SELECT FE_trasmesso FROM Fatture WHERE ID = @p0", id).Rows(0)(0)))
+    End Sub
+
+    ' 41. The XML files of last month to the accountant (monthly): last month's period is offered and
+    ' loaded, and the mail holds the file.
+    <Fact>
+    Public Sub EInvoicesGoToTheAccountant()
+        Db.Exec("UPDATE TabListePrezzi SET Valuta = N'€'")
+        For Each kv In {({"StrDittaPECUsername", "krippenwerk"}), ({"StrDittaPECPassword", "secret"}), ({"StrFE_CommPEC", "studio@pec.example.com"})}
+            Db.Exec("INSERT INTO Control (VarName, VarValue) VALUES (@p0, @p1)", kv(0), kv(1))
+        Next
+        Dim lastMonth As Date = New Date(Date.Today.Year, Date.Today.Month, 1).AddMonths(-1).AddDays(9)
+        Dim id As Integer = AddInvoice("FAT", 1, lastMonth, "Holzwerk Alpin", {"KR100", "10", "NA", "2", "25", "I20"})
+        Dim e As E_FatturaForm = Nothing
+        OpenEInvoice(e)
+        Ui.Run(Sub()
+                   e.DateTimeDa.Value = lastMonth.AddDays(-20)
+                   e.butSelDataOk.PerformClick()
+               End Sub)
+        CreateXml(e)
+        Ui.Run(Sub() e.ComboCommPeriodicita.SelectedIndex = e.ComboCommPeriodicita.FindStringExact("mensile"))
+        Dim since As Date = Date.Now
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        Ui.Run(Sub() e.butMailCommXML.PerformClick())
+        Dim name As Object = Db.Query("SELECT FE_XmlNome FROM Fatture WHERE ID = @p0", id).Rows(0)(0)
+        Assert.True(name IsNot DBNull.Value, Ui.Run(Function() String.Join(vbLf, e.ListBoxResult.Items.Cast(Of Object)())) & Messages())
+        Dim mail As String = Mails(since, "To: studio@pec.example.com").FirstOrDefault()
+        Assert.True(mail IsNot Nothing, Messages())
+        Assert.Contains(CStr(name), mail)
+    End Sub
+
+    ' 42. The invoice PDFs mailed to the customers (the setting on): the customer's mail holds the
+    ' PDF, the invoice is marked as sent.
+    <Fact>
+    Public Sub InvoicePdfsAreMailedToTheCustomers()
+        For Each kv In {({"StrDittaPECUsername", "krippenwerk"}), ({"StrDittaPECPassword", "secret"}), ({"BoolFE_ClientePdf", "True"})}
+            Db.Exec("INSERT INTO Control (VarName, VarValue) VALUES (@p0, @p1)", kv(0), kv(1))
+        Next
+        Dim root As String = PdfRoot()
+        Dim id As Integer = AddInvoice("FAT", 3, Date.Today, "Holzwerk Alpin", {"KR100", "10", "NA", "2", "25", "I20"})
+        Dim pdf As String = "Rechnung_" & Date.Today.Year & "-" & Date.Today.Month & "-" & Date.Today.Day & "_#3_KN" & Cli("Holzwerk Alpin") & ".pdf"
+        Directory.CreateDirectory(Path.Combine(root, "PDF_Rechnungen"))
+        File.WriteAllText(Path.Combine(root, "PDF_Rechnungen", pdf), "%PDF-1.4" & vbLf & "%%EOF" & vbLf)
+        Dim e As E_FatturaForm = Nothing
+        OpenEInvoice(e)
+        Dim since As Date = Date.Now
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        Ui.Run(Sub()
+                   Dim r = GetType(E_FatturaForm).GetMethod("MailCustomerPDF", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(e, {False, "Data >= #" & Now.ToString("d", Globalization.CultureInfo.GetCultureInfo("en-US")) & "#"})
+                   IO.File.WriteAllText("/tmp/h5dbg.txt", r.ToString & " " & e.FattureBindingSource.Count & " " & e.butMailPDF.Enabled & " " & String.Join(vbLf, e.ListBoxResult.Items.Cast(Of Object)()) & " || " & Messages())
+               End Sub)
+        Dim mail As String = Mails(since, "To: alpin@example.com").FirstOrDefault()
+        Assert.True(mail IsNot Nothing, Ui.Run(Function() String.Join(vbLf, e.ListBoxResult.Items.Cast(Of Object)())) & Messages())
+        Assert.Contains(pdf, mail)
+        Assert.True(CBool(Db.Query("SELECT FA_trasmesso FROM Fatture WHERE ID = @p0", id).Rows(0)(0)))
     End Sub
 
 #End Region

@@ -35,9 +35,15 @@ Public Class IxriLinTests
         Ui.Answers.Clear()
     End Sub
 
+    ''' <summary>Opens the import window with the regional settings the start gives it (German: decimal comma).</summary>
     Private Shared Function Open() As BvImportForm
+        ' The culture flows with each call into the window's thread (and from there into its dialogs).
+        Culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
         Return CType(Ui.OpenEntryForm("IxriLin.BvImportForm"), BvImportForm)
     End Function
+
+    Private Shared Culture As Globalization.CultureInfo
 
     Private Shared Sub Close(f As BvImportForm)
         Ui.OnDialog = Nothing
@@ -45,6 +51,7 @@ Public Class IxriLinTests
         Ui.Answers.Enqueue(DialogResult.Yes)
         Ui.Run(Sub() f.Close())
         Ui.Answers.Clear()
+        Threading.Thread.CurrentThread.CurrentCulture = Culture
     End Sub
 
     ''' <summary>Clicks a toolbar button of the import window (by its index, as the window dispatches it).</summary>
@@ -63,8 +70,7 @@ Public Class IxriLinTests
         Ui.OnDialog = Sub(d)
                           ' A window that opened another modal one (a file dialog in its Load, a message) waits for it.
                           Dim open As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
-                          IO.File.AppendAllText("/tmp/dlg.log", String.Join("/", Msgs()) & " ## " & d.GetType().Name & " " & d.Text & " :: " & String.Join(",", open.Select(Function(o) o.GetType().Name & If(o.Modal, "*", ""))) & vbLf)
-                          If open.Skip(open.IndexOf(d) + 1).Any(Function(o) o.Modal AndAlso Not o.IsDisposed) OrElse Not seen.Add(d) Then Return
+                          If Not d.Visible OrElse open.Skip(open.IndexOf(d) + 1).Any(Function(o) o.Modal AndAlso o.Visible) OrElse Not seen.Add(d) Then Return
                           d.BeginInvoke(New MethodInvoker(
                               Sub()
                                   Try
@@ -117,8 +123,8 @@ Public Class IxriLinTests
     End Sub
 
     ''' <summary>Opens the XML price file through toolbar button 0; the mapping dialog gets onMap.</summary>
-    Private Shared Sub LoadXml(f As BvImportForm, onMap As Action(Of Form), Optional file As String = "preise.xml")
-        Answer(Path.Combine(Data, file), onMap)
+    Private Shared Sub LoadXml(f As BvImportForm, onMap As Action(Of Form))
+        Answer(Path.Combine(Data, "preise.xml"), onMap)
         Tool(f, 0)
     End Sub
 
@@ -187,16 +193,16 @@ Public Class IxriLinTests
     Public Sub XmlDataVersionIsChecked()
         Seed()
         Dim xml As String = File.ReadAllText(Path.Combine(Data, "preise.xml"))
+        Dim dir As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), NameOf(IxriLinTests))).FullName
         Dim f As BvImportForm = Open()
         Try
             For Each v As String In {"5", "3.5"}
-                File.WriteAllText(Path.Combine(Path.GetTempPath(), "preise" & v & ".xml"), xml.Replace("<Version>4</Version>", "<Version>" & v & "</Version>"))
-                Answer(Path.Combine(Path.GetTempPath(), "preise" & v & ".xml"), Sub(d) d.Close())
+                File.WriteAllText(Path.Combine(dir, "preise" & v & ".xml"), xml.Replace("<Version>4</Version>", "<Version>" & v & "</Version>"))
+                Answer(Path.Combine(dir, "preise" & v & ".xml"), Sub(d) d.Close())
                 Tool(f, 0)
             Next
             Dim m As String = String.Join("|", Msgs())
-            Assert.Contains("Diese Datenversion wird von diesem Programm nicht unterstützt.", m)
-            Assert.Contains("Diese Datenversion enthält kurze Artikelbeschreibungen.", m)
+            Assert.True(m.Contains("Diese Datenversion wird von diesem Programm nicht unterstützt.") AndAlso m.Contains("Diese Datenversion enthält kurze Artikelbeschreibungen."), m)
             Assert.Equal(2, Ui.Run(Function() f.ListViewImport.Items.Count))
         Finally
             Close(f)
@@ -221,7 +227,7 @@ Public Class IxriLinTests
                        a.butStep3.PerformClick()
                    End Sub)
             Tool(f, 2)
-            Assert.Equal({"K300|Hirte stehend|10|Natur|8.50", "K300|Hirte stehend|10|Koloriert|11.00", "K310|Schaf liegend|20|Natur|x"},
+            Assert.Equal({"K300|Hirte stehend|10|Natur|8,50", "K300|Hirte stehend|10|Koloriert|11,00", "K310|Schaf liegend|20|Natur|x"},
                          Ui.Run(Function() f.ListBoxImport.Items.Cast(Of String)().Select(Function(l) l.Replace(vbTab, "|")).ToArray()))
             Assert.Equal("Koloriert 2|Natur 1", Rows("SELECT ImportColore, ColID FROM ImportColori WHERE ForID = 1 ORDER BY ImportColore"))
 
@@ -258,7 +264,7 @@ Public Class IxriLinTests
                    End Sub)
             Tool(f, 2)
             Assert.Equal({"A. Artikelkodex", "D2 Beschreibung (Deu)", "M. Maße-Spalte", "C. Ausführung-Spalte", "P. Preis-Spalte"}, campi)
-            Assert.Equal("3 Einträge|ModelID;DescDeu;SizeID;ColorDeu;Price" & vbCrLf & "K400;Ochs;10;Natur;14.5" & vbCrLf & "K410;Esel;20;Natur;13", righe)
+            Assert.Equal("3 Einträge|ModelID;DescDeu;SizeID;ColorDeu;Price" & vbCrLf & "K400;Ochs;10;Natur;14,5" & vbCrLf & "K410;Esel;20;Natur;13", righe)
             Assert.Equal(0, Ui.Run(Function() f.ListBoxImport.Items.Count))
         Finally
             Close(f)
@@ -461,11 +467,11 @@ Public Class IxriLinTests
             Answer("", Sub(d)
                            Dim g As DataGridView = CType(d, XmlContent).DataGridVArt
                            shown = String.Join(",", g.Columns.Cast(Of DataGridViewColumn)().Select(Function(c) c.HeaderText)) & "|" &
-                                   String.Join(",", g.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells(0).Value & " " & CType(r.Cells("NaturIco").Value, Byte()).Length))
+                                   String.Join(",", g.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells(0).Value & " " & CType(r.Cells("NaturIco").Value, Byte()).SequenceEqual(CType(f.DsPExchange1.ImportImage.FindByModelIDColorID("K100", "Natur")("FotoCol"), Byte()))))
                            d.Close()
                        End Sub)
             Tool(f, 10)
-            Assert.Equal("Kodex,Beschreibung,Artikelgruppe,(Ikone) Modell,(FotoLow) Modell,(Ikone) Natur,(FotoLow) Natur,(Ikone) Koloriert,(FotoLow) Koloriert|K100 291,K200 30054", shown)
+            Assert.Equal("Kodex,Beschreibung,Artikelgruppe,(Ikone) Modell,(FotoLow) Modell,(Ikone) Natur,(FotoLow) Natur,(Ikone) Koloriert,(FotoLow) Koloriert|K100 True,K200 False", shown)
         Finally
             Close(f)
         End Try
@@ -482,8 +488,7 @@ Public Class IxriLinTests
             Answer("", Sub(d)
                            Dim c As CancellaAttrib = CType(d, CancellaAttrib)
                            c.ListBoxFornitori.SelectedValue = 1
-                           listed = c.DataGridVColori.Rows.Count & " " & c.DataGridVGruppi.Rows.Count & " bs " & c.ImportColoriBindingSource.Count & " " & c.ImportGruppiBindingSource.Count & " t " & c.DsImport.ImportColori.Rows.Count & " " & c.DsImport.ImportGruppi.Rows.Count & " cur " & If(c.DataGridVGruppi.CurrentRow Is Nothing, -1, c.DataGridVGruppi.CurrentRow.Index)
-                           Return
+                           listed = c.DataGridVColori.Rows.Count & " " & c.DataGridVGruppi.Rows.Count
                            c.butDeleteInvalidItems.PerformClick()
                            c.butSalva.PerformClick()
                            d.Close()
@@ -558,7 +563,7 @@ Public Class IxriLinTests
         Try
             Tool(f, 16)
             Assert.Equal({"Datenimport Hilfedateien konnten nicht gefunden werden."}, Msgs())
-            Assert.False(Ui.Run(Function() Application.OpenForms.OfType(Of BvImportHelp)().Any()))
+            Assert.True(Ui.WaitFor(Function() Not Application.OpenForms.OfType(Of BvImportHelp)().Any(), 5))
         Finally
             Close(f)
         End Try

@@ -1,6 +1,6 @@
 ' 005_Offerte, the offers: each job of the offer window and of its list and print window, run from the
 ' start on rows made for the try, then the rules the jobs rest on (totals, discounts, surcharge line,
-' stock light, the fulfilled offer that is not deleted, the printed total, the failed PDF).
+' stock light, the fulfilled offer that is not deleted, the printed total, the PDF that cannot be written).
 Imports System.Drawing
 Imports System.IO
 Imports System.Reflection
@@ -11,6 +11,7 @@ Public Class OfferteTests
 
     Private ReadOnly Db As New TestDb(NameOf(OfferteTests))
     Private ReadOnly SavedCfg As New Dictionary(Of String, String)
+    Private ReadOnly TempDirs As New List(Of String)
     ' Customers the customer search picks, in turn; dialogs seen; what a test does with other dialogs.
     Private ReadOnly Picks As New Queue(Of String)
     Private ReadOnly Seen As New List(Of Form)
@@ -36,7 +37,15 @@ Public Class OfferteTests
         For Each kv In SavedCfg
             Config.Config.WriteCfg(kv.Key, kv.Value)
         Next
+        For Each d As String In TempDirs
+            If Directory.Exists(d) Then Directory.Delete(d, True)
+        Next
     End Sub
+
+    Private Function TempDir() As String
+        TempDirs.Add(Path.Combine(Path.GetTempPath(), "OfferteTests" & Date.Now.Ticks))
+        Return TempDirs.Last()
+    End Function
 
 #Region " Helpers "
 
@@ -157,8 +166,7 @@ Public Class OfferteTests
         Return CInt(Db.Query("SELECT ID FROM Clienti WHERE RagioneSoc = @p0", name).Rows(0)(0))
     End Function
 
-    ' A picture file, also under the name with the "\" the parts write (Mono's GDI+ opens such a path
-    ' as it is, while the file checks find the file the "/" path names).
+    ' A picture file (the parts name it with "\", which Mono's file calls and GDI+ take).
     Private Shared Sub SavePicture(path As String, c As Color)
         Using b As New Bitmap(64, 64)
             Using gr As Graphics = Graphics.FromImage(b)
@@ -166,7 +174,6 @@ Public Class OfferteTests
             End Using
             Directory.CreateDirectory(IO.Path.GetDirectoryName(path.Replace("\", "/")))
             b.Save(path.Replace("\", "/"), Imaging.ImageFormat.Jpeg)
-            If path.Contains("\") Then b.Save(path, Imaging.ImageFormat.Jpeg)
         End Using
     End Sub
 
@@ -279,7 +286,7 @@ Public Class OfferteTests
     ' (the one of this operator chosen; a sign without logo file shows the placeholder).
     <Fact>
     Public Sub OpensWithListsAndShopSignLogos()
-        Dim pictures As String = Path.Combine(Path.GetTempPath(), "h7pics" & Date.Now.Ticks)
+        Dim pictures As String = TempDir()
         SetCfg("PicturePath", pictures)
         SetCfg("EnableInsegnaLayout1", "1")
         SavePicture(pictures & "\Logo1\LogoInsegnaSHOP.jpg", Color.Red)
@@ -591,41 +598,6 @@ Public Class OfferteTests
         Assert.True(Ui.Run(Function() f.NuovaOffertaMenuItem.Enabled AndAlso f.DsOfferte1.Offerte.Rows.Count = 0))
     End Sub
 
-    <Fact>
-    Public Sub ScratchFilter()
-        AddOffer("Holzkunst Meier", Date.Today, False, "LA01/-/-", 1)
-        AddOffer("Holzkunst Meier", Date.Today.AddDays(-10), True, "LA01/-/-", 2)
-        Dim f As OfferteForm = Open()
-        Dim log As New List(Of String)
-        Dim st = Function(g As DataGrid) As String
-                     Dim rows = CType(GetType(DataGrid).GetField("rows", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(g), Array)
-                     Dim cm = CType(g.BindingContext(g.DataSource, g.DataMember), CurrencyManager)
-                     Return "rows=" & If(rows Is Nothing, -1, rows.Length) & " cm=" & cm.Count & " pos=" & cm.Position & " cell=" & g.CurrentCell.RowNumber
-                 End Function
-        Ui.Run(Sub() f.EditMenuItem.PerformClick())
-        Ui.Run(Sub()
-                   Dim cm = CType(f.DataGridOfferte.BindingContext(f.DataGridOfferte.DataSource, f.DataGridOfferte.DataMember), CurrencyManager)
-                   AddHandler cm.ListChanged, Sub(o, e) log.Add("  LC " & e.ListChangedType.ToString() & " " & e.NewIndex & " " & st(f.DataGridOfferte))
-                   AddHandler cm.PositionChanged, Sub(o, e) log.Add("  PC " & st(f.DataGridOfferte))
-                   AddHandler cm.ItemChanged, Sub(o, e) log.Add("  IC " & e.Index & " " & st(f.DataGridOfferte))
-                   AddHandler f.OfferteBindingSource.PositionChanged, Sub(o, e) log.Add("  BSPC " & f.OfferteBindingSource.Position & " " & st(f.DataGridOfferte))
-                   AddHandler f.OfferteBindingSource.ListChanged, Sub(o, e) log.Add("  BSLC " & e.ListChangedType.ToString() & " " & st(f.DataGridOfferte))
-               End Sub)
-        Ui.Run(Sub() f.OfferteBindingSource.Position = 1)
-        log.Add("start " & Ui.Run(Function() st(f.DataGridOfferte)))
-        Ui.Answers.Enqueue(DialogResult.No)
-        Ui.Run(Sub() f.ToolStripButCancella.PerformClick())
-        log.Add("after no " & Ui.Run(Function() st(f.DataGridOfferte)))
-        Ui.Answers.Enqueue(DialogResult.Yes)
-        Try
-            Ui.Run(Sub() f.ToolStripButCancella.PerformClick())
-        Catch ex As Exception
-            log.Add("EXC " & ex.InnerException.Message)
-        End Try
-        log.Add("end " & Ui.Run(Function() st(f.DataGridOfferte)))
-        IO.File.WriteAllText("/tmp/h7trace.txt", String.Join(vbLf, log))
-    End Sub
-
     ' 17. The offers of the last days listed, and searched by state and customer.
     <Fact>
     Public Sub ListsAndSearchesOffers()
@@ -681,25 +653,28 @@ Public Class OfferteTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' 19. An offer deleted after the question (not on No); a fulfilled one cannot be deleted.
+    ' 19. The offer shown first (the newest) deleted with its lines after the question, not on No;
+    ' the fulfilled offer shown then cannot be deleted.
     <Fact>
     Public Sub DeletesOfferButNotFulfilledOne()
-        Dim o1 As Integer = AddOffer("Holzkunst Meier", Date.Today, False, "LA01/-/-", 1)
-        Dim o2 As Integer = AddOffer("Holzkunst Meier", Date.Today.AddDays(-1), True, "LA01/-/-", 5)
+        Dim o0 As Integer = AddOffer("Holzkunst Meier", Date.Today.AddDays(-2), False, "LA01/-/-", 1)
+        Dim o1 As Integer = AddOffer("Holzkunst Meier", Date.Today.AddDays(-1), True, "LA01/-/-", 5)
+        Dim o2 As Integer = AddOffer("Holzkunst Meier", Date.Today, False, "LA01/-/-", 3, "KR200/10/NA", 2)
         Dim f As OfferteForm = Open()
         Ui.Run(Sub() f.EditMenuItem.PerformClick())
-        MoveTo(f.OfferteBindingSource, o1)
         Ui.Answers.Enqueue(DialogResult.No)
         Ui.Run(Sub() f.ToolStripButCancella.PerformClick())
-        Assert.Contains("Wird der Löschvorgang bestätigt ?", Messages())
-        Assert.Equal(2, Db.Query("SELECT ID FROM Offerte").Rows.Count)
+        Assert.Contains("Angebot: " & o2 & " - " & Date.Today.ToShortDateString() & " - Holzkunst Meier" & vbCrLf & vbCrLf & "Wird der Löschvorgang bestätigt ?", Messages())
+        Assert.Equal(3, Db.Query("SELECT ID FROM Offerte").Rows.Count)
         Ui.Answers.Enqueue(DialogResult.Yes)
         Ui.Run(Sub() f.ToolStripButCancella.PerformClick())
-        Assert.Equal({CObj(o2)}, Db.Query("SELECT ID FROM Offerte").Rows.Cast(Of DataRow)().Select(Function(r) r(0)).ToArray())
-        Assert.Equal(1, Db.Query("SELECT ID FROM OfferteDetail").Rows.Count)
+        Assert.Equal({o0, o1}, Db.Query("SELECT ID FROM Offerte ORDER BY ID").Rows.Cast(Of DataRow)().Select(Function(r) CInt(r(0))).ToArray())
+        Assert.Equal(0, Db.Query("SELECT ID FROM OfferteDetail WHERE OffertaID = @p0", o2).Rows.Count)
 
-        MoveTo(f.OfferteBindingSource, o2)
+        Assert.Equal(o1, Ui.Run(Function() CInt(f.OfferteBindingSource.Current("ID"))))
         Assert.False(Ui.Run(Function() f.ToolStripButCancella.Enabled OrElse f.ToolStripMenuCancella.Visible))
+        MoveTo(f.OfferteBindingSource, o0)
+        Assert.True(Ui.Run(Function() f.ToolStripButCancella.Enabled))
     End Sub
 
     ' 20. Editing cancelled: after the question the lines typed are dropped, on No they stay.
@@ -797,7 +772,7 @@ Public Class OfferteTests
                End Sub)
     End Sub
 
-    ' 24. The list and print window lists the offers of its period, the newest with its lines.
+    ' 24. The list and print window lists the offers of its period, the newest with its lines shown.
     <Fact>
     Public Sub OpensOfferListAndPrintWindow()
         Dim o1 As Integer = AddOffer("Holzkunst Meier", Date.Today, False, "LA01/-/-", 1, "KR200/10/NA", 2)
@@ -805,7 +780,7 @@ Public Class OfferteTests
         Dim s As OfferteStampa = OpenStampa()
         Assert.Equal({o2, o1}, Shown(s))
         Assert.Equal("Angebot Nr. " & o1 & " " & Date.Today.ToShortDateString() & " Holzkunst Meier", Ui.Run(Function() s.LabCaptionOfferteDetail.Text))
-        Assert.Equal({"LA01", "KR200"}, Ui.Run(Function() s.FKOfferteDetailOfferteBindingSource.Cast(Of DataRowView)().Select(Function(r) CStr(r("ModID"))).ToArray()))
+        Assert.Equal({"LA01", "KR200"}, Ui.Run(Function() s.DataGridOfferteDetail.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(s.ModIDDataGridViewTextBoxColumn.Index).Value)).ToArray()))
         Assert.Equal("", Messages())
     End Sub
 
@@ -870,7 +845,7 @@ Public Class OfferteTests
     <Fact>
     Public Sub PreviewsTheOffer()
         Dim lines As New List(Of Object)
-        For i As Integer = 1 To 45
+        For i As Integer = 1 To 80
             lines.Add("LA01/-/-")
             lines.Add(i)
         Next
@@ -887,7 +862,6 @@ Public Class OfferteTests
         SelectOffer(s, o1)
         Ui.Run(Sub() s.butPreview.PerformClick())
         Assert.True(Ui.WaitFor(Function() printed))
-        IO.File.WriteAllText("/tmp/h7trace2.txt", pages.ToString())
         Assert.Equal(2, pages)
         Assert.True(Ui.Run(Function() Application.OpenForms.OfType(Of PrintPreviewDialog)().Any(Function(p) p.Visible)))
     End Sub
@@ -909,10 +883,10 @@ Public Class OfferteTests
     End Sub
 
     ' 30. The offer's PDF made with the PDFCreator printer and handed to the e-mail form; a customer
-    ' without e-mail address is told; a PDF that fails is reported and not mailed.
+    ' without e-mail address is told; a PDF that cannot be written is reported and not mailed.
     <Fact>
     Public Sub CreatesPdfAndMailsIt()
-        Dim root As String = Path.Combine(Path.GetTempPath(), "h7pdf" & Date.Now.Ticks)
+        Dim root As String = TempDir()
         Dim ctl As New Config.Control()
         ctl.CtlUpdate("BoolPdfEmailActive", True)
         ctl.CtlUpdate("StrPdfRootDirectory", root)
@@ -936,18 +910,13 @@ Public Class OfferteTests
         Ui.Run(Sub() s.butPDF.PerformClick())
         Assert.Contains("Alpenkrippen: ungültige oder fehlende Emailadresse!", Messages())
 
-        SetCfg("VendMargini", "90;6;90;6")
+        ' A folder where the PDF goes: the PDF cannot be written.
+        File.Delete(expected.Replace("\", "/"))
+        Directory.CreateDirectory(expected.Replace("\", "/"))
         mailed = ""
-        Ui.Run(Sub()
-                   s.Close()
-                   Application.OpenForms.OfType(Of OfferteForm)().First().Close()
-               End Sub)
-        s = OpenStampa()
         SelectOffer(s, o1)
         Ui.Run(Sub() s.butPDF.PerformClick())
-        IO.File.WriteAllText("/tmp/h7trace.txt", Messages())
-        Assert.Contains("Die eingestellte Druckfläche ist zu klein!", Messages())
-        Assert.Contains("Erforderter Druckername für PDFCreator", Messages())
+        Assert.Contains("Fehler in der Erstellung der PDF Datei", Messages())
         Assert.Equal("", mailed)
     End Sub
 

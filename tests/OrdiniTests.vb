@@ -22,8 +22,9 @@ Public Class OrdiniTests
         End SyncLock
     End Sub
 
+    ' Called on the UI thread (inside Ui.WaitFor).
     Private Shared Function OpenFormNames() As String()
-        Return Ui.Run(Function() Application.OpenForms.Cast(Of Form)().Select(Function(x) x.GetType().FullName).ToArray())
+        Return Application.OpenForms.Cast(Of Form)().Select(Function(x) x.GetType().FullName).ToArray()
     End Function
 
     <Fact>

@@ -1,107 +1,633 @@
-' 008_Prezzi, price sheets and price lists: the price window opens from the start with its lists
-' filled from the database, shows the price table of a model, and opens the layout, composition and
-' personalised-print windows.
+' 008_Prezzi, price sheets and price lists: each job of the price window as the start opens it
+' (Prezzi.PrezziForm) and of the layout, composition and personalised-print windows it opens, on
+' models, sizes, colours and pictures made for the try; then the rules the jobs rest on.
+Imports System.Drawing
+Imports System.IO
+Imports System.Reflection
+Imports Prezzi
+
 Public Class PrezziTests
+    Implements IDisposable
 
     Private ReadOnly Db As New TestDb(NameOf(PrezziTests))
+    Private ReadOnly Restore As New List(Of Action)
+    Private ReadOnly Root As String = Path.Combine(Path.GetTempPath(), "PrezziPics" & Date.Now.Ticks)
+    Private ReadOnly PdfFolder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+    Private F As PrezziForm
 
-    Private Shared Function Find(Of T As Control)(f As Form, name As String) As T
-        Return CType(f.Controls.Find(name, True)(0), T)
-    End Function
+    ' Two suppliers; the cribs (K100 in sizes 10 and 20, K200 in size 20) of the first, the figure
+    ' F300 of the second; the colours natural and coloured; the price list BASE with its own prices
+    ' and PLUS calculated from it with 10 % more; a layout STANDARD with the cribs group.
+    Public Sub New()
+        Setting("PicturePath", Root & "/pics")
+        Setting("ListiniOwnerActive", "1")
+        Setting("DefQueryGruppo", "")
+        Ui.OnDialog = Nothing
+        Ui.Answers.Clear()
+        Messages()
+        Picture(Root & "/pics\Pricelist" & New Config.Config().GetDittaKeyNbr() & "\StandardHeader.jpg", Color.Navy)
+        Db.Exec("INSERT INTO Fornitori (RagioneSoc, CliForSiglaID, Status) VALUES (@p0, @p1, 0)", "Holzwerk Alpin", "HWA")
+        Db.Exec("INSERT INTO Fornitori (RagioneSoc, CliForSiglaID, Status) VALUES (@p0, @p1, 0)", "Keramik Sued", "KSU")
+        Db.Exec("INSERT INTO Fornitori (RagioneSoc, CliForSiglaID, Status) VALUES (@p0, @p1, 0)", "Leer GmbH", "LEE")
+        Db.Exec("INSERT INTO TabListePrezzi (ID, RealeCalcolo, Valuta, Decimali) VALUES (@p0, 1, @p1, 2)", "BASE", "EUR")
+        Db.Exec("INSERT INTO TabListePrezzi (ID, RealeCalcolo, ParamCalc, Maggiorazione, Valuta, Decimali) VALUES (@p0, 0, @p1, 10, @p2, 2)", "PLUS", "BASE", "EUR")
+        Db.Exec("INSERT INTO TabColori (ID, DescIta, DescDeu, DescEng, DescEsp, DescFra) VALUES (@p0, @p1, @p2, @p3, @p3, @p3)", "NAT", "Naturale", "Natur", "Natural")
+        Db.Exec("INSERT INTO TabColori (ID, DescIta, DescDeu, DescEng, DescEsp, DescFra) VALUES (@p0, @p1, @p2, @p3, @p3, @p3)", "COL", "Colorato", "Coloriert", "Coloured")
+        Db.Exec("INSERT INTO TabMisure (ID, DescDeu, MisCm) VALUES (@p0, @p1, @p1)", "10", "10 cm")
+        Db.Exec("INSERT INTO TabMisure (ID, DescDeu, MisCm) VALUES (@p0, @p1, @p1)", "20", "20 cm")
+        Dim grp As String = "INSERT INTO TabArtGruppi (ID, GrupIta, GrupDeu, GrupEng, GrupEsp, GrupFra, ProdDeu, VisListini, VisInternet) VALUES (@p0, @p1, @p2, @p3, @p3, @p3, @p4, 1, 1)"
+        Db.Exec(grp, "KRIPPE", "Presepi", "Krippen", "Cribs", "Holz")
+        Db.Exec(grp, "FIGUR", "Figure", "Figuren", "Figures", "Keramik")
+        Model("K100", "KRIPPE", "Krippe", 1, {"10", "NAT", 12.5D}, {"10", "COL", 15D}, {"20", "NAT", 22D})
+        Model("K200", "KRIPPE", "Stall", 1, {"20", "NAT", 30D}, {"20", "COL", 33D})
+        Model("F300", "FIGUR", "Hirte", 2, {"10", "NAT", 7D})
+        Db.Exec("INSERT INTO ArtImage (ModID, ColID, FotoIco, FotoLow) VALUES (@p0, @p1, @p2, @p2)", "K100", "COL", Jpeg(Color.SaddleBrown))
+        Db.Exec("INSERT INTO Listini (ID, Font, Margini, HeaderFont, FooterFont, HTextDeu, FTextDeu) VALUES (@p0, @p1, @p2, @p1, @p1, @p3, @p4)",
+                "STANDARD", "Verdana;8;Regular", "8;8;8;8", "Preisliste Herbst", "Gueltig ab Oktober")
+        Db.Exec("INSERT INTO ListiniDetail (ListinoID, Ordine, Gruppo, MisID, FotoColID, FotoResolution, FotoZoom) VALUES (@p0, 1, @p1, @p2, @p3, @p4, 100)", "STANDARD", "KRIPPE", "-", "NAT", "FotoLow")
+    End Sub
 
-    Private Shared Function Jpeg() As Byte()
-        Using bmp As New System.Drawing.Bitmap(40, 30), ms As New IO.MemoryStream()
-            System.Drawing.Graphics.FromImage(bmp).Clear(System.Drawing.Color.SaddleBrown)
-            bmp.Save(ms, System.Drawing.Imaging.ImageFormat.Jpeg)
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Ui.OnDialog = Nothing
+        Ui.Run(Sub() Application.OpenForms.Cast(Of Form)().Where(Function(x) {"Prezzi", "CloudUpload", "PrezziElab", "TabListePrezzi", "Impostazioni"}.Contains(x.GetType().Namespace) OrElse TypeOf x Is PrintPreviewDialog).Reverse().ToList().ForEach(Sub(x) x.Dispose()))
+        Restore.ForEach(Sub(a) a())
+        If Directory.Exists(Root) Then Directory.Delete(Root, True)
+    End Sub
+
+#Region " Helpers "
+
+    Private Sub Setting(key As String, value As String)
+        Dim cfg As New Config.Config()
+        Dim old As String = cfg.ReadCfg(key)
+        cfg.WriteCfg(key, value)
+        Restore.Add(Sub() cfg.WriteCfg(key, old))
+    End Sub
+
+    Private Sub Model(id As String, gruppo As String, desc As String, forID As Integer, ParamArray variants As Object()())
+        Db.Exec("INSERT INTO Modelli (ID, Gruppo, DescIta, DescDeu, DescEng, DescEsp, DescFra, ForID, FotoIco, FotoLow) VALUES (@p0, @p1, @p2, @p2, @p2, @p2, @p2, @p3, @p4, @p4)", id, gruppo, desc, forID, Jpeg(Color.Peru))
+        For Each a As Object() In variants
+            Db.Exec("INSERT INTO ArtDetail (ModID, MisID, ColID, MisCm, CodControl) VALUES (@p0, @p1, @p2, @p3, @p4)", id, a(0), a(1), a(0) & " cm", "0F01030F")
+            Db.Exec("INSERT INTO Prezzi (TabID, ModID, MisID, ColID, Prezzo, PrezzoA1, PrezzoA2, PrezzoElab) VALUES (@p0, @p1, @p2, @p3, @p4, @p4, @p4, @p4)", "BASE", id, a(0), a(1), a(2))
+        Next
+    End Sub
+
+    Private Shared Function Jpeg(c As Color) As Byte()
+        Using bmp As New Bitmap(40, 30), ms As New MemoryStream()
+            Graphics.FromImage(bmp).Clear(c)
+            bmp.Save(ms, Imaging.ImageFormat.Jpeg)
             Return ms.ToArray()
         End Using
     End Function
 
-    Private Sub Seed()
-        Db.Exec("INSERT INTO Fornitori (RagioneSoc, CliForSiglaID, Status) VALUES (@p0, @p1, 0)", "Holzwerk Alpin", "HWA")
-        Db.Exec("INSERT INTO TabListePrezzi (ID, RealeCalcolo, Valuta, Decimali) VALUES (@p0, 1, @p1, 2)", "BASE", "EUR")
-        Db.Exec("INSERT INTO TabColori (ID, DescIta, DescDeu, DescEng) VALUES (@p0, @p1, @p2, @p3)", "NAT", "Naturale", "Natur", "Natural")
-        Db.Exec("INSERT INTO TabColori (ID, DescIta, DescDeu, DescEng) VALUES (@p0, @p1, @p2, @p3)", "COL", "Colorato", "Coloriert", "Coloured")
-        Db.Exec("INSERT INTO TabArtGruppi (ID, GrupIta, GrupDeu, GrupEng, GrupEsp, GrupFra, ProdDeu, VisListini) VALUES (@p0, @p1, @p2, @p3, @p3, @p3, @p4, 1)",
-                "KRIPPE", "Presepi", "Krippen", "Cribs", "Holz")
-        Db.Exec("INSERT INTO Modelli (ID, Gruppo, DescIta, DescDeu, DescEng, ForID) VALUES (@p0, @p1, @p2, @p3, @p4, 1)", "K100", "KRIPPE", "Presepe", "Krippe", "Crib")
-        For Each a As Object() In {New Object() {"10", "NAT", 12.5D}, New Object() {"10", "COL", 15D}, New Object() {"20", "NAT", 22D}}
-            Db.Exec("INSERT INTO ArtDetail (ModID, MisID, ColID, MisCm, CodControl) VALUES (@p0, @p1, @p2, @p3, @p4)", "K100", a(0), a(1), a(0) & " cm", "0F01030F")
-            Db.Exec("INSERT INTO Prezzi (TabID, ModID, MisID, ColID, Prezzo, PrezzoA1, PrezzoA2, PrezzoElab) VALUES (@p0, @p1, @p2, @p3, @p4, @p4, @p4, @p4)", "BASE", "K100", a(0), a(1), a(2))
-        Next
-        ' Pictures of the model and of its coloured version (the window shows the one of the colour "col…").
-        Db.Exec("UPDATE Modelli SET FotoIco = @p0 WHERE ID = @p1", Jpeg(), "K100")
-        Db.Exec("INSERT INTO ArtImage (ModID, ColID, FotoIco, FotoLow) VALUES (@p0, @p1, @p2, @p2)", "K100", "COL", Jpeg())
-        Db.Exec("INSERT INTO Listini (ID, Font, Margini) VALUES (@p0, @p1, @p2)", "STANDARD", "Verdana;8;Regular", "8;8;8;8")
-        Db.Exec("INSERT INTO ListiniDetail (ListinoID, Ordine, Gruppo, MisID, FotoColID, FotoResolution, FotoZoom) VALUES (@p0, 1, @p1, @p2, @p2, @p2, 100)", "STANDARD", "KRIPPE", "-")
+    ' A picture saved under its path as Windows reads it and, for the native loader under Mono, under the literal name.
+    Private Shared Sub Picture(file As String, c As Color)
+        Directory.CreateDirectory(Path.GetDirectoryName(file.Replace("\", "/")))
+        IO.File.WriteAllBytes(file.Replace("\", "/"), Jpeg(c))
+        IO.File.WriteAllBytes(file, Jpeg(c))
+    End Sub
+
+    Private Shared Function Messages() As String
         SyncLock Ui.Messages
+            Dim s As String = String.Join(" | ", Ui.Messages)
             Ui.Messages.Clear()
+            Return s
         End SyncLock
+    End Function
+
+    Private Sub Open()
+        F = CType(Ui.OpenEntryForm("Prezzi.PrezziForm"), PrezziForm)
     End Sub
 
-    <Fact>
-    Public Sub PriceWindowOpensWithItsListsAndShowsPrices()
-        Seed()
-        Dim f As Form = Ui.OpenEntryForm("Prezzi.PrezziForm")
-        Try
-            Assert.Equal({"BASE"}, Ui.Run(Function() Find(Of CheckedListBox)(f, "ChkListListePrezzi").Items.Cast(Of Object)().Select(Function(o) CStr(o)).ToArray()))
-            Assert.Contains("Holzwerk Alpin", Ui.Run(Function() Find(Of ComboBox)(f, "ComboFornitore").Items.Cast(Of DataRowView)().Select(Function(r) CStr(r("RagioneSoc"))).ToArray()))
-            Assert.Contains("Krippen", Ui.Run(Function() Find(Of ComboBox)(f, "ComboGruppo").Items.Cast(Of DataRowView)().Select(Function(r) CStr(r("GrupDeu"))).ToArray()))
-            Assert.Equal({"Coloriert", "Natur"}, Ui.Run(Function() Find(Of ComboBox)(f, "ComboDefImaColor").Items.Cast(Of DataRowView)().Select(Function(r) CStr(r("DescDeu"))).ToArray()))
+    ' The models the list shows, after the group, size and model code chosen are confirmed.
+    Private Function Models() As String
+        Ui.Run(Sub() F.butSelGrupOK.PerformClick())
+        Return Ui.Run(Function() String.Join(",", F.ListViewMod.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text)))
+    End Function
 
-            ' Choosing the group lists its model and sizes; choosing the model shows its prices by size and colour.
-            Ui.Run(Sub() Find(Of ComboBox)(f, "ComboGruppo").SelectedValue = "KRIPPE")
-            Assert.Equal({"-", "10", "20"}, Ui.Run(Function() Find(Of ComboBox)(f, "ComboMisura").Items.Cast(Of Object)().Select(Function(o) CStr(o)).ToArray()))
-            Ui.Run(Sub() Find(Of Button)(f, "butSelGrupOK").PerformClick())
-            Dim grid As DataGrid = Find(Of DataGrid)(f, "DataGridViewPrez")
-            Dim prezzi As DataTable = Ui.Run(Function() CType(grid.DataSource, DataTable))
-            Assert.Equal({"Coloriert", "Natur"}, prezzi.Columns.Cast(Of DataColumn)().Skip(5).Select(Function(c) c.Caption).ToArray())
-            Assert.Equal(12.5D, CDec(prezzi.Rows(0)("NAT")))
-            Assert.Equal(15D, CDec(prezzi.Rows(0)("COL")))
-            Assert.Equal(22D, CDec(prezzi.Rows(1)("NAT")))
-            Assert.Equal("K100 - Krippe", Ui.Run(Function() grid.CaptionText))
-            Assert.Empty(Ui.Messages)
-        Finally
-            Ui.Run(Sub() f.Close())
-        End Try
+    ' Shows the prices of one model (a click on it in the list).
+    Private Sub ShowModel(gruppo As String, modID As String)
+        Ui.Run(Sub() F.ComboGruppo.SelectedValue = gruppo)
+        Models()
+        Ui.Run(Sub() F.ListViewMod.Items.Cast(Of ListViewItem)().First(Function(i) i.SubItems(1).Text = modID).Selected = True)
     End Sub
 
-    <Fact>
-    Public Sub LayoutCompositionAndPersonalisedPrintOpen()
-        Seed()
-        Dim cfg As New Config.Config()
-        cfg.WriteCfg("ListiniOwnerActive", "1")
-        Dim opened As New List(Of String)
-        ' Each modal window records its title and the first layout of its list, then is cancelled.
+    ' The price table shown: "ModID/MisID:price,price" per row, the prices in the colour columns.
+    Private Function Table() As String
+        Return Ui.Run(Function()
+                          Dim t As DataTable = CType(F.DataGridViewPrez.DataSource, DataTable)
+                          Return String.Join(" | ", t.Rows.Cast(Of DataRow)().Select(Function(r) r("ModID") & "/" & r("MisID") & ":" &
+                              String.Join(",", t.Columns.Cast(Of DataColumn)().Skip(5).Select(Function(c) If(IsDBNull(r(c)), "", CDec(r(c)).ToString("0.##", Globalization.CultureInfo.InvariantCulture))))))
+                      End Function)
+    End Function
+
+    Private Function Captions() As String
+        Return Ui.Run(Function() String.Join(",", CType(F.DataGridViewPrez.DataSource, DataTable).Columns.Cast(Of DataColumn)().Skip(5).Select(Function(c) c.Caption)))
+    End Function
+
+    ' The text of the newest PDF written since the time given that holds the marker.
+    Private Function PdfText(since As Date, marker As String) As String
+        Dim until As Date = Date.Now.AddSeconds(40)
+        Do
+            If Directory.Exists(PdfFolder) Then
+                For Each pdf As String In Directory.GetFiles(PdfFolder, "*.pdf")
+                    If IO.File.GetLastWriteTime(pdf) < since Then Continue For
+                    Using p As Process = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                        Dim t As String = p.StandardOutput.ReadToEnd()
+                        p.WaitForExit()
+                        If t.Contains(marker) Then Return t
+                    End Using
+                Next
+            End If
+            Threading.Thread.Sleep(500)
+        Loop While Date.Now < until
+        Return ""
+    End Function
+
+    ' The pages of the preview window that opens (modeless) for the action.
+    Private Function PreviewPages(action As Action) As Integer
+        Ui.Run(action)
+        Dim pv As PrintPreviewDialog = Nothing
+        Dim infos As FieldInfo = GetType(PrintPreviewControl).GetField("page_infos", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Dim n As Integer = -1
+        Ui.WaitFor(Function()
+                       pv = Application.OpenForms.OfType(Of PrintPreviewDialog)().FirstOrDefault()
+                       If pv Is Nothing Then Return False
+                       Dim a As Array = CType(infos.GetValue(pv.PrintPreviewControl), Array)
+                       If a IsNot Nothing Then n = a.Length
+                       Return a IsNot Nothing
+                   End Function, 30)
+        If pv IsNot Nothing Then Ui.Run(Sub() pv.Close())
+        Return n
+    End Function
+
+    ' Answers the next file dialog with the file typed in and "Open" clicked.
+    Private Shared Sub AnswerFileDialog(file As String)
+        Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
         Ui.OnDialog = Sub(d)
-                          Try
-                              Dim lista As Object = d.Controls.Find(If(TypeOf d Is Prezzi.Listini, "ListBoxListini", "ComboListini"), True)(0)
-                              opened.Add(d.Text & ": " & CStr(CType(lista.Items(0), DataRowView)("ID")))
-                          Finally
-                              d.DialogResult = DialogResult.Cancel
-                          End Try
+                          If d.GetType().Name <> "DialogForm" Then Return
+                          Dim dlg As Object = d.GetType().GetField("owner", Flags).GetValue(d)
+                          CType(GetType(FileDialog).GetField("fileNameComboBox", Flags).GetValue(dlg), ComboBox).Text = file
+                          GetType(FileDialog).GetMethod("OnClickOpenSaveButton", Flags).Invoke(dlg, {Nothing, EventArgs.Empty})
                       End Sub
-        Dim f As Prezzi.PrezziForm = CType(Ui.OpenEntryForm("Prezzi.PrezziForm"), Prezzi.PrezziForm)
-        Try
-            Ui.Run(Sub() f.MenuListini.PerformClick())
-            Ui.Run(Sub() f.MenuListiniDetail.PerformClick())
-            Assert.Equal({"Preislistenlayout: STANDARD", "Preislisten Zusammensetzung: STANDARD"}, opened.ToArray())
-
-            Assert.True(Ui.Run(Function() f.MenuStampaListini.Visible))
-            Ui.Run(Sub() f.MenuStampaListini.PerformClick())
-            Dim stampa As Form = Nothing
-            Assert.True(Ui.WaitFor(Function()
-                                       stampa = Application.OpenForms.OfType(Of Prezzi.StampaListini)().FirstOrDefault()
-                                       Return stampa IsNot Nothing AndAlso stampa.Visible
-                                   End Function))
-            Assert.Equal("STANDARD", Ui.Run(Function() Find(Of ComboBox)(stampa, "ComboListino").Text))
-            Ui.Run(Sub() stampa.Close())
-            Assert.Empty(Ui.Messages)
-        Finally
-            Ui.OnDialog = Nothing
-            cfg.WriteCfg("ListiniOwnerActive", "0")
-            Ui.Run(Sub() f.Close())
-        End Try
     End Sub
+
+    ' Calls a protected event raiser (OnClick, OnMouseDown, ...), as the user's mouse would.
+    Private Shared Sub Raise(c As Control, name As String, e As EventArgs)
+        c.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
+    End Sub
+
+    ' A private field (or WithEvents property) of the price window.
+    Private Function Member(Of T)(name As String) As T
+        Dim p As PropertyInfo = GetType(PrezziForm).GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Instance)
+        If p IsNot Nothing Then Return CType(p.GetValue(F), T)
+        Return CType(GetType(PrezziForm).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(F), T)
+    End Function
+
+    Private Shared Sub ConfirmDialogs()
+        Ui.OnDialog = Sub(d) If d.AcceptButton IsNot Nothing Then d.AcceptButton.PerformClick() Else d.DialogResult = DialogResult.OK
+    End Sub
+
+#End Region
+
+#Region " Jobs "
+
+    ' Job 1: the models filtered by supplier (its groups only), by category, by group with its
+    ' sizes, and by the start of a model code; a supplier without articles is reported.
+    <Fact>
+    Public Sub Job01_FiltersArticlesBySupplierCategoryGroupCodeAndSize()
+        Open()
+        Ui.Run(Sub() F.ComboGruppo.SelectedValue = "KRIPPE")
+        Assert.Equal({"-", "10", "20"}, Ui.Run(Function() F.ComboMisura.Items.Cast(Of Object)().Select(Function(o) CStr(o)).ToArray()))
+        Assert.Equal("K100,K200", Models())
+        Ui.Run(Sub() F.txbModID.Text = "K2")
+        Assert.Equal("K200", Models())
+        Ui.Run(Sub() F.ComboProdCat.SelectedItem = "Keramik")
+        Assert.Equal({"FIGUR"}, Ui.Run(Function() F.DataViewGruppi.Cast(Of DataRowView)().Select(Function(r) CStr(r("ID"))).Where(Function(s) s <> "!").ToArray()))
+        Ui.Run(Sub() F.ComboFornitore.SelectedValue = 2)
+        Ui.Run(Sub() F.ComboGruppo.SelectedValue = "FIGUR")
+        Assert.Equal("F300", Models())
+        Assert.Equal({"FIGUR"}, Ui.Run(Function() F.DataViewGruppi.Cast(Of DataRowView)().Select(Function(r) CStr(r("ID"))).ToArray()))
+        Ui.Run(Sub() F.ComboFornitore.SelectedValue = 3)
+        Assert.Equal("Kein Eintrag gefunden!", Messages())
+    End Sub
+
+    ' Job 2: the prices of a model by size and colour as the price list computes them (PLUS is BASE
+    ' + 10 %), with the colour names of the language chosen; a size shows all its models.
+    <Fact>
+    Public Sub Job02_ShowsThePriceTableOfAModelOrASize()
+        Open()
+        ShowModel("KRIPPE", "K100")
+        Assert.Equal("K100/10:15,12.5 | K100/20:,22", Table())
+        Ui.Run(Sub() F.ChkListListePrezzi.SelectedItem = "PLUS")
+        Assert.Equal("K100/10:16.5,13.75 | K100/20:,24.2", Table())
+        Ui.Run(Sub() F.ChkListLingua.SelectedItem = "English")
+        Assert.Equal("Coloured,Natural", Captions())
+        Ui.Run(Sub() F.ComboMisura.SelectedItem = "20")
+        Assert.Equal("K100,K200", Models())
+        Assert.Equal("K100/20:,24.2 | K200/20:36.3,33", Table())
+        Assert.Equal("", Messages())
+    End Sub
+
+    ' Job 3: a picture of the user's replaces the photo of the model shown.
+    <Fact>
+    Public Sub Job03_ReplacesThePhotoWithAUserImage()
+        Dim own As String = Path.Combine(Root, "eigen.png")
+        Directory.CreateDirectory(Root)
+        Using b As New Bitmap(200, 100)
+            b.Save(own, Imaging.ImageFormat.Png)
+        End Using
+        Open()
+        ShowModel("KRIPPE", "K100")
+        AnswerFileDialog(own)
+        Ui.Run(Sub() Raise(F.pibFoto, "OnClick", EventArgs.Empty))
+        Assert.Equal(New Size(200, 100), Ui.Run(Function() F.pibFoto.Image.Size))
+    End Sub
+
+    ' Job 4: the font dialog sets the font of the sheet as "name;size;style".
+    <Fact>
+    Public Sub Job04_ChoosesTheFont()
+        Open()
+        ConfirmDialogs()
+        Ui.Run(Sub() F.txbFont.Text = "Arial;12;Bold")
+        Ui.Run(Sub() Raise(F.txbFont, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0)))
+        Assert.Matches("^[^;]+;12;Bold$", Ui.Run(Function() F.txbFont.Text))
+    End Sub
+
+    ' Job 5: the price sheet of a model printed on the printer of the print dialog (PDFCreator).
+    <Fact>
+    Public Sub Job05_PrintsThePriceSheet()
+        Open()
+        ShowModel("KRIPPE", "K100")
+        ConfirmDialogs()
+        Dim since As Date = Date.Now
+        Ui.Run(Sub() F.butPrtPriceSheet.PerformClick())
+        Dim text As String = PdfText(since, "Coloriert")
+        Assert.Matches("10 cm +15,00 EUR +12,50 EUR", text)
+        Assert.Matches("20 cm +22,00 EUR", text)
+        Assert.Equal("", Messages())
+    End Sub
+
+    ' Job 6: the price sheet of all models of a size in the preview window.
+    <Fact>
+    Public Sub Job06_PreviewsThePriceSheet()
+        Open()
+        Ui.Run(Sub() F.ComboGruppo.SelectedValue = "KRIPPE")
+        Ui.Run(Sub() F.ComboMisura.SelectedItem = "20")
+        Models()
+        Assert.Equal(1, PreviewPages(Sub() F.butPreviewPriceSheet.PerformClick()))
+        Assert.Equal("", Messages())
+    End Sub
+
+    ' Job 7: the page setup dialog's margins and orientation go to the sheet and the price list.
+    <Fact>
+    Public Sub Job07_SetsUpThePages()
+        Open()
+        Ui.OnDialog = Sub(d)
+                          Dim dlg As PageSetupDialog = TryCast(d.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(d), PageSetupDialog)
+                          If dlg Is Nothing Then Return
+                          Dim fld = Function(n As String) GetType(PageSetupDialog).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlg)
+                          CType(fld("radio_landscape"), RadioButton).Checked = True
+                          CType(fld("textbox_top"), TextBox).Text = "20"
+                          CType(fld("button_ok"), Button).PerformClick()
+                      End Sub
+        Ui.Run(Sub() F.butPageSetupPriceSheet.PerformClick())
+        Ui.Run(Sub() F.TabControl1.SelectedIndex = 1)
+        Ui.Run(Sub() F.butPageSetupPriceList.PerformClick())
+        Dim sheet As Printing.PrintDocument = Member(Of Printing.PrintDocument)("PrintPriceSheet")
+        Assert.True(Ui.Run(Function() sheet.DefaultPageSettings.Landscape AndAlso Member(Of Printing.PrintDocument)("PrintPriceList").DefaultPageSettings.Landscape))
+        Assert.InRange(Ui.Run(Function() sheet.DefaultPageSettings.Margins.Top), 75, 80)
+    End Sub
+
+    ' Job 8: an offer in Word (the stand-in): the title and the model's price table by size and colour.
+    <Fact>
+    Public Sub Job08_CreatesAnOfferInWord()
+        Open()
+        ShowModel("KRIPPE", "K100")
+        Ui.Run(Sub()
+                   F.CheckWordTable.Checked = True
+                   F.CheckWordMoreOfferte.Checked = True
+                   F.butWord.PerformClick()
+               End Sub)
+        Dim doc As String = Ui.Run(Function() Member(Of Microsoft.Office.Interop.Word.Document)("WordDoc").ToText())
+        Assert.Contains("Angebot", doc)
+        Assert.Contains("K100 - Krippe", doc)
+        Assert.Matches("10 cm\t15,00 EUR\t12,50 EUR", doc)
+        Assert.Matches("20 cm\t\t22,00 EUR", doc)
+        Assert.Equal("", Messages())
+    End Sub
+
+    ' A second layout KATALOG: the figures in size 10, then the cribs in all sizes.
+    Private Sub Katalog()
+        Db.Exec("INSERT INTO Listini (ID, Font, Margini, HeaderFont, FooterFont, HTextDeu, FTextDeu) VALUES (@p0, @p1, @p2, @p1, @p1, @p3, @p4)",
+                "KATALOG", "Arial;9;Regular", "10;10;10;10", "Katalog Figuren", "Ende Katalog")
+        Dim det As String = "INSERT INTO ListiniDetail (ListinoID, Ordine, Gruppo, MisID, FotoColID, FotoResolution, FotoZoom) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, 100)"
+        Db.Exec(det, "KATALOG", 1, "FIGUR", "10", "NAT", "FotoLow")
+        Db.Exec(det, "KATALOG", 2, "KRIPPE", "-", "NAT", "FotoLow")
+    End Sub
+
+    ' Chooses a layout, price list and language on the price-list tab.
+    Private Sub ChooseLayout(layout As String, liste As String)
+        Ui.Run(Sub()
+                   F.TabControl1.SelectedIndex = 1
+                   F.ComboListino.SelectedValue = layout
+                   F.ComboListePrezzi.SelectedValue = liste
+                   F.ComboLingua.SelectedItem = "Deutsch"
+               End Sub)
+    End Sub
+
+    ' Job 9: the composition of the layout chosen is shown and its print buttons enabled.
+    <Fact>
+    Public Sub Job09_SelectsAPriceListLayout()
+        Katalog()
+        Open()
+        ChooseLayout("KATALOG", "BASE")
+        Assert.Equal("1:FIGUR:10 | 2:KRIPPE:-", Ui.Run(Function() String.Join(" | ", F.DsPrezzi1.ListiniDetail.Rows.Cast(Of DataRow)().Select(Function(r) r("Ordine") & ":" & r("Gruppo") & ":" & r("MisID")))))
+        Assert.True(Ui.Run(Function() F.butPrtPriceList.Enabled AndAlso F.butPreviewPriceList.Enabled))
+        Assert.InRange(Ui.Run(Function() Member(Of Printing.PrintDocument)("PrintPriceList").DefaultPageSettings.Margins.Left), 38, 40)
+        Assert.Equal("", Messages())
+    End Sub
+
+    ' Job 10: the whole price list printed (PDFCreator) with its header text, groups and the prices of
+    ' the list chosen; then only the composition row selected in the grid.
+    <Fact>
+    Public Sub Job10_PrintsThePriceList()
+        Katalog()
+        Open()
+        ChooseLayout("KATALOG", "PLUS")
+        ConfirmDialogs()
+        Dim since As Date = Date.Now
+        Ui.Run(Sub() F.butPrtPriceList.PerformClick())
+        Dim text As String = PdfText(since, "Katalog Figuren - PLUS")
+        Assert.Contains("Figuren", text)
+        Assert.Contains("Krippen", text)
+        Assert.Matches("7,70 EUR", text)
+        Assert.Matches("24,20 EUR", text)
+        Assert.Contains("Ende Katalog", text)
+        Ui.Run(Sub() F.DataGridListiniDetail.Select(1))
+        since = Date.Now
+        Ui.Run(Sub() F.butPrtPriceList.PerformClick())
+        text = PdfText(since, "Katalog Figuren - PLUS")
+        Assert.Contains("Krippen", text)
+        Assert.DoesNotContain("Figuren -", text.Replace("Katalog Figuren - PLUS", ""))
+        Assert.Equal("", Messages())
+    End Sub
+
+    ' Job 11: the price list in the preview window, a page per group.
+    <Fact>
+    Public Sub Job11_PreviewsThePriceList()
+        Katalog()
+        Open()
+        ChooseLayout("KATALOG", "BASE")
+        Assert.Equal(2, PreviewPages(Sub() F.butPreviewPriceList.PerformClick()))
+        Assert.Equal("", Messages())
+    End Sub
+
+    ' Job 12: the layout, price list and language, the layout options and the colours of the price
+    ' list saved as defaults, and read by the next window.
+    <Fact>
+    Public Sub Job12_SavesPrintLayoutAndColourDefaults()
+        For Each k As String In {"DefPrtLayout", "DefPrtListino", "DefPrtLingua", "LayoutFotoTabOnly", "LayoutNoPageNbr", "Layout3LangDesc", "Layout3LangCol", "PLGruppiHeader", "PLTabPrezziHeader", "PLTabPrezziDesc"}
+            Setting(k, New Config.Config().ReadCfg(k))
+        Next
+        Katalog()
+        Open()
+        ChooseLayout("KATALOG", "PLUS")
+        Ui.Run(Sub()
+                   F.ComboLingua.SelectedItem = "English"
+                   F.butStandardListino.PerformClick()
+                   F.CheckNoPageNbr.Checked = True
+                   F.butStandardLayoutOptions.PerformClick()
+                   F.txbColorGruppiHeader.BackColor = Color.DarkGreen
+                   F.butStandardColori.PerformClick()
+                   F.Close()
+               End Sub)
+        Assert.Equal("Einstellungen wurden erfolgreich gespeichert! | Einstellungen wurden erfolgreich gespeichert! | Einstellungen wurden erfolgreich gespeichert!", Messages())
+        Open()
+        Assert.Equal("KATALOG PLUS English True", Ui.Run(Function() F.ComboListino.Text & " " & F.ComboListePrezzi.Text & " " & F.ComboLingua.Text & " " & F.CheckNoPageNbr.Checked))
+        Assert.Equal(Color.DarkGreen.ToArgb(), Ui.Run(Function() F.txbColorGruppiHeader.BackColor.ToArgb()))
+    End Sub
+
+    ' Chooses on the export tab the supplier sigla, the price list and the folder the dialog confirms.
+    Private Function ExportTab(liste As String, format As RadioButton) As String
+        Dim folder As String = Path.Combine(Root, "export")
+        Directory.CreateDirectory(folder)
+        Ui.OnDialog = Sub(d) If d.GetType().Name = "DialogForm" Then d.DialogResult = DialogResult.OK
+        Ui.Run(Sub()
+                   F.TabControl1.SelectedIndex = 2
+                   F.ComboForSigla.SelectedItem = "HWA"
+                   F.ComboExpListePrezzi.SelectedValue = liste
+                   F.ComboExpLingua.SelectedItem = "Deutsch"
+                   F.txbExportPath.Text = folder
+                   format.Checked = True
+               End Sub)
+        Return folder
+    End Function
+
+    ' The rows of an export file as 001_IxriLin's import reads them: "Model/Size/Colour=Price" each.
+    Private Shared Function Imported(file As String) As String
+        Dim ds As New IxriLin.PExchange()
+        ds.ReadXml(file)
+        Return String.Join(",", ds.ImportData.Rows.Cast(Of DataRow)().Select(Function(r) r("SupplierID") & ":" & r("ModelID") & "/" & r("SizeID") & "/" & r("ColorID") & "=" & r("Price")))
+    End Function
+
+    ' Job 13: the prices of a supplier exported to XML in the list chosen (PLUS), read back by the
+    ' import; then all groups visible in price lists; then Excel and JPG files.
+    <Fact>
+    Public Sub Job13_ExportsPricesToXmlExcelAndJpg()
+        Open()
+        Dim folder As String = ExportTab("PLUS", F.RadioFormatXml)
+        Ui.Run(Sub()
+                   F.RadioSelFornitore.Checked = True
+                   F.ComboExpFornitore.SelectedValue = 1
+                   F.butExport.PerformClick()
+               End Sub)
+        Assert.Contains("HWA_Prices", Messages())
+        Assert.Equal("HWA:K100/10/Coloriert=16.50,HWA:K100/10/Natur=13.75,HWA:K100/20/Natur=24.20,HWA:K200/20/Coloriert=36.30,HWA:K200/20/Natur=33.00",
+                     Imported(Path.Combine(folder, "HWA_Prices.xml")).Replace(",50", ".50").Replace(",75", ".75").Replace(",20", ".20").Replace(",30", ".30").Replace(",00", ".00"))
+
+        Ui.Run(Sub()
+                   F.RadioSelVisibilita.Checked = True
+                   F.ComboExpVisibilita.SelectedIndex = 0
+                   F.butExport.PerformClick()
+               End Sub)
+        Messages()
+        Assert.StartsWith("HWA:F300/10/Natur=7", Imported(Path.Combine(folder, "HWA_Prices.xml")))
+        Assert.Equal(6, Imported(Path.Combine(folder, "HWA_Prices.xml")).Split("="c).Length - 1)
+
+        Ui.Run(Sub()
+                   F.RadioFormatExcel.Checked = True
+                   F.butExport.PerformClick()
+               End Sub)
+        Messages()
+        Dim xls As String = Directory.GetFiles(folder, "HWA_Prices.xls*").Single()
+        Assert.Matches("HWA\t""K100""\t""10""\tNatur\t13[.,]75\tEUR\tKrippe", IO.File.ReadAllText(xls))
+
+        Ui.Run(Sub()
+                   F.RadioFormatJpg.Checked = True
+                   F.butExport.PerformClick()
+               End Sub)
+        Assert.Contains("Jpeg", Messages())
+        Assert.Equal({"F300.jpg", "F300_PriceTab.jpg", "K100.jpg", "K100_PriceTab.jpg", "K200.jpg", "K200_PriceTab.jpg"},
+                     Directory.GetFiles(Path.Combine(folder, "HWA_Pictures")).Select(Function(x) Path.GetFileName(x)).OrderBy(Function(x) x).ToArray())
+    End Sub
+
+    ' Job 14: choosing a customer presets the export price list and language with his.
+    <Fact>
+    Public Sub Job14_PresetsExportListAndLanguageFromACustomer()
+        Db.Exec("INSERT INTO Clienti (RagioneSoc, Lingua, Listino, Status) VALUES (@p0, @p1, @p2, 0)", "Rossi Srl", "Ita", "PLUS")
+        Db.Exec("INSERT INTO Clienti (RagioneSoc, Lingua, Listino, Status) VALUES (@p0, @p1, @p2, 0)", "Smith Ltd", "Eng", "BASE")
+        Db.Exec("INSERT INTO Clienti (RagioneSoc, Lingua, Listino, Status) VALUES (@p0, @p1, @p2, 2)", "Alt AG", "Deu", "BASE")
+        Open()
+        Ui.Run(Sub() F.TabControl1.SelectedIndex = 2)
+        Assert.Equal({" wähle Kunde", "Rossi Srl", "Smith Ltd"}, Ui.Run(Function() F.ComboExpCliente.Items.Cast(Of DataRowView)().Select(Function(r) CStr(r("RagioneSoc"))).OrderBy(Function(x) x).ToArray()))
+        Ui.Run(Sub() F.ComboExpCliente.Text = "Rossi Srl")
+        Assert.Equal("PLUS Italiano", Ui.Run(Function() F.ComboExpListePrezzi.Text & " " & F.ComboExpLingua.Text))
+        Ui.Run(Sub() F.ComboExpCliente.Text = "Smith Ltd")
+        Assert.Equal("BASE English", Ui.Run(Function() F.ComboExpListePrezzi.Text & " " & F.ComboExpLingua.Text))
+    End Sub
+
+    ' Job 15: the rows of the last export shown in the grid, then the rows of an export file opened.
+    <Fact>
+    Public Sub Job15_ShowsExportedRowsOrOpensAnExportFile()
+        Open()
+        Dim folder As String = ExportTab("BASE", F.RadioFormatXml)
+        Ui.Run(Sub()
+                   F.RadioSelFornitore.Checked = True
+                   F.ComboExpFornitore.SelectedValue = 1
+                   F.butExport.PerformClick()
+                   F.butShowImportData.PerformClick()
+               End Sub)
+        Assert.True(Ui.Run(Function() F.DataGridPrezziExport.Visible))
+        Assert.Equal(5, Ui.Run(Function() F.DsPExchange1.ImportData.Count))
+        Dim other As String = Path.Combine(folder, "HWA_only.xml")
+        IO.File.Copy(Path.Combine(folder, "HWA_Prices.xml"), other)
+        Ui.Run(Sub()
+                   F.RadioSelVisibilita.Checked = True
+                   F.ComboExpVisibilita.SelectedIndex = 0
+                   F.butExport.PerformClick()
+               End Sub)
+        Assert.Equal(6, Ui.Run(Function() F.DsPExchange1.ImportData.Count))
+        AnswerFileDialog(other)
+        Ui.Run(Sub() F.butOpenImportData.PerformClick())
+        Assert.Equal("K100/10/Coloriert=15.00,K100/10/Natur=12.50,K100/20/Natur=22.00,K200/20/Coloriert=33.00,K200/20/Natur=30.00",
+                     Ui.Run(Function() String.Join(",", F.DsPExchange1.ImportData.Rows.Cast(Of DataRow)().Select(Function(r) r("ModelID") & "/" & r("SizeID") & "/" & r("ColorID") & "=" & r("Price")))).Replace(",", "|").Replace("|00", ".00").Replace("|50", ".50").Replace("|", ","))
+        Assert.Contains("HWA_only.xml", Ui.Run(Function() F.DataGridPrezziExport.CaptionText))
+    End Sub
+
+    ' Job 16: the export folder chosen in the folder dialog, and the export options saved as defaults.
+    <Fact>
+    Public Sub Job16_ChoosesTheExportFolderAndSavesExportOptions()
+        For Each k As String In {"ExpSelListino", "ExpSelFornitore", "ExpSelVisibilita", "ExpIndexVisibilita", "ExportFilePath", "ExpFormatXml", "ExpFormatExcel", "ExpFormatJpg", "ExpExcel1SheetOnly", "ExpExcel1SheetXGruppo", "ExpNoPicture", "ExpPictureXml", "ExpSplitExport"}
+            Setting(k, New Config.Config().ReadCfg(k))
+        Next
+        Open()
+        Dim folder As String = ExportTab("BASE", F.RadioFormatExcel)
+        Ui.Run(Sub()
+                   F.RadioSelFornitore.Checked = True
+                   F.butExportPath.PerformClick()
+                   F.NumericSplitExport.Value = 2000
+                   F.butStandardExportOptions.PerformClick()
+                   F.Close()
+               End Sub)
+        Assert.Equal("Einstellungen wurden erfolgreich gespeichert!", Messages())
+        Open()
+        Assert.Equal(folder & " True True 2000", Ui.Run(Function() F.txbExportPath.Text & " " & F.RadioFormatExcel.Checked & " " & F.RadioSelFornitore.Checked & " " & F.NumericSplitExport.Value))
+    End Sub
+
+    ' Job 17: the cloud upload opens its window (the stand-in); the portal link hands its address to
+    ' the shell, which on this machine has no browser to start (Mono says so).
+    <Fact>
+    Public Sub Job17_OpensCloudUploadAndThePortalLink()
+        Open()
+        Ui.Run(Sub()
+                   F.TabControl1.SelectedIndex = 2
+                   F.butExportCloud.PerformClick()
+               End Sub)
+        Assert.True(Ui.Run(Function() Application.OpenForms.OfType(Of CloudUpload.CloudUploadForm)().Single().Visible))
+        Dim err As Exception = Record.Exception(Sub() Ui.Run(Sub() Raise(F.LinkBelvevikCloud, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(F.LinkBelvevikCloud.Links(0)))))
+        Assert.IsType(Of ComponentModel.Win32Exception)(err?.InnerException?.InnerException)
+    End Sub
+
+    ' Job 18: with no price list the window asks for one in the price-list table and closes; the
+    ' list entered there (and one more from the menu) is then offered and priced.
+    <Fact>
+    Public Sub Job18_MaintainsThePriceListTable()
+        Db.Exec("DELETE FROM TabListePrezzi")
+        Dim add = Sub(id As String, realeCalcolo As Boolean, paramCalc As String, magg As Decimal)
+                      Ui.OnDialog = Sub(d)
+                                        If TypeOf d IsNot TabListePrezzi.TabListeForm Then Return
+                                        Dim t As DataTable = CType(d.Controls.Find("GridTabListePrezzi", True)(0).Controls.OfType(Of DataGridView)().Single().DataSource, DataTable)
+                                        Dim r As DataRow = t.NewRow()
+                                        r("ID") = id
+                                        r("RealeCalcolo") = realeCalcolo
+                                        r("ParamCalc") = paramCalc
+                                        r("Maggiorazione") = magg
+                                        r("Valuta") = "EUR"
+                                        r("Decimali") = 2
+                                        t.Rows.Add(r)
+                                        CType(d.Controls.Find("butSalva", True)(0), Button).PerformClick()
+                                        d.Close()
+                                    End Sub
+                  End Sub
+        add("BASE", True, "", 0D)
+        Dim first As Form = Ui.OpenEntryForm("Prezzi.PrezziForm")
+        Assert.True(Ui.WaitFor(Function() first.IsDisposed OrElse Not first.Visible))
+        Assert.Contains("benötige wenigstens einen Eintrag in der Preislistentabelle!", Messages())
+        add("SALE", False, "BASE", -20D)
+        Open()
+        Ui.Run(Sub() F.MenuListePrezzi.PerformClick())
+        Assert.Equal("BASE,SALE", String.Join(",", Db.Query("SELECT ID FROM TabListePrezzi ORDER BY ID").Rows.Cast(Of DataRow)().Select(Function(r) r(0))))
+        Ui.Run(Sub() F.Close())
+        Open()
+        ShowModel("KRIPPE", "K100")
+        Ui.Run(Sub() F.ChkListListePrezzi.SelectedItem = "SALE")
+        Assert.Equal("K100/10:12,10 | K100/20:,17.6", Table())
+    End Sub
+
+    ' Job 19: the price processing opens its window (the stand-in) from the menu.
+    <Fact>
+    Public Sub Job19_OpensPriceProcessing()
+        Open()
+        Ui.Run(Sub() F.MenuPrezziElab.PerformClick())
+        Assert.True(Ui.Run(Function() Application.OpenForms.OfType(Of PrezziElab.PrezziElabForm)().Single().Visible))
+    End Sub
+
+    ' Job 20: the settings window opens on its general page; a default price list changed there is
+    ' checked and priced at once.
+    <Fact>
+    Public Sub Job20_ChangesSettings()
+        Setting("DefQueryListino", "BASE")
+        Open()
+        ShowModel("KRIPPE", "K100")
+        Dim page As String = Nothing
+        Ui.OnDialog = Sub(d)
+                          If TypeOf d IsNot Impostazioni.ImpostazioniForm Then Return
+                          page = CType(d.Controls.Find("TabControl1", True)(0), TabControl).SelectedTab.Name
+                          Dim t As DataTable = CType(CType(d.Controls.Find("GridTabAnagrafe", True)(0), DataGridView).DataSource, DataTable)
+                          t.Select("Name = 'DefQueryListino'").Single()("Wert") = "PLUS"
+                          CType(d.Controls.Find("butSalva", True)(0), Button).PerformClick()
+                          d.Close()
+                      End Sub
+        Ui.Run(Sub() F.MenuImpostazioni.PerformClick())
+        Assert.Equal("TabAnagrafe", page)
+        Assert.Equal({"PLUS"}, Ui.Run(Function() F.ChkListListePrezzi.CheckedItems.Cast(Of Object)().Select(Function(o) CStr(o)).ToArray()))
+        Assert.Equal("K100/10:16.5,13.75 | K100/20:,24.2", Table())
+    End Sub
+
+    ' Job 21: the group shown last is stored on closing and chosen again on the next opening.
+    <Fact>
+    Public Sub Job21_RemembersTheLastGroup()
+        Open()
+        Ui.Run(Sub()
+                   F.ComboGruppo.SelectedValue = "FIGUR"
+                   F.Close()
+               End Sub)
+        Assert.Equal("FIGUR", New Config.Config().ReadCfg("DefQueryGruppo"))
+        Open()
+        Assert.Equal("FIGUR", Ui.Run(Function() CStr(F.ComboGruppo.SelectedValue)))
+        Assert.Equal({"-", "10"}, Ui.Run(Function() F.ComboMisura.Items.Cast(Of Object)().Select(Function(o) CStr(o)).ToArray()))
+    End Sub
+
+#End Region
 
 End Class

@@ -41,7 +41,8 @@ Public Class BvImportHelp
             Dim MsgTxt() As String = {"Datenimport Hilfedateien konnten nicht gefunden werden.", "Datenimport Hilfe"}
             Call MessageBox.Show(MsgTxt(0), MsgTxt(1), MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
-        Me.Close()
+        ' Closed once Load is over: Mono ignores a Close during Load.
+        BeginInvoke(New MethodInvoker(AddressOf Close))
     End Sub
 
 

@@ -110,6 +110,7 @@ Partial Class CancellaAttrib
         '
         Me.DataGridVColori.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.DataGridVColori.AllowUserToAddRows = False
         Me.DataGridVColori.AutoGenerateColumns = False
         Me.DataGridVColori.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.DataGridVColori.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ImportColoreDataGridViewTextBoxColumn, Me.ColIDComboBoxColumn, Me.SelezDataGridViewCheckBoxColumn})
@@ -161,6 +162,7 @@ Partial Class CancellaAttrib
         Me.DataGridVGruppi.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.DataGridVGruppi.AllowUserToAddRows = False
         Me.DataGridVGruppi.AutoGenerateColumns = False
         Me.DataGridVGruppi.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.DataGridVGruppi.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ImportGruppoDataGridViewTextBoxColumn, Me.GruppoIDComboBoxColumn, Me.SelezDataGridViewCheckBoxColumn1})

@@ -56,6 +56,14 @@ Public Class XmlContent
 
         Dim Pix As Integer = 100
         DataGridVArt.AllowUserToAddRows = False
+        ' Mono's grid makes no column of its own for a Byte() field: the columns are made here in the
+        ' table's order, a picture column for each Byte() field, as the .NET grid makes them.
+        For Each dcGrid As DataColumn In TblArticoli.Columns
+            Dim clm As DataGridViewColumn = If(dcGrid.DataType Is GetType(Byte()), CType(New DataGridViewImageColumn(), DataGridViewColumn), New DataGridViewTextBoxColumn())
+            clm.Name = dcGrid.ColumnName
+            clm.DataPropertyName = dcGrid.ColumnName
+            DataGridVArt.Columns.Add(clm)
+        Next
         DataGridVArt.DataSource = TblArticoli
         DataGridVArt.Columns(0).Width = 65
         DataGridVArt.Columns(1).Width = 160

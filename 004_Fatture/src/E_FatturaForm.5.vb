@@ -461,7 +461,8 @@ Partial Public Class E_FatturaForm
     ''' </summary>
     Private Function GetValuta() As String()
         ' ---------------------------------
-        GetValuta = {"", ""}
+        ' The result is built in Valuta: inside the function, GetValuta(0) would call it again.
+        Dim Valuta() As String = {"", ""}
 
         Dim ValutaCliente As String = ""
         If CurrCliente("Listino") IsNot DBNull.Value Then
@@ -485,8 +486,8 @@ Partial Public Class E_FatturaForm
 
             Reader.Read()
             If Reader.HasRows Then
-                GetValuta(0) = CStr(Reader("Valuta"))
-                GetValuta(1) = Reader("IsPrezziIvati").ToString
+                Valuta(0) = CStr(Reader("Valuta"))
+                Valuta(1) = Reader("IsPrezziIvati").ToString
             End If
             Reader.Close()
 
@@ -500,17 +501,18 @@ Partial Public Class E_FatturaForm
 
         ' Known symbols map to codes: "€" to EUR, "$" to USD, "SFr" to SFR. "" stays "". Any other
         ' symbol gives Nothing, so callers must handle a null code.
-        Select Case GetValuta(0)
+        Select Case Valuta(0)
             Case ""
             Case "€"
-                GetValuta(0) = "EUR"
+                Valuta(0) = "EUR"
             Case "$"
-                GetValuta(0) = "USD"
+                Valuta(0) = "USD"
             Case "SFr"
-                GetValuta(0) = "SFR"
+                Valuta(0) = "SFR"
             Case Else
-                GetValuta(0) = Nothing
+                Valuta(0) = Nothing
         End Select
+        Return Valuta
 
     End Function
 

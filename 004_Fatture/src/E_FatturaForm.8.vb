@@ -105,9 +105,8 @@ Partial Public Class E_FatturaForm
             Dim TotalePrezzoTotaleLinee As Decimal = 0
             For Each linea As DettaglioLinee In F_Elettronica.DettaglioLinee
                 If (aliquota <> 0 And Riepilogo.AliquotaIVA = linea.AliquotaIVA) Or (aliquota = 0 And Riepilogo.Natura = linea.Natura) Then
-                    ' PrezzoTotale holds a point, which is swapped for a comma before conversion.
-                    ' This relies on a comma being the decimal separator of the current culture.
-                    TotalePrezzoTotaleLinee += CType(linea.PrezzoTotale.Replace(".", ","), Decimal)
+                    ' PrezzoTotale is written with a decimal point (en-US), whatever the current culture.
+                    TotalePrezzoTotaleLinee += Decimal.Parse(linea.PrezzoTotale, System.Globalization.CultureInfo.InvariantCulture)
                 End If
             Next
             Dim differenceP As Decimal = Math.Abs(TotalePrezzoTotaleDettaglioLinee - TotalePrezzoTotaleLinee)

@@ -423,6 +423,9 @@ Partial Class FattureAutoForm
         'ComboNuoveScadenze
         '
         Me.ComboNuoveScadenze.FormattingEnabled = True
+        ' The dates show as short dates (as .NET's date converter shows a date without time; Mono's
+        ' combo box would add the time): the code compares the text with ToShortDateString.
+        Me.ComboNuoveScadenze.FormatString = "d"
         Me.ComboNuoveScadenze.Location = New System.Drawing.Point(200, 17)
         Me.ComboNuoveScadenze.Name = "ComboNuoveScadenze"
         Me.ComboNuoveScadenze.Size = New System.Drawing.Size(100, 21)
@@ -614,6 +617,7 @@ Partial Class FattureAutoForm
         'ComboScadenze
         '
         Me.ComboScadenze.FormattingEnabled = True
+        Me.ComboScadenze.FormatString = "d"
         Me.ComboScadenze.Location = New System.Drawing.Point(193, 46)
         Me.ComboScadenze.Name = "ComboScadenze"
         Me.ComboScadenze.Size = New System.Drawing.Size(101, 21)

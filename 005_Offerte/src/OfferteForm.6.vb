@@ -211,7 +211,9 @@ Partial Public Class OfferteForm
             ' Order matters for the foreign key between the tables: deleted lines go before
             ' deleted headers, new headers before new lines, then modified rows. All six calls
             ' share one transaction, so any failure rolls back the whole save.
-            Me.OfferteDetailTableAdapter1.Update(Me.DsOfferte1.OfferteDetail.Select("", "", DataViewRowState.Deleted))
+            ' The lines deleted are taken from the snapshot the caller took before the header was
+            ' deleted (deleting the current offer moves the list, whose handler empties the lines).
+            Me.OfferteDetailTableAdapter1.Update(If(TblDetailChanges, Me.DsOfferte1.OfferteDetail).Select("", "", DataViewRowState.Deleted))
             Me.OfferteTableAdapter1.Update(Me.DsOfferte1.Offerte.Select("", "", DataViewRowState.Deleted))
             Me.OfferteTableAdapter1.Update(Me.DsOfferte1.Offerte.Select("", "", DataViewRowState.Added))
             Me.OfferteDetailTableAdapter1.Update(Me.DsOfferte1.OfferteDetail.Select("", "", DataViewRowState.Added))

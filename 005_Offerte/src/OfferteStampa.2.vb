@@ -387,6 +387,10 @@ Partial Public Class OfferteStampa
         Else
             ' With the "Data" sort set at load, the last row is the most recent offer.
             OfferteBindingSource.Position = OfferteBindingSource.Count - 1
+            ' Under Mono the lines' grid takes its columns from the lines' list as it is when bound (none
+            ' before an offer is loaded), so it is bound again to the lines of the offers loaded.
+            DataGridOfferteDetail.DataSource = Nothing
+            DataGridOfferteDetail.DataSource = FKOfferteDetailOfferteBindingSource
             SetupControlsEnableState(True)
         End If
 

@@ -492,8 +492,7 @@ Partial Class OrdiniForm
         '--- the form -------------------------------------------------------------------------------------
         Me.Controls.Add(Me.ToolBar1)
         Me.PanelTestoDoc.BringToFront()
-        Me.AutoScaleDimensions = New SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = AutoScaleMode.Font
+        Me.AutoScaleMode = AutoScaleMode.None ' laid out in pixels, as the other forms of the part
         Me.ClientSize = New Size(1262, 862)
         Me.Menu = Me.MainMenu1
         Me.Name = "OrdiniForm"

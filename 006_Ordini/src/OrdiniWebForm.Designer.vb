@@ -239,8 +239,7 @@ Partial Class OrdiniWebForm
 
         Me.Controls.Add(Me.ToolBar1)
         Me.PanelShopConn.BringToFront()
-        Me.AutoScaleDimensions = New SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = AutoScaleMode.Font
+        Me.AutoScaleMode = AutoScaleMode.None ' laid out in pixels, as the other forms of the part
         Me.ClientSize = New Size(1182, 566)
         Me.Menu = Me.MainMenu1
         Me.Name = "OrdiniWebForm"

@@ -166,7 +166,8 @@ Partial Public Class PrezziForm
                             MessageBoxButtons.OK, MessageBoxIcon.Information)
             Dim TabListino As New TabListePrezzi.TabListeForm
             TabListino.ShowDialog()
-            Me.Close()  ' Chiude dopo aver aggiunto un listino
+            ' Closed once Load has returned: Mono cannot close a form with a menu inside its Load.
+            BeginInvoke(New MethodInvoker(AddressOf Close))  ' Chiude dopo aver aggiunto un listino
             Exit Sub
         End If
         ComboDefImaColor.DisplayMember = "Desc" & VarCulture

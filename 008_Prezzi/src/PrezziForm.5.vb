@@ -168,6 +168,8 @@ Partial Public Class PrezziForm
             ' another entry.
             ComboFornitore.SelectedIndex = ComboFornitore.FindStringExact(AllFornitori)
             ComboProdCat.SelectedIndex = ComboProdCat.FindStringExact(AllCategorie)
+            ' The group stored on closing (Form_Closing) is chosen again.
+            If DefQueryGruppo <> "" AndAlso DsPrezzi1.TabArtGruppi.FindByID(DefQueryGruppo) IsNot Nothing Then ComboGruppo.SelectedValue = DefQueryGruppo
 
             ComboResolution.SelectedIndex = 0
             ComboZoom.SelectedIndex = ComboZoom.FindString("100")

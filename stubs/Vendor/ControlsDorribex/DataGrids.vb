@@ -9,8 +9,8 @@
 '   without its rows, so that the next Edit/GetCellBounds fails. The grid's rows are made anew for
 '   the list's items before its own position handler runs.
 ' - The current item deleted: Mono's CurrencyManager moves the position to the item before without
-'   reporting it, and the grid's current cell stays on a row that is gone. The grid's current row
-'   follows the list's position after the grid has made its rows anew.
+'   reporting it, so that the grid's current cell stays on a row that is gone and the form's own
+'   position handler is not called. The move is reported once the grid has made its rows anew.
 ' - Typing into the add row when the grid got the focus with its current cell already there (as in
 '   an empty grid): Mono adds the new row only when the cursor moves onto the add row, so the first
 '   value typed is lost. Typing there adds the row first, as Mono does on moving to it.
@@ -31,14 +31,16 @@ Namespace ControlsDorribex
         Private Shared ReadOnly DisconnectEvents As MethodInfo = GetType(DataGrid).GetMethod("DisconnectListManagerEvents", Hidden)
         Private Shared ReadOnly ItemChangedHandler As MethodInfo = GetType(DataGrid).GetMethod("OnListManagerItemChanged", Hidden)
         Private Shared ReadOnly PositionChangedHandler As MethodInfo = GetType(DataGrid).GetMethod("OnListManagerPositionChanged", Hidden)
+        Private Shared ReadOnly ReportPosition As MethodInfo = GetType(CurrencyManager).GetMethod("OnPositionChanged", Hidden, Nothing, New Type() {GetType(EventArgs)}, Nothing)
         Private Shared ReadOnly InAddRow As FieldInfo = GetType(DataGrid).GetField("cursor_in_add_row", Hidden)
         Private Shared ReadOnly AddingRow As FieldInfo = GetType(DataGrid).GetField("adding_new_row", Hidden)
         Private Shared ReadOnly CommitRow As FieldInfo = GetType(DataGrid).GetField("commit_row_changes", Hidden)
         Private Shared ReadOnly AddRowChanged As FieldInfo = GetType(DataGrid).GetField("add_row_changed", Hidden)
-        Private Shared ReadOnly IsMono As Boolean = {ListManagerField, RowsField, RowsCountProperty, ShowEditRowProperty, ConnectEvents, DisconnectEvents, ItemChangedHandler, PositionChangedHandler,
+        Private Shared ReadOnly IsMono As Boolean = {ListManagerField, RowsField, RowsCountProperty, ShowEditRowProperty, ConnectEvents, DisconnectEvents, ItemChangedHandler, PositionChangedHandler, ReportPosition,
                                                      InAddRow, AddingRow, CommitRow, AddRowChanged}.All(Function(m) m IsNot Nothing)
 
         Private _list As CurrencyManager
+        Private _position As Integer
 
         Protected Overrides Sub OnDataSourceChanged(e As EventArgs)
             If IsMono Then FollowList()
@@ -58,9 +60,14 @@ Namespace ControlsDorribex
             AddHandler _list.PositionChanged, AddressOf RowsInStep
             ConnectEvents.Invoke(Me, Nothing)
             AddHandler _list.ItemChanged, AddressOf CellInRows
+            _position = _list.Position
         End Sub
 
         Private Sub CellInRows(sender As Object, e As ItemChangedEventArgs)
+            If _list.Position <> _position Then
+                ReportPosition.Invoke(_list, New Object() {EventArgs.Empty})
+                Return
+            End If
             Dim rows As Array = CType(RowsField.GetValue(Me), Array)
             If rows IsNot Nothing AndAlso _list.Count > 0 AndAlso CurrentCell.RowNumber >= rows.Length Then
                 PositionChangedHandler.Invoke(Me, New Object() {sender, EventArgs.Empty})
@@ -68,6 +75,7 @@ Namespace ControlsDorribex
         End Sub
 
         Private Sub RowsInStep(sender As Object, e As EventArgs)
+            _position = _list.Position
             Dim rows As Array = CType(RowsField.GetValue(Me), Array)
             Dim shown As Integer = If(rows Is Nothing, -1, rows.Length - If(CBool(ShowEditRowProperty.GetValue(Me, Nothing)), 1, 0))
             If shown = CInt(RowsCountProperty.GetValue(Me, Nothing)) Then Return
