@@ -1125,6 +1125,17 @@ Public Class FattureTests
         Return xml
     End Function
 
+    ' The same, with rows made (by make, given the folder of the issued XML files) before the window opens.
+    Private Function OpenEInvoiceWith(ByRef e As E_FatturaForm, make As Func(Of String, Integer)) As String
+        SeedCompany()
+        Dim xml As String = XmlFolder()
+        make(xml)
+        Dim f As FattureForm = Open()
+        Ui.Run(Sub() f.MenuFatturaElettronica.PerformClick())
+        e = Ui.Run(Function() Application.OpenForms.OfType(Of E_FatturaForm)().First())
+        Return xml
+    End Function
+
     ' 38. The invoices of the period (no pro-formas) with their SDI state, read from the receipt files.
     <Fact>
     Public Sub EInvoicesWithTheirSdiState()
@@ -1229,7 +1240,8 @@ Public Class FattureTests
     ' PDF, the invoice is marked as sent.
     <Fact>
     Public Sub InvoicePdfsAreMailedToTheCustomers()
-        For Each kv In {({"StrDittaPECUsername", "krippenwerk"}), ({"StrDittaPECPassword", "secret"}), ({"BoolFE_ClientePdf", "True"})}
+        For Each kv In {({"StrEmailAccountAddress", "office@krippenwerk.example.com"}), ({"StrEmailAccountUser", "office"}), ({"StrEmailAccountPwd", "secret"}),
+                        ({"StrDittaPECUsername", "krippenwerk"}), ({"StrDittaPECPassword", "secret"}), ({"BoolFE_ClientePdf", "True"})}
             Db.Exec("INSERT INTO Control (VarName, VarValue) VALUES (@p0, @p1)", kv(0), kv(1))
         Next
         Dim root As String = PdfRoot()
@@ -1241,14 +1253,121 @@ Public Class FattureTests
         OpenEInvoice(e)
         Dim since As Date = Date.Now
         Ui.Answers.Enqueue(DialogResult.Yes)
-        Ui.Run(Sub()
-                   Dim r = GetType(E_FatturaForm).GetMethod("MailCustomerPDF", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(e, {False, "Data >= #" & Now.ToString("d", Globalization.CultureInfo.GetCultureInfo("en-US")) & "#"})
-                   IO.File.WriteAllText("/tmp/h5dbg.txt", r.ToString & " " & e.FattureBindingSource.Count & " " & e.butMailPDF.Enabled & " " & String.Join(vbLf, e.ListBoxResult.Items.Cast(Of Object)()) & " || " & Messages())
-               End Sub)
+        Ui.Run(Sub() e.butMailPDF.PerformClick())
         Dim mail As String = Mails(since, "To: alpin@example.com").FirstOrDefault()
         Assert.True(mail IsNot Nothing, Ui.Run(Function() String.Join(vbLf, e.ListBoxResult.Items.Cast(Of Object)())) & Messages())
         Assert.Contains(pdf, mail)
         Assert.True(CBool(Db.Query("SELECT FA_trasmesso FROM Fatture WHERE ID = @p0", id).Rows(0)(0)))
+    End Sub
+
+    ' An invoice with its XML file noted and transmitted, and the SDI's rejection of it in the receipts folder.
+    Private Function RejectedInvoice(xml As String) As Integer
+        Dim id As Integer = AddInvoice("FAT", 1, Date.Today, "Holzwerk Alpin", {"KR100", "10", "NA", "2", "25", "I20"})
+        Db.Exec("UPDATE Fatture SET FE_XmlNome = N'IT09876543210_00001.xml', FE_trasmesso = 1 WHERE ID = @p0", id)
+        File.WriteAllText(Path.Combine(xml, "IT09876543210_00001.xml"), "<FatturaElettronica/>")
+        Return id
+    End Function
+
+    Private Shared Sub SdiRejects(xml As String)
+        File.WriteAllText(Path.Combine(Path.GetDirectoryName(xml), "FattureEle_Esiti", "IT09876543210_00001_NS_001.xml"),
+                          "<RicevutaScarto><IdentificativoSdI>4711</IdentificativoSdI><NomeFile>IT09876543210_00001.xml</NomeFile>" &
+                          "<DataOraRicezione>2026-01-10T10:00:00</DataOraRicezione><ListaErrori><Errore><Codice>00305</Codice>" &
+                          "<Descrizione>IdFiscaleIVA del CessionarioCommittente non valido</Descrizione></Errore></ListaErrori></RicevutaScarto>")
+    End Sub
+
+    ' 43. Receipts: the Outlook import (its stand-in: Outlook is not here) imports nothing; a receipt
+    ' saved into the receipts folder is read by "aggiorna esiti".
+    <Fact>
+    Public Sub ReceiptsAreImportedAndRead()
+        Dim e As E_FatturaForm = Nothing
+        Dim xml As String = OpenEInvoiceWith(e, AddressOf RejectedInvoice)
+        Ui.Run(Sub() e.butOutlookImport.PerformClick())
+        Assert.Contains("OutlookImpForm", Ui.Run(Function() Seen.Select(Function(x) x.GetType().Name).ToArray()))
+        SdiRejects(xml)
+        Ui.Run(Sub() e.butAggiornaEsiti.PerformClick())
+        Assert.Equal("NS_001", CStr(Db.Query("SELECT FE_Esito FROM Fatture").Rows(0)(0)))
+    End Sub
+
+    ' 44. A click on the receipts cell shows the receipt: its SDI number, file and the error.
+    <Fact>
+    Public Sub ReceiptIsShown()
+        Dim e As E_FatturaForm = Nothing
+        Dim xml As String = OpenEInvoiceWith(e, Function(x)
+                                                    Dim id = RejectedInvoice(x)
+                                                    SdiRejects(x)
+                                                    Return id
+                                                End Function)
+        Ui.Run(Sub()
+                   e.DataGridVFatture.CurrentCell = e.DataGridVFatture.Rows(0).Cells(9)
+                   Raise(e.DataGridVFatture, "OnCellClick", New DataGridViewCellEventArgs(9, 0))
+               End Sub)
+        Dim shown As String = Ui.Run(Function() String.Join(" | ", e.ListViewRicevute.Items.Cast(Of ListViewItem)().Select(Function(i) String.Join(" ", i.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(x) x.Text)))))
+        Assert.Contains("4711", shown)
+        Assert.Contains("00305", shown)
+        Assert.Contains("IdFiscaleIVA del CessionarioCommittente non valido", shown)
+    End Sub
+
+    ' 45. Rejected invoices become sendable again: the "sent" mark goes and is saved.
+    <Fact>
+    Public Sub RejectedInvoicesMayBeSentAgain()
+        Dim e As E_FatturaForm = Nothing
+        OpenEInvoiceWith(e, Function(x)
+                                Dim id = RejectedInvoice(x)
+                                SdiRejects(x)
+                                Return id
+                            End Function)
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        Ui.Run(Sub()
+                   ShowTab(e.butCancInviato)
+                   e.butCancInviato.PerformClick()
+                   e.butSalvaModifiche.PerformClick()
+               End Sub)
+        Assert.Contains("È stata tolta la spunta 'inviato' a 1 fatture", Messages())
+        Assert.False(CBool(Db.Query("SELECT FE_trasmesso FROM Fatture").Rows(0)(0)))
+    End Sub
+
+    ' 46. The e-invoice settings: the test mail is refused without the PEC account, sent once the
+    ' account is typed in, and the account is saved.
+    <Fact>
+    Public Sub EInvoiceSettingsAndTestMail()
+        Dim e As E_FatturaForm = Nothing
+        OpenEInvoice(e)
+        Ui.Run(Sub()
+                   ShowTab(e.butEmailTest)
+                   e.butEmailTest.PerformClick()
+               End Sub)
+        Assert.Equal("Inserire i campi Indirizzo PEC, Server SMTP PEC, Username PEC e Password PEC.", Messages())
+        Dim since As Date = Date.Now
+        Ui.Run(Sub()
+                   e.txbDittaPECUsername.Text = "krippenwerk"
+                   e.txbDittaPECPassword.Text = "secret"
+                   e.butEmailTest.PerformClick()
+                   ShowTab(e.butSalvaImpostazioni)
+                   e.butSalvaImpostazioni.PerformClick()
+               End Sub)
+        Assert.NotEmpty(Mails(since, "To: support@vendor.example", "From: krippenwerk@pec.example.com"))
+        Assert.Contains("Einstellungen wurden erfolgreich gespeichert!", Messages())
+        Assert.Equal("krippenwerk", CStr(New Config.Control(Db.ConnectionString).CtlRead("StrDittaPECUsername")))
+    End Sub
+
+    ' 47. The archive of the issued XML files: the year's files read back with number, date,
+    ' customer and total.
+    <Fact>
+    Public Sub ArchiveOfTheIssuedXmlFiles()
+        Db.Exec("UPDATE TabListePrezzi SET Valuta = N'€'")
+        AddInvoice("FAT", 1, Date.Today, "Holzwerk Alpin", {"KR100", "10", "NA", "2", "25", "I20"}, {"LA01", "-", "-", "1", "40", "E10"})
+        Dim e As E_FatturaForm = Nothing
+        OpenEInvoice(e)
+        CreateXml(e)
+        Ui.Run(Sub()
+                   ShowTab(e.butXmlArchLoad)
+                   e.butXmlArchLoad.PerformClick()
+                   e.ComboArcAnnoToLoad.SelectedIndex = e.ComboArcAnnoToLoad.FindStringExact(CStr(Date.Today.Year))
+                   e.butArchGo.PerformClick()
+               End Sub)
+        Assert.True(Ui.WaitFor(Function() e.DsFatture1.ArchFattureXml.Rows.Count > 0), Messages())
+        Dim r As DataRow = Ui.Run(Function() e.DsFatture1.ArchFattureXml.Rows(0))
+        Assert.Equal("1 " & Date.Today.ToShortDateString() & " Holzwerk Alpin 100", String.Join(" ", r("NumeroDoc"), CDate(r("DataDoc")).ToShortDateString(), r("Committente"), Num(r("Totaledoc"))))
     End Sub
 
 #End Region

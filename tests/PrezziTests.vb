@@ -163,8 +163,14 @@ Public Class PrezziTests
     ' Answers the next file dialog with the file typed in and "Open" clicked.
     Private Shared Sub AnswerFileDialog(file As String)
         Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+        Dim answered As Boolean = False
         Ui.OnDialog = Sub(d)
                           If d.GetType().Name <> "DialogForm" Then Return
+                          If answered Then
+                              d.DialogResult = DialogResult.Cancel
+                              Return
+                          End If
+                          answered = True
                           Dim dlg As Object = d.GetType().GetField("owner", Flags).GetValue(d)
                           CType(GetType(FileDialog).GetField("fileNameComboBox", Flags).GetValue(dlg), ComboBox).Text = file
                           GetType(FileDialog).GetMethod("OnClickOpenSaveButton", Flags).Invoke(dlg, {Nothing, EventArgs.Empty})
@@ -239,7 +245,13 @@ Public Class PrezziTests
         Open()
         ShowModel("KRIPPE", "K100")
         AnswerFileDialog(own)
+        Dim th As New Threading.Thread(Sub()
+                                           Threading.Thread.Sleep(8000)
+                                           IO.File.WriteAllText("/tmp/h3/dbg.txt", String.Join(vbLf, Application.OpenForms.Cast(Of Form)().Select(Function(x) x.GetType().FullName & " | " & x.Text & " | " & x.Modal & " | " & String.Join(";", x.Controls.Cast(Of Control)().Select(Function(c) c.Text)))))
+                                       End Sub)
+        th.Start()
         Ui.Run(Sub() Raise(F.pibFoto, "OnClick", EventArgs.Empty))
+        Assert.Equal("", Messages())
         Assert.Equal(New Size(200, 100), Ui.Run(Function() F.pibFoto.Image.Size))
     End Sub
 

@@ -235,6 +235,10 @@ Partial Public Class BolleForm
             Me.MenuTrasporto.Visible = True
             Me.MenuTraspDaOrdine.Visible = True
         End If
+        ' Under Mono a hidden menu item still runs by its mnemonic key (Alt+N, B); a disabled one does not.
+        For Each m As MenuItem In {MenuDistinta, MenuCommessa, MenuCommDaOrdine, MenuTrasporto, MenuTraspDaOrdine}
+            m.Enabled = m.Visible
+        Next
         '
     End Sub
     '

@@ -403,13 +403,13 @@ Partial Class OrdiniForm
         Me.GroupSelArt = New GroupBox()
         Place(Me, GroupSelArt, "GroupSelArt", 4, 428, 392, 430, "Artikel")
         Me.ComboProdCat = New ComboBox() With {.DropDownStyle = ComboBoxStyle.DropDownList}
-        Place(GroupSelArt, ComboProdCat, "ComboProdCat", 8, 18, 250, 21)
+        Place(GroupSelArt, ComboProdCat, "ComboProdCat", 8, 18, 226, 21)
         Me.ComboGruppo = New ComboBox() With {.DropDownStyle = ComboBoxStyle.DropDownList, .MaxDropDownItems = 24}
-        Place(GroupSelArt, ComboGruppo, "ComboGruppo", 8, 44, 250, 21)
+        Place(GroupSelArt, ComboGruppo, "ComboGruppo", 8, 44, 226, 21)
         Me.ComboMisura = New ComboBox() With {.DropDownStyle = ComboBoxStyle.DropDownList, .MaxDropDownItems = 24}
-        Place(GroupSelArt, ComboMisura, "ComboMisura", 8, 70, 122, 21)
+        Place(GroupSelArt, ComboMisura, "ComboMisura", 8, 70, 110, 21)
         Me.ComboColore = New ComboBox() With {.DropDownStyle = ComboBoxStyle.DropDownList, .MaxDropDownItems = 24}
-        Place(GroupSelArt, ComboColore, "ComboColore", 136, 70, 122, 21)
+        Place(GroupSelArt, ComboColore, "ComboColore", 124, 70, 110, 21)
         Me.butSelArtOK = New Button()
         Place(GroupSelArt, butSelArtOK, "butSelArtOK", 8, 96, 60, 23, "OK")
         Me.butLVDetail = New Button()
@@ -428,6 +428,7 @@ Partial Class OrdiniForm
         Me.ListViewArt.Columns.AddRange(New ColumnHeader() {ColumnHeader1, ColumnHeader2, ColumnHeader3, ColumnHeader4, ColumnHeader5})
         Me.pibFoto = New PictureBox() With {.SizeMode = PictureBoxSizeMode.Zoom, .BorderStyle = BorderStyle.FixedSingle}
         Place(GroupSelArt, pibFoto, "pibFoto", 8, 338, 376, 86)
+        Me.pibFoto.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right ' narrows with the article box (universal layout)
 
         '--- the lines: 0 ModID, 1 MisID, 2 ColID, 3 DescMod, 4 DescMis, 5 DescCol, 6 Quantita, 7 stock light,
         '    8 Prezzo, 9 Importo, 10 Sconto, 11 QEvaso, 12 OrdiniForID, 13 Note, 14 QtaMagaz (hidden) ----------
