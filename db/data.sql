@@ -52,22 +52,22 @@ INSERT INTO TabArtTipi (ID, CodControl, TipoIta, TipoDeu, TipoEng, TipoEsp, Tipo
 INSERT INTO TabArtTipi (ID, CodControl, TipoIta, TipoDeu, TipoEng, TipoEsp, TipoFra) VALUES (N'831 colleg raggr.proprio', N'0F02000720         0000000000000', N'colleg raggr.proprio', N'colleg raggr.proprio', N'colleg raggr.proprio', N'colleg raggr.proprio', N'colleg raggr.proprio')
 GO
 -- '-' is the ID the documents store for no payment term, agent, carrier or delivery term
-INSERT INTO TabPagamenti (ID, DescIta, DescDeu, DescEng, DescEsp, DescFra, ScontoCond) VALUES (N'-', N'-', N'-', N'-', N'-', N'-', 0)
+INSERT INTO TabPagamenti (ID, DescIta, DescDeu, DescEng, DescEsp, DescFra, ScontoCond, [Scadenze#]) VALUES (N'-', N'-', N'-', N'-', N'-', N'-', 0, 0)
 INSERT INTO TabAgenti (ID, Cognome, Nome) VALUES (N'-', N'-', NULL)
 INSERT INTO TabVettori (ID, RagioneSoc) VALUES (N'-', N'-')
 INSERT INTO TabPorto (ID, DescIta, DescDeu, DescEng, DescEsp, DescFra) VALUES (N'-', N'-', N'-', N'-', N'-', N'-')
 GO
 -- TabIva: the VAT codes 004_Fatture and 006_Ordini pick by ID (default, exempt, EU, San Marino,
 -- Vatican, export, declaration of intent, split payment)
-INSERT INTO TabIva (ID, IvaIta, IvaDeu, IvaEng, Aliquota, PercIndetraibile, NaturaIva) VALUES (N'I20', N'Imponibile 20%', N'MwSt. 20%', N'VAT 20%', 20, 0, NULL)
+INSERT INTO TabIva (ID, IvaIta, IvaDeu, IvaEng, Aliquota, PercIndetraibile, NaturaIva) VALUES (N'I20', N'Imponibile 20%', N'MwSt. 20%', N'VAT 20%', 20, 0, N'- ')
 INSERT INTO TabIva (ID, IvaIta, IvaDeu, IvaEng, Aliquota, PercIndetraibile, NaturaIva) VALUES (N'E10', N'Esente art. 10', N'Steuerbefreit Art. 10', N'Exempt art. 10', 0, 0, N'N4')
 INSERT INTO TabIva (ID, IvaIta, IvaDeu, IvaEng, Aliquota, PercIndetraibile, NaturaIva) VALUES (N'N41', N'Non imp. art. 41 DL 331/93', N'Innergemeinschaftliche Lieferung', N'Intra-EU supply', 0, 0, N'N3.2')
 INSERT INTO TabIva (ID, IvaIta, IvaDeu, IvaEng, Aliquota, PercIndetraibile, NaturaIva) VALUES (N'N71', N'Non imp. art. 71 (Città del Vaticano)', N'Nicht steuerbar Vatikanstadt', N'Not taxable Vatican City', 0, 0, N'N3.4')
 INSERT INTO TabIva (ID, IvaIta, IvaDeu, IvaEng, Aliquota, PercIndetraibile, NaturaIva) VALUES (N'N72', N'Non imp. art. 71 (San Marino)', N'Nicht steuerbar San Marino', N'Not taxable San Marino', 0, 0, N'N3.3')
 INSERT INTO TabIva (ID, IvaIta, IvaDeu, IvaEng, Aliquota, PercIndetraibile, NaturaIva) VALUES (N'N81', N'Non imp. art. 8 c.1 lett. a', N'Ausfuhrlieferung', N'Export', 0, 0, N'N3.1')
 INSERT INTO TabIva (ID, IvaIta, IvaDeu, IvaEng, Aliquota, PercIndetraibile, NaturaIva) VALUES (N'N82', N'Non imp. art. 8 c.1 lett. c', N'Absichtserklärung', N'Declaration of intent', 0, 0, N'N3.5')
-INSERT INTO TabIva (ID, IvaIta, IvaDeu, IvaEng, Aliquota, PercIndetraibile, NaturaIva) VALUES (N'IS1', N'Scissione pagamenti 20%', N'Split Payment 20%', N'Split payment 20%', 20, 0, NULL)
-INSERT INTO TabIva (ID, IvaIta, IvaDeu, IvaEng, Aliquota, PercIndetraibile, NaturaIva) VALUES (N'IS2', N'Scissione pagamenti 10%', N'Split Payment 10%', N'Split payment 10%', 10, 0, NULL)
+INSERT INTO TabIva (ID, IvaIta, IvaDeu, IvaEng, Aliquota, PercIndetraibile, NaturaIva) VALUES (N'IS1', N'Scissione pagamenti 20%', N'Split Payment 20%', N'Split payment 20%', 20, 0, N'- ')
+INSERT INTO TabIva (ID, IvaIta, IvaDeu, IvaEng, Aliquota, PercIndetraibile, NaturaIva) VALUES (N'IS2', N'Scissione pagamenti 10%', N'Split Payment 10%', N'Split payment 10%', 10, 0, N'- ')
 GO
 -- TabNazioni: the countries the code tests by name (ITALIA, DEUTSCHLAND) or by EU format (SM, VA)
 INSERT INTO TabNazioni (NazioneID, NazEUFormat, DescInternaz) VALUES (N'IT', N'IT', N'ITALIA')

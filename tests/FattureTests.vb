@@ -760,7 +760,8 @@ Public Class FattureTests
         Dim t As String = PrintedPdf(since, "Krippenhaus Bayern")
         Assert.Contains("Holzwerk Alpin", t)
         Assert.Matches("KR100/12/NA +Hirte +12 cm +natur +3 +30[.,]00 +90[.,]00 EUR +N41", t)
-        ' The preview in a window of its own: under Mono a preview leaves its controller on the document.
+        ' The preview in a window of its own: under Mono a preview after a print in the same window
+        ' shows no page.
         Ui.Run(Sub() p.Close())
         p = OpenPrint(Application.OpenForms.OfType(Of FattureForm)().First())
         Ui.Run(Sub()
@@ -1368,6 +1369,52 @@ Public Class FattureTests
         Assert.True(Ui.WaitFor(Function() e.DsFatture1.ArchFattureXml.Rows.Count > 0), Messages())
         Dim r As DataRow = Ui.Run(Function() e.DsFatture1.ArchFattureXml.Rows(0))
         Assert.Equal("1 " & Date.Today.ToShortDateString() & " Holzwerk Alpin 100", String.Join(" ", r("NumeroDoc"), CDate(r("DataDoc")).ToShortDateString(), r("Committente"), Num(r("Totaledoc"))))
+    End Sub
+
+#End Region
+
+#Region " Rules the jobs rest on "
+
+    ' Numbering: a new invoice takes the counter's next number; when that number is free below a
+    ' later-numbered invoice dated before it, the date moves to just before that invoice's (a real
+    ' date, not year 1).
+    <Fact>
+    Public Sub FreeNumberBelowALaterInvoiceGetsADateBeforeIt()
+        Dim next2 As Date = Date.Today.AddDays(-1).AddHours(9)
+        AddInvoice("FAT", 2, next2, "Krippenhaus Bayern", {"KR100", "10", "NA", "1", "25", "N41"})
+        Dim f As FattureForm = Open()
+        NewDoc(f, f.MenuFattImmediata, "Holzwerk Alpin", {"KR100", "10", "NA", "2"})
+        Save(f)
+        Dim r As DataRow = Db.Query("SELECT Numero, Data FROM Fatture WHERE CliID = @p0", Cli("Holzwerk Alpin")).Rows(0)
+        Assert.Equal(1, CInt(r("Numero")))
+        Assert.Equal(next2.AddSeconds(-1), CDate(r("Data")))
+    End Sub
+
+    ' VAT summary: an invoice holds at most three VAT codes; a fourth marks its line and the save is
+    ' refused.
+    <Fact>
+    Public Sub AFourthVatCodeIsRefused()
+        Dim f As FattureForm = Open()
+        NewDoc(f, f.MenuFattImmediata, "Holzwerk Alpin", {"KR100", "10", "NA", "1"}, {"LA01", "-", "-", "1"}, {"KR100", "12", "NA", "1", "N41"}, {"KR100", "10", "NA", "1", "N81"})
+        Assert.Equal("es sind max 3 Mehrwertsteuersätze erlaubt!", Ui.Run(Function() f.DsFatture1.FattureDetail.Rows(3).RowError))
+        Save(f)
+        Assert.NotEqual("", Messages())
+        Assert.Equal(0, Db.Query("SELECT * FROM Fatture").Rows.Count)
+    End Sub
+
+    ' Due dates and amounts: three instalments at 30/60/90 days to the month's end; the even share is
+    ' rounded and the last one takes the remainder (100 = 33.33 + 33.33 + 33.34).
+    <Fact>
+    Public Sub InstalmentsFallOnMonthEndsAndTheLastTakesTheRemainder()
+        Db.Exec("INSERT INTO TabPagamenti (ID, DescDeu, ScontoCond, FineMese, [Scadenze#], GiorniScad1, GiorniScad2, GiorniScad3) VALUES (N'FM3', N'30/60/90 Tage Monatsende', 0, 1, 3, 30, 60, 90)")
+        Db.Exec("UPDATE Clienti SET PagamentoID = N'FM3' WHERE RagioneSoc = N'Holzwerk Alpin'")
+        Dim f As FattureForm = Open()
+        NewDoc(f, f.MenuFattImmediata, "Holzwerk Alpin", {"LA01", "-", "-", "2.5"})
+        Save(f)
+        Dim r As DataRow = Db.Query("SELECT * FROM Fatture").Rows(0)
+        Dim monthEnd = Function(d As Date) New Date(d.Year, d.Month, Date.DaysInMonth(d.Year, d.Month))
+        Assert.Equal("33.33 33.33 33.34", String.Join(" ", Num(r("Scad1")), Num(r("Scad2")), Num(r("Scad3"))))
+        Assert.Equal({monthEnd(Date.Today.AddDays(30)), monthEnd(Date.Today.AddDays(60)), monthEnd(Date.Today.AddDays(90))}, {CDate(r("ScadData1")).Date, CDate(r("ScadData2")).Date, CDate(r("ScadData3")).Date})
     End Sub
 
 #End Region

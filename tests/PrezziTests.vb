@@ -1,6 +1,6 @@
 ' 008_Prezzi, price sheets and price lists: each job of the price window as the start opens it
 ' (Prezzi.PrezziForm) and of the layout, composition and personalised-print windows it opens, on
-' models, sizes, colours and pictures made for the try; then the rules the jobs rest on.
+' models, sizes, colours and pictures made for the try.
 Imports System.Drawing
 Imports System.IO
 Imports System.Reflection
@@ -172,6 +172,8 @@ Public Class PrezziTests
                           End If
                           answered = True
                           Dim dlg As Object = d.GetType().GetField("owner", Flags).GetValue(d)
+                          ' The file's own folder first: the dialog may start in a folder that no longer exists.
+                          GetType(FileDialog).GetMethod("SetFileAndDirectory", Flags).Invoke(dlg, {file})
                           CType(GetType(FileDialog).GetField("fileNameComboBox", Flags).GetValue(dlg), ComboBox).Text = file
                           GetType(FileDialog).GetMethod("OnClickOpenSaveButton", Flags).Invoke(dlg, {Nothing, EventArgs.Empty})
                       End Sub
@@ -187,6 +189,118 @@ Public Class PrezziTests
         Dim p As PropertyInfo = GetType(PrezziForm).GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Instance)
         If p IsNot Nothing Then Return CType(p.GetValue(F), T)
         Return CType(GetType(PrezziForm).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(F), T)
+    End Function
+
+
+    ' Works in the modal window of type T once it is open, after the timer tick, so that the message
+    ' boxes it shows are answered too; file dialogs get NextFile, other modal windows are confirmed.
+    ' An error of the work closes the window and is thrown again by Rethrow.
+    Private NextFile As String
+    Private DialogError As Exception
+
+    Private Sub InDialog(Of T As Form)(work As Action(Of T))
+        Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+        Dim started As Boolean = False
+        DialogError = Nothing
+        Ui.OnDialog = Sub(d)
+                          If TypeOf d Is T Then
+                              If started Then Return
+                              started = True
+                              d.BeginInvoke(New MethodInvoker(Sub()
+                                                                  Try
+                                                                      work(CType(d, T))
+                                                                  Catch ex As Exception
+                                                                      DialogError = ex
+                                                                      d.Close()
+                                                                  End Try
+                                                              End Sub))
+                          ElseIf TypeOf d.GetType().GetField("owner", Flags)?.GetValue(d) Is FileDialog AndAlso NextFile IsNot Nothing Then
+                              Dim dlg As Object = d.GetType().GetField("owner", Flags).GetValue(d)
+                              GetType(FileDialog).GetMethod("SetFileAndDirectory", Flags).Invoke(dlg, {NextFile})
+                              CType(GetType(FileDialog).GetField("fileNameComboBox", Flags).GetValue(dlg), ComboBox).Text = NextFile
+                              NextFile = Nothing
+                              GetType(FileDialog).GetMethod("OnClickOpenSaveButton", Flags).Invoke(dlg, {Nothing, EventArgs.Empty})
+                          ElseIf d.AcceptButton IsNot Nothing Then
+                              d.AcceptButton.PerformClick()
+                          Else
+                              d.DialogResult = DialogResult.OK
+                          End If
+                      End Sub
+    End Sub
+
+    Private Sub Rethrow()
+        If DialogError IsNot Nothing Then Throw New Exception(DialogError.Message, DialogError)
+    End Sub
+
+    ' A picture file of the colour given (for the picture dialogs).
+    Private Function PictureFile(name As String, c As Color) As String
+        Dim file As String = Path.Combine(Root, "mine", name)
+        Directory.CreateDirectory(Path.GetDirectoryName(file))
+        IO.File.WriteAllBytes(file, Jpeg(c))
+        Return file
+    End Function
+
+    Private Function PricelistFolder() As String
+        Return Path.Combine(Root, "pics\Pricelist" & New Config.Config().GetDittaKeyNbr())
+    End Function
+
+    Private Function Layout(id As String) As DataRow
+        Return Db.Query("SELECT * FROM Listini WHERE ID = @p0", id).Rows.Cast(Of DataRow)().SingleOrDefault()
+    End Function
+
+    ' Opens the layout editor from the price window's menu, works in it and waits for it to close.
+    Private Sub InLayouts(work As Action(Of Listini))
+        Open()
+        InDialog(work)
+        Ui.Run(Sub() F.MenuListini.PerformClick())
+        Rethrow()
+    End Sub
+
+    ' The context menu opened by a right click on the control (its Popup event, as it opens).
+    Private Shared Sub RightClick(menu As ContextMenu, c As Control)
+        GetType(ContextMenu).GetField("src_control", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(menu, c)
+        GetType(ContextMenu).GetMethod("OnPopup", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(menu, {EventArgs.Empty})
+    End Sub
+
+    Private Shared Sub MouseDown(c As Control, Optional button As MouseButtons = MouseButtons.Left)
+        Raise(c, "OnMouseDown", New MouseEventArgs(button, 1, 2, 2, 0))
+    End Sub
+
+
+    ' Opens the composition editor from the price window's menu, works in it and waits for it to close.
+    Private Sub InComposition(work As Action(Of ListiniDetail))
+        Open()
+        InDialog(work)
+        Ui.Run(Sub() F.MenuListiniDetail.PerformClick())
+        Rethrow()
+    End Sub
+
+    ' The rows of a layout's composition: "Ordine:Gruppo:MisID:FotoColID:FotoGruppoPath" each.
+    Private Function Composition(id As String) As String
+        Return String.Join(" | ", Db.Query("SELECT * FROM ListiniDetail WHERE ListinoID = @p0 ORDER BY Ordine", id).Rows.Cast(Of DataRow)().Select(
+                           Function(r) String.Join(":", r("Ordine"), r("Gruppo"), r("MisID"), r("FotoColID"), r("FotoGruppoPath"))))
+    End Function
+
+    ' A new row of the composition grid for the group, as the user adds it (defaults on leaving the cell).
+    Private Shared Sub NewRow(l As ListiniDetail, gruppo As String)
+        Dim bm As BindingManagerBase = l.BindingContext(l.DataGridLDetail.DataSource, l.DataGridLDetail.DataMember)
+        bm.AddNew()
+        l.DataGridLDetail.CurrentCell = New DataGridCell(bm.Position, 1)
+        CType(bm.Current, DataRowView)("Gruppo") = gruppo
+        bm.EndCurrentEdit()
+    End Sub
+
+
+    ' Opens the personalised price-list print from the price window's menu.
+    Private Function OpenStampa() As StampaListini
+        Open()
+        Ui.Run(Sub() F.MenuStampaListini.PerformClick())
+        Dim st As StampaListini = Nothing
+        Assert.True(Ui.WaitFor(Function()
+                                   st = Application.OpenForms.OfType(Of StampaListini)().FirstOrDefault()
+                                   Return st IsNot Nothing AndAlso st.Visible
+                               End Function))
+        Return st
     End Function
 
     Private Shared Sub ConfirmDialogs()
@@ -245,11 +359,6 @@ Public Class PrezziTests
         Open()
         ShowModel("KRIPPE", "K100")
         AnswerFileDialog(own)
-        Dim th As New Threading.Thread(Sub()
-                                           Threading.Thread.Sleep(8000)
-                                           IO.File.WriteAllText("/tmp/h3/dbg.txt", String.Join(vbLf, Application.OpenForms.Cast(Of Form)().Select(Function(x) x.GetType().FullName & " | " & x.Text & " | " & x.Modal & " | " & String.Join(";", x.Controls.Cast(Of Control)().Select(Function(c) c.Text)))))
-                                       End Sub)
-        th.Start()
         Ui.Run(Sub() Raise(F.pibFoto, "OnClick", EventArgs.Empty))
         Assert.Equal("", Messages())
         Assert.Equal(New Size(200, 100), Ui.Run(Function() F.pibFoto.Image.Size))
@@ -638,6 +747,348 @@ Public Class PrezziTests
         Open()
         Assert.Equal("FIGUR", Ui.Run(Function() CStr(F.ComboGruppo.SelectedValue)))
         Assert.Equal({"-", "10"}, Ui.Run(Function() F.ComboMisura.Items.Cast(Of Object)().Select(Function(o) CStr(o)).ToArray()))
+    End Sub
+
+    ' Job 22: a new layout named in the editor gets the saved defaults and the first coloured picture
+    ' colour; a name with a character not allowed in file names is refused.
+    <Fact>
+    Public Sub Job22_CreatesALayout()
+        Setting("ListiniDefFont", "Tahoma;10;Bold")
+        Setting("ListiniDefHTextDeu", "Neue Preise")
+        InLayouts(Sub(l)
+                      l.txbNewListino.Text = "WIN/TER"
+                      l.butNewListino.PerformClick()
+                      l.txbNewListino.Text = "WINTER"
+                      l.butNewListino.PerformClick()
+                      l.butSave.PerformClick()
+                  End Sub)
+        Assert.Equal("Text contains invalid characters! (""*%?\/:)", Messages())
+        Dim r As DataRow = Layout("WINTER")
+        Assert.Equal("COL FotoLow Tahoma;10;Bold Neue Preise", String.Join(" ", r("FotoColID"), r("FotoResolution"), r("Font"), r("HTextDeu")))
+        Assert.Null(Layout("WIN/TER"))
+    End Sub
+
+    ' Job 23: the properties of a layout edited (picture colour and resolution, fonts from the font
+    ' dialog, margins from the page setup, header and footer texts in five languages) and saved.
+    <Fact>
+    Public Sub Job23_EditsLayoutProperties()
+        InLayouts(Sub(l)
+                      l.ComboFotoColID.SelectedValue = "NAT"
+                      l.ComboFotoResolution.SelectedValue = "FotoMid"
+                      MouseDown(l.txbHeaderFont)
+                      MouseDown(l.txbMargini)
+                      For Each lang As String In {"Deu", "Ita", "Eng", "Esp", "Fra"}
+                          CType(l.Controls.Find("txbHText" & lang, True)(0), TextBox).Text = "Kopf " & lang
+                          CType(l.Controls.Find("txbFText" & lang, True)(0), TextBox).Text = "Fuss " & lang
+                      Next
+                      l.ValidateChildren()
+                      l.butSave.PerformClick()
+                  End Sub)
+        Dim r As DataRow = Layout("STANDARD")
+        Assert.Equal("NAT FotoMid", r("FotoColID") & " " & r("FotoResolution"))
+        Assert.Matches("^[^;]+;[0-9,.]+;Regular$", CStr(r("HeaderFont")))
+        Assert.Matches("^\d+;\d+;\d+;\d+$", CStr(r("Margini")))
+        Assert.Equal("Kopf Deu|Fuss Deu|Kopf Ita|Fuss Ita|Kopf Eng|Fuss Eng|Kopf Esp|Fuss Esp|Kopf Fra|Fuss Fra",
+                     String.Join("|", {"Deu", "Ita", "Eng", "Esp", "Fra"}.SelectMany(Function(x) {r("HText" & x), r("FText" & x)})))
+        Assert.Equal("", Messages())
+    End Sub
+
+    ' Job 24: full-page pictures chosen per language (a cover by default, a back page in Italian)
+    ' become JPEG files of the layout on saving; a removed picture's file is deleted on the next save.
+    <Fact>
+    Public Sub Job24_AssignsAndRemovesFullPageImages()
+        Dim cover As String = PictureFile("cover.png", Color.Red)
+        Dim back As String = PictureFile("back.jpg", Color.Blue)
+        InLayouts(Sub(l)
+                      NextFile = cover
+                      MouseDown(l.pibCopertina)
+                      l.ComboLinguaFoto.SelectedItem = "Italiano"
+                      NextFile = back
+                      MouseDown(l.pibRetro)
+                      l.butSave.PerformClick()
+                  End Sub)
+        Dim folder As String = PricelistFolder()
+        Assert.True(IO.File.Exists(folder & "\STANDARDCopertinaPath.jpg"))
+        Assert.True(IO.File.Exists(folder & "\STANDARDRetroPathIta.jpg"))
+        Assert.False(IO.File.Exists(folder & "\STANDARDRetroPath.jpg"))
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        InLayouts(Sub(l)
+                      l.ComboLinguaFoto.SelectedItem = "Italiano"
+                      RightClick(l.CntxMenuPib, l.pibRetro)
+                      l.butSave.PerformClick()
+                  End Sub)
+        Assert.Equal("Bild löschen?", Messages())
+        Assert.False(IO.File.Exists(folder & "\STANDARDRetroPathIta.jpg"))
+        Assert.True(IO.File.Exists(folder & "\STANDARDCopertinaPath.jpg"))
+    End Sub
+
+    ' Job 25: saving a new layout with a header picture stores the row, the picture under the
+    ' layout's name and, as asked, as the standard header of the price sheets; the price window
+    ' offers the new layout at once.
+    <Fact>
+    Public Sub Job25_SavesLayoutsAndTheirImages()
+        Dim header As String = PictureFile("kopf.png", Color.Green)
+        InLayouts(Sub(l)
+                      l.txbNewListino.Text = "SOMMER"
+                      l.butNewListino.PerformClick()
+                      NextFile = header
+                      MouseDown(l.pibHeader)
+                      l.CheckStandardHeader.Checked = True
+                      l.butSave.PerformClick()
+                  End Sub)
+        Assert.NotNull(Layout("SOMMER"))
+        Dim folder As String = PricelistFolder()
+        Assert.True(IO.File.Exists(folder & "\SOMMERHeaderPath.jpg"))
+        Using b As New Bitmap(folder & "\StandardHeader.jpg")
+            Assert.InRange(CInt(b.GetPixel(20, 15).G), 100, 255)
+            Assert.InRange(CInt(b.GetPixel(20, 15).R), 0, 60)
+        End Using
+        Assert.Contains("SOMMER", Ui.Run(Function() F.ComboListino.Items.Cast(Of DataRowView)().Select(Function(r) CStr(r("ID"))).ToArray()))
+    End Sub
+
+    ' Job 26: deleting a layout (confirmed) deletes its composition too.
+    <Fact>
+    Public Sub Job26_DeletesALayoutWithItsComposition()
+        Katalog()
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        InLayouts(Sub(l)
+                      l.ListBoxListini.SelectedIndex = l.ListBoxListini.FindStringExact("KATALOG")
+                      l.butDelete.PerformClick()
+                  End Sub)
+        Assert.StartsWith("wenn Sie fortfahren, wird auch der Preislisteninhalt von 'KATALOG' gelöscht!", Messages())
+        Assert.Null(Layout("KATALOG"))
+        Assert.Equal(0, Db.Query("SELECT * FROM ListiniDetail WHERE ListinoID = @p0", "KATALOG").Rows.Count)
+        Assert.Equal(1, Db.Query("SELECT * FROM ListiniDetail WHERE ListinoID = @p0", "STANDARD").Rows.Count)
+    End Sub
+
+    ' Job 27: the fonts, margins and texts of a layout saved (confirmed) as the defaults of new ones.
+    <Fact>
+    Public Sub Job27_SavesLayoutSettingsAsDefaults()
+        For Each k As String In {"ListiniDefFont", "ListiniDefMargini", "ListiniDefHeaderFont", "ListiniDefFooterFont", "ListiniDefHTextDeu", "ListiniDefHTextIta", "ListiniDefFTextDeu", "ListiniDefFTextIta"}
+            Setting(k, New Config.Config().ReadCfg(k))
+        Next
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        InLayouts(Sub(l)
+                      l.txbHTextIta.Text = "Listino autunno"
+                      l.ValidateChildren()
+                      l.ButSaveConfig.PerformClick()
+                      l.Close()
+                  End Sub)
+        Assert.Equal("Sollen die vorhandenen Einstellungen und Text als Standard gespeichert werden? | Einstellungen als Standard erfolgreich gespeichert!", Messages())
+        Dim cfg As New Config.Config()
+        Assert.Equal("Verdana;8;Regular 8;8;8;8 Preisliste Herbst Listino autunno Gueltig ab Oktober", String.Join(" ", {"ListiniDefFont", "ListiniDefMargini", "ListiniDefHTextDeu", "ListiniDefHTextIta", "ListiniDefFTextDeu"}.Select(Function(k) cfg.ReadCfg(k))))
+    End Sub
+
+    ' Job 28: a group added to the composition of the first layout, with one of the group's sizes
+    ' chosen from its list (which sets picture colour and resolution to "-"), is saved.
+    <Fact>
+    Public Sub Job28_EditsALayoutsComposition()
+        Dim sizes As String = Nothing
+        InComposition(Sub(l)
+                          NewRow(l, "FIGUR")
+                          sizes = String.Join(",", l.ListBoxMisure.Items.Cast(Of Object)())
+                          l.ListBoxMisure.SelectedItem = "10"
+                          l.butSave.PerformClick()
+                      End Sub)
+        Assert.Equal("-,10", sizes)
+        Assert.Equal("1:KRIPPE:-:NAT: | 2:FIGUR:10:-:", Composition("STANDARD"))
+        Assert.Equal("", Messages())
+    End Sub
+
+    ' Job 29: a group picture chosen for a row of one size is copied on saving as
+    ' "<layout>_<Ordine>" into the price-list pictures; removed (confirmed), the row loses it.
+    <Fact>
+    Public Sub Job29_AttachesAndRemovesAGroupPicture()
+        Db.Exec("UPDATE ListiniDetail SET MisID = @p0 WHERE ListinoID = @p1", "20", "STANDARD")
+        Dim pic As String = PictureFile("gruppe.jpg", Color.Orange)
+        InComposition(Sub(l)
+                          NextFile = pic
+                          MouseDown(l.pibFoto)
+                          l.butSave.PerformClick()
+                      End Sub)
+        Assert.Equal("1:KRIPPE:20:NAT:STANDARD_1.jpg", Composition("STANDARD"))
+        Assert.True(IO.File.Exists(PricelistFolder() & "\STANDARD_1.jpg"))
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        InComposition(Sub(l)
+                          RightClick(l.CntxMenuPib, l.pibFoto)
+                          l.butSave.PerformClick()
+                      End Sub)
+        Assert.Equal("1:KRIPPE:20:NAT:", Composition("STANDARD"))
+    End Sub
+
+    ' Job 30: the second row of a layout, selected by its row header, moved up: the rows swap their
+    ' contents and keep their numbers.
+    <Fact>
+    Public Sub Job30_ReordersCompositionRows()
+        Katalog()
+        InComposition(Sub(l)
+                          l.ComboListini.SelectedValue = "KATALOG"
+                          l.BindingContext(l.DataGridLDetail.DataSource, l.DataGridLDetail.DataMember).Position = 1
+                          l.DataGridLDetail.Select(1)
+                          l.butUp.PerformClick()
+                          l.butSave.PerformClick()
+                      End Sub)
+        Assert.Equal("1:KRIPPE:-:NAT: | 2:FIGUR:10:NAT:", Composition("KATALOG"))
+    End Sub
+
+    ' Job 31: the composition of another layout appended to the one chosen, numbered on, and saved.
+    <Fact>
+    Public Sub Job31_CopiesTheCompositionFromAnotherLayout()
+        Katalog()
+        InComposition(Sub(l)
+                          l.ComboListini.SelectedValue = "STANDARD"
+                          l.ComboCopiaListini.SelectedValue = "KATALOG"
+                          l.butCopiaComposizione.PerformClick()
+                          l.butSave.PerformClick()
+                      End Sub)
+        Assert.Equal("1:KRIPPE:-:NAT: | 2:FIGUR:10:NAT: | 3:KRIPPE:-:NAT:", Composition("STANDARD"))
+        Assert.Equal("1:FIGUR:10:NAT: | 2:KRIPPE:-:NAT:", Composition("KATALOG"))
+    End Sub
+
+    ' Job 32: on saving, the pictures of moved rows are renamed after their new numbers, and the
+    ' picture of a deleted row is deleted.
+    <Fact>
+    Public Sub Job32_SavesTheCompositionAndItsPictures()
+        Katalog()
+        Db.Exec("UPDATE ListiniDetail SET MisID = @p0, FotoGruppoPath = @p1 WHERE ListinoID = @p2 AND Ordine = 1", "10", "KATALOG_1.jpg", "KATALOG")
+        Db.Exec("UPDATE ListiniDetail SET MisID = @p0, FotoGruppoPath = @p1 WHERE ListinoID = @p2 AND Ordine = 2", "20", "KATALOG_2.jpg", "KATALOG")
+        Picture(PricelistFolder() & "\KATALOG_1.jpg", Color.Red)
+        Picture(PricelistFolder() & "\KATALOG_2.jpg", Color.Blue)
+        InComposition(Sub(l)
+                          l.ComboListini.SelectedValue = "KATALOG"
+                          l.BindingContext(l.DataGridLDetail.DataSource, l.DataGridLDetail.DataMember).Position = 0
+                          l.DataGridLDetail.Select(0)
+                          l.butDown.PerformClick()
+                          l.butSave.PerformClick()
+                      End Sub)
+        Assert.Equal("1:KRIPPE:20:NAT:KATALOG_1.jpg | 2:FIGUR:10:NAT:KATALOG_2.jpg", Composition("KATALOG"))
+        Using b As New Bitmap(PricelistFolder() & "\KATALOG_1.jpg")
+            Assert.True(b.GetPixel(5, 5).B > 150, "the blue picture of the crib row is now number 1")
+        End Using
+        InComposition(Sub(l)
+                          l.ComboListini.SelectedValue = "KATALOG"
+                          l.DsPrezzi1.ListiniDetail.Rows(1).Delete()
+                          l.butSave.PerformClick()
+                      End Sub)
+        Assert.Equal("1:KRIPPE:20:NAT:KATALOG_1.jpg", Composition("KATALOG"))
+        Assert.False(IO.File.Exists(PricelistFolder() & "\KATALOG_2.jpg"))
+        Assert.Equal("", Messages())
+    End Sub
+
+    ' Job 33: the personalised price list of a layout printed (PDFCreator) in German, Italian (the saved
+    ' choice) and English at once, with the prices of the list chosen; then previewed.
+    <Fact>
+    Public Sub Job33_PrintsAPersonalisedMultiLanguagePriceList()
+        Katalog()
+        Dim st As StampaListini = OpenStampa()
+        Ui.Run(Sub()
+                   st.ComboListino.SelectedValue = "KATALOG"
+                   st.ComboListePrezzi.SelectedValue = "PLUS"
+                   st.CheckedListLingue.SetItemChecked(st.CheckedListLingue.Items.Cast(Of Object)().ToList().FindIndex(Function(o) CStr(o).StartsWith("Eng")), True)
+               End Sub)
+        ConfirmDialogs()
+        Dim since As Date = Date.Now
+        Ui.Run(Sub() st.butPrtPriceList.PerformClick())
+        Dim text As String = PdfText(since, "Ende Katalog")
+        Assert.Contains("Figuren", text)
+        Assert.Contains("Figures", text)
+        Assert.Matches("10 cm +7[.,]70", text)
+        Assert.Matches("20 cm +24[.,]20", text)
+        Assert.Contains("Seite/pagina/page 2", text)
+        Assert.Equal("", Messages())
+        ' The preview in a window of its own (under Mono a print leaves the preview of the same window empty).
+        Ui.Run(Sub()
+                   st.Close()
+                   F.Close()
+               End Sub)
+        st = OpenStampa()
+        Ui.Run(Sub() st.ComboListino.SelectedValue = "KATALOG")
+        Assert.Equal(2, PreviewPages(Sub() st.butPreviewPriceList.PerformClick()))
+        Assert.Equal("", Messages())
+    End Sub
+
+    ' Job 34: the personalised price list exported as JPEG files into "<layout>_Bilder" of the folder
+    ' chosen: the model photos and the price tables.
+    <Fact>
+    Public Sub Job34_ExportsThePersonalisedPriceListAsJpg()
+        Katalog()
+        Db.Exec("UPDATE ListiniDetail SET FotoColID = @p0 WHERE ListinoID = @p1 AND Ordine = 2", "COL", "KATALOG")
+        Dim folder As String = Path.Combine(Root, "bilder")
+        Directory.CreateDirectory(folder)
+        Dim st As StampaListini = OpenStampa()
+        Ui.Run(Sub() st.ComboListino.SelectedValue = "KATALOG")
+        Ui.OnDialog = Sub(d)
+                          Dim fb As FolderBrowserDialog = TryCast(d.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(d), FolderBrowserDialog)
+                          If fb IsNot Nothing Then fb.SelectedPath = folder
+                          d.DialogResult = DialogResult.OK
+                      End Sub
+        Assert.Equal(2, PreviewPages(Sub() st.butExport.PerformClick()))
+        Assert.Equal({"F300_NAT.jpg", "F300_PriceTab0.jpg", "K100_COL.jpg", "K100_PriceTab0.jpg", "K200_COL.jpg", "K200_PriceTab0.jpg"},
+                     Directory.GetFiles(Path.Combine(folder, "KATALOG_Bilder")).Select(Function(x) Path.GetFileName(x)).OrderBy(Function(x) x).ToArray())
+        Assert.Equal("", Messages())
+    End Sub
+
+    ' Job 35: the layout, price list, price period, languages and column width of the personalised
+    ' print, and its table colours, saved as defaults and read by the next window.
+    <Fact>
+    Public Sub Job35_SavesPersonalisedPrintDefaultsAndColours()
+        For Each k As String In {"DefPrtLayout", "DefPrtListino", "DefPrtSelectedPrezzoIdx", "DefPrtListLingue", "LayoutNoPageNbr", "DefPrtColW", "DefPrtCellH", "PLForeColorTPCaption", "PLBackColorTPCaption", "PLForeColorTPColHeader", "PLBackColorTPColHeader", "PLForeColorTPRowHeader", "PLBackColorTPRowHeader"}
+            Setting(k, New Config.Config().ReadCfg(k))
+        Next
+        Katalog()
+        Dim st As StampaListini = OpenStampa()
+        Ui.Run(Sub()
+                   st.ComboListino.SelectedValue = "KATALOG"
+                   st.ComboListePrezzi.SelectedValue = "PLUS"
+                   st.ComboAnno.SelectedIndex = 2
+                   For i As Integer = 0 To st.CheckedListLingue.Items.Count - 1
+                       st.CheckedListLingue.SetItemChecked(i, i = 2)
+                   Next
+                   st.NumericPrezziW.Value = 6.5D
+                   st.butSalvaStandard.PerformClick()
+                   st.txbColorTPCaption.BackColor = Color.Gold
+                   st.butSalvaColori.PerformClick()
+                   st.Close()
+               End Sub)
+        Assert.Equal("Einstellungen wurden erfolgreich gespeichert! | Farbeneinstellung wurden erfolgreich gespeichert!", Messages())
+        Ui.Run(Sub() F.Close())
+        st = OpenStampa()
+        Assert.Equal("KATALOG PLUS 2 6.5 " & Color.Gold.ToArgb(), Ui.Run(Function() String.Join(" ", st.ComboListino.SelectedValue, st.ComboListePrezzi.SelectedValue, st.ComboAnno.SelectedIndex, st.NumericPrezziW.Value.ToString(Globalization.CultureInfo.InvariantCulture), st.txbColorTPCaption.BackColor.ToArgb())))
+        Assert.Equal({0, 2}, Ui.Run(Function() st.CheckedListLingue.CheckedIndices.Cast(Of Integer)().ToArray()))
+    End Sub
+
+    ' Job 36: the layout and composition editors open from the personalised print on its layout,
+    ' and a saved change there reloads the print window's composition.
+    <Fact>
+    Public Sub Job36_OpensTheEditorsFromThePrintWindows()
+        Katalog()
+        Dim st As StampaListini = OpenStampa()
+        Ui.Run(Sub() st.ComboListino.SelectedValue = "KATALOG")
+        Dim shown As New List(Of String)
+        InDialog(Sub(l As Listini)
+                     shown.Add(CStr(CType(l.ListBoxListini.SelectedItem, DataRowView)("ID")))
+                     l.Close()
+                 End Sub)
+        Ui.Run(Sub() st.butListini.PerformClick())
+        InDialog(Sub(d As ListiniDetail)
+                     shown.Add(CStr(d.ComboListini.SelectedValue))
+                     d.DsPrezzi1.ListiniDetail.Rows(0).Delete()
+                     d.butSave.PerformClick()
+                 End Sub)
+        Ui.Run(Sub() st.butListiniDetail.PerformClick())
+        Rethrow()
+        Assert.Equal({"KATALOG", "KATALOG"}, shown.ToArray())
+        Assert.Equal({"KRIPPE"}, Ui.Run(Function() st.DsPrezzi1.ListiniDetail.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("Gruppo"))).ToArray()))
+        ' From the price window: its layout button opens the editor on the layout of the price-list tab.
+        Ui.Run(Sub() F.TabControl1.SelectedIndex = 1)
+        Ui.Run(Sub() F.ComboListino.SelectedValue = "KATALOG")
+        InDialog(Sub(l As Listini)
+                     shown.Add(CStr(CType(l.ListBoxListini.SelectedItem, DataRowView)("ID")))
+                     l.Close()
+                 End Sub)
+        Ui.Run(Sub() F.butListini.PerformClick())
+        Rethrow()
+        Assert.Equal("KATALOG", shown.Last())
     End Sub
 
 #End Region

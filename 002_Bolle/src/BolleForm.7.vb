@@ -434,7 +434,7 @@ Partial Public Class BolleForm
             ' Without IsPwdCli, only notes with Preparato = 0 are listed.
             DataViewBolle.RowFilter = FilterStr & " AND (Preparato = 0)"
         End If
-        CurrencyManagerReset.Clamp(bmTblMain)
+        MonoCompat.CurrencyManagerReset.Clamp(bmTblMain)
         If Me.DataViewBolle.Count > 0 Then
             ' Moves to the last filtered note. With no match the detail table is cleared, so no
             ' lines from the previous note remain.

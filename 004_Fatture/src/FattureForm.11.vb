@@ -281,6 +281,7 @@ Partial Public Class FattureForm
         ' signs are read in month/day/year order.
         StrFilt &= "(Data >= #" & DateTimeDa.Value.ToString("d", ciEnUs) & "# AND Data <= #" & DateTimeA.Value.AddDays(1).ToString("d", ciEnUs) & "#)"
         DataViewFatture.RowFilter = StrFilt
+        MonoCompat.CurrencyManagerReset.Clamp(bmTblMain)
         If DataViewFatture.Count > 0 Then
             ' Selects the last visible invoice. With no match, the detail table is emptied so
             ' lines of the previously shown invoice do not remain on screen.

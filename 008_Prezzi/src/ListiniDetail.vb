@@ -306,7 +306,7 @@ Public Class ListiniDetail
     End Sub
     ''' <summary>
     ''' Loads the row's group picture. An unchanged stored value is a file name inside the Pricelist
-    ''' folder. A new or changed value holding a backslash is the full path the user picked, which
+    ''' folder. A new or changed value holding a path separator is the full path the user picked, which
     ''' is not copied yet. If loading fails, a message is shown and the previous image stays.
     ''' </summary>
     Private Sub GetFotogruppoImage(ByVal dr As DataRow)
@@ -317,7 +317,7 @@ Public Class ListiniDetail
                 If dr.RowState <> DataRowState.Added AndAlso dr("FotoGruppoPath", DataRowVersion.Current) Is dr("FotoGruppoPath", DataRowVersion.Original) Then
                     ImgFileName = PicturePath & "\Pricelist" & DittaKeyNbr & "\" & CType(dr("FotoGruppoPath"), String)
                 Else
-                    If (CType(dr("FotoGruppoPath"), String)).IndexOf("\"c) > -1 Then
+                    If (CType(dr("FotoGruppoPath"), String)).IndexOf(IO.Path.DirectorySeparatorChar) > -1 Then
                         ImgFileName = CType(dr("FotoGruppoPath"), String)
                     Else
                         ImgFileName = PicturePath & "\Pricelist" & DittaKeyNbr & "\" & CType(dr("FotoGruppoPath"), String)
@@ -546,7 +546,7 @@ Public Class ListiniDetail
     End Sub
     ''' <summary>
     ''' Keeps the picture file names in the shared folder in step with each row's Ordine after rows
-    ''' were moved. It only touches stored names, which hold no backslash and end in
+    ''' were moved. It only touches stored names, which hold no path separator and end in
     ''' "_&lt;Ordine&gt;", as CopyImageFile writes them. It works in two passes so that swapped rows
     ''' do not collide. Example: L_1.jpg and L_2.jpg swapped. The first pass moves L_2.jpg to
     ''' L#1.jpg and L_1.jpg to L#2.jpg. The second pass moves L#1.jpg to L_1.jpg and L#2.jpg to
@@ -563,7 +563,7 @@ Public Class ListiniDetail
         For Each row As DataRow In DsPrezzi1.ListiniDetail.Rows
             If row.RowState <> DataRowState.Deleted Then
                 If row("FotoGruppoPath") IsNot System.DBNull.Value Then
-                    If (CType(row("FotoGruppoPath"), String)).IndexOf("\"c) = -1 Then
+                    If (CType(row("FotoGruppoPath"), String)).IndexOf(IO.Path.DirectorySeparatorChar) = -1 Then
                         OrigImgName = CType(row("FotoGruppoPath"), String)
                         BaseName = System.IO.Path.GetFileNameWithoutExtension(CType(row("FotoGruppoPath"), String))
                         Extension = System.IO.Path.GetExtension(CType(row("FotoGruppoPath"), String))
@@ -644,11 +644,11 @@ Public Class ListiniDetail
     ''' Copies a newly chosen picture into the shared folder as
     ''' "&lt;ListinoID&gt;_&lt;Ordine&gt;&lt;ext&gt;" and overwrites any existing file. Example:
     ''' ListinoID "A/B", Ordine 3 and source "C:\img\x.jpg" give "A#B_3.jpg". Only values with a
-    ''' backslash are copied, because stored names never hold one.
+    ''' path separator are copied, because stored names never hold one.
     ''' </summary>
     Private Sub CopyImageFile(ByVal dr As DataRow)
         If dr("FotoGruppoPath") IsNot System.DBNull.Value Then
-            If (CType(dr("FotoGruppoPath"), String)).IndexOf("\"c) > -1 Then
+            If (CType(dr("FotoGruppoPath"), String)).IndexOf(IO.Path.DirectorySeparatorChar) > -1 Then
                 Dim RelHostFileName As String = SetValidPath(SetValidPath((dr("ListinoID").ToString & "_" & dr("Ordine").ToString) & System.IO.Path.GetExtension(dr("FotoGruppoPath", DataRowVersion.Current).ToString)))
                 Dim DestFotoGruppoPath As String = PicturePath & "\Pricelist" & DittaKeyNbr & "\" & RelHostFileName
                 System.IO.File.Copy(dr("FotoGruppoPath").ToString, DestFotoGruppoPath, True)

@@ -259,8 +259,9 @@ Namespace Config
                 Dim dx As Integer = CInt(Math.Min(saved.Left, Math.Max(0.0F, page.HardMarginX)))
                 Dim dy As Integer = CInt(Math.Min(saved.Top, Math.Max(0.0F, page.HardMarginY)))
                 page.Margins = New Margins(saved.Left - dx, saved.Right + dx, saved.Top - dy, saved.Bottom + dy)
-                ' A preview of the same document leaves its own controller behind under Mono: print on the printer.
-                If TypeOf Doc.PrintController Is PreviewPrintController Then Doc.PrintController = New StandardPrintController()
+                ' A preview of the same document leaves its own controller behind under Mono (also wrapped in
+                ' a status-dialog controller): print on the printer.
+                If Not TypeOf Doc.PrintController Is StandardPrintController Then Doc.PrintController = New StandardPrintController()
                 Doc.Print()
                 Return True
             Catch ex As Exception
