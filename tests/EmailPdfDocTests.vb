@@ -146,14 +146,23 @@ Public Class EmailPdfDocTests
         c.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
     End Sub
 
-    ''' <summary>Answers the next file dialog with the file typed in and "Open" clicked.</summary>
+    ''' <summary>
+    ''' Answers the next file dialog as a user does: types the file's folder and clicks "Open" (the dialog
+    ''' changes to it), then types the file and clicks "Open". Mono's dialog starts in the folder it
+    ''' remembers when the one asked for (~/Pictures) does not exist, and refuses a file while its
+    ''' current folder does not exist (~/Desktop, or a test folder deleted since).
+    ''' </summary>
     Private Shared Sub AnswerFileDialog(file As String)
         Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
         Ui.OnDialog = Sub(d)
                           If d.GetType().Name <> "DialogForm" Then Return
                           Dim dlg As Object = d.GetType().GetField("owner", Flags).GetValue(d)
-                          CType(GetType(FileDialog).GetField("fileNameComboBox", Flags).GetValue(dlg), ComboBox).Text = file
-                          GetType(FileDialog).GetMethod("OnClickOpenSaveButton", Flags).Invoke(dlg, {Nothing, EventArgs.Empty})
+                          Dim name As ComboBox = CType(GetType(FileDialog).GetField("fileNameComboBox", Flags).GetValue(dlg), ComboBox)
+                          Dim open As MethodInfo = GetType(FileDialog).GetMethod("OnClickOpenSaveButton", Flags)
+                          For Each typed As String In {Path.GetDirectoryName(file), file}
+                              name.Text = typed
+                              open.Invoke(dlg, {Nothing, EventArgs.Empty})
+                          Next
                       End Sub
     End Sub
 
@@ -349,7 +358,7 @@ Public Class EmailPdfDocTests
 
     ' Job 8: a signature image chosen for operator MROSSI of shop sign "Nord" is stored as PNG, switches
     ' the HTML body on when the operator is chosen again, and is deleted with the right mouse button.
-    <Fact(Skip:="Passes alone; in the whole run Mono's file dialog does not come back (open question, see the closing note)")>
+    <Fact>
     Public Sub ManagesTheSignatureImageOfEachOperatorAndShopSign()
         SetCfg("EnableInsegnaLayout" & New Config.Config().GetDittaKeyNbr(), "1")
         SetCfg("PicturePath", Dir)

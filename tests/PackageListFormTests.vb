@@ -233,11 +233,22 @@ Public Class PackageListFormTests
         Ui.Run(Sub()
                    F.DataGridVPackList.CancelEdit()
                    F.butPackListEnableAdding.PerformClick()
-                   Dim r As DataRowView = CType(F.PacchiListaBindingSource.AddNew(), DataRowView)
-                   r("FatturaID") = 2
-                   r.EndEdit()
+               End Sub)
+        ' A parcel added by hand: invoice 102 picked by its number in the new row's "Rech.Nr." combo.
+        Ui.Run(Sub()
+                   Dim g As DataGridView = F.DataGridVPackList
+                   g.CurrentCell = g.Rows(g.NewRowIndex).Cells(F.FatturaIDPackListTextBoxColumn.Index)
+                   g.BeginEdit(True)
+                   Dim cb As ComboBox = CType(g.EditingControl, ComboBox)
+                   cb.SelectedIndex = cb.FindStringExact("102")
+                   g.NotifyCurrentCellDirty(True)
+                   g.EndEdit()
+                   g.CurrentCell = g.Rows(0).Cells(F.FatturaIDPackListTextBoxColumn.Index)
                End Sub)
         Assert.Equal("1,1,12, | 1,1,, | 2,2,4, | 2,2,,", Shown())
+        ' The combo columns show the customer's name and the invoice number, not their IDs.
+        Assert.Equal("Huber GmbH 102", Ui.Run(Function() F.DataGridVPackList.Rows(3).Cells(F.CliIDDataGridViewTextBoxColumn1.Index).FormattedValue & " " &
+                                                        F.DataGridVPackList.Rows(3).Cells(F.FatturaIDPackListTextBoxColumn.Index).FormattedValue))
         Assert.Equal("BRT", Ui.Run(Function() F.DsPackageList1.PacchiLista.Rows(4)("VettoreID")))
         Assert.True(Ui.Run(Function() F.ToolStripButSalva.Enabled))
     End Sub
@@ -358,6 +369,8 @@ Public Class PackageListFormTests
         Ui.Run(Sub() F.ToolStripButPreview.PerformClick())
         Assert.Equal(1, pages)
         Assert.True(landscape)
+        ' With the company logo where the header looks for it, no message box opens inside the preview.
+        Assert.Equal("", Messages())
     End Sub
 
     ' Job 12: the chosen list printed on the printer of the print dialog (PDFCreator): its rows are on

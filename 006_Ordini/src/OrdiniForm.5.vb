@@ -439,6 +439,7 @@ Partial Public Class OrdiniForm
                         End If
                         e.Row("CodControl") = cod
                         e.Row("QtaMagaz") = qtaMagaz
+                        If qtaMagaz IsNot System.DBNull.Value Then e.Row("ImaIdx") = GetSemaforoMagaz(CSng(e.Row("Quantita")), CSng(qtaMagaz))
                         If New CodControl(cod).CodTesto Then
                             leftMostDefaultColIndex = 0
                             If e.Row(DescFldName) IsNot DBNull.Value Then

@@ -507,6 +507,7 @@ Partial Public Class OrdiniForm
         NewFilter += "(Data >= #" & DateTimeDa.Value.ToString("d", ciEnUs) & "# AND " &
                         "Data <= #" & (DateTimeA.Value.AddDays(1)).ToString("d", ciEnUs) & "#)"
         DataViewOrdini.RowFilter = NewFilter
+        MonoCompat.CurrencyManagerReset.Clamp(bmTblMain)
         If DataViewOrdini.Count > 0 Then
             ' Selects the last visible order; with none visible the details are cleared so lines
             ' of a hidden order are not left on screen.

@@ -25,6 +25,13 @@ Partial Public Class PackageListForm
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
         ' Add any initialization after the InitializeComponent() call.
+        LookupComboBoxCell.Use(CliIDDataGridViewTextBoxColumn1)
+        LookupComboBoxCell.Use(FatturaIDPackListTextBoxColumn)
+        LookupComboBoxCell.Use(BollaIDPackListTextBoxColumn)
+        LookupComboBoxCell.Use(VettoreIDDataGridViewTextBoxColumn)
+        LookupComboBoxCell.Use(PackListIDDataGridViewTextBoxColumn)
+        LookupComboBoxCell.Use(VettoreIDDataGridViewTextBoxColumn2)
+        LookupComboBoxCell.Use(PackListIDDataGridViewTextBoxColumn1)
     End Sub
 
     Private Sub CfgCulture()
