@@ -728,13 +728,14 @@ CREATE TABLE ListiniDetail (
 )
 GO
 -- Articles by model, size and colour with the model's group, texts and supplier, the colour texts,
--- the model icon (FotoIco) and the colour's icon and picture (FotoCol, FotoLow).
+-- the model icon (FotoIco), the colour's icon and picture (FotoCol, FotoLow) and the supplier's
+-- codes of the article (ForModID, ForMisID).
 CREATE VIEW SelArt AS
 SELECT ArtDetail.ModID, ArtDetail.MisID, ArtDetail.ColID, Modelli.Gruppo, ArtDetail.MisCm, ArtDetail.MisInch,
        ArtDetail.CodControl, ArtDetail.CodCompress, Modelli.DescIta, Modelli.DescDeu, Modelli.DescEng, Modelli.DescEsp,
        Modelli.DescFra, TabColori.DescIta AS ColIta, TabColori.DescDeu AS ColDeu, TabColori.DescEng AS ColEng,
        TabColori.DescEsp AS ColEsp, TabColori.DescFra AS ColFra, Modelli.FotoIco, ArtImage.FotoIco AS FotoCol,
-       ArtImage.FotoLow, Modelli.IvaID, Modelli.ContoID, Modelli.ForID, Modelli.Provvigione
+       ArtImage.FotoLow, Modelli.IvaID, Modelli.ContoID, Modelli.ForID, Modelli.Provvigione, ArtDetail.ForModID, ArtDetail.ForMisID
 FROM ArtDetail
     INNER JOIN Modelli ON ArtDetail.ModID = Modelli.ID
     LEFT OUTER JOIN TabColori ON ArtDetail.ColID = TabColori.ID

@@ -176,8 +176,7 @@ Public Class FattureTests
         Db.Exec("UPDATE TabIva SET NaturaIva = N'- ' WHERE NaturaIva IS NULL")
         For Each kv In {({"StrDittaPartitaIva", "IT09876543210"}), ({"StrDittaRagioneSoc", "Krippenwerk Gröden"}), ({"StrDittaSedeIndirizzo", "Via Dante 5"}),
                         ({"StrDittaSedeCap", "39046"}), ({"StrDittaSedeComune", "Ortisei"}), ({"StrDittaSedeProvincia", "BZ"}), ({"StrDittaSedeNazione", "IT"}),
-                        ({"StrDittaCodiceFiscale", "09876543210"}), ({"StrDittaPECEmail", "krippenwerk@pec.example.com"}), ({"StrFE_RegimeFiscale", "RF01"}),
-                        ({"Int32FE_ProgInvio", "1"}), ({"Int32FE_MaxAttachments", "10"}), ({"Int32FE_CommMaxAttachments", "10"})}
+                        ({"StrDittaCodiceFiscale", "09876543210"}), ({"StrDittaPECEmail", "krippenwerk@pec.example.com"}), ({"StrFE_RegimeFiscale", "RF01"})}
             Db.Exec("INSERT INTO Control (VarName, VarValue) VALUES (@p0, @p1)", kv(0), kv(1))
         Next
     End Sub
@@ -225,8 +224,8 @@ Public Class FattureTests
                 "VALUES (N'Holzwerk Alpin', N'IT01234567890', N'Via Roma 1', N'39100', N'Bozen', N'BZ', N'ITALIA', N'Deu', N'BASE', N'0471 123', N'alpin@example.com', N'30-60', 0)")
         Db.Exec("INSERT INTO Clienti (RagioneSoc, Piva, Indirizzo, Cap, Localita, Nazione, Lingua, Listino, Status) " &
                 "VALUES (N'Krippenhaus Bayern', N'DE123456789', N'Marktplatz 2', N'83471', N'Berchtesgaden', N'DEUTSCHLAND', N'Deu', N'BASE', 0)")
-        ' The Intrastat settings an EU customer's invoice reads.
-        For Each kv In {({"StrIntraTransazCess", "1 Kauf/Verkauf"}), ({"StrIntraProvCess", "BZ"}), ({"StrIntraPaeseOrigine", "IT"}), ({"StrIntraNomCombCess", "44201000"})}
+        ' The Intrastat settings an EU customer's invoice reads (those of 2010 on: the period is stored).
+        For Each kv In {({"StrIntraPeriodicitaCess", "Trimestrale"}), ({"StrIntraTransazCess", "1 Kauf/Verkauf"}), ({"StrIntraProvCess", "BZ"}), ({"StrIntraPaeseOrigine", "IT"}), ({"StrIntraNomCombCess", "44201000"})}
             Db.Exec("INSERT INTO Control (VarName, VarValue) VALUES (@p0, @p1)", kv(0), kv(1))
         Next
         ' The "no payment term" row shipped with the data has no number of instalments, which the totals compare.
@@ -511,6 +510,19 @@ Public Class FattureTests
         Assert.Matches("100[.,]00 EUR", t)
     End Sub
 
+    ' 13. "PDF on save" (printing after save off): saving the invoice also writes its PDF, with its lines.
+    <Fact>
+    Public Sub SavedInvoiceGetsItsPdf()
+        SetCfg("FattCreatePDFonSave", "1")
+        Dim root As String = PdfRoot()
+        Dim f As FattureForm = Open()
+        NewDoc(f, f.MenuFattImmediata, "Holzwerk Alpin", {"KR100", "10", "NA", "2"}, {"LA01", "-", "-", "1"})
+        Save(f)
+        Dim pdf As String = Path.Combine(root, "PDF_Rechnungen", "Rechnung_" & Date.Today.Year & "-" & Date.Today.Month & "-" & Date.Today.Day & "_#1_KN" & Cli("Holzwerk Alpin") & ".pdf")
+        Assert.True(WaitFile(pdf), Messages())
+        Assert.Matches("KR100/10/NA +Hirte +2 +25[.,]00 +50[.,]00 EUR +I20", PdfText(pdf))
+    End Sub
+
     ' A picture folder of its own (PicturePath) with the folders of the issued XML files and of the SDI
     ' receipts; gives the first.
     Private Function XmlFolder() As String
@@ -743,8 +755,24 @@ Public Class FattureTests
         Return ""
     End Function
 
-    ' 24. Two invoices selected: the print (to the PDFCreator printer) holds both, the preview shows
-    ' a page for each.
+    ' The pages of a preview of the two invoices on top of the list, the preview closed again.
+    Private Shared Function PreviewPages(p As FattureStampa) As Integer
+        Ui.Run(Sub()
+                   p.DataGridFatture.Select(0)
+                   p.DataGridFatture.Select(1)
+                   p.butPreview.PerformClick()
+               End Sub)
+        Dim pv As PrintPreviewDialog = Ui.Run(Function() Application.OpenForms.OfType(Of PrintPreviewDialog)().Last())
+        Dim ppc As PrintPreviewControl = Ui.Run(Function() pv.Controls.OfType(Of PrintPreviewControl)().First())
+        Dim pages As FieldInfo = GetType(PrintPreviewControl).GetField("page_infos", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Ui.WaitFor(Function() pages.GetValue(ppc) IsNot Nothing AndAlso CType(pages.GetValue(ppc), Drawing.Printing.PreviewPageInfo()).Length > 0, 10)
+        Dim n As Integer = Ui.Run(Function() If(pages.GetValue(ppc) Is Nothing, 0, CType(pages.GetValue(ppc), Drawing.Printing.PreviewPageInfo()).Length))
+        Ui.Run(Sub() pv.Close())
+        Return n
+    End Function
+
+    ' 24. Two invoices selected: the print (to the PDFCreator printer) holds both; then, in the same
+    ' window, the preview shows a page for each, also a second time.
     <Fact>
     Public Sub SelectedInvoicesArePrintedAndPreviewed()
         AddInvoice("FAT", 5, Date.Today, "Holzwerk Alpin", {"KR100", "10", "NA", "2", "25", "I20"}, {"LA01", "-", "-", "1", "40", "E10"})
@@ -760,29 +788,19 @@ Public Class FattureTests
         Dim t As String = PrintedPdf(since, "Krippenhaus Bayern")
         Assert.Contains("Holzwerk Alpin", t)
         Assert.Matches("KR100/12/NA +Hirte +12 cm +natur +3 +30[.,]00 +90[.,]00 EUR +N41", t)
-        ' The preview in a window of its own: under Mono a preview after a print in the same window
-        ' shows no page.
-        Ui.Run(Sub() p.Close())
-        p = OpenPrint(Application.OpenForms.OfType(Of FattureForm)().First())
-        Ui.Run(Sub()
-                   p.DataGridFatture.Select(0)
-                   p.DataGridFatture.Select(1)
-                   p.butPreview.PerformClick()
-               End Sub)
-        Dim pv As PrintPreviewDialog = Ui.Run(Function() Application.OpenForms.OfType(Of PrintPreviewDialog)().First())
-        Dim ppc As PrintPreviewControl = Ui.Run(Function() pv.Controls.OfType(Of PrintPreviewControl)().First())
-        Dim pages As FieldInfo = GetType(PrintPreviewControl).GetField("page_infos", BindingFlags.NonPublic Or BindingFlags.Instance)
-        Ui.WaitFor(Function() pages.GetValue(ppc) IsNot Nothing AndAlso CType(pages.GetValue(ppc), Drawing.Printing.PreviewPageInfo()).Length > 0, 10)
-        Assert.Equal(2, Ui.Run(Function() CType(pages.GetValue(ppc), Drawing.Printing.PreviewPageInfo()).Length))
+        Assert.Equal(2, PreviewPages(p))
+        Assert.Equal(2, PreviewPages(p))
     End Sub
 
-    ' 25. PDF files of the two invoices selected in the print window, each with its lines.
+    ' 25. PDF files of the two invoices selected in the print window (after a preview there), each
+    ' with its lines.
     <Fact>
     Public Sub PdfsOfTheSelectedInvoices()
         Dim root As String = PdfRoot()
         AddInvoice("FAT", 5, Date.Today, "Holzwerk Alpin", {"KR100", "10", "NA", "2", "25", "I20"})
         AddInvoice("FAT", 6, Date.Today, "Krippenhaus Bayern", {"KR100", "12", "NA", "3", "30", "N41"})
         Dim p As FattureStampa = OpenPrint(Open())
+        Assert.Equal(2, PreviewPages(p))
         Ui.Run(Sub()
                    p.DataGridFatture.Select(0)
                    p.DataGridFatture.Select(1)
@@ -1388,6 +1406,33 @@ Public Class FattureTests
         Dim r As DataRow = Db.Query("SELECT Numero, Data FROM Fatture WHERE CliID = @p0", Cli("Holzwerk Alpin")).Rows(0)
         Assert.Equal(1, CInt(r("Numero")))
         Assert.Equal(next2.AddSeconds(-1), CDate(r("Data")))
+    End Sub
+
+    ' Settings never stored: the e-invoice window keeps its own defaults for them (sending number 1,
+    ' 100 files a mail).
+    <Fact>
+    Public Sub EInvoiceSettingsNeverStoredKeepTheDefaults()
+        Dim e As E_FatturaForm = Nothing
+        OpenEInvoice(e)
+        Assert.Equal("1 100 100", Ui.Run(Function() e.NumericProgInvio.Value & " " & e.NumericMaxAttachments.Value & " " & e.NumericCommMaxAttachments.Value))
+        Assert.Equal("", Messages())
+    End Sub
+
+    ' Intrastat 2010: a database without its settings gets the defaults (the old period code
+    ' converted) once, with the instructions; the next opening says nothing.
+    <Fact>
+    Public Sub IntrastatSettingsAreSetUpOnce()
+        Db.Exec("DELETE FROM Control WHERE VarName IN (N'StrIntraPeriodicitaCess', N'StrIntraTransazCess')")
+        Db.Exec("INSERT INTO Control (VarName, VarValue) VALUES (N'StrIntraPeriodo', N'M')")
+        Dim f As FattureForm = Open()
+        Assert.StartsWith("Intrastat 2010: lesen Sie unbedingt die Anleitungen dazu.", Messages())
+        Assert.Equal("Mensile 1 vendita-acquisto", String.Join(" ", Db.Query("SELECT VarValue FROM Control WHERE VarName IN (N'StrIntraPeriodicitaCess', N'StrIntraTransazCess') ORDER BY VarName").Rows.Cast(Of DataRow)().Select(Function(r) r(0))))
+        Ui.Run(Sub() f.Close())
+        SyncLock Ui.Messages
+            Ui.Messages.Clear()
+        End SyncLock
+        Open()
+        Assert.Equal("", Messages())
     End Sub
 
     ' VAT summary: an invoice holds at most three VAT codes; a fourth marks its line and the save is

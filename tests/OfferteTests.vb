@@ -437,6 +437,32 @@ Public Class OfferteTests
         Assert.Equal("78.28 EUR", Ui.Run(Function() f.labTotaleDoc.Text))
     End Sub
 
+    ' 8. A surcharge and a discount of a fixed amount (their price in the list; picked, and typed in
+    ' the grid) are lines of that amount, in the total of the offer saved.
+    <Fact>
+    Public Sub AddsFixedSurchargeAndDiscountLines()
+        SetCfg("OrdNoPrtAfterSave", "1")
+        For Each a As String() In {New String() {"VP15", "Verpackung", "15", "720 spese imponib iva", " 1"}, New String() {"GU10", "Gutschein", "-10", "750 sconto imponib Iva", "-1"}}
+            Db.Exec("INSERT INTO Modelli (ID, Tipo, Gruppo, DescDeu) VALUES (@p0, @p1, N'SPESE', @p2)", a(0), a(3), a(1))
+            Db.Exec("INSERT INTO ArtDetail (ModID, MisID, ColID, MisCm, CodControl) VALUES (@p0, N'-', N'-', N'', @p1)", a(0), "0920000700" & "  " & "    " & "  " & a(4) & "000000000000")
+            Db.Exec("INSERT INTO Prezzi (TabID, ModID, MisID, ColID, Prezzo) VALUES (N'BASE', @p0, N'-', N'-', @p1)", a(0), CDec(a(2)))
+        Next
+        Dim f As OfferteForm = Open()
+        NewOffer(f, "Holzkunst Meier")
+        PickArticle(f, "LATERNE", "LA01")
+        Ui.Run(Sub() f.OfferteDetailBindingSource.Current("Quantita") = 2)
+        PickArticle(f, "SPESE", "VP15")
+        Ui.Run(Sub()
+                   TypeCell(f.DataGridOfferteDetail, 2, 0, "GU10")
+                   f.DataGridOfferteDetail.CurrentCell = New DataGridCell(3, 0)
+               End Sub)
+        Assert.Equal({"LA01 - - 2 40 0 80", "VP15 - - 0 0 0 15", "GU10 - - 0 0 0 -10"}, Lines(f))
+        Assert.Equal("85.00 EUR", Ui.Run(Function() f.labTotaleDoc.Text))
+        Assert.DoesNotContain("Preis", Messages())
+        Ui.Run(Sub() f.ToolStripButSalva.PerformClick())
+        Assert.Equal(85D, CDec(Db.Query("SELECT SUM(Importo) FROM OfferteDetail").Rows(0)(0)))
+    End Sub
+
     ' 9. The customer's discount is the global discount of the lines; a new one typed applies to the
     ' lines that carry the old one, not to one given its own; a discount that is no number is refused.
     <Fact>

@@ -3,7 +3,8 @@
 ' Merge into the table, a new RowFilter or Sort of the DataView) on as .NET's does: it stays at
 ' position -1 when the list was empty (Current then fails although Count > 0), and the DataGrid bound
 ' to it keeps its old rows (a filled list shows empty, and the first move into the grid fails in
-' DataGrid.Edit → GetCellBounds). This does what .NET does for the grids of a form and their lists:
+' DataGrid.Edit → GetCellBounds). Nor does it show a changed current row in the bound controls (a
+' saved new invoice keeps ID -1 in them; Mono's PushData would also raise CurrentChanged). This does what .NET does for the grids of a form and their lists:
 ' on a change of the list, before the grid is entered and when the program is idle again after an
 ' action. Under .NET the grid has no such members and nothing is done.
 Imports System.ComponentModel
@@ -37,6 +38,11 @@ Friend Module DataGridListReset
                     Sub(sender As Object, e As ListChangedEventArgs)
                         If e.ListChangedType = ListChangedType.Reset AndAlso watched.Position = -1 AndAlso watched.Count > 0 Then watched.Position = 0
                         Resync(grid, watched)
+                        If e.ListChangedType = ListChangedType.ItemChanged AndAlso e.NewIndex = watched.Position Then
+                            For Each b As Binding In watched.Bindings
+                                b.ReadValue()
+                            Next
+                        End If
                     End Sub
                 Dim watch As EventHandler =
                     Sub(sender As Object, e As EventArgs)

@@ -195,6 +195,7 @@ Partial Public Class FattureStampa
 
             If Mode = "Preview" Then
                 Dim objPreview As PrintPreviewDialog = New PrintPreviewDialog
+                MonoCompat.PreviewController.Release(PrintDoc)
                 objPreview.Document = PrintDoc
                 objPreview.Size = New Point(768, 1024)
                 objPreview.Show()
@@ -593,6 +594,7 @@ Partial Public Class FattureStampa
             ' These settings stay on the passed document after return.
             StampaDoc.PrinterSettings.Copies = 1
             StampaDoc.PrinterSettings.PrinterName = "PDFCreator"
+            MonoCompat.PreviewController.Release(StampaDoc)
             StampaDoc.Print()
 
             ' No job within the timeout is reported with the printer-name message.

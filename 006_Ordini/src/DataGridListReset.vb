@@ -20,7 +20,6 @@ Friend Module DataGridListReset
     Private ReadOnly RowsField As FieldInfo = GetType(DataGrid).GetField("rows", Flags)
     Private ReadOnly RowsCount As PropertyInfo = GetType(DataGrid).GetProperty("RowsCount", Flags)
     Private ReadOnly ShowEditRow As PropertyInfo = GetType(DataGrid).GetProperty("ShowEditRow", Flags)
-    Private ReadOnly PushData As MethodInfo = GetType(BindingManagerBase).GetMethod("PushData", Flags, Nothing, Type.EmptyTypes, Nothing)
     Private ReadOnly ViewListeners As FieldInfo = GetType(DataView).GetField("_onListChanged", Flags)
 
     ''' <summary>Rebuilds the rows of the grid when they no longer match its list.</summary>
@@ -60,7 +59,12 @@ Friend Module DataGridListReset
                     Sub(sender As Object, e As ListChangedEventArgs)
                         Resync(grid, watched)
                         If e.ListChangedType = ListChangedType.Reset AndAlso watched.Position = -1 AndAlso watched.Count > 0 Then watched.Position = 0
-                        If e.ListChangedType = ListChangedType.ItemChanged AndAlso e.NewIndex = watched.Position AndAlso PushData IsNot Nothing Then PushData.Invoke(watched, Nothing)
+                        ' Each binding alone: the manager's PushData would also raise PositionChanged.
+                        If e.ListChangedType = ListChangedType.ItemChanged AndAlso e.NewIndex = watched.Position Then
+                            For Each b As Binding In watched.Bindings
+                                b.ReadValue()
+                            Next
+                        End If
                     End Sub
                 Dim watch As EventHandler =
                     Sub(sender As Object, e As EventArgs)

@@ -635,7 +635,8 @@ Partial Public Class OrdFornitoriForm
                 Somma += row("Importo")
             End If
         Next
-        If DetachedRow IsNot Nothing Then
+        ' A row RowChanged reports as added is already among the rows above and is not counted twice.
+        If DetachedRow IsNot Nothing AndAlso DetachedRow.RowState = DataRowState.Detached Then
             Somma += DetachedRow("Importo")
         End If
         Dim DRV As DataRowView = CType(bmTblMain.Current, DataRowView)

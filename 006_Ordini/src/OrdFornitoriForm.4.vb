@@ -364,6 +364,9 @@ Partial Public Class OrdFornitoriForm
             If RetriveOrdine() Then
                 Me.IsInEditInputMode = True
                 DeleteOrdini()
+                ' Under Mono the grid can keep a deleted last row as its current row (its next focus then
+                ' fails); bound again, it starts from its first row. Under .NET this never holds.
+                If DataGridOrdiniFor.CurrentRowIndex >= bmTblMain.Count Then DataGridOrdiniFor.SetDataBinding(DataViewOrdiniFor, "")
                 SetupControlsEndEdit()
             End If
         End If

@@ -205,6 +205,17 @@ Partial Class OrdFornitoriForm
         '
         Me.ImageTools.ImageStream = CType(resources.GetObject("ImageTools.ImageStream"), System.Windows.Forms.ImageListStreamer)
         Me.ImageTools.TransparentColor = System.Drawing.Color.Transparent
+        If Me.ImageTools.Images.Count = 0 Then Me.ImageTools.Images.AddRange(Enumerable.Repeat(Of Image)(New Bitmap(24, 24), 10).ToArray())
+        Me.ImageTools.Images.SetKeyName(0, "Salva_24.png")
+        Me.ImageTools.Images.SetKeyName(1, "Mostra_24.png")
+        Me.ImageTools.Images.SetKeyName(2, "Cancella_24.png")
+        Me.ImageTools.Images.SetKeyName(3, "Undo_24.png")
+        Me.ImageTools.Images.SetKeyName(4, "Fine_24.png")
+        Me.ImageTools.Images.SetKeyName(5, "")
+        Me.ImageTools.Images.SetKeyName(6, "")
+        Me.ImageTools.Images.SetKeyName(7, "")
+        Me.ImageTools.Images.SetKeyName(8, "")
+        Me.ImageTools.Images.SetKeyName(9, "")
         '
         'GroupOrdineFor
         '
@@ -1001,6 +1012,12 @@ Partial Class OrdFornitoriForm
         '
         Me.ImageMagaz.ImageStream = CType(resources.GetObject("ImageMagaz.ImageStream"), System.Windows.Forms.ImageListStreamer)
         Me.ImageMagaz.TransparentColor = System.Drawing.Color.Transparent
+        If Me.ImageMagaz.Images.Count = 0 Then Me.ImageMagaz.Images.AddRange(Enumerable.Repeat(Of Image)(New Bitmap(22, 22), 5).ToArray())
+        Me.ImageMagaz.Images.SetKeyName(0, "EmptyImage_22.png")
+        Me.ImageMagaz.Images.SetKeyName(1, "Semaforo_verde1_22.png")
+        Me.ImageMagaz.Images.SetKeyName(2, "Semaforo_giallo1_22.png")
+        Me.ImageMagaz.Images.SetKeyName(3, "Semaforo_rosso1_22.png")
+        Me.ImageMagaz.Images.SetKeyName(4, "Semaforo_grigio1_22.png")
         '
         'DataGridTextBoxColumn10
         '

@@ -63,7 +63,7 @@ Partial Public Class OrdFornitoriStampa
                 xMod = xMod.Substring(xMod.IndexOf("-") + 1)
             End If
 
-            Dim xDescCol As String = drMas("DescCol")
+            Dim xDescCol As String = drMas("DescCol").ToString()
             ' The exported ColID holds the supplier code when one is mapped, otherwise our colour
             ' description. DescCol always keeps our own description.
             If Not ht(drMas("ColID")) Is Nothing Then

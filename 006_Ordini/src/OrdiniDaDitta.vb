@@ -408,6 +408,10 @@ Public Class OrdiniDaDitta
         Cursor.Current = Cursors.WaitCursor
 
         Try
+            ' The other company's IDs are made negative first, so that the new IDs given here meet
+            ' none of them (the lines follow their order through the relation).
+            For Each r As DataRow In DsOrdini1.OrdiniDetail.Rows : r("ID") = -Math.Abs(CInt(r("ID"))) : Next
+            For Each r As DataRow In DsOrdini1.Ordini.Rows : r("ID") = -Math.Abs(CInt(r("ID"))) : Next
             ' Orders are saved before their lines, because each line refers to its order through
             ' OrdineID.
             daOrdini.Update(DsOrdini1.Ordini)

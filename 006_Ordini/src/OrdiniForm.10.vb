@@ -673,7 +673,7 @@ Partial Public Class OrdiniForm
         OpenFileDialog1.Title = "Xml Preise Datei"
 
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            LnNumber = OpenFileDialog1.FileName.Substring(Me.OpenFileDialog1.FileName.LastIndexOf("\") + 1)
+            LnNumber = IO.Path.GetFileName(OpenFileDialog1.FileName)
         End If
 
         Return LnNumber

@@ -344,7 +344,7 @@ Partial Class OrdiniForm
 
         '--- bindings of the header controls to the current order --------------------------------------
         Me.txbDocID.DataBindings.Add(New Binding("Text", DataViewOrdini, "ID", True))
-        Me.txbDocNumero.DataBindings.Add(New Binding("Text", DataViewOrdini, "Numero", True))
+        Me.txbDocNumero.DataBindings.Add(New Binding("Text", DataViewOrdini, "Numero", True, DataSourceUpdateMode.Never))
         Me.txbDocData.DataBindings.Add(New Binding("Text", DataViewOrdini, "Data", True, DataSourceUpdateMode.OnValidation, "", "d"))
         Me.txbClienteID.DataBindings.Add(New Binding("Text", DataViewOrdini, "CliID", True))
         Me.txbConsData.DataBindings.Add(New Binding("Text", DataViewOrdini, "ConsegnaData", True, DataSourceUpdateMode.OnValidation, "", "d"))

@@ -386,8 +386,8 @@ Partial Public Class OrdiniStampa
 
     ''' <summary>
     ''' Returns {ID, description, rate} from TabIva for the customer's VAT code, or three empty
-    ''' strings when no code applies or TabIva has no such ID. Piva must have at least two
-    ''' characters, because its first two are read as the country code.
+    ''' strings when no code applies (no VAT number of at least two characters, whose first two are
+    ''' read as the country code) or TabIva has no such ID.
     ''' </summary>
     Private Function GetCodiceIva(ByVal drCli As DataRow) As String()
         Dim SqlCmdStr As String
@@ -406,6 +406,7 @@ Partial Public Class OrdiniStampa
         Dim NoEuIvaID As String = Cfg.ReadCfg("NoEuIvaID")
 
         Dim NazIvaUsare As String
+        If ("" & drCli("Piva")).Length < 2 Then Return NewIvaCol
         NazIvaUsare = CStr(drCli("Piva")).Substring(0, 2)
 
         IvaCodeDaUsare = ""

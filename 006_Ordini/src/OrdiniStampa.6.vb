@@ -363,7 +363,7 @@ Partial Public Class OrdiniStampa
     Private Function PrtFooter(ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByVal PrtRectF As RectangleF, ByVal SizeOnly As Boolean) As Single
         Dim YFootSize As Single = LineH
         ' An empty cod(0) means no VAT lines are printed. cod(1) is the label and cod(2) the rate
-        ' as a whole percent.
+        ' in percent, as TabIva keeps it (e.g. 20.00).
         Dim cod() As String = GetCodiceIva(drCli)
         If SizeOnly Then
             If ShowPrezzi AndAlso cod(0) <> "" AndAlso RadioOrdineConferma.Checked Then
@@ -386,17 +386,19 @@ Partial Public Class OrdiniStampa
             ' as their quantity is not printed on the line.
             If Not New Config.CodControl(CStr(drV("CodControl"))).CodNoQtyPrezzo Then TotalQty = TotalQty + CSng(drV("Quantita"))
         Next
+        ' Without a VAT code the goods total is the sum of the lines.
+        TotMerce = TotImponibile
         If cod(0) <> "" Then
             If IsPrezziIvati Then
                 ' Prices include VAT, so the net amount is taken back out. E.g. 122.00 at 22 gives
                 ' net 100.00 and VAT 22.00.
-                TotMerce = CDec(Math.Round(TotImponibile / (1 + Integer.Parse(cod(2)) / 100), 2))
+                TotMerce = CDec(Math.Round(TotImponibile / (1 + CDec(cod(2)) / 100), 2))
                 TotIva = TotImponibile - TotMerce
             Else
                 TotMerce = TotImponibile
                 ' Prices exclude VAT. E.g. 100.00 at 22 gives VAT 22.00, and TotImponibile becomes
                 ' the gross 122.00.
-                TotIva = Math.Round(TotMerce * Integer.Parse(cod(2)) / 100, 2)
+                TotIva = Math.Round(TotMerce * CDec(cod(2)) / 100, 2)
                 TotImponibile = TotImponibile + TotIva
             End If
         End If

@@ -10,6 +10,9 @@ Partial Public Class dsOrdiniFor
         DataSetName = "dsOrdiniFor"
         Tables.AddRange(New DataTable() {New OrdiniForDataTable(), New OrdiniForDetailDataTable(), New FornitoriDataTable(), New OrdiniDetailDataTable(),
             New SelOrdFornitoriDataTable(), New ClientiDataTable(), New TabTipoMisureDataTable(), New TabColoriDataTable(), New ImportColoriDataTable()})
+        ' New orders get negative IDs until saved; the insert refresh gives the order its database ID,
+        ' and the constraint of the relation carries it over to the lines (cascade).
+        Relations.Add(New DataRelation("OrdiniForOrdiniForDetail", OrdiniFor.Columns("ID"), OrdiniForDetail.Columns("OrdineForID"), True))
     End Sub
 
     Public ReadOnly Property OrdiniFor As OrdiniForDataTable

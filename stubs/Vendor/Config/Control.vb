@@ -1,7 +1,7 @@
 ' Stand-in for the vendor's class Config.Control: the program-wide settings kept in the database
 ' table Control (VarName, VarValue), shared by all workstations. The prefix of a name tells its type:
 ' "Bool…" reads as Boolean, "Int…" as Integer, any other as String; a name not in the table reads
-' as False, 0 or "".
+' as Nothing (the callers test "Is Nothing" for a setting never stored and take their default).
 Imports System.Data.SqlClient
 Imports System.Globalization
 
@@ -42,6 +42,7 @@ Namespace Config
                     stored = cmd.ExecuteScalar()
                 End Using
             End Using
+            If stored Is Nothing Then Return Nothing
             Dim text As String = If(stored Is Nothing OrElse stored Is DBNull.Value, "", CStr(stored)).Trim()
             If varName.StartsWith("Bool", StringComparison.Ordinal) Then
                 Return text = "1" OrElse String.Equals(text, "True", StringComparison.OrdinalIgnoreCase)

@@ -13,7 +13,9 @@
 '   - Prezzi(spec, eccezioni): where the list spec has its own row for the key, that row wins, for
 '     every list not named in eccezioni (names separated by ";", "," or "|").
 ' GPReturn is 0 when the price was found (GPMessage may still warn of a zero price), nonzero when
-' the list or the price is missing.
+' the list or the price is missing. Text, no-price and no-quantity (surcharge) articles get their
+' price from Prezzi too (a surcharge line takes it as its fixed amount), but a missing or zero
+' price is no fault for them: prices 0, GPReturn 0, no message.
 Imports System.Data.SqlClient
 Imports System.Globalization
 
@@ -262,7 +264,7 @@ Namespace GetPrezzi
             If GetOnlyCambio Then Return
 
             Dim cc As New Global.Config.CodControl(PrezziKeys.CodControl)
-            If cc.CodTesto OrElse cc.CodNoPrezzo OrElse cc.CodNoQtyPrezzo Then Return
+            Dim noPriceOk As Boolean = cc.CodTesto OrElse cc.CodNoPrezzo OrElse cc.CodNoQtyPrezzo
 
             Dim src As String = fromList
             If listaPrezziSpec IsNot Nothing AndAlso listaPrezziSpec.Trim() <> "" AndAlso ListRow(listaPrezziSpec.Trim()) IsNot Nothing _
@@ -272,6 +274,7 @@ Namespace GetPrezzi
             End If
             Dim p() As Decimal = ArticlePrices(src, PrezziKeys.CodControl, PrezziKeys.ModID, PrezziKeys.MisID, PrezziKeys.ColID, New List(Of String))
             If p Is Nothing Then
+                If noPriceOk Then Return
                 GPReturn = 2
                 GPMessage = "Kein Preis in Preisliste '" & src & "' für " & PrezziKeys.ModID & "/" & PrezziKeys.MisID & "/" & PrezziKeys.ColID & "!"
                 Return
@@ -287,7 +290,7 @@ Namespace GetPrezzi
             PrezziImporti.PrezzoA2 = p(2)
             PrezziImporti.PrezzoElab = p(3)
             Dim chk As Integer = Math.Max(0, Array.IndexOf(PriceCols, ChkPrezzoAnno))
-            If p(chk) = 0D Then Messages.Insert(0, PriceCols(chk) & " = 0 in Preisliste '" & src & "'")
+            If p(chk) = 0D AndAlso Not noPriceOk Then Messages.Insert(0, PriceCols(chk) & " = 0 in Preisliste '" & src & "'")
             GPMessage = String.Join(vbCrLf, Messages)
         End Sub
 
