@@ -880,7 +880,8 @@ Public Class OrdiniTests
                           End If
                       End Sub
         Dim click As Threading.Tasks.Task = Threading.Tasks.Task.Run(Sub() Ui.Run(Sub() F.MenuOrdineDaWebshop.PerformClick()))
-        Assert.True(Ui.WaitFor(Function() web IsNot Nothing AndAlso web.Visible))
+        ' Polled without Ui.WaitFor: its DoEvents could run the click (and the dialog) inside itself.
+        Assert.True(Threading.SpinWait.SpinUntil(Function() Ui.Run(Function() web IsNot Nothing AndAlso web.Visible), TimeSpan.FromSeconds(20)))
         Ui.Run(Sub() web.MenuOrdiniNuovi.PerformClick())
         Ui.Run(Sub()
                    Dim r As Drawing.Rectangle = web.DataGridClienti.GetCellBounds(0, 0)
@@ -933,6 +934,59 @@ Public Class OrdiniTests
         Assert.Equal("für diese Firma wurden mehrere Firmenschilder aktiviert." & vbCrLf & "Wähle Dokumente mit dem selben Firmenschild!", Messages())
         Assert.Equal(0, Ui.Run(Function() F.DataViewOrdiniDetail.Count))
         Assert.Equal(0, Ui.Run(Function() F.DsOrdini1.Ordini.Rows.Count))
+    End Sub
+
+    ' A line typed in the grid (Tab, then Escape) stays incomplete; an article picked from the
+    ' catalogue becomes the next line. Clicking back into the grid and deleting the first line from its
+    ' row header leaves the picked line with its own code, and the order is saved with it.
+    <Fact>
+    Public Sub Job02_DeletingAnUnfinishedLineKeepsTheNextOne()
+        Setting("OrdNoPrtAfterSave", "1")
+        Catalogue()
+        Messages()
+        Open()
+        PickCustomer("Holzwerk Alpin")
+        Ui.Run(Sub() F.MenuNewOrdine.PerformClick())
+        Dim g As DataGrid = F.DataGridOrdiniDetail
+        Dim wndProc As Reflection.MethodInfo = GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        ' A key as the message loop hands it to the focused control: the key itself, then its character.
+        Dim press As Action(Of Keys, Char) =
+            Sub(k, ch)
+                Ui.Run(Sub()
+                           Dim c As Control = If(g.Controls.Cast(Of Control)().FirstOrDefault(Function(x) x.Focused), If(g.Controls.OfType(Of DataGridTextBox)().FirstOrDefault(Function(x) x.Visible), g))
+                           For Each m As Message In {Message.Create(c.Handle, &H100, New IntPtr(k), IntPtr.Zero), Message.Create(c.Handle, &H102, New IntPtr(AscW(ch)), IntPtr.Zero)}
+                               If (m.Msg = &H100 OrElse ch <> ChrW(0)) AndAlso Not c.PreProcessMessage(m) Then wndProc.Invoke(c, {m})
+                           Next
+                       End Sub)
+            End Sub
+        Ui.Run(Sub()
+                   g.Focus()
+                   g.CurrentCell = New DataGridCell(0, 0)
+               End Sub)
+        For Each ch As Char In "KR100"
+            press(CType(AscW(ch), Keys), ch)
+        Next
+        press(Keys.Tab, ControlChars.Tab)
+        press(Keys.Escape, ChrW(0))
+        Ui.Run(Sub() F.ComboGruppo.SelectedValue = "LATERNE")
+        Ui.Run(Sub() F.butSelArtOK.PerformClick())
+        Assert.True(Ui.WaitFor(Function() F.butSelArtOK.Enabled))
+        Ui.Run(Sub()
+                   F.ListViewArt.Focus()
+                   F.ListViewArt.Items(0).Selected = True
+               End Sub)
+        Assert.Equal("KR100 LA01", Ui.Run(Function() String.Join(" ", F.DataViewOrdiniDetail.Cast(Of DataRowView)().Select(Function(r) r("ModID")))))
+        Ui.Run(Sub()
+                   g.Focus()
+                   Dim r As Drawing.Rectangle = g.GetCellBounds(0, 0)
+                   wndProc.Invoke(g, {Message.Create(g.Handle, &H201, New IntPtr(1), New IntPtr(((r.Y + 3) << 16) Or (r.X - 5)))})
+                   wndProc.Invoke(g, {Message.Create(g.Handle, &H202, IntPtr.Zero, New IntPtr(((r.Y + 3) << 16) Or (r.X - 5)))})
+               End Sub)
+        press(Keys.Delete, ChrW(0))
+        Assert.Equal("LA01,1,40,40", Shown())
+        Toolbar(0)
+        Assert.Equal("", Messages())
+        Assert.Equal("LA01,-,-,1,40,40", Lines())
     End Sub
 
 End Class

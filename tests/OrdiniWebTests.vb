@@ -84,7 +84,8 @@ Public Class OrdiniWebTests
         Assert.True(Ui.Run(Function() F.MenuOrdineDaWebshop.Visible))
         Ui.OnDialog = AddressOf Dialog
         MenuClick = Task.Run(Sub() Ui.Run(Sub() F.MenuOrdineDaWebshop.PerformClick()))
-        Assert.True(Ui.WaitFor(Function() Application.OpenForms.OfType(Of Ordini.OrdiniWebForm)().Any(Function(x) x.Visible)))
+        ' Polled without Ui.WaitFor: its DoEvents could run the click (and the dialog) inside itself.
+        Assert.True(Threading.SpinWait.SpinUntil(Function() Ui.Run(Function() Application.OpenForms.OfType(Of Ordini.OrdiniWebForm)().Any(Function(x) x.Visible)), TimeSpan.FromSeconds(20)))
         Web = Ui.Run(Function() Application.OpenForms.OfType(Of Ordini.OrdiniWebForm)().First())
     End Sub
 

@@ -33,6 +33,13 @@ Friend Module DataGridListReset
         For Each c As Control In parent.Controls
             If TypeOf c Is DataGrid Then
                 Dim grid As DataGrid = CType(c, DataGrid)
+                ' Mono also hands the Tab key's character to the cell editor the Tab has just closed: it takes
+                ' it as a new edit of its old text, which the grid then commits into the row that is current
+                ' when the cursor next comes to that column. .NET sends no character for it.
+                For Each col As DataGridTextBoxColumn In grid.TableStyles.Cast(Of DataGridTableStyle)().SelectMany(Function(t) t.GridColumnStyles.OfType(Of DataGridTextBoxColumn)())
+                    Dim box As DataGridTextBox = CType(col.TextBox, DataGridTextBox)
+                    AddHandler box.KeyPress, Sub(sender As Object, e As KeyPressEventArgs) If e.KeyChar = ControlChars.Tab Then box.IsInEditOrNavigateMode = True : e.Handled = True
+                Next
                 Dim watched As CurrencyManager = Nothing
                 Dim onChange As ListChangedEventHandler =
                     Sub(sender As Object, e As ListChangedEventArgs)
