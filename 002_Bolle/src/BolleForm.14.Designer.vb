@@ -502,7 +502,7 @@ Partial Class BolleForm
 
         CType(Me.DataGridBolle, ISupportInitialize).EndInit()
         CType(Me.DataGridBolleDetail, ISupportInitialize).EndInit()
-        DataGridListReset.Attach(Me)
+        MonoCompat.DataGridListReset.Attach(Me)
         Me.ResumeLayout(False)
         Me.PerformLayout()
     End Sub

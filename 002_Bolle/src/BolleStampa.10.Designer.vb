@@ -311,7 +311,7 @@ Partial Class BolleStampa
         Me.StartPosition = FormStartPosition.CenterScreen
         CType(Me.DataGridBolle, ISupportInitialize).EndInit()
         CType(Me.DataGridBolleDetail, ISupportInitialize).EndInit()
-        DataGridListReset.Attach(Me)
+        MonoCompat.DataGridListReset.Attach(Me)
         Me.ResumeLayout(False)
         Me.PerformLayout()
     End Sub

@@ -2532,7 +2532,7 @@ Partial Class FattureForm
         CType(Me.TabNazioniBindingSource,System.ComponentModel.ISupportInitialize).EndInit
         Me.ResumeLayout(false)
         Me.PerformLayout
-        DataGridListReset.Attach(Me)
+        MonoCompat.DataGridListReset.Attach(Me)
 
 End Sub
 

@@ -1386,7 +1386,7 @@ Partial Class FattureStampa
         CType(Me.DataGridFattureDetail, System.ComponentModel.ISupportInitialize).EndInit()
         Me.GroupSelData.ResumeLayout(False)
         Me.ResumeLayout(False)
-        DataGridListReset.Attach(Me)
+        MonoCompat.DataGridListReset.Attach(Me)
 
     End Sub
 

@@ -10,7 +10,7 @@ Partial Class OrdFornitoriForm
         CfgCulture()
         ciEnUs = New System.Globalization.CultureInfo("en-US")
         InitializeComponent()
-        DataGridListReset.Attach(Me)
+        MonoCompat.DataGridListReset.Attach(Me)
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode()>

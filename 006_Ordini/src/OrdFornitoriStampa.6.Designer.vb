@@ -18,7 +18,7 @@ Partial Class OrdFornitoriStampa
         ReDim HeadLine1Desc(3)
         ReDim HeadLine2Desc(2)
         InitializeComponent()
-        DataGridListReset.Attach(Me)
+        MonoCompat.DataGridListReset.Attach(Me)
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode()>

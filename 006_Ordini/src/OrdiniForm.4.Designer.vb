@@ -509,7 +509,7 @@ Partial Class OrdiniForm
         CType(Me.DsOrdini1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
-        DataGridListReset.Attach(Me)
+        MonoCompat.DataGridListReset.Attach(Me)
     End Sub
 
 End Class

@@ -22,7 +22,7 @@ Partial Public Class OrdiniStampa
 
         'Chiamata richiesta da Progettazione Windows Form.
         InitializeComponent()
-        DataGridListReset.Attach(Me)
+        MonoCompat.DataGridListReset.Attach(Me)
 
     End Sub
 

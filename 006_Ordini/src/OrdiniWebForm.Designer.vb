@@ -250,7 +250,7 @@ Partial Class OrdiniWebForm
         CType(Me.DsOrdini1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
-        DataGridListReset.Attach(Me)
+        MonoCompat.DataGridListReset.Attach(Me)
     End Sub
 
 End Class
