@@ -45,7 +45,7 @@ Public Class BolleTests
                        o.Dispose()
                    Next
                End Sub)
-        Restore.ForEach(Sub(a) a())
+        Enumerable.Reverse(Restore).ToList().ForEach(Sub(a) a())  ' last setting first: a key set twice gets its first value back
     End Sub
 
 #Region " Helpers "

@@ -46,7 +46,7 @@ Public Class OrdiniStampaTests
         Ui.OnDialog = Nothing
         Ui.Answers.Clear()
         Ui.Run(Sub() Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Namespace = "Ordini" OrElse TypeOf x Is PrintPreviewDialog).Reverse().ToList().ForEach(Sub(x) x.Dispose()))
-        Restore.ForEach(Sub(a) a())
+        Enumerable.Reverse(Restore).ToList().ForEach(Sub(a) a())  ' last setting first: a key set twice gets its first value back
     End Sub
 
 #Region " Helpers "

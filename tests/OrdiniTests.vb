@@ -21,7 +21,7 @@ Public Class OrdiniTests
                        o.Dispose()
                    Next
                End Sub)
-        Restore.ForEach(Sub(a) a())
+        Enumerable.Reverse(Restore).ToList().ForEach(Sub(a) a())  ' last setting first: a key set twice gets its first value back
     End Sub
 
     Private Sub Setting(key As String, value As String)

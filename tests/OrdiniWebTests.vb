@@ -29,7 +29,7 @@ Public Class OrdiniWebTests
                    Next
                End Sub)
         If MenuClick IsNot Nothing Then MenuClick.Wait(TimeSpan.FromSeconds(30))
-        Restore.ForEach(Sub(a) a())
+        Enumerable.Reverse(Restore).ToList().ForEach(Sub(a) a())  ' last setting first: a key set twice gets its first value back
     End Sub
 
     Private Sub Setting(key As String, value As String)

@@ -44,7 +44,7 @@ Public Class PackageListFormTests
                                            F.DsPackageList1.PacchiLista.RejectChanges()
                                            F.Dispose()
                                        End Sub)
-        Restore.ForEach(Sub(a) a())
+        Enumerable.Reverse(Restore).ToList().ForEach(Sub(a) a())  ' last setting first: a key set twice gets its first value back
         Directory.Delete(Pictures, True)
     End Sub
 

@@ -50,7 +50,7 @@ Public Class PrezziTests
     Public Sub Dispose() Implements IDisposable.Dispose
         Ui.OnDialog = Nothing
         Ui.Run(Sub() Application.OpenForms.Cast(Of Form)().Where(Function(x) {"Prezzi", "CloudUpload", "PrezziElab", "TabListePrezzi", "Impostazioni"}.Contains(x.GetType().Namespace) OrElse TypeOf x Is PrintPreviewDialog).Reverse().ToList().ForEach(Sub(x) x.Dispose()))
-        Restore.ForEach(Sub(a) a())
+        Enumerable.Reverse(Restore).ToList().ForEach(Sub(a) a())  ' last setting first: a key set twice gets its first value back
         If Directory.Exists(Root) Then Directory.Delete(Root, True)
     End Sub
 
