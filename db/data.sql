@@ -53,7 +53,7 @@ INSERT INTO TabArtTipi (ID, CodControl, TipoIta, TipoDeu, TipoEng, TipoEsp, Tipo
 GO
 -- '-' is the ID the documents store for no payment term, agent, carrier or delivery term
 INSERT INTO TabPagamenti (ID, DescIta, DescDeu, DescEng, DescEsp, DescFra, ScontoCond, [Scadenze#]) VALUES (N'-', N'-', N'-', N'-', N'-', N'-', 0, 0)
-INSERT INTO TabAgenti (ID, Cognome, Nome) VALUES (N'-', N'-', NULL)
+INSERT INTO TabAgenti (ID, Cognome, Nome, Provvigione1, Provvigione2) VALUES (N'-', N'-', NULL, 0, 0)
 INSERT INTO TabVettori (ID, RagioneSoc) VALUES (N'-', N'-')
 INSERT INTO TabPorto (ID, DescIta, DescDeu, DescEng, DescEsp, DescFra) VALUES (N'-', N'-', N'-', N'-', N'-', N'-')
 GO
