@@ -598,7 +598,7 @@ Public Class BolleTests
         Dim pad As CliForQuery.CliForNote = Ui.Run(Function() Application.OpenForms.OfType(Of CliForQuery.CliForNote)().FirstOrDefault())
         Assert.NotNull(pad)
         Assert.Equal(1, Ui.Run(Function() pad.CliForID))
-        Ui.Run(Sub() pad.Close())
+        Ui.Run(Sub() Application.OpenForms.OfType(Of CliForQuery.CliForNote)().ToList().ForEach(Sub(p) p.Close()))
     End Sub
 
     ' Job 24: the label window opens for delivery notes and loads a note's lines, one label per piece.

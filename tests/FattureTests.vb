@@ -1393,6 +1393,31 @@ Public Class FattureTests
 
 #Region " Rules the jobs rest on "
 
+    ' A click into the grid's new line after a typed line: the new line stays once the program is idle
+    ' (the Mono workaround of the line grids of invoices, orders and delivery notes dropped it, and the
+    ' next code typed overwrote the first line).
+    <Fact>
+    Public Sub NewLineEnteredAfterATypedLineStays()
+        Dim f As FattureForm = Open()
+        NewDoc(f, f.MenuFattImmediata, "Holzwerk Alpin")
+        Dim g As DataGrid = f.DataGridFattureDetail
+        Ui.Run(Sub()
+                   g.Focus()
+                   Dim tb As TextBox = CType(g.TableStyles(0).GridColumnStyles("ModID"), DataGridTextBoxColumn).TextBox
+                   Raise(tb, "OnKeyPress", New KeyPressEventArgs("L"c))
+                   tb.Text = "LA01"
+                   g.GetType().GetMethod("ProcessDialogKey", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {Keys.Tab})
+               End Sub)
+        Ui.WaitFor(Function() False, 1)
+        Ui.Run(Sub()
+                   Dim cell As Drawing.Rectangle = g.GetCellBounds(1, 0)
+                   Raise(g, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, cell.X + 5, cell.Y + 5, 0))
+                   Raise(g, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, cell.X + 5, cell.Y + 5, 0))
+               End Sub)
+        Ui.WaitFor(Function() False, 1)
+        Assert.Equal("1: LA01 ", Ui.Run(Function() g.CurrentRowIndex & ": " & String.Join(" ", CType(f.BindingContext(g.DataSource, g.DataMember), CurrencyManager).List.Cast(Of DataRowView)().Select(Function(r) r("ModID")))))
+    End Sub
+
     ' Numbering: a new invoice takes the counter's next number; when that number is free below a
     ' later-numbered invoice dated before it, the date moves to just before that invoice's (a real
     ' date, not year 1).

@@ -725,10 +725,11 @@ Public Class OfferteTests
     <Fact>
     Public Sub OpensCustomerNotesPad()
         Db.Exec("INSERT INTO CliForNote (CliForTyp, CliForID, Note) VALUES (N'Clienti', @p0, N'Zahlt pünktlich')", Cli("Holzkunst Meier"))
+        Dim others As CliForQuery.CliForNote() = Ui.Run(Function() Application.OpenForms.OfType(Of CliForQuery.CliForNote)().ToArray())
         Dim f As OfferteForm = Open()
         NewOffer(f, "Holzkunst Meier")
         Ui.Run(Sub() ClickLink(f.LinkLabCliente))
-        Dim pads As CliForQuery.CliForNote() = Ui.Run(Function() Application.OpenForms.OfType(Of CliForQuery.CliForNote)().ToArray())
+        Dim pads As CliForQuery.CliForNote() = Ui.Run(Function() Application.OpenForms.OfType(Of CliForQuery.CliForNote)().Except(others).ToArray())
         Assert.Equal(2, pads.Length)
         Assert.All(pads, Sub(p) Assert.Equal("Zahlt pünktlich", Ui.Run(Function() Find(Of TextBox)(p, "txbNote").Text)))
         Assert.All(pads, Sub(p) Assert.Equal(Cli("Holzkunst Meier"), p.CliForID))

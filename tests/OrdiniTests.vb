@@ -779,7 +779,7 @@ Public Class OrdiniTests
         Assert.True(Ui.WaitFor(Function() Application.OpenForms.OfType(Of CliForQuery.CliForNote)().Any()))
         Assert.Equal("Nur vormittags liefern", Ui.Run(Function() Application.OpenForms.OfType(Of CliForQuery.CliForNote)().First().Controls.Find("txbNote", True)(0).Text))
         Assert.Equal(1, Ui.Run(Function() Application.OpenForms.OfType(Of CliForQuery.CliForNote)().First().CliForID))
-        Ui.Run(Sub() Application.OpenForms.OfType(Of CliForQuery.CliForNote)().First().Close())
+        Ui.Run(Sub() Application.OpenForms.OfType(Of CliForQuery.CliForNote)().ToList().ForEach(Sub(p) p.Close()))
         Assert.Equal("", Messages())
     End Sub
 

@@ -24,10 +24,12 @@ Namespace MonoCompat
         Private ReadOnly RowsCount As PropertyInfo = GetType(DataGrid).GetProperty("RowsCount", Flags)
         Private ReadOnly ShowEditRow As PropertyInfo = GetType(DataGrid).GetProperty("ShowEditRow", Flags)
         Private ReadOnly ViewListeners As FieldInfo = GetType(DataView).GetField("_onListChanged", Flags)
+        Private ReadOnly InAddRow As FieldInfo = GetType(DataGrid).GetField("cursor_in_add_row", Flags)
 
         ''' <summary>Rebuilds the rows of the grid when they no longer match its list.</summary>
         Private Sub Resync(ByVal grid As DataGrid, ByVal cm As CurrencyManager)
-            If cm Is Nothing OrElse grid.IsDisposed OrElse Busy.Contains(grid) Then Return
+            ' A new line the grid itself has added stays out of its rows until it is committed.
+            If cm Is Nothing OrElse grid.IsDisposed OrElse Busy.Contains(grid) OrElse CBool(InAddRow.GetValue(grid)) Then Return
             Dim rows As Array = CType(RowsField.GetValue(grid), Array)
             Dim shown As Integer = If(rows Is Nothing, -1, rows.Length - If(CBool(ShowEditRow.GetValue(grid, Nothing)), 1, 0))
             If shown = CInt(RowsCount.GetValue(grid, Nothing)) Then Return
@@ -50,7 +52,7 @@ Namespace MonoCompat
 
         ''' <summary>Watches every DataGrid of the form (also when its DataSource changes later).</summary>
         Public Sub Attach(ByVal parent As Control)
-            If ItemChanged Is Nothing OrElse RowsField Is Nothing OrElse RowsCount Is Nothing OrElse ShowEditRow Is Nothing OrElse ViewListeners Is Nothing Then Return
+            If ItemChanged Is Nothing OrElse RowsField Is Nothing OrElse RowsCount Is Nothing OrElse ShowEditRow Is Nothing OrElse ViewListeners Is Nothing OrElse InAddRow Is Nothing Then Return
             For Each c As Control In parent.Controls
                 If TypeOf c Is DataGrid Then
                     Dim grid As DataGrid = CType(c, DataGrid)
