@@ -592,6 +592,23 @@ Public Class PrezziTests
                      Directory.GetFiles(Path.Combine(folder, "HWA_Pictures")).Select(Function(x) Path.GetFileName(x)).OrderBy(Function(x) x).ToArray())
     End Sub
 
+    ' Job 13, by layout: on a fresh window the saved default layout (the first of two, already shown)
+    ' is exported as JPEG files, the photos and price tables of its models.
+    <Fact>
+    Public Sub Job13_ExportsTheDefaultLayoutAsJpgOnAFreshWindow()
+        Setting("DefPrtLayout", "STANDARD")
+        Katalog()
+        Open()
+        Dim folder As String = ExportTab("BASE", F.RadioFormatJpg)
+        Ui.Run(Sub()
+                   F.RadioSelListino.Checked = True
+                   F.butExport.PerformClick()
+               End Sub)
+        Assert.Contains("Jpeg", Messages())
+        Assert.Equal({"K100.jpg", "K100_PriceTab.jpg", "K200.jpg", "K200_PriceTab.jpg"},
+                     Directory.GetFiles(Path.Combine(folder, "HWA_Pictures")).Select(Function(x) Path.GetFileName(x)).OrderBy(Function(x) x).ToArray())
+    End Sub
+
     ' Job 14: choosing a customer presets the export price list and language with his.
     <Fact>
     Public Sub Job14_PresetsExportListAndLanguageFromACustomer()
@@ -822,15 +839,17 @@ Public Class PrezziTests
         Assert.True(IO.File.Exists(folder & "\STANDARDCopertinaPath.jpg"))
     End Sub
 
-    ' Job 25: saving a new layout with a header picture stores the row, the picture under the
-    ' layout's name and, as asked, as the standard header of the price sheets; the price window
-    ' offers the new layout at once.
+    ' Job 25: a new layout made beside two others is current at once; saving it with a header
+    ' picture stores the row, the picture under the layout's name and, as asked, as the standard
+    ' header of the price sheets; the price window offers the new layout at once.
     <Fact>
     Public Sub Job25_SavesLayoutsAndTheirImages()
         Dim header As String = PictureFile("kopf.png", Color.Green)
+        Katalog()
         InLayouts(Sub(l)
                       l.txbNewListino.Text = "SOMMER"
                       l.butNewListino.PerformClick()
+                      Assert.Equal("SOMMER", CStr(CType(l.ListBoxListini.SelectedItem, DataRowView)("ID")))
                       NextFile = header
                       MouseDown(l.pibHeader)
                       l.CheckStandardHeader.Checked = True

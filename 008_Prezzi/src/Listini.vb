@@ -930,7 +930,7 @@ Public Class Listini
             drNewListino("FTextIta") = NewCfg.ReadCfg("ListiniDefFTextIta")
 
             DsPrezzi1.Listini.Rows.Add(drNewListino)
-            bmListB.Position += 1
+            bmListB.Position = bmListB.Count - 1
             GroupListini.Enabled = True
             Panel1.Enabled = True
             butSave.Enabled = True

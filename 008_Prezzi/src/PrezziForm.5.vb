@@ -147,9 +147,8 @@ Partial Public Class PrezziForm
         Dim StrDefPrtLingua As String = Cfg.ReadCfg("DefPrtLingua")
         If StrDefPrtLayout > "" And ComboListino.FindString(StrDefPrtLayout) > -1 Then
             ComboListino.SelectedIndex = ComboListino.FindString(StrDefPrtLayout)
-        Else
-            RetriveListiniDetail()
         End If
+        RetriveListiniDetail()
         If ComboListePrezzi.FindString(StrDefPrtListino) > -1 Then
             ComboListePrezzi.SelectedIndex = ComboListePrezzi.FindString(StrDefPrtListino)
         End If
