@@ -971,4 +971,51 @@ Public Class OfferteTests
 
 #End Region
 
+#Region " Issue 30: shipping address shown, printed line order kept "
+
+    ' The shipping address of the offer edited (the second of two), copied from the customer and
+    ' cleared again, shown in its eight boxes.
+    <Fact>
+    Public Sub ShowsShippingAddressCopiedAndCleared()
+        Db.Exec("UPDATE Clienti SET SpedProv = N'BZ', SpedNaz = N'ITALIA', SpedTel = N'0473 9', SpedEmail = N'lager@example.com' WHERE RagioneSoc = N'Holzkunst Meier'")
+        AddOffer("Holzkunst Meier", Date.Today, False, "LA01/-/-", 1)
+        Dim o2 As Integer = AddOffer("Holzkunst Meier", Date.Today.AddDays(-1), False, "LA01/-/-", 2)
+        Dim f As OfferteForm = Open()
+        Ui.Run(Sub() f.EditMenuItem.PerformClick())
+        MoveTo(f.OfferteBindingSource, o2)
+        Ui.Run(Sub() f.ToolStripButEdita.PerformClick())
+        Dim boxes = Function() Ui.Run(Function() String.Join("/", New Control() {f.txbSpedNome, f.txbSpedInd, f.txbSpedCap, f.txbSpedLoc, f.txbSpedProv, f.ComboSpedNaz, f.txbSpedTel, f.txbSpedEmail}.Select(Function(c) c.Text)))
+        Assert.Equal("///////", boxes())
+        Ui.Run(Sub() f.butAnaSpedizione.PerformClick())
+        Assert.Equal("Lager Meier/Hafenstr. 3/39012/Meran/BZ/ITALIA/0473 9/lager@example.com", boxes())
+        Ui.Run(Sub() f.butAnaSpedizione.PerformClick())
+        Assert.Equal("///////", boxes())
+    End Sub
+
+    ' Two offers, their lines entered out of colour order, printed together after choosing the order
+    ' by colour, model and size: each comes out in that order.
+    <Fact>
+    Public Sub PrintsEachOfferInTheLineOrderChosen()
+        AddOffer("Holzkunst Meier", Date.Today, False, "KR200/10/NA", 1, "KR100/12/NA", 2, "LA01/-/-", 3, "KR100/10/BU", 4, "KR100/10/NA", 5)
+        AddOffer("Alpenkrippen", Date.Today.AddDays(-1), False, "KR100/10/NA", 6, "KR100/10/BU", 7, "KR200/10/NA", 8, "LA01/-/-", 9)
+        OnOther = AddressOf ConfirmPrint
+        Dim s As OfferteStampa = OpenStampa()
+        Ui.Run(Sub() s.RadioSortColModMis.Checked = True)
+        Ui.Run(Sub()
+                   For Each r As DataGridViewRow In s.DataGridOfferte.Rows
+                       r.Selected = True
+                   Next
+               End Sub)
+        Dim since As Date = Date.Now
+        Ui.Run(Sub() s.butStampa.PerformClick())
+        Dim pdf As String = PrintedPdf(since, "Holzkunst Meier", "Alpenkrippen")
+        ' The article codes of the lines on the page of the customer, in their order.
+        Dim codes = Function(who As String) String.Join(" ", pdf.Split({"Seite"}, StringSplitOptions.None).First(Function(p) p.Contains(who)).Split(ControlChars.Lf).
+                        Where(Function(l) {"Hirte", "Schaf", "Laterne"}.Any(Function(d) l.Contains(" " & d & " "))).Select(Function(l) l.Split(" "c)(0)))
+        Assert.Equal("LA01 KR100/10/BU KR100/10/NA KR100/12/NA KR200/10/NA", codes("Holzkunst Meier"))
+        Assert.Equal("LA01 KR100/10/BU KR100/10/NA KR200/10/NA", codes("Alpenkrippen"))
+    End Sub
+
+#End Region
+
 End Class

@@ -413,6 +413,10 @@ Partial Public Class OfferteForm
                 Next
             End If
             ofRow.EndEdit()
+            ' Mono does not show the changed row in the bound boxes: each binding reads it back.
+            For Each b As Binding In OfferteBindingSource.CurrencyManager.Bindings
+                b.ReadValue()
+            Next
         End If
     End Sub
 

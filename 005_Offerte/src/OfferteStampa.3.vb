@@ -186,6 +186,8 @@ Partial Public Class OfferteStampa
             ' Position is moved as well as the row being read, so anything bound to
             ' OfferteBindingSource follows the document being printed.
             OfferteBindingSource.Position = DocIdxToPrint(CurrRowMain)
+            ' Mono gives the lines of the offer moved to a list unsorted: the order chosen is set on it again.
+            FKOfferteDetailOfferteBindingSource.Sort = FKOfferteDetailOfferteBindingSource.Sort
             drM = OfferteBindingSource.Item(DocIdxToPrint(CurrRowMain)).Row
 
             ' Exiting here leaves HasMorePages at its default of False, which ends the job.
