@@ -390,6 +390,27 @@ Public Class OrdFornitoriTests
         Assert.Equal("LA01,KR100", Ui.Run(Function() String.Join(",", CType(q.DataGridOrdiniForDetail.DataSource, DataView).Cast(Of DataRowView)().Select(Function(r) r("ModID")))))
     End Sub
 
+    ' With stock kept, codes typed into new lines are priced from the supplier's list, show the light
+    ' of their stock, and the order saves with them.
+    <Fact>
+    Public Sub TypedLinesShowTheirStockLightAndSave()
+        Setting("MagActive", "1")
+        Catalogue()
+        Db.Exec("INSERT INTO ArtMagaz (ModID, MisID, ColID, MagID, QIn, QOut) VALUES (N'KR100', N'12', N'NA', N'MAIN', 5, 1)")
+        Db.Exec("INSERT INTO ArtMagaz (ModID, MisID, ColID, MagID, QIn, QOut) VALUES (N'LA01', N'-', N'-', N'MAIN', 2, 0)")
+        Dim a As Integer() = Order(1, Date.Today, "KR100,10,NA,2,0,0")
+        Messages()
+        Ui.OnDialog = Sub(d) d.DialogResult = DialogResult.Cancel
+        Open()
+        BuildFor("Holzschnitzerei Gröden")
+        TypeLine("KR100", "12", "NA", 3)
+        TypeLine("LA01", "-", "-", 5)
+        Assert.Equal("KR100:10:-999:4 | KR100:12:4:1 | LA01:-:2:2", Ui.Run(Function() String.Join(" | ", F.DsOrdiniFor1.OrdiniForDetail.Rows.Cast(Of DataRow)().Select(Function(r) r("ModID") & ":" & r("MisID") & ":" & Num(r("QtaMagaz")) & ":" & Num(r("ImaIdx"))))))
+        Toolbar(0)
+        Assert.Equal("", Messages())
+        Assert.Equal("KR100,10,2,12,24," & a(0) & " | KR100,12,3,14,42,0 | LA01,-,5,18,90,0", String.Join(" | ", Db.Query("SELECT ModID, MisID, Quantita, Prezzo, Importo, OrdineDetailID FROM OrdiniForDetail ORDER BY ID").Rows.Cast(Of DataRow)().Select(Function(r) String.Join(",", r.ItemArray.Select(AddressOf Num)))))
+    End Sub
+
     ' A line with a size the article has not keeps its error; the order is not saved while it stands.
     <Fact>
     Public Sub SaveIsRefusedWhileALineIsWrong()

@@ -109,7 +109,7 @@ Partial Public Class dsOrdiniFor
             Columns.Add("DescUnica", GetType(String))
             Columns.Add("OrdineDetailID", GetType(Integer))
             Columns.Add("QtaMagaz", GetType(Single))
-            Columns.Add("ImaIdx", GetType(Integer))
+            Columns.Add("ImaIdx", GetType(Integer)).DefaultValue = 0
             dsOrdini.SetIdentity(Me)
             dsOrdini.SetKey(Me, "ID")
         End Sub
