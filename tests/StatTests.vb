@@ -325,6 +325,39 @@ Public Class StatTests
         End Try
     End Sub
 
+    ' Fatture's statistics menu (hidden without the licence level; the test begins behind the check)
+    ' loads and prints a year whose invoices of both customers have no agent ("-"): their commission
+    ' is 0, the agent's invoice keeps its own.
+    <Fact>
+    Public Sub InvoicesWithoutAgentLoadAndPrintFromTheInvoiceWindow()
+        SeedDocuments()
+        Db.Exec("UPDATE Fatture SET AgenteID = N'-' WHERE AgenteID IS NULL")
+        InvoiceLine(NewInvoice(3, 1, New Date(Year, 5, 2), "-", "BAR"), "F200", "12", "FIGUR", 2, 20D, 0D)
+        ConfirmDialogs()
+        Dim fat As Fatture.FattureForm = CType(Ui.OpenEntryForm("Fatture.FattureForm"), Fatture.FattureForm)
+        ClearMessages()
+        Try
+            Ui.Run(Sub() fat.MenuStatFatture.PerformClick())
+            Dim f As Form = Ui.Run(Function() Application.OpenForms.OfType(Of Stat.StatDocForm)().First())
+            Ui.Run(Sub()
+                       Find(Of DateTimePicker)(f, "DateTimeDa").Value = New Date(Year, 1, 1)
+                       Find(Of DateTimePicker)(f, "DateTimeA").Value = New Date(Year, 12, 31)
+                   End Sub)
+            Click(f, "butSelPeriodoOk")
+            Dim view As DataView = Member(Of DataView)(f, "DataViewFattureDetail")
+            Assert.Equal({"MR 8", "MR 4.8", "- 0", "- 0"}, Ui.Run(Function() view.Cast(Of DataRowView)().Select(Function(r) r("AgenteID") & " " & CDec(r("Provvigione")).ToString("0.##", Globalization.CultureInfo.InvariantCulture)).ToArray()))
+            Assert.Equal("12.80", Text(f, "labTotProvvQEvaso"))
+            Assert.Empty(Ui.Messages)
+            Dim since As Date = Date.Now
+            ToolBarClick(f, 2)
+            Dim pdf As String = PrintedPdf(since, "Auswertung Fakturierungen")
+            Assert.Matches("Tischlerei Berg\s+1\s+50\.00\s+0\.00", pdf)
+            Assert.Matches("Holzwerk Alpin\s+2\s+40\.00\s+0\.00", pdf)
+        Finally
+            Close(fat)
+        End Try
+    End Sub
+
     ' Job 4. Each filter narrows the lines, and the totals follow the lines shown.
     <Fact>
     Public Sub FiltersNarrowTheLinesAndTheirTotals()
@@ -364,6 +397,24 @@ Public Class StatTests
             Assert.Equal({"1", "1", "2", "2", "1"}, Rows(view, "CliID"))
             Ui.Run(Sub() Find(Of CheckBox)(f, "CheckPerCliente").Checked = True)
             Assert.Equal({"1", "1", "1", "2", "2"}, Rows(view, "CliID"))
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    ' The German window's grids show the German descriptions and finishes of the lines.
+    <Fact>
+    Public Sub GridsShowTheDescriptionsOfTheWindowsLanguage()
+        SeedDocuments()
+        Dim f As Form = OpenLoaded(True)
+        Try
+            ' Description and finish (columns 5 and 7) of each line as the grid shows them.
+            Dim shown As Func(Of DataGrid, String()) = Function(g) Ui.Run(Function() Enumerable.Range(0, CType(g.DataSource, DataView).Count).Select(Function(i) CStr(g(i, 5)) & " " & CStr(g(i, 7))).ToArray())
+            Assert.Equal({"Krippe Natur", "Hirte Natur", "Krippe Natur", "Hirte Natur", "Hirte Natur"}, shown(Member(Of DataGrid)(f, "DataGridOrdiniDetail")))
+            ToolBarClick(f, 3)
+            Ui.Run(Sub() Member(Of MenuItem)(f, "MenuFatture").PerformClick())
+            Click(f, "butSelPeriodoOk")
+            Assert.Equal({"Krippe Natur", "Hirte Natur", "Krippe Natur"}, shown(Member(Of DataGrid)(f, "DataGridFattureDetail")))
         Finally
             Close(f)
         End Try
@@ -473,6 +524,26 @@ Public Class StatTests
             ToolBarClick(f, 0)
             Assert.False(Ui.Run(Function() Member(Of MenuItem)(f, "MenuExcelexport").Visible))
         Finally
+            Close(f)
+        End Try
+    End Sub
+
+    ' The password of the settings typed into the password box shows the Excel export (the archive
+    ' only for the enterprise package, which this installation has not); a wrong text does not.
+    <Fact>
+    Public Sub TypedPasswordShowsTheExportMenu()
+        Dim restore As Action = Setting("PwdNumber", "1")
+        Dim restore2 As Action = Setting("Pwd1", "Hirte7")
+        Dim f As Form = Ui.OpenEntryForm("Stat.StatDocForm")
+        Try
+            Ui.Run(Sub() Find(Of TextBox)(f, "txbPwd").Text = "Hirte")
+            Assert.False(Ui.Run(Function() Member(Of MenuItem)(f, "MenuExcelexport").Visible))
+            Ui.Run(Sub() Find(Of TextBox)(f, "txbPwd").Text = "Hirte7")
+            Assert.True(Ui.Run(Function() Member(Of MenuItem)(f, "MenuExcelexport").Visible))
+            Assert.False(Ui.Run(Function() Member(Of MenuItem)(f, "MenuArchivio").Visible))
+        Finally
+            restore2()
+            restore()
             Close(f)
         End Try
     End Sub

@@ -674,6 +674,20 @@ Partial Public Class StatDocForm
         End Select
     End Sub
 
+    Private Sub txbPwd_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txbPwd.TextChanged
+        If PwdNumber > 0 AndAlso ((txbPwd.Text = Pwd1 And Pwd1 <> "") _
+           Or (txbPwd.Text = Pwd2 And Pwd2 <> "") _
+           Or (txbPwd.Text = Pwd3 And Pwd3 <> "")) Then
+            IsPwd = True
+            If isStatLocked Then
+                isStatLocked = False
+                SetupMainButState(True)
+            End If
+            If PkgLevel = "enterprise" Then MenuArchivio.Visible = True
+            MenuExcelexport.Visible = True
+        End If
+    End Sub
+
 #End Region
 
 

@@ -56,6 +56,9 @@ Partial Public Class StatDocForm
         DataGridTextBoxColumn22.MappingName = DescFldName
         DataGridTextBoxColumn8.MappingName = "Col" & VarCulture
         DataGridTextBoxColumn24.MappingName = "Col" & VarCulture
+        ' Mono's DataGrid binds its columns to a new list only, not again to a changed MappingName.
+        DataGridOrdiniDetail.DataSource = Nothing : DataGridOrdiniDetail.DataSource = DataViewOrdiniDetail
+        DataGridFattureDetail.DataSource = Nothing : DataGridFattureDetail.DataSource = DataViewFattureDetail
         ComboPagamenti.DisplayMember = "Desc" & VarCulture
         DataGridComboBoxColumn1.ColumnComboBox.DataSource = DsStat1.Clienti
         DataGridComboBoxColumn1.ColumnComboBox.DisplayMember = "RagioneSoc"
@@ -101,6 +104,11 @@ Partial Public Class StatDocForm
         Try
             Dim s As String = Cfg.ReadCfg("CompoInAllMisure")
             If s <> "" Then CompoInAllMisure = CBool(s)
+            s = Cfg.ReadCfg("PwdNumber")
+            If s <> "" Then PwdNumber = CInt(s)
+            Pwd1 = Config.Cfg.DeCripta(Cfg.ReadCfg("Pwd1"))
+            Pwd2 = Config.Cfg.DeCripta(Cfg.ReadCfg("Pwd2"))
+            Pwd3 = Config.Cfg.DeCripta(Cfg.ReadCfg("Pwd3"))
             VendPrtCodiceArt = 3
             s = Cfg.ReadCfg("VendPrtCodiceArt")
             If s <> "" Then VendPrtCodiceArt = CInt(s)
