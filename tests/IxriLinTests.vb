@@ -190,6 +190,26 @@ Public Class IxriLinTests
     End Sub
 
     <Fact>
+    Public Sub XmlFileWithOneGroupOpensTheMappingDialog()
+        Seed()
+        Dim file1 As String = Path.Combine(Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), NameOf(IxriLinTests))).FullName, "eine-gruppe.xml")
+        File.WriteAllText(file1, File.ReadAllText(Path.Combine(Data, "preise.xml")).Replace("Krippen/Ställe", "Figuren"))
+        Dim f As BvImportForm = Open()
+        Try
+            Answer(file1, AddressOf MapAndSave)
+            Tool(f, 0)
+            ' The mapping dialog opened and saved the one group; the window is usable again.
+            Assert.Equal("Figuren FIG", Rows("SELECT ImportGruppo, GruppoID FROM ImportGruppi WHERE ForID = 1"))
+            Assert.True(Ui.Run(Function() f.Enabled))
+            Build(f)
+            Ui.Run(Sub() f.butSave.PerformClick())
+            Assert.Equal("1-K100 FIG|1-K200 FIG", Rows("SELECT ID, Gruppo FROM Modelli ORDER BY ID"))
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub XmlDataVersionIsChecked()
         Seed()
         Dim xml As String = File.ReadAllText(Path.Combine(Data, "preise.xml"))
@@ -266,6 +286,28 @@ Public Class IxriLinTests
             Assert.Equal({"A. Artikelkodex", "D2 Beschreibung (Deu)", "M. Maße-Spalte", "C. Ausführung-Spalte", "P. Preis-Spalte"}, campi)
             Assert.Equal("3 Einträge|ModelID;DescDeu;SizeID;ColorDeu;Price" & vbCrLf & "K400;Ochs;10;Natur;14,5" & vbCrLf & "K410;Esel;20;Natur;13", righe)
             Assert.Equal(0, Ui.Run(Function() f.ListBoxImport.Items.Count))
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub XlsxRowWithAnEmptyCellKeepsItsColumns()
+        Seed()
+        Dim f As BvImportForm = Open()
+        Try
+            Answer(Path.Combine(Data, "leerzelle.xlsx"),
+                   Sub(d)
+                       Dim a As AltriImport = CType(d, AltriImport)
+                       a.ComboFornitore.SelectedValue = 1
+                       a.butStep2.PerformClick()
+                       a.butStep3.PerformClick()
+                   End Sub)
+            Tool(f, 2)
+            ' The second row has no colour: its size and price stay in their columns.
+            Assert.Equal({"K400|Ochs|10|Natur|14,5", "K410|Esel|20||13"},
+                         Ui.Run(Function() f.ListBoxImport.Items.Cast(Of String)().Select(Function(l) l.Replace(vbTab, "|")).ToArray()))
+            Assert.Equal({"Natur"}, Ui.Run(Function() f.DsImport1.ImportColori.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("ImportColore"))).ToArray()))
         Finally
             Close(f)
         End Try

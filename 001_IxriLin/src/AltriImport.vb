@@ -305,11 +305,11 @@ Public Class AltriImport
 
                             For i As Integer = 0 To FieldCount - 1
                                 cellValue = reader.GetValue(i)
+                                If i > 0 Then
+                                    sb.Append(";")
+                                End If
                                 If Not cellValue Is Nothing Then
                                     Dim cellText As String = CStr(cellValue)
-                                    If sb.Length > 0 Then
-                                        sb.Append(";")
-                                    End If
                                     sb.Append(cellText)
                                 Else
                                     sb.Append("")
@@ -317,8 +317,8 @@ Public Class AltriImport
 
                             Next
 
-                            ' Excel rows that produce no text are not added and not counted.
-                            If sb.Length > 0 Then
+                            ' Excel rows that produce no text (only the separators) are not added and not counted.
+                            If sb.Length > FieldCount - 1 Then
 
                                 OpenAltriImport.Add(sb.ToString)
                                 recCount += 1

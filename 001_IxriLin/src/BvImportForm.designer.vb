@@ -1988,6 +1988,7 @@ Partial Class BvImportForm
         Me.PanelAltriImpImmagini.PerformLayout()
         CType(Me.ImportColoriBindingSource, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.FornitoriBindingSource, System.ComponentModel.ISupportInitialize).EndInit()
+        MonoCompat.DataGridListReset.Attach(Me)
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
