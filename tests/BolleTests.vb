@@ -545,6 +545,22 @@ Public Class BolleTests
         Assert.Equal("1", CStr(Db.Query("SELECT QOut FROM ArtMagaz WHERE ModID = N'LA01'").Rows(0)(0)))
     End Sub
 
+    ' Job 20 with three notes: the last note of the list deleted, no error; the list shows the other two,
+    ' the new last one current.
+    <Fact>
+    Public Sub Job20_DeletesTheLastNoteOfTheList()
+        Note(1, "PRECOMM", Date.Today.AddDays(-2), "KR100,10,NA,2,25")
+        Note(2, "PRECOMM", Date.Today.AddDays(-1), "LA01,-,-,3,40")
+        Note(1, "PRECOMM", Date.Today, "KR100,12,NA,5,30")
+        Open()
+        Ui.Run(Sub() F.MenuEdit.PerformClick())
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        Toolbar(2)
+        Assert.StartsWith("Kommissionsschein: 3 - ", Messages())
+        Assert.Equal(2, Db.Query("SELECT ID FROM Bolle").Rows.Count)
+        Assert.Equal("1 Holzwerk Alpin,2 Krippenhaus Bayern|1", Ui.Run(Function() String.Join(",", {0, 1}.Select(Function(i) F.DataGridBolle(i, 0) & " " & F.DataGridBolle(i, 5))) & "|" & F.DataGridBolle.CurrentRowIndex))
+    End Sub
+
     ' Job 21: cancelling an edit with typed lines asks first: "No" keeps the lines, "Yes" drops them;
     ' closing the form with typed lines asks the same.
     <Fact>
@@ -781,6 +797,38 @@ Public Class BolleTests
         Dim name As String = "Kommissionsschein_" & Date.Today.Year & "-" & Date.Today.Month & "-" & Date.Today.Day & "_#1_KN1.pdf"
         Assert.Equal("Kommissionsschein vom " & Date.Today.ToShortDateString() & " Nr. |" & root & "\PDF_Aftraege\" & name, mail)
         Assert.Matches("KR100/10/NA +Hirte(.|\n)*170[.,]00", PdfText(Path.Combine(root, "PDF_Aftraege"), Date.Now.AddMinutes(-1), "Laterne"))
+        Directory.Delete(root, True)
+    End Sub
+
+    ' Jobs 31, 32 and 34 with three notes of three customers: the second one clicked is the current note of
+    ' the window, and the preview, the print and the PDF are that note with its own customer and lines.
+    <Fact>
+    Public Sub Job31_32_34_TheClickedNoteOfSeveralIsPrinted()
+        Dim root As String = Path.Combine(Path.GetTempPath(), "BollePdf" & Date.Now.Ticks)
+        Db.Exec("INSERT INTO Control (VarName, VarValue) VALUES (N'StrPdfRootDirectory', @p0)", root)
+        Db.Exec("INSERT INTO Clienti (RagioneSoc, Localita, Lingua, Listino, Status) VALUES (N'Figuren Tirol', N'Innsbruck', N'Deu', N'BASE', 0)")
+        Note(1, "PRECOMM", Date.Today.AddDays(-2), "KR100,10,NA,2,25")
+        Note(2, "PRECOMM", Date.Today.AddDays(-1), "LA01,-,-,3,40", "KR100,12,NA,1,30")
+        Note(4, "PRECOMM", Date.Today, "KR100,12,NA,5,30")
+        Dim p As Bolle.BolleStampa = OpenPrintWindow()
+        Ui.Run(Sub()   ' a click on the row header of the second note
+                   Dim a As New MouseEventArgs(MouseButtons.Left, 1, p.DataGridBolle.RowHeaderWidth \ 2, p.DataGridBolle.GetCellBounds(1, 0).Y + 3, 0)
+                   For Each m As String In {"OnMouseDown", "OnMouseUp"}
+                       GetType(DataGrid).GetMethod(m, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(p.DataGridBolle, {a})
+                   Next
+                   p.butPreview.PerformClick()
+               End Sub)
+        Dim pv As PrintPreviewDialog = Ui.Run(Function() Application.OpenForms.OfType(Of PrintPreviewDialog)().First())
+        Assert.True(Ui.WaitFor(Function() GetType(PrintPreviewControl).GetField("page_infos", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(pv.PrintPreviewControl) IsNot Nothing))
+        Ui.Run(Sub() pv.Close())
+        Assert.Equal("2:LA01,KR100", Ui.Run(Function() p.DataGridBolle.Item(p.DataGridBolle.CurrentRowIndex, 0) & ":" & String.Join(",", p.DataViewBolleDetail.Cast(Of DataRowView)().Select(Function(r) r("ModID")))))
+        PrintOk()
+        Dim since As Date = Date.Now
+        Ui.Run(Sub() p.butStampa.PerformClick())
+        Dim second As String = "Krippenhaus Bayern(.|\n)*Nr.: 2\s(.|\n)*LA01 +Laterne +3 +40[.,]00 +120[.,]00\s+KR100/12/NA +Hirte +12 cm +natur +1 +30[.,]00 +30[.,]00\s+Summe +150[.,]00"
+        Assert.Matches(second, PdfText(PdfFolder, since, "Krippenhaus"))
+        Ui.Run(Sub() p.butPDF.PerformClick())
+        Assert.Matches(second, PdfText(Path.Combine(root, "PDF_Aftraege"), since, "Krippenhaus"))
         Directory.Delete(root, True)
     End Sub
 

@@ -215,10 +215,6 @@ Partial Class BolleStampa
                                                                                         txbSpedProv, ComboSpedNaz, txbSpedTel, txbSpedEmail}
             Bind(c, "Text", c.Name.Replace("txb", "").Replace("Combo", ""))
         Next
-        ' Under Mono a list manager stays before the first row when rows come to its empty list (.NET
-        ' moves it to the first one); PrintDirect reads the current note of the window it never shows.
-        Dim cmBolle As BindingManagerBase = Me.BindingContext(DataViewBolle)
-        AddHandler DsBolle1.Bolle.RowChanged, Sub(s, e) If cmBolle.Position = -1 AndAlso cmBolle.Count > 0 Then cmBolle.Position = 0
 
         '--- what is printed: transport documents, other documents ---------------------------------------
         Me.GroupTraspDoc = New GroupBox()

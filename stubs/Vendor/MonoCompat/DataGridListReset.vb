@@ -21,6 +21,7 @@ Namespace MonoCompat
         Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
         Private ReadOnly ItemChanged As MethodInfo = GetType(DataGrid).GetMethod("OnListManagerItemChanged", Flags)
         Private ReadOnly RowsField As FieldInfo = GetType(DataGrid).GetField("rows", Flags)
+        Private ReadOnly CurrentCellField As FieldInfo = GetType(DataGrid).GetField("current_cell", Flags)
         Private ReadOnly RowsCount As PropertyInfo = GetType(DataGrid).GetProperty("RowsCount", Flags)
         Private ReadOnly ShowEditRow As PropertyInfo = GetType(DataGrid).GetProperty("ShowEditRow", Flags)
         Private ReadOnly ViewListeners As FieldInfo = GetType(DataView).GetField("_onListChanged", Flags)
@@ -50,7 +51,7 @@ Namespace MonoCompat
 
         ''' <summary>Watches every DataGrid of the form (also when its DataSource changes later).</summary>
         Public Sub Attach(ByVal parent As Control)
-            If ItemChanged Is Nothing OrElse RowsField Is Nothing OrElse RowsCount Is Nothing OrElse ShowEditRow Is Nothing OrElse ViewListeners Is Nothing Then Return
+            If ItemChanged Is Nothing OrElse RowsField Is Nothing OrElse CurrentCellField Is Nothing OrElse RowsCount Is Nothing OrElse ShowEditRow Is Nothing OrElse ViewListeners Is Nothing Then Return
             For Each c As Control In parent.Controls
                 If TypeOf c Is DataGrid Then
                     Dim grid As DataGrid = CType(c, DataGrid)
@@ -69,6 +70,9 @@ Namespace MonoCompat
                         Sub(sender As Object, e As ListChangedEventArgs)
                             Resync(grid, watched)
                             If e.ListChangedType = ListChangedType.Reset AndAlso watched.Position = -1 AndAlso watched.Count > 0 Then watched.Position = 0
+                            ' The list's last row deleted, Mono's grid keeps its current row past its rows (and fails on it when next
+                            ' entered); .NET's follows the list to its new last row.
+                            If e.ListChangedType = ListChangedType.ItemDeleted AndAlso grid.CurrentRowIndex >= CType(RowsField.GetValue(grid), Array).Length Then CurrentCellField.SetValue(grid, New DataGridCell(Math.Max(watched.Position, 0), grid.CurrentCell.ColumnNumber))
                             ' Each binding alone: the manager's PushData would also raise PositionChanged.
                             If e.ListChangedType = ListChangedType.ItemChanged AndAlso e.NewIndex = watched.Position Then
                                 For Each b As Binding In watched.Bindings
