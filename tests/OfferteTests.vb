@@ -971,4 +971,50 @@ Public Class OfferteTests
 
 #End Region
 
+#Region " The cursor rules of the line grid "
+
+    ' The text typed into the grid, then Tab, as the message loop hands them to the focused control (the
+    ' cell's editor): the characters, the Tab key and its character, which goes to the editor the key left.
+    Private Shared Sub TypeTab(g As DataGrid, text As String)
+        Dim wndProc As MethodInfo = GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Dim c As Control = If(g.Controls.OfType(Of DataGridTextBox)().FirstOrDefault(Function(x) x.Visible), g)
+        Dim keys As List(Of Message) = text.Select(Function(ch) Message.Create(c.Handle, &H102, New IntPtr(AscW(ch)), IntPtr.Zero)).ToList()
+        keys.Add(Message.Create(c.Handle, &H100, New IntPtr(Windows.Forms.Keys.Tab), IntPtr.Zero))
+        keys.Add(Message.Create(c.Handle, &H102, New IntPtr(9), IntPtr.Zero))
+        For Each m As Message In keys
+            If Not c.PreProcessMessage(m) Then wndProc.Invoke(c, {m})
+        Next
+    End Sub
+
+    ' Two lines typed, one with size and colour, one without: Tab from the quantity (column 6) of each
+    ' passes over the stock light (7) to the price (8); the new line, which has no code yet, sends the
+    ' cursor put on its description back to the code (0).
+    <Fact>
+    Public Sub CursorPassesStockLightAndGoesBackToTheCode()
+        SetCfg("SimoartLayout1", "woodcarvings")
+        Dim f As OfferteForm = Open()
+        NewOffer(f, "Holzkunst Meier")
+        Dim g As DataGrid = f.DataGridOfferteDetail
+        Dim cells As String = Ui.Run(Function()
+                                         g.Focus()
+                                         Dim s As String = ""
+                                         Dim lines() As String = {"KR100 10 NA", "LA01"}
+                                         For row As Integer = 0 To 1
+                                             g.CurrentCell = New DataGridCell(row, 0)
+                                             For Each cell As String In lines(row).Split(" "c).Concat({"", "", "", "3"})
+                                                 TypeTab(g, cell)
+                                             Next
+                                             s &= g.CurrentCell.RowNumber & "," & g.CurrentCell.ColumnNumber & " "
+                                         Next
+                                         g.CurrentCell = New DataGridCell(2, 3)
+                                         Return s & g.CurrentCell.RowNumber & "," & g.CurrentCell.ColumnNumber
+                                     End Function)
+        Assert.Equal("0,8 1,8 2,0", cells)
+        ' The two lines typed (the new line's code cell gets the code last typed, from Mono's Tab character
+        ' in its editor: not a rule of the cursor).
+        Assert.Equal({"KR100 10 NA 3 25 0 75", "LA01 - - 3 40 0 120"}, Lines(f).Take(2))
+    End Sub
+
+#End Region
+
 End Class

@@ -989,4 +989,49 @@ Public Class OrdiniTests
         Assert.Equal("LA01,-,-,1,40,40", Lines())
     End Sub
 
+#Region " The cursor rules of the line grid "
+
+    ' A key pressed in the grid as the message loop hands it to the focused control: the key, then its character.
+    Private Shared Sub Press(g As DataGrid, k As Keys, ch As Char)
+        Dim c As Control = If(g.Controls.Cast(Of Control)().FirstOrDefault(Function(x) x.Focused), If(g.Controls.OfType(Of DataGridTextBox)().FirstOrDefault(Function(x) x.Visible), g))
+        For Each m As Message In {Message.Create(c.Handle, &H100, New IntPtr(k), IntPtr.Zero), Message.Create(c.Handle, &H102, New IntPtr(AscW(ch)), IntPtr.Zero)}
+            If (m.Msg = &H100 OrElse ch <> ChrW(0)) AndAlso Not c.PreProcessMessage(m) Then GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {m})
+        Next
+    End Sub
+
+    ' A line typed with size and colour, then the codes of two articles without them, each on its line:
+    ' Tab passes over their "-" size and colour cells (1, 2) to the description (3).
+    <Fact>
+    Public Sub CursorPassesTheDashCellsOfArticlesWithoutSizeAndColour()
+        Catalogue()
+        Db.Exec("INSERT INTO Modelli (ID, Tipo, Gruppo, DescDeu) VALUES (N'LA02', N'120 articolo prop no mis-col', N'LATERNE', N'Laterne groß')")
+        Db.Exec("INSERT INTO ArtDetail (ModID, MisID, ColID, MisCm, CodControl) VALUES (N'LA02', N'-', N'-', N'', @p0)", ArtSolo)
+        Db.Exec("INSERT INTO Prezzi (TabID, ModID, MisID, ColID, Prezzo) VALUES (N'BASE', N'LA02', N'-', N'-', 55)")
+        Messages()
+        Open()
+        PickCustomer("Holzwerk Alpin")
+        Ui.Run(Sub() F.MenuNewOrdine.PerformClick())
+        Dim g As DataGrid = F.DataGridOrdiniDetail
+        Dim cells As String = Ui.Run(Function()
+                                         g.Focus()
+                                         Dim s As String = ""
+                                         Dim lines() As String = {"KR100 10 NA", "LA01", "LA02"}
+                                         For row As Integer = 0 To 2
+                                             g.CurrentCell = New DataGridCell(row, 0)
+                                             For Each cell As String In lines(row).Split(" "c)
+                                                 For Each ch As Char In cell
+                                                     Press(g, CType(AscW(ch), Keys), ch)
+                                                 Next
+                                                 Press(g, Keys.Tab, ControlChars.Tab)
+                                             Next
+                                             s &= g.CurrentCell.RowNumber & "," & g.CurrentCell.ColumnNumber & " "
+                                         Next
+                                         Return s
+                                     End Function)
+        Assert.Equal("0,3 1,3 2,3 ", cells)
+        Assert.Equal("KR100/10/NA LA01/-/- LA02/-/-", Ui.Run(Function() String.Join(" ", F.DataViewOrdiniDetail.Cast(Of DataRowView)().Select(Function(r) r("ModID") & "/" & r("MisID") & "/" & r("ColID")))))
+    End Sub
+
+#End Region
+
 End Class

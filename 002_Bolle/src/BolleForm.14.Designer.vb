@@ -503,6 +503,7 @@ Partial Class BolleForm
         CType(Me.DataGridBolle, ISupportInitialize).EndInit()
         CType(Me.DataGridBolleDetail, ISupportInitialize).EndInit()
         MonoCompat.DataGridListReset.Attach(Me)
+        MonoCompat.DataGridCellMove.Attach(Me)
         Me.ResumeLayout(False)
         Me.PerformLayout()
     End Sub

@@ -2533,6 +2533,7 @@ Partial Class FattureForm
         Me.ResumeLayout(false)
         Me.PerformLayout
         MonoCompat.DataGridListReset.Attach(Me)
+        MonoCompat.DataGridCellMove.Attach(Me)
 
 End Sub
 

@@ -1271,6 +1271,7 @@ Partial Class OfferteForm
         Me.ContextOfferte.PerformLayout()
         Me.ResumeLayout(False)
         Me.PerformLayout()
+        MonoCompat.DataGridCellMove.Attach(Me)
 
     End Sub
 

@@ -11,6 +11,7 @@ Partial Class OrdFornitoriForm
         ciEnUs = New System.Globalization.CultureInfo("en-US")
         InitializeComponent()
         MonoCompat.DataGridListReset.Attach(Me)
+        MonoCompat.DataGridCellMove.Attach(Me)
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode()>

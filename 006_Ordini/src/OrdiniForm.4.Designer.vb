@@ -510,6 +510,7 @@ Partial Class OrdiniForm
         Me.ResumeLayout(False)
         Me.PerformLayout()
         MonoCompat.DataGridListReset.Attach(Me)
+        MonoCompat.DataGridCellMove.Attach(Me)
     End Sub
 
 End Class
