@@ -1058,9 +1058,8 @@ Public Class OfferteTests
                                          Return s & g.CurrentCell.RowNumber & "," & g.CurrentCell.ColumnNumber
                                      End Function)
         Assert.Equal("0,8 1,8 2,0", cells)
-        ' The two lines typed (the new line's code cell gets the code last typed, from Mono's Tab character
-        ' in its editor: not a rule of the cursor).
-        Assert.Equal({"KR100 10 NA 3 25 0 75", "LA01 - - 3 40 0 120"}, Lines(f).Take(2))
+        ' The two lines typed, and no code in the new line (Mono's Tab character in the editor it left).
+        Assert.Equal({"KR100 10 NA 3 25 0 75", "LA01 - - 3 40 0 120"}, Lines(f))
     End Sub
 
 #End Region

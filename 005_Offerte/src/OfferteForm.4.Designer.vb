@@ -1271,6 +1271,7 @@ Partial Class OfferteForm
         Me.ContextOfferte.PerformLayout()
         Me.ResumeLayout(False)
         Me.PerformLayout()
+        MonoCompat.DataGridListReset.Attach(Me)
         MonoCompat.DataGridCellMove.Attach(Me)
 
     End Sub
