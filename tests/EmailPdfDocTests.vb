@@ -272,6 +272,37 @@ Public Class EmailPdfDocTests
         Assert.Equal("Spettabile {Firma}, offerta.", Db.Query("SELECT TextIta FROM EmailText WHERE CauPartiID = N'OFF'").Rows(0)(0))
     End Sub
 
+    ' Job 3: templates for offers and delivery notes added in the grid's new line, entered from code at a
+    ' text column (type picked by its caption, texts typed in the editor), are stored with the type's ID;
+    ' offers to the German and the Italian customer then get the new text in their language.
+    <Fact>
+    Public Sub AddsTemplatesForOtherDocumentTypesInTheGrid()
+        Db.Exec("DELETE FROM EmailText WHERE CauPartiID = N'OFF'")
+        Dim t As EmailTextForm = Templates()
+        Run(Sub()
+                Dim g As DataGridView = t.DataGridVEmailText
+                For Each x In {("Angebot", "Unser Angebot an {Firma}.", "Offerta per {Firma}."), ("Lieferschein", "Lieferschein an {Firma}.", "DDT per {Firma}.")}
+                    g.CurrentCell = g(1, g.NewRowIndex)
+                    Assert.True(t.txbCurrentText.Enabled)
+                    t.txbCurrentText.Text = x.Item2
+                    g.CurrentCell = g(0, g.CurrentCell.RowIndex)
+                    g.BeginEdit(True)
+                    Dim cb As ComboBox = CType(g.EditingControl, ComboBox)
+                    cb.SelectedIndex = cb.FindStringExact(x.Item1)
+                    g.NotifyCurrentCellDirty(True)
+                    g.CurrentCell = g(2, g.CurrentCell.RowIndex)
+                    t.txbCurrentText.Text = x.Item3
+                Next
+                t.ToolStripButSalva.PerformClick()
+            End Sub)
+        Assert.Equal({"FAT", "OFF", "PRETRASP"}, Db.Query("SELECT CauPartiID FROM EmailText ORDER BY ID").Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))))
+        For Each c In {(1, "info@huber.de", "Unser Angebot an Firma Huber GmbH."), (2, "rossi@rossi.it", "Offerta per Rossi Srl.")}
+            Dim f As EmailTextForm = Doc("OFF", "Clienti", c.Item1, MakePdf("PDF_Angebote", "Angebot_2026-3-5_#7_KN" & c.Item1 & ".pdf"))
+            ShowDialog(f, Sub() f.butSelectOk.PerformClick())
+            Assert.Contains(c.Item3, Mails(1, "Subject: OFF 7 " & Tag, "To: " & c.Item2).Single())
+        Next
+    End Sub
+
     ' Job 4: with no templates at all, an offer to the Italian customer gets the standard text in five
     ' languages; the Italian one is ready to send, and the row is saved.
     <Fact>
@@ -356,13 +387,13 @@ Public Class EmailPdfDocTests
         Assert.Single(Mails(1, "To: " & own))
     End Sub
 
-    ' Job 8: a signature image chosen for operator MROSSI of shop sign "Nord" is stored as PNG, switches
-    ' the HTML body on when the operator is chosen again, and is deleted with the right mouse button.
+    ' Job 8: on a fresh set-up (no Email folder under the picture path) a signature image chosen for
+    ' operator MROSSI of shop sign "Nord" is stored as PNG, switches the HTML body on when the operator
+    ' is chosen again, goes inline into the next mail when chosen there, and is deleted with the right mouse button.
     <Fact>
     Public Sub ManagesTheSignatureImageOfEachOperatorAndShopSign()
         SetCfg("EnableInsegnaLayout" & New Config.Config().GetDittaKeyNbr(), "1")
         SetCfg("PicturePath", Dir)
-        Directory.CreateDirectory(Path.Combine(Dir, "Email"))
         Ctl.CtlUpdate("StrInsegnaLayoutCombinaz", "Nord;classic;|Sud;modern;")
         Dim source As String = Path.Combine(Dir, "firma.png")
         Using b As New Drawing.Bitmap(40, 20)
@@ -371,7 +402,6 @@ Public Class EmailPdfDocTests
         Dim stored As String = Path.Combine(Dir, "Email", "SignatureImage_Nord_MROSSI.png")
         Dim t As EmailTextForm = Templates()
         AnswerFileDialog(source)
-        Ui.Answers.Enqueue(DialogResult.Yes)
         Run(Sub()
                 t.TabControl1.SelectedIndex = 2
                 t.ComboInsegnaLayoutSignature.SelectedIndex = t.ComboInsegnaLayoutSignature.FindStringExact("Nord")
@@ -384,8 +414,18 @@ Public Class EmailPdfDocTests
                 Assert.False(t.CheckSigantureImage.Checked)
                 t.ComboOperatore.SelectedIndex = t.ComboOperatore.FindStringExact("MROSSI")
                 Assert.True(t.CheckSigantureImage.Checked)
-                Raise(t.PibSignatureImage, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
             End Sub)
+        Dim f As EmailTextForm = Doc("FAT", "Clienti", 1, MakePdf("PDF_Rechnungen", "Rechnung_2026-3-5_#7_KN1.pdf"))
+        ShowDialog(f, Sub()
+                          f.ComboInsegnaLayoutSignature.SelectedIndex = f.ComboInsegnaLayoutSignature.FindStringExact("Nord")
+                          f.ComboOperatore.SelectedIndex = f.ComboOperatore.FindStringExact("MROSSI")
+                          f.butSelectOk.PerformClick()
+                      End Sub)
+        Dim mail As String = Mails(1, "Subject: FAT 7 " & Tag).Single()
+        Assert.Contains("<img src=""cid:signature"">", mail)
+        Assert.Contains("content-disposition: inline; filename=SignatureImage_Nord_MROSSI.png", mail)
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        Run(Sub() Raise(t.PibSignatureImage, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)))
         Assert.Contains("wurde erfolgreich gespeichert", Messages())
         Assert.Contains("wiklich gelöscht werden?", Messages())
         Assert.False(File.Exists(stored))

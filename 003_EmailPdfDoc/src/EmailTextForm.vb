@@ -127,6 +127,8 @@ Public Class EmailTextForm
         ' Shows the document type caption in the current language, overriding the designer's
         ' CauIta.
         CauPartiComboBoxColumn.DisplayMember = "Cau" & VarCulture
+        MonoCompat.LookupComboBoxCell.Use(CauPartiComboBoxColumn)
+        MonoCompat.DataGridViewNewRow.Attach(DataGridVEmailText)
         PanelReportFattAllegati.Visible = False
         ' Order matters: LoadInsegnaLayout sets CurrInsegna before LoadData reads the account
         ' keys, and it runs before ReadConfiguration so CompanyEmailPort is still Nothing when
@@ -551,7 +553,7 @@ Public Class EmailTextForm
             If DataGridVEmailText.CurrentCell.ColumnIndex >= Me.STARTTEXTFIELD And DataGridVEmailText.CurrentCell.ColumnIndex <= Me.ENDTEXTFIELD Then
                 txbCurrentText.Enabled = True
                 If Not DataGridVEmailText.CurrentCell Is DBNull.Value Then
-                    txbCurrentText.Text = DataGridVEmailText.CurrentCell.Value.ToString
+                    txbCurrentText.Text = Convert.ToString(DataGridVEmailText.CurrentCell.Value)
                 End If
             Else
                 txbCurrentText.Enabled = False
@@ -1286,6 +1288,7 @@ Public Class EmailTextForm
             Try
                 ' Always stored as PNG under the operator and Insegna path, whatever the
                 ' source format.
+                IO.Directory.CreateDirectory(PicturePath)
                 strImage.Save(SignatureImageFilePath, Imaging.ImageFormat.Png)
                 infoDialog(0) += "Das Signatur Bild '" & SignatureImageFilePath & "' wurde erfolgreich gespeichert."
                 MessageBox.Show(infoDialog(0), infoDialog(1), MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -25,13 +25,13 @@ Partial Public Class PackageListForm
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
         ' Add any initialization after the InitializeComponent() call.
-        LookupComboBoxCell.Use(CliIDDataGridViewTextBoxColumn1)
-        LookupComboBoxCell.Use(FatturaIDPackListTextBoxColumn)
-        LookupComboBoxCell.Use(BollaIDPackListTextBoxColumn)
-        LookupComboBoxCell.Use(VettoreIDDataGridViewTextBoxColumn)
-        LookupComboBoxCell.Use(PackListIDDataGridViewTextBoxColumn)
-        LookupComboBoxCell.Use(VettoreIDDataGridViewTextBoxColumn2)
-        LookupComboBoxCell.Use(PackListIDDataGridViewTextBoxColumn1)
+        MonoCompat.LookupComboBoxCell.Use(CliIDDataGridViewTextBoxColumn1)
+        MonoCompat.LookupComboBoxCell.Use(FatturaIDPackListTextBoxColumn)
+        MonoCompat.LookupComboBoxCell.Use(BollaIDPackListTextBoxColumn)
+        MonoCompat.LookupComboBoxCell.Use(VettoreIDDataGridViewTextBoxColumn)
+        MonoCompat.LookupComboBoxCell.Use(PackListIDDataGridViewTextBoxColumn)
+        MonoCompat.LookupComboBoxCell.Use(VettoreIDDataGridViewTextBoxColumn2)
+        MonoCompat.LookupComboBoxCell.Use(PackListIDDataGridViewTextBoxColumn1)
     End Sub
 
     Private Sub CfgCulture()

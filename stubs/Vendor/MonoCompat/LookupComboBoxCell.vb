@@ -1,14 +1,18 @@
-' Stands in, under Mono only, for the lookup that Mono's DataGridViewComboBoxCell lacks: it shows and
-' parses the raw cell value and ignores DisplayMember/ValueMember, so a combo column showed IDs and a
-' picked invoice number was stored as the invoice ID. This cell shows the DisplayMember of the item whose
-' ValueMember equals the value, and stores the ValueMember of the item whose DisplayMember was picked.
+' Mono workaround for the combo-box columns of the parts' grids (not a vendor library): it stands in,
+' under Mono only, for the lookup that Mono's DataGridViewComboBoxCell lacks: it shows and parses the
+' raw cell value and ignores DisplayMember/ValueMember, so a combo column showed IDs and a picked caption
+' (an invoice number, a document type) was stored in place of its ID. This cell shows the DisplayMember
+' of the item whose ValueMember equals the value, and stores the ValueMember of the item whose
+' DisplayMember was picked.
 Imports System.ComponentModel
 
-Friend Class LookupComboBoxCell
+Namespace MonoCompat
+
+Public Class LookupComboBoxCell
     Inherits DataGridViewComboBoxCell
 
     ' Gives the column this cell as its template (on Mono only; .NET's own cell looks the items up).
-    Friend Shared Sub Use(ByVal col As DataGridViewComboBoxColumn)
+    Public Shared Sub Use(ByVal col As DataGridViewComboBoxColumn)
         If Type.GetType("Mono.Runtime") Is Nothing Then Return
         Dim old As DataGridViewComboBoxCell = CType(col.CellTemplate, DataGridViewComboBoxCell)
         Dim cell As New LookupComboBoxCell With {.DataSource = old.DataSource, .DisplayMember = old.DisplayMember,
@@ -42,3 +46,5 @@ Friend Class LookupComboBoxCell
         Return MyBase.ParseFormattedValue(formattedValue, cellStyle, formattedValueTypeConverter, valueTypeConverter)
     End Function
 End Class
+
+End Namespace

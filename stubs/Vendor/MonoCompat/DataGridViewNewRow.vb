@@ -1,0 +1,42 @@
+' Mono workaround for the new-row line of the parts' bound DataGridViews (not a vendor library). Entered,
+' the line is removed by Mono's grid, which starts a new item of its list (AddNew) as its last row with no
+' new line under it: a current cell still in the removed line (the last item was current, or none) moves
+' back and starts a second item, an edit ended in the started row (the last one) starts another, and the
+' item once ended shows twice. Attach moves the current cell out of the line first, then ends the started
+' item at once and rebuilds the rows from the list with a new line under them, the new row current. Under
+' .NET the grid has no such members and nothing is done.
+Imports System.Reflection
+
+Namespace MonoCompat
+
+    Public Module DataGridViewNewRow
+
+        Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+        Private ReadOnly NewRowEditing As FieldInfo = GetType(DataGridView).GetField("new_row_editing", Flags)
+        Private ReadOnly ResetRows As MethodInfo = GetType(DataGridView).GetMethod("ResetRows", Flags)
+
+        Public Sub Attach(ByVal grid As DataGridView)
+            If NewRowEditing Is Nothing OrElse ResetRows Is Nothing Then Return
+            Dim col As Integer
+            AddHandler grid.RowEnter,
+                Sub(sender As Object, e As DataGridViewCellEventArgs)
+                    Dim cm As BindingManagerBase = grid.BindingContext(grid.DataSource, grid.DataMember)
+                    If e.RowIndex <> cm.Count Then Return
+                    col = e.ColumnIndex
+                    If cm.Position = cm.Count - 1 Then grid.CurrentCell = If(cm.Count > 0, grid(col, cm.Count - 1), Nothing)
+                End Sub
+            AddHandler grid.UserAddedRow,
+                Sub(sender As Object, e As DataGridViewRowEventArgs)
+                    Dim cm As BindingManagerBase = grid.BindingContext(grid.DataSource, grid.DataMember)
+                    cm.EndCurrentEdit()
+                    NewRowEditing.SetValue(grid, False)
+                    grid.AllowUserToAddRows = False
+                    ResetRows.Invoke(grid, Nothing)
+                    grid.AllowUserToAddRows = True
+                    grid.CurrentCell = grid(col, cm.Position)
+                End Sub
+        End Sub
+
+    End Module
+
+End Namespace
