@@ -293,6 +293,10 @@ Public Class EmailPdfDocTests
                     g.CurrentCell = g(2, g.CurrentCell.RowIndex)
                     t.txbCurrentText.Text = x.Item3
                 Next
+                ' The new line entered and left untouched adds no template.
+                g.CurrentCell = g(1, g.NewRowIndex)
+                g.CurrentCell = g(1, 0)
+                Application.DoEvents()
                 t.ToolStripButSalva.PerformClick()
             End Sub)
         Assert.Equal({"FAT", "OFF", "PRETRASP"}, Db.Query("SELECT CauPartiID FROM EmailText ORDER BY ID").Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))))

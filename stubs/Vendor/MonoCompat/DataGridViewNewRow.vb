@@ -3,7 +3,8 @@
 ' new line under it: a current cell still in the removed line (the last item was current, or none) moves
 ' back and starts a second item, an edit ended in the started row (the last one) starts another, and the
 ' item once ended shows twice. Attach moves the current cell out of the line first, then ends the started
-' item at once and rebuilds the rows from the list with a new line under them, the new row current. Under
+' item at once and rebuilds the rows from the list with a new line under them, the new row current; the
+' item is dropped again when its row is left untouched. Under
 ' .NET the grid has no such members and nothing is done.
 Imports System.Reflection
 
@@ -18,6 +19,21 @@ Namespace MonoCompat
         Public Sub Attach(ByVal grid As DataGridView)
             If NewRowEditing Is Nothing OrElse ResetRows Is Nothing Then Return
             Dim col As Integer
+            Dim started As DataRowView = Nothing
+            Dim values As Object() = Nothing
+            ' A started item left untouched is dropped again, as .NET cancels its new row.
+            AddHandler grid.RowLeave,
+                Sub(sender As Object, e As DataGridViewCellEventArgs)
+                    Dim item As DataRowView = started
+                    If item Is Nothing OrElse e.RowIndex >= grid.Rows.Count OrElse grid.Rows(e.RowIndex).DataBoundItem IsNot item Then Return
+                    ' Mono also leaves the row for another cell of it: what is current once the move is done counts.
+                    grid.BeginInvoke(New MethodInvoker(
+                        Sub()
+                            If started IsNot item OrElse (grid.CurrentRow IsNot Nothing AndAlso grid.CurrentRow.DataBoundItem Is item) Then Return
+                            started = Nothing
+                            If item.Row.RowState = DataRowState.Added AndAlso item.Row.ItemArray.SequenceEqual(values) Then item.Delete()
+                        End Sub))
+                End Sub
             AddHandler grid.RowEnter,
                 Sub(sender As Object, e As DataGridViewCellEventArgs)
                     Dim cm As BindingManagerBase = grid.BindingContext(grid.DataSource, grid.DataMember)
@@ -29,6 +45,8 @@ Namespace MonoCompat
                 Sub(sender As Object, e As DataGridViewRowEventArgs)
                     Dim cm As BindingManagerBase = grid.BindingContext(grid.DataSource, grid.DataMember)
                     cm.EndCurrentEdit()
+                    started = TryCast(cm.Current, DataRowView)
+                    If started IsNot Nothing Then values = started.Row.ItemArray
                     NewRowEditing.SetValue(grid, False)
                     grid.AllowUserToAddRows = False
                     ResetRows.Invoke(grid, Nothing)
