@@ -253,6 +253,31 @@ Public Class PackageListFormTests
         Assert.True(Ui.Run(Function() F.ToolStripButSalva.Enabled))
     End Sub
 
+    ' Job 5: two parcels added by hand one after the other in the new line (invoice picked, then its
+    ' weight typed), each kept once, none more.
+    <Fact>
+    Public Sub Job05_AddsTwoParcelsByHandThroughTheNewLine()
+        Open()
+        BuildAll()
+        SelectList("Bartolini")
+        Ui.Run(Sub() F.butPackListEnableAdding.PerformClick())
+        For Each nr As String In {"102", "101"}
+            Ui.Run(Sub()
+                       Dim g As DataGridView = F.DataGridVPackList
+                       g.CurrentCell = g.Rows(g.NewRowIndex).Cells(F.FatturaIDPackListTextBoxColumn.Index)
+                       g.BeginEdit(True)
+                       Dim cb As ComboBox = CType(g.EditingControl, ComboBox)
+                       cb.SelectedIndex = cb.FindStringExact(nr)
+                       g.NotifyCurrentCellDirty(True)
+                       g.EndEdit()
+                   End Sub)
+            TypeCell(Ui.Run(Function() F.DataGridVPackList.CurrentCell.RowIndex), F.PesoDataGridViewTextBoxColumn1, "7")
+        Next
+        Assert.Equal("1,1,12, | 1,1,, | 2,2,4, | 2,2,7, | 1,1,7,", Shown())
+        Assert.Equal(6, Ui.Run(Function() F.DataGridVPackList.Rows.Count))  ' five parcels and the new line
+        Assert.Equal("", Messages())
+    End Sub
+
     ' Job 6: the pick-up date set on every parcel of the chosen list (marked collected), then cleared.
     <Fact>
     Public Sub Job06_SetsAndClearsThePickUpDateOfTheList()

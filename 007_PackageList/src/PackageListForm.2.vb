@@ -32,6 +32,7 @@ Partial Public Class PackageListForm
         MonoCompat.LookupComboBoxCell.Use(PackListIDDataGridViewTextBoxColumn)
         MonoCompat.LookupComboBoxCell.Use(VettoreIDDataGridViewTextBoxColumn2)
         MonoCompat.LookupComboBoxCell.Use(PackListIDDataGridViewTextBoxColumn1)
+        MonoCompat.DataGridViewNewRow.Attach(DataGridVPackList)
     End Sub
 
     Private Sub CfgCulture()

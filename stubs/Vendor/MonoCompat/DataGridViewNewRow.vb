@@ -4,8 +4,9 @@
 ' back and starts a second item, an edit ended in the started row (the last one) starts another, and the
 ' item once ended shows twice. Attach moves the current cell out of the line first, then ends the started
 ' item at once and rebuilds the rows from the list with a new line under them, the new row current; the
-' item is dropped again when its row is left untouched. Under
-' .NET the grid has no such members and nothing is done.
+' item is dropped again when its row is left untouched. An item that its list does not take empty (a
+' column that allows no null, as a parcel's customer) is ended and the rows rebuilt once an edit in it has
+' ended, the current cell kept. Under .NET the grid has no such members and nothing is done.
 Imports System.Reflection
 
 Namespace MonoCompat
@@ -41,18 +42,30 @@ Namespace MonoCompat
                     col = e.ColumnIndex
                     If cm.Position = cm.Count - 1 Then grid.CurrentCell = If(cm.Count > 0, grid(col, cm.Count - 1), Nothing)
                 End Sub
-            AddHandler grid.UserAddedRow,
-                Sub(sender As Object, e As DataGridViewRowEventArgs)
+            Dim pending As Boolean
+            Dim endItem As Action =
+                Sub()
                     Dim cm As BindingManagerBase = grid.BindingContext(grid.DataSource, grid.DataMember)
-                    cm.EndCurrentEdit()
-                    started = TryCast(cm.Current, DataRowView)
-                    If started IsNot Nothing Then values = started.Row.ItemArray
+                    Try
+                        cm.EndCurrentEdit()
+                    Catch ex As DataException
+                        pending = True
+                        Return
+                    End Try
+                    Dim x As Integer = If(pending, grid.CurrentCellAddress.X, col)
+                    If Not pending Then
+                        started = TryCast(cm.Current, DataRowView)
+                        If started IsNot Nothing Then values = started.Row.ItemArray
+                    End If
+                    pending = False
                     NewRowEditing.SetValue(grid, False)
                     grid.AllowUserToAddRows = False
                     ResetRows.Invoke(grid, Nothing)
                     grid.AllowUserToAddRows = True
-                    grid.CurrentCell = grid(col, cm.Position)
+                    grid.CurrentCell = grid(x, cm.Position)
                 End Sub
+            AddHandler grid.UserAddedRow, Sub(sender As Object, e As DataGridViewRowEventArgs) endItem()
+            AddHandler grid.CellEndEdit, Sub(sender As Object, e As DataGridViewCellEventArgs) If pending Then grid.BeginInvoke(New MethodInvoker(Sub() If pending Then endItem()))
         End Sub
 
     End Module
