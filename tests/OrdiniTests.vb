@@ -222,12 +222,17 @@ Public Class OrdiniTests
 
     ' Job 3: articles picked from the picture catalogue of a group become lines; an article with sizes
     ' is refused in the "universal" layout.
-    <Fact>
-    Public Sub Job03_PicksArticlesFromTheCatalogue()
-        Catalogue()
+    ' A second lantern, without size and colour, in the catalogue.
+    Private Sub BigLantern()
         Db.Exec("INSERT INTO Modelli (ID, Tipo, Gruppo, DescDeu) VALUES (N'LA02', N'120 articolo prop no mis-col', N'LATERNE', N'Laterne groß')")
         Db.Exec("INSERT INTO ArtDetail (ModID, MisID, ColID, MisCm, CodControl) VALUES (N'LA02', N'-', N'-', N'', @p0)", ArtSolo)
         Db.Exec("INSERT INTO Prezzi (TabID, ModID, MisID, ColID, Prezzo) VALUES (N'BASE', N'LA02', N'-', N'-', 55)")
+    End Sub
+
+    <Fact>
+    Public Sub Job03_PicksArticlesFromTheCatalogue()
+        Catalogue()
+        BigLantern()
         Messages()
         Open()
         PickCustomer("Holzwerk Alpin")
@@ -1004,9 +1009,7 @@ Public Class OrdiniTests
     <Fact>
     Public Sub CursorPassesTheDashCellsOfArticlesWithoutSizeAndColour()
         Catalogue()
-        Db.Exec("INSERT INTO Modelli (ID, Tipo, Gruppo, DescDeu) VALUES (N'LA02', N'120 articolo prop no mis-col', N'LATERNE', N'Laterne groß')")
-        Db.Exec("INSERT INTO ArtDetail (ModID, MisID, ColID, MisCm, CodControl) VALUES (N'LA02', N'-', N'-', N'', @p0)", ArtSolo)
-        Db.Exec("INSERT INTO Prezzi (TabID, ModID, MisID, ColID, Prezzo) VALUES (N'BASE', N'LA02', N'-', N'-', 55)")
+        BigLantern()
         Messages()
         Open()
         PickCustomer("Holzwerk Alpin")
