@@ -148,21 +148,18 @@ Public Class EmailPdfDocTests
 
     ''' <summary>
     ''' Answers the next file dialog as a user does: types the file's folder and clicks "Open" (the dialog
-    ''' changes to it), then types the file and clicks "Open". Mono's dialog starts in the folder it
-    ''' remembers when the one asked for (~/Pictures) does not exist, and refuses a file while its
-    ''' current folder does not exist (~/Desktop, or a test folder deleted since).
+    ''' changes to it and lists it), then, at the next look, types the file and clicks "Open". Mono's dialog
+    ''' starts in the folder it remembers when the one asked for (~/Pictures) does not exist, and refuses a
+    ''' file while its current folder does not exist (~/Desktop, or a test folder deleted since).
     ''' </summary>
     Private Shared Sub AnswerFileDialog(file As String)
         Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+        Dim typed As New Queue(Of String)({Path.GetDirectoryName(file), file})
         Ui.OnDialog = Sub(d)
-                          If d.GetType().Name <> "DialogForm" Then Return
+                          If d.GetType().Name <> "DialogForm" OrElse typed.Count = 0 Then Return
                           Dim dlg As Object = d.GetType().GetField("owner", Flags).GetValue(d)
-                          Dim name As ComboBox = CType(GetType(FileDialog).GetField("fileNameComboBox", Flags).GetValue(dlg), ComboBox)
-                          Dim open As MethodInfo = GetType(FileDialog).GetMethod("OnClickOpenSaveButton", Flags)
-                          For Each typed As String In {Path.GetDirectoryName(file), file}
-                              name.Text = typed
-                              open.Invoke(dlg, {Nothing, EventArgs.Empty})
-                          Next
+                          CType(GetType(FileDialog).GetField("fileNameComboBox", Flags).GetValue(dlg), ComboBox).Text = typed.Dequeue()
+                          GetType(FileDialog).GetMethod("OnClickOpenSaveButton", Flags).Invoke(dlg, {Nothing, EventArgs.Empty})
                       End Sub
     End Sub
 
@@ -391,29 +388,38 @@ Public Class EmailPdfDocTests
         Assert.Single(Mails(1, "To: " & own))
     End Sub
 
-    ' Job 8: on a fresh set-up (no Email folder under the picture path) a signature image chosen for
-    ' operator MROSSI of shop sign "Nord" is stored as PNG, switches the HTML body on when the operator
+    ' Job 8: on a fresh set-up (no Email folder under the picture path) signature images chosen from a
+    ' folder of many pictures, for operator ABIANCHI of shop sign "Sud" and MROSSI of "Nord" (the second
+    ' dialog lists that folder), are stored as PNG; the image switches the HTML body on when the operator
     ' is chosen again, goes inline into the next mail when chosen there, and is deleted with the right mouse button.
     <Fact>
     Public Sub ManagesTheSignatureImageOfEachOperatorAndShopSign()
         SetCfg("EnableInsegnaLayout" & New Config.Config().GetDittaKeyNbr(), "1")
         SetCfg("PicturePath", Dir)
         Ctl.CtlUpdate("StrInsegnaLayoutCombinaz", "Nord;classic;|Sud;modern;")
-        Dim source As String = Path.Combine(Dir, "firma.png")
+        Dim source As String = Path.Combine(Dir, "Bilder", "firma.png")
+        Directory.CreateDirectory(Path.GetDirectoryName(source))
         Using b As New Drawing.Bitmap(40, 20)
+            For i As Integer = 1 To 1000
+                b.Save(Path.Combine(Dir, "Bilder", "foto" & i & ".png"), Drawing.Imaging.ImageFormat.Png)
+            Next
             b.Save(source, Drawing.Imaging.ImageFormat.Png)
         End Using
         Dim stored As String = Path.Combine(Dir, "Email", "SignatureImage_Nord_MROSSI.png")
         Dim t As EmailTextForm = Templates()
-        AnswerFileDialog(source)
+        For Each pick As String() In {New String() {"Sud", "ABIANCHI"}, New String() {"Nord", "MROSSI"}}
+            AnswerFileDialog(source)
+            Run(Sub()
+                    t.TabControl1.SelectedIndex = 2
+                    t.ComboInsegnaLayoutSignature.SelectedIndex = t.ComboInsegnaLayoutSignature.FindStringExact(pick(0))
+                    t.ComboOperatore.SelectedIndex = t.ComboOperatore.FindStringExact(pick(1))
+                    Raise(t.PibSignatureImage, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+                    Assert.NotNull(t.PibSignatureImage.Image)
+                    t.butSaveSignatureImage.PerformClick()
+                End Sub)
+            Assert.True(File.Exists(Path.Combine(Dir, "Email", "SignatureImage_" & pick(0) & "_" & pick(1) & ".png")))
+        Next
         Run(Sub()
-                t.TabControl1.SelectedIndex = 2
-                t.ComboInsegnaLayoutSignature.SelectedIndex = t.ComboInsegnaLayoutSignature.FindStringExact("Nord")
-                t.ComboOperatore.SelectedIndex = t.ComboOperatore.FindStringExact("MROSSI")
-                Raise(t.PibSignatureImage, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
-                Assert.NotNull(t.PibSignatureImage.Image)
-                t.butSaveSignatureImage.PerformClick()
-                Assert.True(File.Exists(stored))
                 t.ComboOperatore.SelectedIndex = t.ComboOperatore.FindStringExact("ABIANCHI")
                 Assert.False(t.CheckSigantureImage.Checked)
                 t.ComboOperatore.SelectedIndex = t.ComboOperatore.FindStringExact("MROSSI")

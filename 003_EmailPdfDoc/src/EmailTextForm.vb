@@ -85,6 +85,7 @@ Public Class EmailTextForm
         ' This call is required by the designer.
         InitializeComponent()
         ' Add any initialization after the InitializeComponent() call.
+        MonoCompat.FileDialogThumbnails.Attach(OpenFileImage)
 
     End Sub
 

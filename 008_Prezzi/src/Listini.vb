@@ -76,6 +76,7 @@ Public Class Listini
         CfgCulture()
         'Inizializza i componenti
         InitializeComponent()
+        MonoCompat.FileDialogThumbnails.Attach(OpenFileImage)
 
     End Sub
 

@@ -743,6 +743,7 @@ Public Class ListiniDetail
         InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
+        MonoCompat.FileDialogThumbnails.Attach(OpenFileImage)
     End Sub
 
 End Class

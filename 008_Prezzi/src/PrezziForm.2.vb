@@ -49,6 +49,7 @@ Partial Public Class PrezziForm
         ' designer creates the controls.
         CfgCulture()
         InitializeComponent()
+        MonoCompat.FileDialogThumbnails.Attach(OpenFileImage)
     End Sub
 
     'Form esegue l'override del metodo Dispose per pulire l'elenco dei componenti.
