@@ -839,30 +839,47 @@ Public Class PrezziTests
         Assert.True(IO.File.Exists(folder & "\STANDARDCopertinaPath.jpg"))
     End Sub
 
-    ' Job 25: a new layout made beside two others is current at once; saving it with a header
-    ' picture stores the row, the picture under the layout's name and, as asked, as the standard
-    ' header of the price sheets; the price window offers the new layout at once.
+    ' Job 25: on a new install (the pictures as the start puts them), a new layout made beside two
+    ' others is current at once; saving it with a header picture stores the row, the picture under
+    ' the layout's name and, as asked, as the standard header of the price sheets; a second layout
+    ' keeps its own; both show when the layouts are opened again; the price window offers them at once.
     <Fact>
     Public Sub Job25_SavesLayoutsAndTheirImages()
-        Dim header As String = PictureFile("kopf.png", Color.Green)
+        Dim d As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        While Not File.Exists(Path.Combine(d.FullName, "Enterprise.sln"))
+            d = d.Parent
+        End While
+        Directory.Delete(Path.Combine(Root, "pics"), True)
+        FileIO.FileSystem.CopyDirectory(Path.Combine(d.FullName, "000_Start", "src", "Pictures"), Path.Combine(Root, "pics"))
         Katalog()
-        InLayouts(Sub(l)
-                      l.txbNewListino.Text = "SOMMER"
-                      l.butNewListino.PerformClick()
-                      Assert.Equal("SOMMER", CStr(CType(l.ListBoxListini.SelectedItem, DataRowView)("ID")))
-                      NextFile = header
-                      MouseDown(l.pibHeader)
-                      l.CheckStandardHeader.Checked = True
-                      l.butSave.PerformClick()
-                  End Sub)
-        Assert.NotNull(Layout("SOMMER"))
+        For Each layout As String In {"SOMMER", "WINTER"}
+            Dim header As String = PictureFile(layout & ".png", If(layout = "SOMMER", Color.Red, Color.Green))
+            InLayouts(Sub(l)
+                          l.txbNewListino.Text = layout
+                          l.butNewListino.PerformClick()
+                          Assert.Equal(layout, CStr(CType(l.ListBoxListini.SelectedItem, DataRowView)("ID")))
+                          NextFile = header
+                          MouseDown(l.pibHeader)
+                          l.CheckStandardHeader.Checked = True
+                          l.butSave.PerformClick()
+                      End Sub)
+            Assert.NotNull(Me.Layout(layout))
+        Next
         Dim folder As String = PricelistFolder()
-        Assert.True(IO.File.Exists(folder & "\SOMMERHeaderPath.jpg"))
         Using b As New Bitmap(folder & "\StandardHeader.jpg")
             Assert.InRange(CInt(b.GetPixel(20, 15).G), 100, 255)
             Assert.InRange(CInt(b.GetPixel(20, 15).R), 0, 60)
         End Using
-        Assert.Contains("SOMMER", Ui.Run(Function() F.ComboListino.Items.Cast(Of DataRowView)().Select(Function(r) CStr(r("ID"))).ToArray()))
+        Dim shown As New List(Of Color)
+        InLayouts(Sub(l)
+                      For Each layout As String In {"SOMMER", "WINTER"}
+                          l.ListBoxListini.SelectedIndex = l.ListBoxListini.FindStringExact(layout)
+                          shown.Add(CType(l.pibHeader.Image, Bitmap).GetPixel(l.pibHeader.Image.Width \ 2, l.pibHeader.Image.Height \ 2))
+                      Next
+                      l.Close()
+                  End Sub)
+        Assert.True(shown(0).R > 150 AndAlso shown(0).G < 60 AndAlso shown(1).G > 100 AndAlso shown(1).R < 60, String.Join(",", shown))
+        Assert.Contains("WINTER", Ui.Run(Function() F.ComboListino.Items.Cast(Of DataRowView)().Select(Function(r) CStr(r("ID"))).ToArray()))
     End Sub
 
     ' Job 26: deleting a layout (confirmed) deletes its composition too.
