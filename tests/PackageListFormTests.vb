@@ -253,14 +253,26 @@ Public Class PackageListFormTests
         Assert.True(Ui.Run(Function() F.ToolStripButSalva.Enabled))
     End Sub
 
-    ' Job 5: two parcels added by hand one after the other in the new line (invoice picked, then its
-    ' weight typed), each kept once, none more.
+    ' Job 5: the new line entered and left untouched again and again adds nothing; then two parcels
+    ' added by hand one after the other in it (invoice picked, then its weight typed), each kept and
+    ' saved once, none more.
     <Fact>
     Public Sub Job05_AddsTwoParcelsByHandThroughTheNewLine()
         Open()
         BuildAll()
         SelectList("Bartolini")
         Ui.Run(Sub() F.butPackListEnableAdding.PerformClick())
+        For i As Integer = 0 To 2
+            Ui.Run(Sub()
+                       Dim g As DataGridView = F.DataGridVPackList
+                       g.CurrentCell = g.Rows(g.NewRowIndex).Cells(F.FatturaIDPackListTextBoxColumn.Index)
+                       Application.DoEvents()
+                       g.CurrentCell = g.Rows(i).Cells(F.FatturaIDPackListTextBoxColumn.Index)
+                       Application.DoEvents()
+                   End Sub)
+        Next
+        Assert.Equal("1,1,12, | 1,1,, | 2,2,4,", Shown())
+        Assert.Equal("", Messages())
         For Each nr As String In {"102", "101"}
             Ui.Run(Sub()
                        Dim g As DataGridView = F.DataGridVPackList
@@ -276,6 +288,9 @@ Public Class PackageListFormTests
         Assert.Equal("1,1,12, | 1,1,, | 2,2,4, | 2,2,7, | 1,1,7,", Shown())
         Assert.Equal(6, Ui.Run(Function() F.DataGridVPackList.Rows.Count))  ' five parcels and the new line
         Assert.Equal("", Messages())
+        Ui.Answers.Enqueue(DialogResult.No)
+        Ui.Run(Sub() F.ToolStripButSalva.PerformClick())
+        Assert.Equal("BRT,1,1,,12,,False,False | BRT,1,1,,,,False,False | BRT,2,2,,4,,False,False | DHL,3,3,,3,,False,False | BRT,2,2,,7,,False,False | BRT,1,1,,7,,False,False", Saved())
     End Sub
 
     ' Job 6: the pick-up date set on every parcel of the chosen list (marked collected), then cleared.

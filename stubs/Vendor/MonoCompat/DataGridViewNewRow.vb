@@ -5,8 +5,10 @@
 ' item once ended shows twice. Attach moves the current cell out of the line first, then ends the started
 ' item at once and rebuilds the rows from the list with a new line under them, the new row current; the
 ' item is dropped again when its row is left untouched. An item that its list does not take empty (a
-' column that allows no null, as a parcel's customer) is ended and the rows rebuilt once an edit in it has
-' ended, the current cell kept. Under .NET the grid has no such members and nothing is done.
+' column that allows no null, as a parcel's customer) is left started in the rebuilt rows, and ended and
+' the rows rebuilt once an edit in it has ended, the current cell kept; left untouched, it is not ended by
+' the move out of its row (the list's position is cleared first) but dropped. Under .NET the grid has no
+' such members and nothing is done.
 Imports System.Reflection
 
 Namespace MonoCompat
@@ -16,23 +18,28 @@ Namespace MonoCompat
         Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
         Private ReadOnly NewRowEditing As FieldInfo = GetType(DataGridView).GetField("new_row_editing", Flags)
         Private ReadOnly ResetRows As MethodInfo = GetType(DataGridView).GetMethod("ResetRows", Flags)
+        Private ReadOnly ListPosition As FieldInfo = GetType(CurrencyManager).GetField("listposition", Flags)
 
         Public Sub Attach(ByVal grid As DataGridView)
             If NewRowEditing Is Nothing OrElse ResetRows Is Nothing Then Return
             Dim col As Integer
             Dim started As DataRowView = Nothing
             Dim values As Object() = Nothing
+            Dim pending As Boolean
             ' A started item left untouched is dropped again, as .NET cancels its new row.
             AddHandler grid.RowLeave,
                 Sub(sender As Object, e As DataGridViewCellEventArgs)
                     Dim item As DataRowView = started
                     If item Is Nothing OrElse e.RowIndex >= grid.Rows.Count OrElse grid.Rows(e.RowIndex).DataBoundItem IsNot item Then Return
+                    ' One not ended yet (its list does not take it empty) is not ended by the move: no position to leave.
+                    If pending AndAlso item.Row.ItemArray.SequenceEqual(values) Then ListPosition.SetValue(grid.BindingContext(grid.DataSource, grid.DataMember), -1)
                     ' Mono also leaves the row for another cell of it: what is current once the move is done counts.
                     grid.BeginInvoke(New MethodInvoker(
                         Sub()
                             If started IsNot item OrElse (grid.CurrentRow IsNot Nothing AndAlso grid.CurrentRow.DataBoundItem Is item) Then Return
                             started = Nothing
-                            If item.Row.RowState = DataRowState.Added AndAlso item.Row.ItemArray.SequenceEqual(values) Then item.Delete()
+                            pending = False
+                            If (item.IsNew OrElse item.Row.RowState = DataRowState.Added) AndAlso item.Row.ItemArray.SequenceEqual(values) Then item.Delete()
                         End Sub))
                 End Sub
             AddHandler grid.RowEnter,
@@ -42,26 +49,27 @@ Namespace MonoCompat
                     col = e.ColumnIndex
                     If cm.Position = cm.Count - 1 Then grid.CurrentCell = If(cm.Count > 0, grid(col, cm.Count - 1), Nothing)
                 End Sub
-            Dim pending As Boolean
             Dim endItem As Action =
                 Sub()
                     Dim cm As BindingManagerBase = grid.BindingContext(grid.DataSource, grid.DataMember)
+                    Dim x As Integer = If(pending, grid.CurrentCellAddress.X, col)
+                    Dim ended As Boolean = True
                     Try
                         cm.EndCurrentEdit()
                     Catch ex As DataException
-                        pending = True
-                        Return
+                        If pending Then Return
+                        ended = False
                     End Try
-                    Dim x As Integer = If(pending, grid.CurrentCellAddress.X, col)
                     If Not pending Then
                         started = TryCast(cm.Current, DataRowView)
                         If started IsNot Nothing Then values = started.Row.ItemArray
                     End If
-                    pending = False
                     NewRowEditing.SetValue(grid, False)
                     grid.AllowUserToAddRows = False
                     ResetRows.Invoke(grid, Nothing)
                     grid.AllowUserToAddRows = True
+                    ' Set once the rows are rebuilt, so that the rebuild does not clear the list's position.
+                    pending = Not ended
                     grid.CurrentCell = grid(x, cm.Position)
                 End Sub
             AddHandler grid.UserAddedRow, Sub(sender As Object, e As DataGridViewRowEventArgs) endItem()
