@@ -16,23 +16,25 @@ Namespace MonoCompat
         Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
         Private ReadOnly Vfs As FieldInfo = GetType(FileDialog).GetField("vfs", Flags)
         Private ReadOnly FileView As FieldInfo = GetType(FileDialog).GetField("mwfFileView", Flags)
+        Private ReadOnly UpdateDelegate As FieldInfo = Vfs?.FieldType.GetField("updateDelegate", Flags)
+        Private ReadOnly Creator As FieldInfo = FileView?.FieldType.GetField("thumbCreator", Flags)
+        Private ReadOnly CreatorDelegate As FieldInfo = Creator?.FieldType.GetField("thumbnailDelegate", Flags)
 
         Private Class Update
             Public Original As [Delegate]
             Public View As Object
             Public Sub Run(ByVal folders As ArrayList, ByVal files As ArrayList)
                 Original.DynamicInvoke(folders, files)
-                Dim creator As Object = View.GetType().GetField("thumbCreator", Flags).GetValue(View)
-                If creator IsNot Nothing Then creator.GetType().GetField("thumbnailDelegate", Flags).SetValue(creator, Nothing)
+                Dim thumbs As Object = Creator.GetValue(View)
+                If thumbs IsNot Nothing Then CreatorDelegate.SetValue(thumbs, Nothing)
             End Sub
         End Class
 
         Public Sub Attach(ByVal dialog As FileDialog)
-            If Vfs Is Nothing OrElse FileView Is Nothing Then Return
+            If UpdateDelegate Is Nothing OrElse CreatorDelegate Is Nothing Then Return
             Dim fs As Object = Vfs.GetValue(dialog)
-            Dim target As FieldInfo = fs.GetType().GetField("updateDelegate", Flags)
-            Dim u As New Update With {.Original = CType(target.GetValue(fs), [Delegate]), .View = FileView.GetValue(dialog)}
-            target.SetValue(fs, [Delegate].CreateDelegate(target.FieldType, u, GetType(Update).GetMethod("Run")))
+            Dim u As New Update With {.Original = CType(UpdateDelegate.GetValue(fs), [Delegate]), .View = FileView.GetValue(dialog)}
+            UpdateDelegate.SetValue(fs, [Delegate].CreateDelegate(UpdateDelegate.FieldType, u, GetType(Update).GetMethod("Run")))
         End Sub
 
     End Module
