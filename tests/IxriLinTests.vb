@@ -11,11 +11,7 @@ Public Class IxriLinTests
     Private Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
 
     Private Shared Function DataDir() As String
-        Dim d As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        While Not File.Exists(Path.Combine(d.FullName, "Enterprise.sln"))
-            d = d.Parent
-        End While
-        Return Path.Combine(d.FullName, "tests", "data", "IxriLin")
+        Return Path.Combine(RepoRoot(), "tests", "data", "IxriLin")
     End Function
 
     ''' <summary>Suppliers, price lists, a colour, a group and a size, as the master data holds them.</summary>

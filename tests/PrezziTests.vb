@@ -845,12 +845,8 @@ Public Class PrezziTests
     ' keeps its own; both show when the layouts are opened again; the price window offers them at once.
     <Fact>
     Public Sub Job25_SavesLayoutsAndTheirImages()
-        Dim d As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        While Not File.Exists(Path.Combine(d.FullName, "Enterprise.sln"))
-            d = d.Parent
-        End While
         Directory.Delete(Path.Combine(Root, "pics"), True)
-        FileIO.FileSystem.CopyDirectory(Path.Combine(d.FullName, "000_Start", "src", "Pictures"), Path.Combine(Root, "pics"))
+        FileIO.FileSystem.CopyDirectory(Path.Combine(RepoRoot(), "000_Start", "src", "Pictures"), Path.Combine(Root, "pics"))
         Katalog()
         For Each layout As String In {"SOMMER", "WINTER"}
             Dim header As String = PictureFile(layout & ".png", If(layout = "SOMMER", Color.Red, Color.Green))

@@ -93,6 +93,15 @@ Public Module Ui
         Return False
     End Function
 
+    ''' <summary>The repository's root folder, the one that holds Enterprise.sln.</summary>
+    Public Function RepoRoot() As String
+        Dim d As New IO.DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        While Not IO.File.Exists(IO.Path.Combine(d.FullName, "Enterprise.sln"))
+            d = d.Parent
+        End While
+        Return d.FullName
+    End Function
+
     ''' <summary>Opens an entry form as the start program opens it.</summary>
     Public Function OpenEntryForm(name As String) As Form
         Return Run(Function()
