@@ -419,19 +419,28 @@ Public Class PrezziTests
         Assert.InRange(Ui.Run(Function() sheet.DefaultPageSettings.Margins.Top), 75, 80)
     End Sub
 
-    ' Job 8: an offer in Word (the stand-in): the title and the model's price table by size and colour.
+    ' Job 8: offers in Word (the stand-in), three in one document: the logo and the title, then per model its
+    ' photo (K200 has none: the no-image picture) and its prices, by default (K100, K200) as a picture of the
+    ' price table, with "Preise in einer Wordtabelle" (K100 again) as a table by size and colour.
     <Fact>
     Public Sub Job08_CreatesAnOfferInWord()
         Open()
         ShowModel("KRIPPE", "K100")
         Ui.Run(Sub()
-                   F.CheckWordTable.Checked = True
                    F.CheckWordMoreOfferte.Checked = True
                    F.butWord.PerformClick()
                End Sub)
+        ShowModel("KRIPPE", "K200")
+        Ui.Run(Sub() F.butWord.PerformClick())
+        ShowModel("KRIPPE", "K100")
+        Ui.Run(Sub()
+                   F.CheckWordTable.Checked = True
+                   F.butWord.PerformClick()
+               End Sub)
         Dim doc As String = Ui.Run(Function() Member(Of Microsoft.Office.Interop.Word.Document)("WordDoc").ToText())
-        Assert.Contains("Angebot", doc)
-        Assert.Contains("K100 - Krippe", doc)
+        Dim m = System.Text.RegularExpressions.Regex.Match(doc, "^\[Bild 40 x 30\]\s+Angebot\s+\[Bild 40 x 30\]\s+\[Bild \d{3} x (\d+)\]\s+\[Bild 64 x 64\]\s+\[Bild \d{3} x (\d+)\]\s+\[Bild 40 x 30\]\s+K100 - Krippe\s")
+        Assert.True(m.Success, doc)
+        Assert.True(CInt(m.Groups(1).Value) > CInt(m.Groups(2).Value), doc)  ' K100's table has a size more than K200's
         Assert.Matches("10 cm\t15,00 EUR\t12,50 EUR", doc)
         Assert.Matches("20 cm\t\t22,00 EUR", doc)
         Assert.Equal("", Messages())

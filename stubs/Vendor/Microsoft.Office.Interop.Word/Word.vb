@@ -285,7 +285,7 @@ Namespace Microsoft.Office.Interop.Word
         Public Sub Paste()
             Dim content As String = ""
             Try
-                Dim data As IDataObject = Clipboard.GetDataObject()
+                Dim data As IDataObject = MonoCompat.ClipboardPicture.GetDataObject()
                 If data IsNot Nothing Then
                     If data.GetDataPresent(DataFormats.Bitmap) Then
                         Dim img As Image = TryCast(data.GetData(DataFormats.Bitmap), Image)
