@@ -334,7 +334,7 @@ Public Class AltriImport
 
 
                     Try
-                        Dim sr1 As New StreamReader(ImportFileName, Encoding.GetEncoding(SelectedCodePage))
+                        Using sr1 As New StreamReader(ImportFileName, Encoding.GetEncoding(SelectedCodePage))
 
                         While Not sr1.EndOfStream
                             Dim ImpLine As String = sr1.ReadLine
@@ -358,11 +358,11 @@ Public Class AltriImport
                                 Dim strCodeF As String = strCode
 
                                 If (indCodeEnd - indCode) > 1 Then
-                                    ' The length taken includes the second ';', so strCodeF ends
-                                    ' with the separator. The merged code, separator included, is
-                                    ' cut to 16 characters before '-' and '/' become '.'.
-                                    strCodeF = strCode + ImpLine.Substring(indCode + 1, indCodeEnd - indCode)
-                                    strCodeF = strCodeF.Substring(0, Math.Min(strCodeF.Length, 16))
+                                    ' The merged code is cut to 15 characters and the separator is
+                                    ' then appended, so strCodeF ends with ';' before '-' and '/'
+                                    ' become '.'.
+                                    strCodeF = strCode + ImpLine.Substring(indCode + 1, indCodeEnd - indCode - 1)
+                                    strCodeF = strCodeF.Substring(0, Math.Min(strCodeF.Length, 15)) + ";"
 
                                     strCodeF = strCodeF.Replace("-", ".")
                                     strCodeF = strCodeF.Replace("/", ".")
@@ -388,6 +388,7 @@ Public Class AltriImport
                         End While
 
                         sr1.Close()
+                        End Using
                     Catch ex As Exception
                         aryError(0) = "Fehler beim Lesen der Importdatei." & vbCrLf & ex.Message
                     End Try
@@ -509,7 +510,7 @@ Public Class AltriImport
             If CStr(DsImport.AImportCampi.Rows(i)("FieldName")).Substring(0, 2) = "L." Then
                 Dim da() As String = ImpLine(1).Split(Separator)
                 For Each r1 As DataRow In DsImport.Fornitori.Rows
-                    If CStr(r1("CliForSiglaID")) = da(i) Then
+                    If i < da.Length AndAlso CStr(r1("CliForSiglaID")) = da(i) Then
                         ComboFornitore.SelectedIndex = ComboFornitore.FindString(CStr(r1("RagioneSoc")))
                         Exit Sub
                     End If
@@ -929,6 +930,10 @@ Public Class AltriImport
 
     Private Sub ContextMenuMisure_Opening(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles ContextMenuMisure.Opening
         Dim rw1 As DataRowView = CType(ImportMisureBindingSource.Current, DataRowView)
+        If rw1 Is Nothing Then
+            e.Cancel = True
+            Exit Sub
+        End If
         If rw1("MisID") IsNot DBNull.Value Then
             ToolStripCancellaAttrib.Enabled = True
         Else
@@ -997,7 +1002,7 @@ Public Class AltriImport
             Dim sb As New StringBuilder
 
             For j As Integer = 0 To DsImport.AImportCampi.Count - 1
-                If sb.Length > 0 Then sb.Append(vbTab)
+                If j > 0 Then sb.Append(vbTab)
                 If j < da.Length Then
                     sb.Append(da(j))
                 Else
