@@ -251,7 +251,7 @@ Public Class AnteprimaImport
     ''' <summary>
     ''' Tries four spellings of the text before the first space, each built from the original value.
     ''' A later match overwrites an earlier one. Example: "5,50 cm" gives "5,50", "05,5", "5,5",
-    ''' "5,5". Only MisID is set here.
+    ''' "5,5". MisID and MisDesc are set here.
     ''' </summary>
     Private Sub AttribuzioneMisuraNoNumero(ByVal drMI As DataRow)
 
@@ -288,6 +288,7 @@ Public Class AnteprimaImport
             Dim drTabMis As DataRow = DsImport1.TabMisure.FindByID(ImportValore)
             If Not drTabMis Is Nothing Then
                 drMI("MisID") = drTabMis("ID")
+                drMI("MisDesc") = drTabMis("Desc" & VarCulture)
             End If
         Next
     End Sub
@@ -310,12 +311,24 @@ Public Class AnteprimaImport
         Dim objTestReferenz As Object = DBNull.Value
         Select Case ContextSourceName
             Case "DataGridVGruppi"
+                If ImportGruppiBindingSource.Current Is Nothing Then
+                    e.Cancel = True
+                    Exit Sub
+                End If
                 objTestReferenz = CType(ImportGruppiBindingSource.Current, System.Data.DataRowView).Item("GruppoID")
 
             Case "DataGridVMisure"
+                If ImportMisureBindingSource.Current Is Nothing Then
+                    e.Cancel = True
+                    Exit Sub
+                End If
                 objTestReferenz = CType(ImportMisureBindingSource.Current, System.Data.DataRowView).Item("MisID")
 
             Case "DataGridVColori"
+                If ImportColoriBindingSource.Current Is Nothing Then
+                    e.Cancel = True
+                    Exit Sub
+                End If
                 objTestReferenz = CType(ImportColoriBindingSource.Current, System.Data.DataRowView).Item("ColID")
         End Select
 
@@ -634,7 +647,9 @@ Public Class AnteprimaImport
             drNew("VisVendita") = True
             drNew("VisListini") = True
 
-            DsImport1.TabArtGruppi.Rows.Add(drNew)
+            If DsImport1.TabArtGruppi.FindByID(newGruppoID) Is Nothing Then
+                DsImport1.TabArtGruppi.Rows.Add(drNew)
+            End If
             drIG("GruppoID") = newGruppoID
             drIG("Selez") = True
         End If
