@@ -229,12 +229,15 @@ Partial Public Class BvImportForm
     Private Sub LoadTables()
         'Start DB
         Me.SqlConn.Open()
+        Try
         Me.LoadUpdateableTabs()
         'Generale
         Me.daTabTipoMisure.Fill(Me.DsImport1.TabTipoMisure)
         Me.daTabArtTipi.Fill(Me.DsImport1, "TabArtTipi")
         Me.daFornitori.Fill(Me.DsImport1.Fornitori)
+        Finally
         Me.SqlConn.Close()
+        End Try
 
     End Sub
     Private Sub LoadUpdateableTabs()
