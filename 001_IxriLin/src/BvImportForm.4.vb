@@ -272,7 +272,7 @@ Partial Public Class BvImportForm
             arr1 = New ArrayList
             ' The placeholder image is loaded once here, so a missing or unreadable file raises
             ' before the loop and ends in the Catch.
-            Image.FromFile(NoBild)
+            Image.FromFile(NoBild).Dispose()
 
 
             ProgressBarImp.Value = 0
@@ -353,10 +353,14 @@ Partial Public Class BvImportForm
                                 ms.Write(b, 0, b.Length)
                                 Me.ImageSmall.Images.Add(Image.FromStream(ms))
                                 ms.Close()
+                            Else
+                                Me.ImageSmall.Images.Add(Image.FromFile(NoBild))
                             End If
                         Else
                             Me.ImageSmall.Images.Add(Image.FromFile(NoBild))
                         End If
+                    Else
+                        Me.ImageSmall.Images.Add(Image.FromFile(NoBild))
                     End If
 
                     Conta += 1
@@ -458,6 +462,7 @@ Partial Public Class BvImportForm
             Me.AnteprimaImport()
 
         Catch ex As Exception
+            Me.ToolBarButton1.Enabled = True
             MsgBox(ex.Message)
         End Try
 
@@ -471,7 +476,7 @@ Partial Public Class BvImportForm
     ''' nothing.
     ''' </summary>
     Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
-        Image.FromFile(NoBild)
+        Image.FromFile(NoBild).Dispose()
 
         Dim worker As BackgroundWorker = CType(sender, BackgroundWorker)
         Dim imgPos As Integer = 0
@@ -535,7 +540,7 @@ Partial Public Class BvImportForm
             ArrColori.Add(CStr(drEx("ColorID")))
             ArrColoriLingue.Add(StringArrColoriGruppi(CStr(drEx("ColorID")), drEx, "Color"))
         End If
-        If Not ArrGruppi.Contains(CStr(drEx("Group" & VarCulture))) Then
+        If Not ArrGruppi.Contains(CStr(drEx("Group" & VarCulture)).Trim) Then
             ArrGruppi.Add(CStr(drEx("Group" & VarCulture)).Trim)
             ArrGruppiLingue.Add(StringArrColoriGruppi(CStr(drEx("Group" & VarCulture)), drEx, "Group"))
         End If
