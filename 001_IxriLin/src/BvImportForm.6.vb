@@ -81,7 +81,7 @@ Partial Public Class BvImportForm
         Dim AddedByMe As Boolean = False
         ' HashImpModID is shared across all rows of one import. Only the first row of a source
         ' model (AddedByMe) works out the type, description and new code. Later rows of that model
-        ' reuse the mapped code at the lookup below.
+        ' reuse the mapped code at the lookup below; in own-code price mode each row maps its size.
         If HashImpModID.ContainsKey(OldModelID) = False Then
             HashImpModID.Add(OldModelID, OldModelID)
             AddedByMe = True
@@ -209,10 +209,11 @@ Partial Public Class BvImportForm
                 HashImpModID(OldModelID) = ModID
             End If
         ElseIf RadioSoloPrezziCodProprio.Checked Then
-            If AddedByMe AndAlso Not IsImportProprio Then
+            If Not IsImportProprio Then
                 Dim res() As String = GetModMisProprioFromCodiceFornitore(ModID, OldMisID)
                 ' An empty first element means no ArtDetail row carries this supplier code.
                 If res(0) = "" Then
+                    HashImpModID.Remove(OldModelID)
                     MessaggioErrore = "Lieferantenkodex " & ModID & " " & OldMisID & ": nicht vorhanden!"
                     Return MessaggioErrore
                 End If
@@ -327,7 +328,7 @@ Partial Public Class BvImportForm
             ' individuazione gruppo corretto
             SqlSelectCommand13.Parameters(0).Value = ModID
             GruppoID = CType(r("Gruppo"), String)
-            Dim GruppoIDSql As String = GruppoID.Replace("'", "''")
+            Dim GruppoIDSql As String = GruppoID
             SqlSelectCommand13.Parameters(1).Value = GruppoIDSql
             daArtGruppi.Fill(DsImport1.ArtGruppi)
         End If
@@ -387,8 +388,9 @@ Partial Public Class BvImportForm
             If CType(drExp("VisInternet"), Boolean) Then
                 TipArtProp = TipArtProp Or CByte("&H08")
             Else
-                TipArtProp = TipArtProp Xor CByte("&H08")
+                TipArtProp = TipArtProp And Not CByte("&H08")
             End If
+            CodControl = CodControl.Substring(0, 6) & TipArtProp.ToString("X2") & CodControl.Substring(8)
         End If
 
 
@@ -486,7 +488,7 @@ Partial Public Class BvImportForm
                     MsgBox(ex.Message)
                 End Try
             End If
-            If Not r Is Nothing AndAlso dr("ID") Is ComboListino.SelectedValue Then
+            If Not r Is Nothing AndAlso Object.Equals(dr("ID"), ComboListino.SelectedValue) Then
                 ' PrezzoBack keeps the previous price. A row created in this run has none, so it
                 ' gets the new price as well.
                 If r.RowState = DataRowState.Added Then
