@@ -625,7 +625,7 @@ Partial Public Class BvImportForm
                             'CARICAMENTO AGGIORNAMENTO PREZZI
                             'AGGIORNA TABELLA PREZZI
                             If TipoImport = "PrezziIxsatra" Then
-                                If rowListino.Item("ID") Is ComboListino.SelectedValue Then
+                                If CStr(rowListino.Item("ID")) = CStr(ComboListino.SelectedValue) Then
                                     If rowAr.RowState = DataRowState.Added Then
                                         rowAr.Item("PrezzoBack") = CDec(art(47 + CInt(rowSeleziona("IxsatraID"))))
                                     Else
