@@ -78,9 +78,10 @@ Partial Public Class BvImportForm
 
                     Dim NewRow As DataRow
                     NewRow = DsImport1.TabArtGruppi.NewRow
-                    ' Unlike colours, a new group's key is the import group text itself, so that
-                    ' text must not already be an ID in TabArtGruppi.
+                    ' Unlike colours, a new group's key is the import group text itself; if that
+                    ' text is already an ID in TabArtGruppi, the existing group is used.
                     NewRow.Item("ID") = MyRow.Item("ImportGruppo")
+                    Dim rowEsist As DataRow = DsImport1.TabArtGruppi.FindByID(MyRow.Item("ImportGruppo").ToString)
                     NewRow.Item("GrupIta") = arrgrup(0)
                     NewRow.Item("GrupDeu") = arrgrup(1)
                     NewRow.Item("GrupEng") = arrgrup(2)
@@ -96,7 +97,7 @@ Partial Public Class BvImportForm
                     NewRow.Item("VisPerMisure") = False
                     NewRow.Item("VisVendita") = True
                     NewRow.Item("VisListini") = True
-                    DsImport1.TabArtGruppi.Rows.Add(NewRow)
+                    If rowEsist Is Nothing Then DsImport1.TabArtGruppi.Rows.Add(NewRow)
 
                     MyRow.Item("GruppoID") = NewRow.Item("ID")
                 End If
@@ -238,6 +239,17 @@ Partial Public Class BvImportForm
             If TipoImport = "ArticoliIxsatra" Then daFornitori.Update(Me.DsImport1.Fornitori)
             If TipoImport = "PrezziXml" Or TipoImport = "PrezziExcel" Then daImportGruppi.Update(Me.DsImport1.ImportGruppi)
             If TipoImport <> "PrezziIxsatra" Then daImportColori.Update(Me.DsImport1.ImportColori)
+
+            If Me.DsImport1.HasErrors Then
+                Dim strErr As String = ""
+                For Each tblErr As DataTable In Me.DsImport1.Tables
+                    For Each rowErr As DataRow In tblErr.GetErrors()
+                        strErr &= vbCrLf & tblErr.TableName & ": " & rowErr.RowError
+                        rowErr.ClearErrors()
+                    Next
+                Next
+                Throw New Exception("Nicht gespeichert:" & strErr)
+            End If
 
             SqlConn.Close()
 
@@ -460,7 +472,7 @@ Partial Public Class BvImportForm
 
         For IForCampi As Integer = 0 To IForCampiEnd
             ' FieldName must have at least two characters. "PA" fields map a column index to a
-            ' colour. "P." fields fall back to every selected colour, keyed by its import name,
+            ' colour. "P." fields fall back to every selected colour of the supplier, keyed by its import name,
             ' and only while no mapping exists yet.
             Dim IDElem As String = CType(Me.DsImport1.AImportCampi.Rows(IForCampi).Item("FieldName"), String).Substring(0, 2)
             If IDElem = "PA" Then
@@ -472,9 +484,9 @@ Partial Public Class BvImportForm
             ElseIf IDElem = "P." AndAlso HashColoreFor.Count = 0 Then
                 Dim rowImpCol As DataRow
                 For Each rowImpCol In Me.DsImport1.ImportColori.Rows
-                    ' Hashtable.Add throws if two selected rows share the same ImportColore, since
-                    ' this loop reads the rows of all suppliers.
-                    If CBool(rowImpCol.Item("Selez")) Then HashColoreFor.Add((CType(rowImpCol.Item("ImportColore"), String)), CType(rowImpCol.Item("ColID"), String))
+                    ' Only the rows of the chosen supplier are read, so each ImportColore occurs
+                    ' once.
+                    If CBool(rowImpCol.Item("Selez")) AndAlso CInt(rowImpCol.Item("ForID")) = forIDFor Then HashColoreFor.Add((CType(rowImpCol.Item("ImportColore"), String)), CType(rowImpCol.Item("ColID"), String))
                 Next
             End If
         Next
