@@ -305,6 +305,7 @@ Partial Public Class BvImportForm
                         ' LinkShowImportPath_LinkClicked tells the user.
                         If lowIcone(i).Width < 150 Or lowIcone(i).Width > 160 _
                             Or lowIcone(i).Height < 150 Or lowIcone(i).Height > 160 Then
+                            lowIcone(i).Dispose()
                             lowIcone(i) = Nothing
                         End If
                     Else
@@ -312,6 +313,7 @@ Partial Public Class BvImportForm
                         ' pixels, so one matching side is enough.
                         If (lowIcone(i).Width < 600 Or lowIcone(i).Width > 620) _
                         And (lowIcone(i).Height < 600 Or lowIcone(i).Height > 620) Then
+                            lowIcone(i).Dispose()
                             lowIcone(i) = Nothing
                         End If
                     End If
@@ -325,6 +327,7 @@ Partial Public Class BvImportForm
                 Dim arrImage1() As Byte = ms1.ToArray()
                 ms1.Close()
                 rowModel("FotoIco") = arrImage1
+                lowIcone(0).Dispose()
             End If
             If Not lowIcone(1) Is Nothing Then
                 Dim ms2 As New System.IO.MemoryStream()
@@ -332,6 +335,7 @@ Partial Public Class BvImportForm
                 Dim arrImage2() As Byte = ms2.ToArray()
                 ms2.Close()
                 rowModel("FotoLow") = arrImage2
+                lowIcone(1).Dispose()
             End If
         End If
 
@@ -425,7 +429,7 @@ Partial Public Class BvImportForm
                         rowPrezzo("PrezzoElab") = 0
                         DsImport1.Prezzi.Rows.Add(rowPrezzo)
                     End If
-                    If Not rowPrezzo Is Nothing AndAlso rowTab("ID") Is ComboListino.SelectedValue Then
+                    If Not rowPrezzo Is Nothing AndAlso Object.Equals(rowTab("ID"), ComboListino.SelectedValue) Then
                         'in ogni caso riporto il vecchio prezzo nella col di back per poter ripristinare
                         'serve per il ciclo invio senza salvare,
                         'riferito all'ultimo invio, non al vecchio prezzo di partenza
