@@ -131,6 +131,7 @@ Public Class BvImportHelp
 
         Dim Strm As IO.Stream = Resp.GetResponseStream
         Dim MyReader As New IO.StreamReader(Strm)
+        Try
 
         Dim FtpLine As String = MyReader.ReadLine
         ' The listing is treated as finished at the first empty line.
@@ -185,8 +186,10 @@ Public Class BvImportHelp
             FtpLine = MyReader.ReadLine
         End While
 
+        Finally
         MyReader.Close()
         Resp.Close()
+        End Try
     End Sub
 
     Private Function IsInsideCurrDir(ByVal localPath As String) As Boolean
@@ -211,6 +214,7 @@ Public Class BvImportHelp
                 reqd.Credentials = New NetworkCredential("<ftp-user>", "<ftp-password>")
                 reqd.Method = WebRequestMethods.Ftp.DownloadFile
                 Dim respd As FtpWebResponse = reqd.GetResponse
+                Try
                 Dim MyStrm As IO.Stream = respd.GetResponseStream
 
                 Dim LocalFilePath As String = CurrDir & "\" & SubURIFilePath.Replace("/", "\")
@@ -224,7 +228,9 @@ Public Class BvImportHelp
                 Using Stream As IO.FileStream = IO.File.Create(LocalFilePath)
                     MyStrm.CopyTo(Stream)
                 End Using
+                Finally
                 respd.Close()
+                End Try
 
                 Me.ReleaseNotesFiles.Add(SubURIFilePath)
                 BackgroundWorker1.ReportProgress(1, SubURIFilePath)
