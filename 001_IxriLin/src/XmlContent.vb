@@ -106,12 +106,16 @@ Public Class XmlContent
         imageAttributes.SetColorMatrix(opacityMatrix, ColorMatrixFlag.[Default], ColorAdjustType.Bitmap)
         ' Draw using the color matrix.
         g.DrawImage(oldBitmap, New Rectangle(0, 0, oldBitmap.Width, oldBitmap.Height), 0, 0, oldBitmap.Width, oldBitmap.Height, GraphicsUnit.Pixel, imageAttributes)
+        g.Dispose()
+        imageAttributes.Dispose()
+        oldBitmap.Dispose()
         Dim MemoryStreamImg As New System.IO.MemoryStream
         newBitmap.Save(MemoryStreamImg, System.Drawing.Imaging.ImageFormat.Bmp)
         MemoryStreamImg.Position = 0
         Dim ImmagineByteIco(CInt(MemoryStreamImg.Length)) As Byte
         MemoryStreamImg.Read(ImmagineByteIco, 0, ImmagineByteIco.Length)
         MemoryStreamImg.Close()
+        newBitmap.Dispose()
         ' The blank image is Pix by Pix and all white, used for cells that have no image at all.
         newBitmap = New Bitmap(Pix, Pix)
         For W = 0 To newBitmap.Width - 1
@@ -125,6 +129,7 @@ Public Class XmlContent
         Dim ImmagineByteVuota(CInt(MemoryStreamImmblank.Length)) As Byte
         MemoryStreamImmblank.Read(ImmagineByteVuota, 0, ImmagineByteVuota.Length)
         MemoryStreamImmblank.Close()
+        newBitmap.Dispose()
 
         ' inizio a scorrere tutte le righe di "importdata" sempre associate al modello
         ' -----------------------------------------------------------------------------
