@@ -95,7 +95,7 @@ Partial Public Class BolleForm
                 ' The handler is detached so it does not run for each detail row deleted in bulk.
                 ' It must be re-attached afterwards, or later single-row deletions go unhandled.
                 RemoveHandler DsBolle1.BolleDetail.RowDeleted, AddressOf TblDetail_RowDeleted
-                For Each drD As DataRow In DsBolle1.BolleDetail.Rows
+                For Each drD As DataRow In DsBolle1.BolleDetail.Select()
                     drD.Delete()
                 Next
                 AddHandler DsBolle1.BolleDetail.RowDeleted, AddressOf TblDetail_RowDeleted
@@ -491,7 +491,7 @@ Partial Public Class BolleForm
                     ' Details are deleted before their header, and detail deletions are sent
                     ' before header deletions, so no detail ever refers to a header already
                     ' removed.
-                    For Each drD As DataRow In DsBolle1.BolleDetail.Rows
+                    For Each drD As DataRow In DsBolle1.BolleDetail.Select()
                         If drD("BollaID") = drB("ID") Then
                             drD.Delete()
                         End If
