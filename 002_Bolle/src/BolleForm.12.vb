@@ -133,8 +133,11 @@ Partial Public Class BolleForm
                 & "(BollaID = " & CStr(BollaRow("ID")) & ") ORDER BY ID"
 
 
-            Me.daBolleDetail.Fill(Me.DsBolle1.BolleDetail)
-            Me.SqlSelectCommand3.CommandText = OldSelectorCommand1
+            Try
+                Me.daBolleDetail.Fill(Me.DsBolle1.BolleDetail)
+            Finally
+                Me.SqlSelectCommand3.CommandText = OldSelectorCommand1
+            End Try
 
             Totali(True)
 
@@ -724,7 +727,9 @@ Partial Public Class BolleForm
 
             SqlConn.Open()
 
-            Dim reader As SqlDataReader
+            Dim reader As SqlDataReader = Nothing
+
+            Try
 
 
             Dim ArrTestoDoc() As String = TestoDocConfig.Split(";")
@@ -767,7 +772,10 @@ Partial Public Class BolleForm
 
             Next
 
-            SqlConn.Close()
+            Finally
+                If reader IsNot Nothing Then reader.Close()
+                SqlConn.Close()
+            End Try
 
             If TestoDocRiportaVal <> "" Then
                 RetVal = TestoDocRiportaVal
