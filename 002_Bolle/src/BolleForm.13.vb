@@ -134,6 +134,7 @@ Partial Public Class BolleForm
         TabVend = New TabVendite.TabVenditeForm
         ' A new chart form is created on each click and blocks this form until it closes.
         TabVend.ShowDialog()
+        TabVend.Dispose()
 
     End Sub
 
