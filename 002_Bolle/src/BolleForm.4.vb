@@ -710,9 +710,9 @@ Partial Public Class BolleForm
         End If
         CliForMisDesc = "MisCm"
         If drC("Nazione") IsNot DBNull.Value Then
-            ' This is a substring test: any Nazione contained in the setting, such as "US" in
-            ' "US;CA", switches to inches.
-            If Cfg.ReadCfg("NationShowInch").IndexOf(CStr(drC("Nazione"))) > -1 Then
+            ' This is a substring test: any non-empty Nazione contained in the setting, such as
+            ' "US" in "US;CA", switches to inches.
+            If CStr(drC("Nazione")) <> "" AndAlso Cfg.ReadCfg("NationShowInch").IndexOf(CStr(drC("Nazione"))) > -1 Then
                 CliForMisDesc = "MisInch"
             End If
         End If
