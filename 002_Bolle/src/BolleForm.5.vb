@@ -11,7 +11,7 @@ Partial Public Class BolleForm
 
     Private Sub LoadGruppo()
 
-        If ComboGruppo.SelectedValue Is Nothing Then
+        If ComboGruppo.SelectedValue Is Nothing OrElse BackgroundWorker1.IsBusy Then
             Exit Sub
         End If
 
@@ -33,8 +33,11 @@ Partial Public Class BolleForm
         ' Apostrophes are doubled so that a group ID containing ' stays inside the N'...' literal.
         Dim GrID As String = ComboGruppo.SelectedValue.ToString.Replace("'", "''")
         SqlSelectCommand11.CommandText &= " WHERE (Gruppo = N'" & GrID & "') ORDER BY ModID, ColID, MisID"
-        daSelArt.Fill(DsBolle1.SelArt)
-        SqlSelectCommand11.CommandText = SaveSQL
+        Try
+            daSelArt.Fill(DsBolle1.SelArt)
+        Finally
+            SqlSelectCommand11.CommandText = SaveSQL
+        End Try
 
         TblMisure = New DataTable
         TblColori = New DataTable
@@ -106,6 +109,8 @@ Partial Public Class BolleForm
         ' Stays disabled until RunWorkerCompleted, because starting the worker again while it is
         ' busy throws InvalidOperationException.
         butSelArtOK.Enabled = False
+        ComboGruppo.Enabled = False
+        ComboProdCat.Enabled = False
 
         ' Image index for this item. DoWork adds exactly one image per queued key, in the same
         ' order, so item n shows image n.
@@ -137,6 +142,8 @@ Partial Public Class BolleForm
 
     Private Function CercaSubArt(ByVal SubArt As String, ByVal Msg As String) As Boolean
 
+        If BackgroundWorker1.IsBusy Then Return False
+
         ' An empty Msg searches without asking.
         If Msg <> "" Then
             ' Message and caption are joined with "|" and then split apart, so a "|" in Msg or
@@ -166,10 +173,13 @@ Partial Public Class BolleForm
         ' Prefix match: "AB1" finds "AB1", "AB10" and "AB1X". The value goes in as a parameter.
         SqlSelectCommand11.CommandText &= " WHERE (ModID LIKE @SubArt) ORDER BY ModID, ColID, MisID"
         Dim SubArtParam As SqlParameter = SqlSelectCommand11.Parameters.AddWithValue("@SubArt", SubArt & "%")
-        daSelArt.Fill(DsBolle1.SelArt)
-        SqlSelectCommand11.CommandText = SaveSQL
-        ' Removing the parameter lets the next search add @SubArt again without a duplicate name.
-        SqlSelectCommand11.Parameters.Remove(SubArtParam)
+        Try
+            daSelArt.Fill(DsBolle1.SelArt)
+        Finally
+            SqlSelectCommand11.CommandText = SaveSQL
+            ' Removing the parameter lets the next search add @SubArt again without a duplicate name.
+            SqlSelectCommand11.Parameters.Remove(SubArtParam)
+        End Try
 
         Dim idx As Int16 = 0
         For Each dr As DataRow In DsBolle1.SelArt.Rows
@@ -189,12 +199,19 @@ Partial Public Class BolleForm
 
     End Function
 
+    Private NoBildIma As Bitmap
+
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, _
                                          ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
 
         Dim ArrList As ArrayList = e.Argument
-        ' Loaded once and shared by every article without a photo.
-        Dim NoBildIma As Bitmap = Image.FromFile(NoBild)
+        ' Loaded once, as a copy that leaves the file free, and shared by every article without a
+        ' photo. The image lists keep referring to it, so it is not disposed here.
+        If NoBildIma Is Nothing Then
+            Using NoBildFile As Image = Image.FromFile(NoBild)
+                NoBildIma = New Bitmap(NoBildFile)
+            End Using
+        End If
         For Each arg As String In ArrList
             Dim ar() As String = arg.Split("|")
             Dim dr As DataRow = DsBolle1.SelArt.FindByModIDMisIDColIDGruppo(ar(0), ar(1), ar(2), ar(3))
@@ -213,6 +230,8 @@ Partial Public Class BolleForm
         ListViewArt.SmallImageList = ImageSmall
 
         butSelArtOK.Enabled = True
+        ComboGruppo.Enabled = True
+        ComboProdCat.Enabled = True
 
     End Sub
 
@@ -399,6 +418,9 @@ Partial Public Class BolleForm
             End If
             ' *************************************************
 
+            ' The discount box holds a percent, so "10" becomes 0.10. Non-numeric text makes the
+            ' conversion throw, before the handlers are detached and the line is added.
+            Dim ScontoInput As Single = CType(txbSconto.Text, Single) / 100
             RemoveHandler DsBolle1.BolleDetail.ColumnChanging, AddressOf TblDetail_ColumnChanging
             ' Both handlers stay detached while the new line is filled and its amount computed, so
             ' the column-change logic does not run on each assignment. They are reattached once
@@ -433,9 +455,7 @@ Partial Public Class BolleForm
             DsBolle1.BolleDetail.Rows.Add(NewRow)
 
             Dim CodControl As String = NewRow("CodControl")
-            ' The discount box holds a percent, so "10" becomes 0.10. Non-numeric text makes the
-            ' conversion throw.
-            NewRow("Sconto") = CType(txbSconto.Text, Single) / 100
+            NewRow("Sconto") = ScontoInput
             If New Config.CodControl(CodControl).CodTesto Then
                 NewRow("Quantita") = 0 : NewRow("Sconto") = 0
             ElseIf New Config.CodControl(CodControl).CodImmMisure Then
@@ -454,7 +474,7 @@ Partial Public Class BolleForm
             If NewRow("Prezzo") <> 0 Then
                 ' Amount = price × (1 − discount) × quantity, rounded to 2 places with banker's
                 ' rounding. For example, 12.50 × 0.90 × 3 = 33.75.
-                NewRow("Importo") = System.Math.Round(NewRow("Prezzo") * (1 - CSng(NewRow("Sconto"))) * NewRow("Quantita"), 2)
+                NewRow("Importo") = System.Math.Round(NewRow("Prezzo") * (1 - CDbl(NewRow("Sconto"))) * CDbl(NewRow("Quantita")), 2)
             ElseIf NewRow("Importo") Is DBNull.Value Then
                 NewRow("Importo") = 0
             End If
@@ -494,7 +514,7 @@ Partial Public Class BolleForm
             Dim StringToDraw As String = String.Format("{0}", CountRowDisplay + 1)
             'draw the number at the left of the row
             e.Graphics.DrawString(StringToDraw, DataGridBolleDetail.Font, _
-                New SolidBrush(Color.Black), 12, StartTop)
+                Brushes.Black, 12, StartTop)
             'increment the displacement counter and increment 
             'the row counter
             StartTop += RowCellHeight
