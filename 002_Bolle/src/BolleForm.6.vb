@@ -376,6 +376,7 @@ Partial Public Class BolleForm
 
                     RemoveHandler DsBolle1.BolleDetail.ColumnChanging, AddressOf TblDetail_ColumnChanging
                     RemoveHandler DsBolle1.BolleDetail.ColumnChanged, AddressOf TblDetail_ColumnChanged
+                    Try
 
                     e.Row.RowError = ""
 
@@ -516,15 +517,17 @@ Partial Public Class BolleForm
                     ' rounded to 2 decimals. A zero Prezzo leaves any fixed Importo untouched and
                     ' only turns null into 0.
                     If e.Row("Prezzo") <> 0 Then
-                        e.Row("Importo") = CType(Math.Round(e.Row("Prezzo") * (1 - CType(e.Row("Sconto"), Single)) * e.Row("Quantita"), 2), Decimal)
+                        e.Row("Importo") = CType(Math.Round(e.Row("Prezzo") * (1 - CType(e.Row("Sconto"), Double)) * CType(e.Row("Quantita"), Double), 2), Decimal)
                     Else
                         If e.Row("Importo") Is DBNull.Value Then
                             e.Row("Importo") = 0D
                         End If
                     End If
 
+                    Finally
                     AddHandler DsBolle1.BolleDetail.ColumnChanging, AddressOf TblDetail_ColumnChanging
                     AddHandler DsBolle1.BolleDetail.ColumnChanged, AddressOf TblDetail_ColumnChanged
+                    End Try
                     LoadPibFoto(RowAnagr, pibFoto)
 
                     ' IsSkipToField lets the jump happen only while it is False. Setting it first
