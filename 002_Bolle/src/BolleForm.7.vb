@@ -69,7 +69,7 @@ Partial Public Class BolleForm
                 RemoveHandler DsBolle1.BolleDetail.ColumnChanged, AddressOf Me.TblDetail_ColumnChanged
                 ' Sconto is a fraction, not a percentage: Prezzo 10, Sconto 0.2 and Quantita 3
                 ' give 24.00. The amount is rounded to two decimals.
-                e.Row.Item("Importo") = Math.Round(e.Row("Prezzo") * (1 - e.Row("Sconto")) * e.Row("Quantita"), 2)
+                e.Row.Item("Importo") = Math.Round(e.Row("Prezzo") * (1 - e.Row("Sconto")) * CDbl(e.Row("Quantita")), 2)
                 AddHandler DsBolle1.BolleDetail.ColumnChanging, AddressOf Me.TblDetail_ColumnChanging
                 AddHandler DsBolle1.BolleDetail.ColumnChanged, AddressOf Me.TblDetail_ColumnChanged
             End If
@@ -78,11 +78,11 @@ Partial Public Class BolleForm
         'in uscita il segno su importo ripristinato al segno positivo
         If e.Column.ColumnName = "Importo" AndAlso e.Row("Importo") <> 0 AndAlso New CodControl(e.Row.Item("CodControl")).Segno < 0 Then
             ' This only runs when Importo itself was edited. With a nonzero price, that edit has
-            ' just been replaced by the recalculated value above. The handlers stay detached so
-            ' the negated value is not negated back.
+            ' just been replaced by the recalculated value above. The amount is made negative,
+            ' whatever sign was typed; the handlers stay detached so this does not run again.
             RemoveHandler DsBolle1.BolleDetail.ColumnChanging, AddressOf Me.TblDetail_ColumnChanging
             RemoveHandler DsBolle1.BolleDetail.ColumnChanged, AddressOf Me.TblDetail_ColumnChanged
-            e.Row.Item("Importo") *= -1
+            e.Row.Item("Importo") = -Math.Abs(CDec(e.Row.Item("Importo")))
             AddHandler DsBolle1.BolleDetail.ColumnChanging, AddressOf Me.TblDetail_ColumnChanging
             AddHandler DsBolle1.BolleDetail.ColumnChanged, AddressOf Me.TblDetail_ColumnChanged
         End If
@@ -112,7 +112,7 @@ Partial Public Class BolleForm
                 e.Row.Item("Quantita") = qty
                 ' Quantita was set with the handlers detached, so the amount has to be
                 ' recalculated here.
-                e.Row.Item("Importo") = Math.Round(e.Row("Prezzo") * (1 - e.Row("Sconto")) * e.Row("Quantita"), 2)
+                e.Row.Item("Importo") = Math.Round(e.Row("Prezzo") * (1 - e.Row("Sconto")) * CDbl(e.Row("Quantita")), 2)
                 AddHandler DsBolle1.BolleDetail.ColumnChanging, AddressOf Me.TblDetail_ColumnChanging
                 AddHandler DsBolle1.BolleDetail.ColumnChanged, AddressOf Me.TblDetail_ColumnChanged
             End If
@@ -246,11 +246,14 @@ Partial Public Class BolleForm
         SqlSelectCommand11.Parameters.AddWithValue("@ModID", If(CType(ArtDetailKey(0), String), ""))
         SqlSelectCommand11.Parameters.AddWithValue("@MisID", If(CType(ArtDetailKey(1), String), ""))
         SqlSelectCommand11.Parameters.AddWithValue("@ColID", If(CType(ArtDetailKey(2), String), ""))
-        daSelArt.Fill(DsBolle1.SelArt)
-        SqlSelectCommand11.Parameters.RemoveAt("@ModID")
-        SqlSelectCommand11.Parameters.RemoveAt("@MisID")
-        SqlSelectCommand11.Parameters.RemoveAt("@ColID")
-        SqlSelectCommand11.CommandText = oldCommandText
+        Try
+            daSelArt.Fill(DsBolle1.SelArt)
+        Finally
+            SqlSelectCommand11.Parameters.RemoveAt("@ModID")
+            SqlSelectCommand11.Parameters.RemoveAt("@MisID")
+            SqlSelectCommand11.Parameters.RemoveAt("@ColID")
+            SqlSelectCommand11.CommandText = oldCommandText
+        End Try
     End Sub
 
     Private Sub TblDetail_RowDeleted(ByVal sender As Object, ByVal e As System.Data.DataRowChangeEventArgs)
@@ -425,8 +428,8 @@ Partial Public Class BolleForm
         End If
         If FilterStr > "" Then FilterStr &= " AND "
         ' Dates are written as M/d/yyyy, the form DataView expressions read inside #...#. The end
-        ' bound is midnight of the day after DateTimeA, so the whole last day is included.
-        FilterStr &= "(Data >= #" & Me.DateTimeDa.Value.ToString("d", ciEnUs) & "# AND Data <= #" & Me.DateTimeA.Value.AddDays(1).ToString("d", ciEnUs) & "#)"
+        ' bound is midnight of the day after DateTimeA, excluded, so the whole last day is included.
+        FilterStr &= "(Data >= #" & Me.DateTimeDa.Value.ToString("d", ciEnUs) & "# AND Data < #" & Me.DateTimeA.Value.AddDays(1).ToString("d", ciEnUs) & "#)"
 
         If Me.IsPwdCli Then
             DataViewBolle.RowFilter = FilterStr
@@ -459,9 +462,9 @@ Partial Public Class BolleForm
         cmd.Parameters.Add("@ID", SqlDbType.Int)
         Dim rd As SqlClient.SqlDataReader
         Try
-            SqlConn.Open()
             'Disabilito il gestore degli eventi durante l'UPDATE 
             RemoveHandler DsBolle1.Bolle.ColumnChanged, AddressOf Me.TblMain_ColumnChanged
+            SqlConn.Open()
             For Each riga As DataRow In TblDocument.Rows
                 If riga.Item("PoolCliID") IsNot DBNull.Value Then
                     If riga.Item("PoolCliID") <> 0 Then
@@ -477,6 +480,9 @@ Partial Public Class BolleForm
                                 CliInfo(1) = ""
                                 If rd.Item("Listino") IsNot DBNull.Value Then CliInfo(1) = rd.Item("Listino")
                                 CliListHt.Add(cliID, CliInfo(0) & "|" & CliInfo(1))
+                            Else
+                                CliInfo(0) = ""
+                                CliInfo(1) = ""
                             End If
                             rd.Close()
                         End If
@@ -486,10 +492,10 @@ Partial Public Class BolleForm
                     End If
                 End If
             Next
-            AddHandler DsBolle1.Bolle.ColumnChanged, AddressOf Me.TblMain_ColumnChanged
         Catch ex As Exception
             MsgBox(ex.Message)
         Finally
+            AddHandler DsBolle1.Bolle.ColumnChanged, AddressOf Me.TblMain_ColumnChanged
             Me.SqlConn.Close()
             CliListHt = Nothing
         End Try
