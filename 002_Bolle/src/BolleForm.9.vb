@@ -114,6 +114,7 @@ Partial Public Class BolleForm
                             End If
                             drOrdRead.Close()
                         Catch ex As Exception
+                            If drOrdRead IsNot Nothing AndAlso Not drOrdRead.IsClosed Then drOrdRead.Close()
                             ErrStr &= vbCrLf & "UpdateRiferimentoOrdine(Detail): " & ex.Message
                             ErrStr += vbCrLf + drOrdLin("ModID", RSV) + " " + drOrdLin("MisID", RSV) + " " + drOrdLin("ColID", RSV) + "  Qty: " + QChange.ToString + " not updated!"
                         End Try
@@ -123,11 +124,15 @@ Partial Public Class BolleForm
                             ' Example: QEvaso 10 in the database and a change of -5 store 5.
                             cmdOrdDetailUdpate.Parameters("@QEvaso").Value = OldQEvaso + QChange
                             cmdOrdDetailUdpate.Parameters("@Orig_QEvaso").Value = OldQEvaso
-                            Dim NumRecUpdated As Int16 = cmdOrdDetailUdpate.ExecuteNonQuery
-                            If NumRecUpdated = 0 Then
-                                ErrStr &= vbCrLf & "UpdateRiferimentoOrdine(Detail): original value was modified!"
-                                ErrStr += vbCrLf + drOrdLin("ModID", RSV) + " " + drOrdLin("MisID", RSV) + " " + drOrdLin("ColID", RSV) + "  Qty: " + QChange.ToString + " not updated!"
-                            End If
+                            Try
+                                Dim NumRecUpdated As Int16 = cmdOrdDetailUdpate.ExecuteNonQuery
+                                If NumRecUpdated = 0 Then
+                                    ErrStr &= vbCrLf & "UpdateRiferimentoOrdine(Detail): original value was modified!"
+                                    ErrStr += vbCrLf + drOrdLin("ModID", RSV) + " " + drOrdLin("MisID", RSV) + " " + drOrdLin("ColID", RSV) + "  Qty: " + QChange.ToString + " not updated!"
+                                End If
+                            Catch ex As Exception
+                                ErrStr &= vbCrLf & "UpdateRiferimentoOrdine(Detail): " & ex.Message
+                            End Try
                         End If
                     End If
                 End If
@@ -160,10 +165,14 @@ Partial Public Class BolleForm
                             Else
                                 cmdOrdUpdate.Parameters("@BollaID").Value = drMain("ID", DataRowVersion.Current)
                             End If
-                            Dim NumRecUpdated As Int16 = cmdOrdUpdate.ExecuteNonQuery
-                            If NumRecUpdated = 0 Then
-                                ErrStr &= vbCrLf & "UpdateRiferimentoOrdine(Maindocument): document exists but it was not possible to update it!"
-                            End If
+                            Try
+                                Dim NumRecUpdated As Int16 = cmdOrdUpdate.ExecuteNonQuery
+                                If NumRecUpdated = 0 Then
+                                    ErrStr &= vbCrLf & "UpdateRiferimentoOrdine(Maindocument): document exists but it was not possible to update it!"
+                                End If
+                            Catch ex As Exception
+                                ErrStr &= vbCrLf & "UpdateRiferimentoOrdine(Maindocument): " & ex.Message
+                            End Try
                         End If
                     End If
                 Next
@@ -360,7 +369,7 @@ Partial Public Class BolleForm
                 Next
                 Me.PacchiListaTableAdapter1.Update(DsBolle1.PacchiLista)
             Catch ex As Exception
-                myTrans.Rollback()
+                If Not UpdateOk Then myTrans.Rollback()
                 MsgBox("Save Bolle:" & vbCrLf & ex.Message)
             Finally
                 myTrans.Dispose()
