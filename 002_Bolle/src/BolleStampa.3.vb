@@ -177,6 +177,7 @@ Partial Public Class BolleStampa
 
             Dim DefDocMargini As String = "6;6;6;6"
             If Config.Cfg.ReadCfg("DefDocMargini") <> "" Then
+                DefDocMargini = Config.Cfg.ReadCfg("DefDocMargini")
             End If
             Dim prtConfig As New Config.Printing
             PrintDoc.DefaultPageSettings.Margins = prtConfig.SimoMarginiToMargins(DefDocMargini)
