@@ -140,7 +140,7 @@ Partial Public Class BolleStampa
 
         ' Appends a blank choice. In LoadData this runs after SetTipoBolla, so for PRETRASP the
         ' blank ends up after the language items loaded by LoadComboAspettoColli.
-        ComboAspettoColli.Items.Add("")
+        If Not ComboAspettoColli.Items.Contains("") Then ComboAspettoColli.Items.Add("")
 
         txbInizioTrasp.Text = Date.Now.ToShortDateString
 
@@ -310,13 +310,15 @@ Partial Public Class BolleStampa
                     objCmd.Parameters.Item(0).Value = CInt(ListID)
                     Reader = objCmd.ExecuteReader(CommandBehavior.SingleRow)
                     Reader.Read()
-                    If Reader.HasRows Then
+                    Dim Found As Boolean = Reader.HasRows
+                    If Found Then
                         PoolCli(0) = CStr(Reader("RagioneSoc"))
                         PoolCli(1) = ""
                         If Not Reader("Listino") Is DBNull.Value Then PoolCli(1) = CStr(Reader("Listino"))
                         PoolCliInfo.Add(ListID, PoolCli(0) & "|" & PoolCli(1))
                     End If
                     Reader.Close()
+                    If Not Found Then Continue For
                 End If
                 If IsDistributor Then
                     ' Distributors see the ID in front of the name, for example "123 - Name".
@@ -514,9 +516,9 @@ Partial Public Class BolleStampa
         End If
         drT("DescMis") = NewDescMis
         ' Sconto is used as a fraction. Example: Quantita 10, Prezzo 5.50, Sconto 0.1 gives 49.50.
-        ' The product passes through Single before rounding to 2 decimals.
-        drT("Importo") = Math.Round(Convert.ToSingle(CDec(drT("Quantita") * drT("Prezzo"))) * _
-            (1 - CSng(drT("Sconto"))), 2)
+        ' The product is computed as Decimal before rounding to 2 decimals.
+        drT("Importo") = Math.Round(CDec(drT("Quantita")) * CDec(drT("Prezzo")) * _
+            (1 - CDec(drT("Sconto"))), 2)
 
     End Sub
 
@@ -593,7 +595,7 @@ Partial Public Class BolleStampa
                 StrMsg = myPrezzo.GPMessage
                 If StrMsg = "" Then
                     drC("Prezzo") = myPrezzo.PrezziImporti.Prezzo
-                    drC("Importo") = CDec(drC("Quantita") * drC("Prezzo"))
+                    drC("Importo") = CDec(drC("Quantita")) * CDec(drC("Prezzo"))
                 Else
                     ' When the lookup returns a message, the line keeps its original price.
                     MsgBox(StrMsg)
