@@ -305,6 +305,10 @@ Partial Public Class BolleStampa
 
         PrtPageNumber(e, PieFoglRectF, NewPageCreated)
 
+        FontBold.Dispose()
+        FontIntestaz.Dispose()
+        PenStd.Dispose()
+
     End Sub
 
     Private Function PrtHeaderListaDdt(ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByVal PrtRectF As RectangleF) As Single
@@ -326,6 +330,7 @@ Partial Public Class BolleStampa
 
         ' The title shows today's date, not the document date.
         e.Graphics.DrawString(ListaDdtDesc & " - " & Date.Now.ToLongDateString, FontTitle, Brushes.Black, PrtRectF, FormatCenter)
+        FontTitle.Dispose()
         CurrY = PrtRectF.Height
         ' The column-header band is half the title height, and the returned height covers both
         ' bands.
@@ -391,17 +396,20 @@ Partial Public Class BolleStampa
             Next
         Else
             RetriveCliente(drMrv.Row)
-            SpedNome = CType(drCli.Item("RagioneSoc"), String)
-            Dim drs() As String = {"Cap", "Localita", "Provincia", "Indirizzo"}
-            For i As Integer = 0 To drs.Length - 1
-                If drCli.Item(drs(i)) IsNot DBNull.Value Then
-                    If SpedLocIndLoc = "" Then
-                        SpedLocIndLoc &= drCli.Item(drs(i))
-                    Else
-                        SpedLocIndLoc &= " " & drCli.Item(drs(i))
+            SpedNome = ""
+            If drCli IsNot Nothing Then
+                SpedNome = CType(drCli.Item("RagioneSoc"), String)
+                Dim drs() As String = {"Cap", "Localita", "Provincia", "Indirizzo"}
+                For i As Integer = 0 To drs.Length - 1
+                    If drCli.Item(drs(i)) IsNot DBNull.Value Then
+                        If SpedLocIndLoc = "" Then
+                            SpedLocIndLoc &= drCli.Item(drs(i))
+                        Else
+                            SpedLocIndLoc &= " " & drCli.Item(drs(i))
+                        End If
                     End If
-                End If
-            Next
+                Next
+            End If
         End If
 
         For iCol As Integer = 0 To LinePos.Length - 1
