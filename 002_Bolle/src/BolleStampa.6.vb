@@ -35,7 +35,9 @@ Partial Public Class BolleStampa
         Dim PageWidth As Integer = e.MarginBounds.Width * Stretch
         Dim PageHeight As Integer = e.MarginBounds.Height * Stretch
 
+        If FontBold IsNot Nothing Then FontBold.Dispose()
         FontBold = New Font(FontStd, FontStyle.Bold)
+        If FontIntestaz IsNot Nothing Then FontIntestaz.Dispose()
         FontIntestaz = New Font(FontStd.FontFamily, FontStd.Size - 2)
 
         ' A row is two font heights tall. IntestazH is half of that, which equals one font height.
@@ -43,6 +45,7 @@ Partial Public Class BolleStampa
         IntestazH = LineH / 2
         GrLineWidth = 4
 
+        If PenStd IsNot Nothing Then PenStd.Dispose()
         PenStd = New Pen(BrushStd.Color, GrLineWidth - 2)
 
         Dim HasSpedName As Boolean = False
@@ -199,7 +202,7 @@ Partial Public Class BolleStampa
                 Else
                     LogoDittaW = PageWidth / 2
                 End If
-                LogoDittaH = TopMargin + LogoDittaTopMargin - RecipSX
+                LogoDittaH = TopMargin + LogoDittaTopMargin - RecipSX - LogoRect.Y
 
             Case "PRETRASP"
 
@@ -212,7 +215,7 @@ Partial Public Class BolleStampa
                 Else
                     LogoDittaW = PageWidth / 2
                 End If
-                LogoDittaH = TopMargin + LogoDittaTopMargin - RecipSX
+                LogoDittaH = TopMargin + LogoDittaTopMargin - RecipSX - LogoRect.Y
 
                 If CheckTraspConPrezzo.Checked = False Then
 
@@ -262,11 +265,12 @@ Partial Public Class BolleStampa
             ' The note font shrinks in 0.25 point steps until the text fits the page width.
             While (NotaSizeF.Width > PageWidth - LogoDittaSX)
                 ntValue += 0.25
+                NotaFont.Dispose()
                 NotaFont = New Font(FontStd.FontFamily, FontStd.Size - ntValue)
                 NotaSizeF = e.Graphics.MeasureString(PrintedNota, NotaFont)
             End While
             ' The note height is capped to what one page can hold below the table top.
-            Dim MaxHeight As Single = PageHeight - LogoDittaTopMargin - NumPagH - IntestazH - (NotaMarg * 2)
+            Dim MaxHeight As Single = PageHeight - LogoDittaTopMargin - NumPagH - ((PosPLPrimaRiga + PosPLUltimaRiga) * LineH) - FooterH - IntestazH - ProdFieldStart - GrLineWidth - (NotaMarg * 2)
 
             If NotaSizeF.Height > MaxHeight Then
                 NotaSizeF.Height = MaxHeight
@@ -384,6 +388,7 @@ Partial Public Class BolleStampa
             PrtSfondo(e, New Rectangle(DescrRect.X + GrLineWidth / 2, DescrRect.Y + GrLineWidth / 2, DescrRect.Width - GrLineWidth, DescrRect.Height - GrLineWidth))
 
             e.Graphics.DrawRectangle(TabBrdPen, FooterRect)
+            TabBrdPen.Dispose()
 
         End If
 
@@ -433,7 +438,9 @@ Partial Public Class BolleStampa
                 Dim NotaRectF As New Rectangle(DescrRect.X + NotaRectMrg, DestinazFinaleRect.Y + (IntestazH), NotaWidth, NotaHeight)
                 Dim TextRectF As RectangleF = New Rectangle(NotaRectF.X + NotaMarg, NotaRectF.Y + NotaMarg, NotaSizeF.Width + NotaMarg, NotaSizeF.Height + NotaMarg)
                 e.Graphics.FillRectangle(Brushes.WhiteSmoke, NotaRectF)
-                e.Graphics.DrawRectangle(New Pen(New SolidBrush(Color.Gray), GrLineWidth), NotaRectF)
+                Using NotaPen As New Pen(Color.Gray, GrLineWidth)
+                    e.Graphics.DrawRectangle(NotaPen, NotaRectF)
+                End Using
                 e.Graphics.DrawString(PrintedNota, NotaFont, Brushes.Black, TextRectF)
             End If
         End If
