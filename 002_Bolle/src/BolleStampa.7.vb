@@ -219,6 +219,7 @@ Partial Public Class BolleStampa
             Case "PRECASH"
 
         End Select
+        FontUnderline.Dispose()
     End Sub
 
     ''' <summary>
