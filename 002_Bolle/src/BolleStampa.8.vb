@@ -164,6 +164,7 @@ Partial Public Class BolleStampa
                         If DrawImg.Length > 0 Then
                             Dim LowMs As New MemoryStream(DrawImg.Length)
                             LowMs.Write(DrawImg, 0, DrawImg.Length)
+                            LowMs.Position = 0
                             Dim LowImg As Bitmap = Bitmap.FromStream(LowMs)
                             LowMs.Close()
                             objImg = stdPrint.ResizePicture(LowImg, FotoModelloSize, True, False)
@@ -199,7 +200,7 @@ Partial Public Class BolleStampa
 
         If Not drM("VettoreID") Is DBNull.Value AndAlso drM("VettoreID") <> "-" Then
             Dim drV As DataRow = DsBolle1.TabVettori.FindByID(drM("VettoreID"))
-            If drV Is Nothing Then MsgBox("Assertione failed(): vettore " & drM("VettoreID") & " not found in table vettori") : Exit Sub
+            If drV Is Nothing Then MsgBox("Assertione failed(): vettore " & drM("VettoreID") & " not found in table vettori") : FontNote.Dispose() : Exit Sub
             ColWidthPixels = New Single() {680, 320}
             ColWidthPixels = FitToWidth(ColWidthPixels, PrtRect.Width)
             RectArr = GetLineRectF(e, PrtRect, ColWidthPixels)
@@ -248,7 +249,7 @@ Partial Public Class BolleStampa
 
         If Not drM("Porto") Is DBNull.Value AndAlso drM("Porto") <> "-" Then
             Dim drV As DataRow = DsBolle1.TabPorto.FindByID(drM("Porto"))
-            e.Graphics.DrawString(SpedLine3Desc(0) + drV.Item("Desc" & CliForLingua), FontStd, Brushes.Black, RectArr(0), FormatCenter)
+            If drV IsNot Nothing Then e.Graphics.DrawString(SpedLine3Desc(0) + drV.Item("Desc" & CliForLingua), FontStd, Brushes.Black, RectArr(0), FormatCenter)
         End If
         e.Graphics.DrawString(SpedLine3Desc(1), FontNote, Brushes.Black, _
                               New RectangleF(RectArr(1).X, _
@@ -258,6 +259,7 @@ Partial Public Class BolleStampa
                               New RectangleF(RectArr(2).X, _
                                              RectArr(2).Y - NoteOffset, _
                                              RectArr(2).Width, RectArr(2).Height))
+        FontNote.Dispose()
     End Sub
 
     Private Sub PrtLogoDittaFullPage(ByVal e As PrintPageEventArgs)
@@ -502,6 +504,7 @@ Partial Public Class BolleStampa
     Private Sub ContextMenu_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenuBolleSta.Popup
         ContextMenuBolleSta.MenuItems.Clear()
         Dim bmDet As BindingManagerBase = BindingContext(DataViewBolleDetail)
+        If bmDet.Count <= 0 Then Exit Sub
         Dim drV As DataRowView = CType(bmDet.Current, DataRowView)
         If drV.Item("OrdID") <> 0 Then ContextMenuBolleSta.MenuItems.Add("Bestellung Abrufen-Drucken", AddressOf OrdineStampa)
     End Sub
