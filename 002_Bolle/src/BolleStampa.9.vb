@@ -419,7 +419,7 @@ Partial Public Class BolleStampa
             ' Releasing the COM queue in Finally runs on success, on a failed conversion and on an
             ' exception alike.
             oJQ.ReleaseCom()
-            Ok = True
+            Ok = (ErrorString = "")
         End Try
 
         ' Any error is shown only after the COM object is released, so a modal box never holds the
