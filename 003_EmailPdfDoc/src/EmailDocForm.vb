@@ -120,7 +120,7 @@ Public Class EmailDocForm
         If DsEmail1.EmailDoc.Count > 0 Then
             Dim CampoSelect As String = ""
             Dim settoreCurr As String = Cfg.GetCurrentCliForConnectionString(PkgName)
-            Dim connCliFor As New SqlConnection(settoreCurr)
+            Using connCliFor As New SqlConnection(settoreCurr)
             Dim commandClifor As New SqlCommand(CampoSelect, connCliFor)
             connCliFor.Open()
             For Each dr1 As DataRow In DsEmail1.EmailDoc.Rows
@@ -133,7 +133,7 @@ Public Class EmailDocForm
                 commandClifor.CommandText = "SELECT RagioneSoc, Lingua, EmailDitta, Listino FROM " & CStr(dr1("CliForTable")) & " WHERE (ID = @ID)"
                 commandClifor.Parameters.Clear()
                 commandClifor.Parameters.AddWithValue("@ID", dr1("CliForID"))
-                Dim readerClifor As SqlDataReader = commandClifor.ExecuteReader(CommandBehavior.SingleRow)
+                Using readerClifor As SqlDataReader = commandClifor.ExecuteReader(CommandBehavior.SingleRow)
                 readerClifor.Read()
                 ' With no client found, CliForID stays 0 and the row gets an empty name, so it is
                 ' not added to the filter list.
@@ -146,7 +146,7 @@ Public Class EmailDocForm
                     CliForRagioneSocFinal = CStr(dr1("CliForID")) & "-" & CStr(readerClifor("RagioneSoc"))
                     If readerClifor("EmailDitta") IsNot DBNull.Value Then CliForEmailDitta = readerClifor("EmailDitta")
                 End If
-                readerClifor.Close()
+                End Using
                 dr1("RagioneSoc") = CliForRagioneSocFinal
                 dr1("EmailDitta") = CliForEmailDitta
 
@@ -166,7 +166,7 @@ Public Class EmailDocForm
                 End If
 
             Next
-            connCliFor.Close()
+            End Using
             ' Accepts the RagioneSoc and EmailDitta values written in the loop, so the later
             ' Update calls do not send them as row changes.
             DsEmail1.EmailDoc.AcceptChanges()
@@ -252,10 +252,10 @@ Public Class EmailDocForm
                 MyFilter = MyFilter & " AND "
             End If
             ' The en-US short date gives the M/d/yyyy form used in # literals. The upper bound is
-            ' the day after the end date at midnight, so mails sent on the end date at any time
-            ' are included.
+            ' the day after the end date at midnight, excluded, so mails sent on the end date at
+            ' any time are included and none of the next day.
             MyFilter = MyFilter & "(DataTrasmesso >= #" & DateTimeDa.Value.ToString("d", ciEnUs) & "# AND " _
-                      & "DataTrasmesso <= #" & DateTimeA.Value.AddDays(1).ToString("d", ciEnUs) & "#)"
+                      & "DataTrasmesso < #" & DateTimeA.Value.AddDays(1).ToString("d", ciEnUs) & "#)"
         End If
         If ComboA.Text <> AllClifor Then
             If MyFilter > "" Then
