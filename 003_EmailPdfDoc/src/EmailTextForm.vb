@@ -843,13 +843,13 @@ Public Class EmailTextForm
                 Dim Files As System.IO.FileSystemInfo() = DirInfo.GetFileSystemInfos
                 For Each FileSysInfo In Files
                     If TypeOf FileSysInfo Is System.IO.FileInfo Then
-                        '' Facture filename convention: 'f_2012_NR61_ID3.pdf'
+                        '' Facture filename convention (FattureStampa): 'Rechnung_2012-3-5_#61_KN3.pdf'
                         Dim FileNamePart() As String = FileSysInfo.Name.Split(New Char() {"_"c, "."c})
                         If FileNamePart.Length = 5 AndAlso IsNumeric(FileNamePart(3).Substring(2)) Then
                             Try
                                 Dim Anno As String = FileNamePart(1).Substring(0, 4)
                                 Dim Nr As String = FileNamePart(2).Substring(1)
-                                ' The customer part "ID3" gives 3, and it must equal CliForID,
+                                ' The customer part "KN3" gives 3, and it must equal CliForID,
                                 ' so another customer's invoice with the same year and number
                                 ' is not attached.
                                 Dim ID As Integer = FileNamePart(3).Substring(2)
@@ -1029,7 +1029,7 @@ Public Class EmailTextForm
                 Dim pos2 As Integer = BodyText.LastIndexOf("</p>")
                 ' With at least two paragraphs, the first one is turned into an <h3> heading.
                 If pos2 > -1 AndAlso pos2 > pos1 Then
-                    BodyText = BodyText.Substring(0, pos1 - 1) & "</h3>" & BodyText.Substring(pos1 + 4)
+                    BodyText = BodyText.Substring(0, pos1) & "</h3>" & BodyText.Substring(pos1 + 4)
                     BodyText = "<h3>" & BodyText.Substring(3)
                 End If
             Catch ex As Exception
@@ -1248,6 +1248,9 @@ Public Class EmailTextForm
                     PibSignatureImage.Image.Dispose()
                 End If
                 PibSignatureImage.Image = ResizeToPib(BrowseImage, PibSignatureImage.Size)
+                If Not PibSignatureImage.Image Is BrowseImage Then
+                    BrowseImage.Dispose()
+                End If
                 ' Tag holds the source path, and butSaveSignatureImage compares it with
                 ' SignatureImageFilePath to detect an image that is already stored.
                 PibSignatureImage.Tag = SourcePicturePath
@@ -1284,6 +1287,7 @@ Public Class EmailTextForm
             If PibSignatureImage.Tag = SignatureImageFilePath Then
                 infoDialog(0) += "Das Signatur Bild '" & SignatureImageFilePath & "' ist bereits gespeichert."
                 MessageBox.Show(infoDialog(0), infoDialog(1), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                strImage.Dispose()
                 Exit Sub
             End If
             Try
@@ -1330,6 +1334,10 @@ Public Class EmailTextForm
             Try
                 ' On failure the picture is cleared but SignatureImageFilePath keeps the path,
                 ' so butSaveSignatureImage can still store a new image there.
+                If Not PibSignatureImage.Image Is Nothing Then
+                    PibSignatureImage.Image.Dispose()
+                    PibSignatureImage.Image = Nothing
+                End If
                 PibSignatureImage.Image = Image.FromFile(SignatureImageFilePath)
                 PibSignatureImage.Tag = SignatureImageFilePath
                 ' The path is set before Checked so CheckSigantureImage_CheckedChanged sees it
