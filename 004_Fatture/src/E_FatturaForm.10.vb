@@ -42,7 +42,7 @@ Partial Public Class E_FatturaForm
         For Each CurrRowView As DataRowView In FattureBindingSource
             If CurrRowView("FE_XmlNome") IsNot DBNull.Value Then
                 'Invio del blocco di file Xml
-                If CurrAttachmentCount = MaxNoOfAttachments AndAlso FattInvioInfo.Count = 0 Then
+                If CurrAttachmentCount >= MaxNoOfAttachments AndAlso FattInvioInfo.Count = 0 Then
                     Dim CurrFeedbackInfo = SubMailCommfileXmlviaPEC(CurrAttachmentList, CurrInvioInfoList)
                     'reinizializza
                     CurrAttachmentList = New List(Of String)
