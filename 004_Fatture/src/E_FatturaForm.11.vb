@@ -297,14 +297,14 @@ Partial Public Class E_FatturaForm
         ElseIf ComboCommPeriodicita.Text = "trimestrale" Then
             Diff = 3
             Dim PrevMonth As Integer = dt.Month - 1
-            Select Case PrevMonth
+            Select Case dt.Month
                 Case Is <= 3
                     Month = 10
                     AnnoCorr = AnnoCorr - 1
                     lastDayPrevMonth = New Date(AnnoCorr, 12, 31, 23, 59, 59)
                 Case Is <= 6
                     Month = 1
-                    ' For example, current month 6 gives PrevMonth 5, so the period runs from 1
+                    ' For example, current month 6 falls in this case, so the period runs from 1
                     ' January to New Date(year, 4, 1) minus one day, which is 31 March.
                     lastDayPrevMonth = New Date(AnnoCorr, Month + Diff, 1).AddDays(-1)
                 Case Is <= 9
