@@ -68,6 +68,10 @@ Partial Public Class E_FatturaForm
                 Else
                     ErrorMsg.Add("Dati anagrafici ditta mancanti o incompleti.")
                     ErrorMsg.Add("- vedi: Extras -> Einstellungen -> Firmendaten bearbeiten.")
+                    DittaAnafrage.Add("")
+                    DittaAnafrage.Add("")
+                    DittaAnafrage.Add("")
+                    DittaAnafrage.Add("")
                 End If
                 ' Nazione is always "IT" and fills position 8 of the length table.
                 DittaAnafrage.Add("IT")
@@ -356,6 +360,7 @@ Partial Public Class E_FatturaForm
         Dim BoolUpdRecord As Boolean = False
         Dim fileXmlAllegatiPath As String = txbFE_FileXmlEmesse.Text & "\Allegati"
         If Not IO.Directory.Exists(fileXmlAllegatiPath) Then IO.Directory.CreateDirectory(fileXmlAllegatiPath)
+        If Not infos.Exists Then infos.Create()
 
         '-------------------------------------------------------------------------------------
         ' elimina gli esiti piu vecchi del dal datetime impostato
