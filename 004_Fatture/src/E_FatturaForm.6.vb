@@ -243,7 +243,8 @@ Partial Public Class E_FatturaForm
             ' -------------------------------------------------------------------------
             '<Sede>
             'Obbligatorio
-            If DittaAnafrage(4) <> "" And DittaAnafrage(5) <> "" And DittaAnafrage(6) <> "" Then
+            If DittaAnafrage(4) <> "" And DittaAnafrage(5) <> "" And DittaAnafrage(6) <> "" _
+            And (DittaAnafrage(7) <> "" Or DittaAnafrage(8) <> "IT") Then
                 ' 1426 <CedentePrestatore><Sede><Indirizzo><NumeroCivico>999999999 4 12 Numero civico. Vedi regole di compilazione
                 CedPres.Indirizzo = DittaAnafrage(4)
                 ' 1427 <CedentePrestatore><Sede><Indirizzo><CAP>- 5 5 Codice di avviamento postale
@@ -381,6 +382,9 @@ Partial Public Class E_FatturaForm
                         ListCN.Add(ParzNomeCognome)
                         ParzNomeCognome = ""
                     Else
+                        If ParzNomeCognome > "" Then
+                            ParzNomeCognome += " "
+                        End If
                         ParzNomeCognome += ListDen(i)
                     End If
                 Next
