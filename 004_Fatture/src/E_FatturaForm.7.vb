@@ -308,6 +308,7 @@ Partial Public Class E_FatturaForm
 
         ' Numero di riga
         Dim riga As Integer = 0
+        Dim DichIntentoSegnalata As Boolean = False
 
         ' Righe Fattura
         Dim DatiDettaglioRighe As New List(Of DettaglioLinee)
@@ -461,7 +462,7 @@ Partial Public Class E_FatturaForm
 
                             'Quantità e Prezzi
                             If ProdQty <> 0 Then
-                                If ProdQty - Math.Truncate(ProdQty) > 0 Then
+                                If ProdQty <> Math.Truncate(ProdQty) Then
                                     DatiD.Quantita = CDec(ProdQty).ToString("0.0000000", CultureInfo.CreateSpecificCulture("en-US"))
                                 Else
                                     DatiD.Quantita = CDec(ProdQty).ToString("0.00", CultureInfo.CreateSpecificCulture("en-US"))
@@ -473,7 +474,7 @@ Partial Public Class E_FatturaForm
                             ' Sconto is a fraction, so 0.15 is written as 15.00. Without a
                             ' discount the line blocks.
                             If Math.Abs(ProdImpo - Math.Round(ProdPrice * ProdQty, FE_RoundValue)) > FE_TolleranzaPrezzoTotale Then
-                                Dim sconto As Decimal = CDec(row("Sconto")) * 100
+                                Dim sconto As Decimal = If(row("Sconto") Is DBNull.Value, 0D, CDec(row("Sconto")) * 100)
                                 If sconto <> 0 Then
                                     DatiD.Tipo = "SC"
                                     DatiD.Percentuale = sconto.ToString("0.00", CultureInfo.CreateSpecificCulture("en-US"))
@@ -515,17 +516,18 @@ Partial Public Class E_FatturaForm
                                                     DatiD.RiferimentoTesto = arrDichIntento(1)
                                                     DatiD.RiferimentoData = DataYYYYMMDD(arrDichIntento(2))
                                                 Else
-                                                    ' Only the first included line reports a problem
+                                                    ' Only the first zero-rated line reports a problem
                                                     ' with the declaration, so the message is not
-                                                    ' repeated on every line. If that first line is not
-                                                    ' zero-rated, no message is given at all.
-                                                    If riga = 1 Then
+                                                    ' repeated on every line.
+                                                    If Not DichIntentoSegnalata Then
+                                                        DichIntentoSegnalata = True
                                                         DatiD.Msg.Add("! Dichiarazione d'intento non leggibile. Formato richiesto 'anno numeroProtocollo dataRicevutaTelematica'. Dichiarazione d'intento ommessa.")
                                                         DatiD.ErroreBlocco = True
                                                     End If
                                                 End If
                                             Else
-                                                If riga = 1 Then
+                                                If Not DichIntentoSegnalata Then
+                                                    DichIntentoSegnalata = True
                                                     DatiD.Msg.Add("! La dichiarazione d'intento non contiene il riferimento all'anno della fattura. Dichiarazione d'intento ommessa.")
                                                     DatiD.ErroreBlocco = True
                                                 End If
