@@ -67,7 +67,7 @@ Partial Public Class E_FatturaForm
 
             ' A zero rate needs a natura other than the "- " placeholder, of length 2 or 4. N6
             ' together with S is refused.
-            If aliquota = 0 Then
+            If aliquota = 0 AndAlso FindIva IsNot Nothing Then
                 If natura <> "- " Then
                     If natura = "N6" And InvCont = "S" Then
                         Dim s As String
