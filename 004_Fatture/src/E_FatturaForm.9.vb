@@ -303,6 +303,8 @@ Partial Public Class E_FatturaForm
             Dim maxTotalSize As Integer = 25000000
             Dim totalSize As Integer = 0
             Dim emailCount As Integer = 0
+            Dim queuedRows As New List(Of DataRow)
+            Dim queuedFlags As New List(Of Object)
             For Each row As DataRowView In FattureBindingSource
                 If row("FE_XmlNome") IsNot DBNull.Value Then
                     If Not CBool(row("FE_trasmesso")) OrElse isOverwrite Then
@@ -324,12 +326,17 @@ Partial Public Class E_FatturaForm
                                 emailCount = 0
                             End If
                             Dim subResult As List(Of List(Of String)) = SubMailSDIfileXmlviaPEC(attachPaths, invioInfo)
+                            If subResult(1).Count > 0 Then
+                                RestoreFlags(queuedRows, queuedFlags)
+                            End If
                             ' Only sends that returned no errors count toward the throttling
                             ' limit.
                             If CheckMassiveIncludeSdi.Checked AndAlso subResult(1).Count = 0 Then
                                 emailCount += 1
                             End If
                             attachPaths = New List(Of String)
+                            queuedRows = New List(Of DataRow)
+                            queuedFlags = New List(Of Object)
                             invioInfo = New List(Of String)
                             attachCount = 0
                             totalSize = 0
@@ -388,6 +395,8 @@ Partial Public Class E_FatturaForm
                                 ' It reaches the database through the Update in
                                 ' SubMailSDIfileXmlviaPEC, which runs only after a successful
                                 ' send.
+                                queuedRows.Add(CurrFattura)
+                                queuedFlags.Add(CurrFattura("FE_trasmesso"))
                                 CurrFattura("FE_trasmesso") = True
                                 invioInfo.Add("n. " & CStr(CurrFattura("Numero")) & " del " & CDate(CurrFattura("Data")).ToShortDateString())
                                 attachCount += 1
@@ -415,6 +424,9 @@ Partial Public Class E_FatturaForm
                     msgErrore.Add(msgB)
                     ListBoxResult.Items.Add(msgB)
                 Next
+            End If
+            If msgErrore.Count > 0 Then
+                RestoreFlags(queuedRows, queuedFlags)
             End If
             ListBoxResult.Refresh()
             ListBoxResult.TopIndex = ListBoxResult.Items.Count - 1
@@ -479,5 +491,11 @@ Partial Public Class E_FatturaForm
         End If
         Return result
     End Function
+
+    Private Sub RestoreFlags(rows As List(Of DataRow), flags As List(Of Object))
+        For i As Integer = 0 To rows.Count - 1
+            rows(i)("FE_trasmesso") = flags(i)
+        Next
+    End Sub
 
 End Class
