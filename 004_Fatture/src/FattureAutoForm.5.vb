@@ -184,6 +184,7 @@ Partial Public Class FattureAutoForm
 
         Catch ex As Exception
             MsgBox(ex.Message)
+            errMess = ex.Message
         End Try
 
         Return errMess
@@ -296,9 +297,10 @@ Partial Public Class FattureAutoForm
                 intervalli = CStr(currRow("Periodicita")).Split(delimit, StringSplitOptions.RemoveEmptyEntries)
                 If currRow("GiorniNotifica") IsNot DBNull.Value Then
                     ' Widened by giorniDopoScad because currDate was moved back by the same number
-                    ' of days. Only rows with a value set notifica, so a row with no value uses
-                    ' whatever notifica already holds.
+                    ' of days. A row with no value uses the configured default.
                     notifica = CInt(currRow("GiorniNotifica")) + giorniDopoScad
+                Else
+                    notifica = Convert.ToInt32(NumericAutoFattGiornoNotifica.Value)
                 End If
                 For i As Integer = 0 To intervalli.Length - 1
                     ' Each Periodicita entry is read as TTMM: the first two characters are the day
@@ -317,8 +319,9 @@ Partial Public Class FattureAutoForm
                     Else
                         anno = currDate.Year
                     End If
-                    ' A day/month pair that doesn't exist in that year, such as "3102", throws
-                    ' here. Nothing in this method catches it.
+                    ' A day past the end of the month in that year, such as "2902" in a non-leap
+                    ' year, is moved to the last day of that month.
+                    giorno = Math.Min(giorno, Date.DaysInMonth(anno, meseScad))
                     calcData = New Date(anno, meseScad, giorno)
 
                     Dim dataDifferenza As Long
@@ -428,11 +431,11 @@ Partial Public Class FattureAutoForm
                         rowError = "Die Kombination Kunde/Vetragsnummer '" & CStr(e.Row.Item("CliID")) & "/" & CStr(e.Row.Item("ContrattoID")) & "' ist bereits verwendet worden. Ändern Sie die Vertragsnummer."
                         e.Row.SetColumnError(1, rowError)
                     Else
-                        ' ClearErrors removes every column error on the row, including a
-                        ' Periodicita error set earlier.
-                        e.Row.ClearErrors()
+                        ' Only the client/contract error is cleared, so a Periodicita error set
+                        ' earlier stays.
+                        e.Row.SetColumnError(1, "")
                     End If
-                    If e.Row.RowError = "" Then
+                    If e.Row.GetColumnError(1) = "" Then
                         Dim isRID As Boolean
                         CurrCliRow = DsFatture1.Clienti.FindByID(CInt(e.Row("CliID")))
                         isRID = CType(e.Row("isRID"), Boolean)
@@ -479,9 +482,9 @@ Partial Public Class FattureAutoForm
                                 Dim strData As DateTime
                                 ' Building the date is the validation itself: an impossible day or
                                 ' month throws and lands in the Catch. For example, "2902" fails
-                                ' in a non-leap year. A valid entry clears the row's errors again.
+                                ' in a non-leap year. A valid entry clears the Periodicita error again.
                                 strData = New Date(DateTime.Now.Year, CInt(arrPeriodicita(i).Substring(2, 2)), CInt(arrPeriodicita(i).Substring(0, 2)))
-                                e.Row.ClearErrors()
+                                e.Row.SetColumnError(3, "")
                             Else
                                 Dim rowError As String
                                 rowError = "Rechnung-Fälligkeiten Format-Fehler (TTMM)"
@@ -579,10 +582,12 @@ Partial Public Class FattureAutoForm
 
                 ' Both Prezzo and Quantita must hold values, because CDec of DBNull throws. For
                 ' example, 12.50 × 3 gives an Importo of 37.50.
-                currImporto = CDec(e.Row.Item("Prezzo")) * CDec(e.Row.Item("Quantita"))
-                e.Row.Item("Importo") = currImporto
-
-                AddHandler DsFatture1.PianoFattDetail.ColumnChanged, AddressOf TblDetail_ColumnChanged
+                Try
+                    currImporto = CDec(e.Row.Item("Prezzo")) * CDec(e.Row.Item("Quantita"))
+                    e.Row.Item("Importo") = currImporto
+                Finally
+                    AddHandler DsFatture1.PianoFattDetail.ColumnChanged, AddressOf TblDetail_ColumnChanged
+                End Try
                 DataGridVPianoDetail.Refresh()
 
 
