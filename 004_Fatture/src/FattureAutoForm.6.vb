@@ -177,7 +177,11 @@ Partial Public Class FattureAutoForm
         DsFatture1.PianoFattDetail.Columns("Quantita").DefaultValue = 1
         PianoFattDetailBindingSource.Filter = "CliID = " & currPianoRow("CliID") & " " & _
           "AND ContrattoID = '" & currPianoRow("ContrattoID") & "'"
-        labDataGridPianoDetail.Text = (CurrCliRow("ID") & " ") + CurrCliRow("RagioneSoc") + " Rechnungszeilen"
+        If CurrCliRow IsNot Nothing Then
+          labDataGridPianoDetail.Text = (CurrCliRow("ID") & " ") + CurrCliRow("RagioneSoc") + " Rechnungszeilen"
+        Else
+          labDataGridPianoDetail.Text = ""
+        End If
       Else
         DataGridVPianoDetail.Enabled = False
         MessageBox.Show("Kunde, Vertragsnummer, Start Datum und Periodizität sind erfordert", "Rechnungszeilen Eingabe", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -288,8 +292,7 @@ Partial Public Class FattureAutoForm
       'dirty : iTestRec è un'escamotage perchè l'esistenza di dirozioni nel piano va
       'verificata in Piano e non in Fatture Auto
       Dim iTestRec As Integer = 0
-      ' If the count query throws, iTestRec stays 0 and the delete goes ahead without touching any
-      ' jobs.
+      ' If the count query throws, the error is shown and nothing is deleted.
       Try
         Dim cmd As New SqlCommand()
         cmd.Connection = SqlConn
@@ -306,6 +309,8 @@ Partial Public Class FattureAutoForm
         End If
         drr.Close()
       Catch ex1 As Exception
+        MessageBox.Show(ex1.Message, w(1), MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Exit Sub
       Finally
         SqlConn.Close()
       End Try
@@ -347,6 +352,7 @@ Partial Public Class FattureAutoForm
         OnTblMainPostionChanged()
         DataGridVPianoDetail.Enabled = False
       Catch ex As Exception
+        isDeleting = False
         w = New String() {ex.Message, _
                           "Speichere Fakturierungsplan"}
         MessageBox.Show(w(0), w(1), MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -364,7 +370,8 @@ Partial Public Class FattureAutoForm
     ' If the current row has no value, 0 is copied to every plan row.
     If drv("GiorniNotifica") IsNot DBNull.Value Then iGiorniNotificaCurrRow = CInt(drv("GiorniNotifica"))
     For Each currRow As DataRow In DsFatture1.PianoFatturazione.Rows
-      If currRow("GiorniNotifica") <> iGiorniNotificaCurrRow Then
+      If currRow.RowState <> DataRowState.Deleted AndAlso _
+          (currRow("GiorniNotifica") Is DBNull.Value OrElse currRow("GiorniNotifica") <> iGiorniNotificaCurrRow) Then
         currRow("GiorniNotifica") = iGiorniNotificaCurrRow
       End If
     Next
