@@ -435,7 +435,11 @@ Partial Public Class FattureAutoForm
 
         Dim oldFilter As String = FattureAutoBindingSource.Filter
         ' Verifica che ci siano scadenze da fatturare
-        FattureAutoBindingSource.Filter += " AND Selezionato = True"
+        If String.IsNullOrEmpty(oldFilter) Then
+            FattureAutoBindingSource.Filter = "Selezionato = True"
+        Else
+            FattureAutoBindingSource.Filter = oldFilter + " AND Selezionato = True"
+        End If
         Dim rowCount As Integer = FattureAutoBindingSource.Count
         If rowCount = 0 Then
 
@@ -493,9 +497,7 @@ Partial Public Class FattureAutoForm
             ElseIf dtScadenza = Date.Now.Date Then
                 ' Oggi!
                 Dim dtLastFattPlus2Min As Date = dtLastFatt.AddSeconds(rowCount * 2)
-                If dtLastFattPlus2Min.Year = dtScadenza.Year AndAlso _
-                   dtLastFattPlus2Min.Month = dtScadenza.Month AndAlso _
-                   dtLastFattPlus2Min.Day > dtScadenza.Day Then
+                If dtLastFattPlus2Min.Date > dtScadenza Then
                     ' Orario ultima ffatura > orario di oggi in corso
                     Msg = ("Datum/Uhrzeit der letzten Rechnung  " + dtLastFatt.ToString + " verhindert die Auto-Fakturierung mit Datum " + dtScadenza.ToShortDateString + ". Ändern Sie das Fakturierungsdatum und versuchen Sie es nochmals.|Automatische Fakturierung ausführen").Split("|")
                     MessageBox.Show(Msg(0), Msg(1), MessageBoxButtons.OK, MessageBoxIcon.Error)
