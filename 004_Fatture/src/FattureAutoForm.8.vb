@@ -127,7 +127,7 @@ Partial Public Class FattureAutoForm
         Cursor.Current = Cursors.WaitCursor
         FattAutoLog = New Generic.List(Of String)
         If IO.File.Exists(ElrirenLogPath) Then
-            Dim objReader As New System.IO.StreamReader(ElrirenLogPath)
+            Using objReader As New System.IO.StreamReader(ElrirenLogPath)
             Dim LogRecord As String
             Do
                 LogRecord = objReader.ReadLine()
@@ -139,7 +139,7 @@ Partial Public Class FattureAutoForm
                     If LogDate >= DateTimeProtDa.Value And LogDate <= DateTimeProtA.Value Then FattAutoLog.Add(LogRecord)
                 End If
             Loop Until LogRecord Is Nothing
-            objReader.Close()
+            End Using
         Else
             Dim msg As String() = {"Die Protokolldatei '" & ElrirenLogPath & "' wurde noch nicht angelegt.",
                                    "Protokoll laden"}
@@ -224,8 +224,9 @@ Partial Public Class FattureAutoForm
     Private Sub txbRicercaCliNum_TextChanged(sender As Object, e As EventArgs) Handles txbRicercaCliNum.TextChanged
         If txbRicercaCliNum.Text.Length >= 1 Then
             ' Only numeric text changes the filter. Other text keeps the previous filter.
-            If IsNumeric(txbRicercaCliNum.Text) Then
-                Me.PianoFatturazioneBindingSource.Filter = "CliID = " & txbRicercaCliNum.Text
+            Dim CliNum As Decimal
+            If Decimal.TryParse(txbRicercaCliNum.Text, CliNum) Then
+                Me.PianoFatturazioneBindingSource.Filter = "CliID = " & CliNum.ToString(System.Globalization.CultureInfo.InvariantCulture)
                 labDataGridPiano.Text = DGPianoCaptionText & ": " & Me.PianoFatturazioneBindingSource.Count.ToString & " von insgesamt " & DGPianoTotalCount.ToString & " Einträge"
             End If
         End If
