@@ -279,7 +279,7 @@ Partial Public Class FattureForm
         ' The upper bound is one day past DateTimeA, so rows dated on that day with a time part
         ' still pass. Dates are formatted with ciEnUs because RowFilter date literals between #
         ' signs are read in month/day/year order.
-        StrFilt &= "(Data >= #" & DateTimeDa.Value.ToString("d", ciEnUs) & "# AND Data <= #" & DateTimeA.Value.AddDays(1).ToString("d", ciEnUs) & "#)"
+        StrFilt &= "(Data >= #" & DateTimeDa.Value.ToString("d", ciEnUs) & "# AND Data < #" & DateTimeA.Value.AddDays(1).ToString("d", ciEnUs) & "#)"
         DataViewFatture.RowFilter = StrFilt
         MonoCompat.CurrencyManagerReset.Clamp(bmTblMain)
         If DataViewFatture.Count > 0 Then
@@ -299,11 +299,11 @@ Partial Public Class FattureForm
         Dim SqlCliC As New SqlCommand("SELECT RagioneSoc, Listino FROM Clienti WHERE (ID = @ID)", SqlConn)
         SqlCliC.Parameters.Add("@ID", SqlDbType.Int)
 
+        ' Detached so writing PoolCliDesc and PoolCliListino does not run
+        ' TblMain_ColumnChanged for every row.
+        RemoveHandler DsFatture1.Fatture.ColumnChanged, AddressOf TblMain_ColumnChanged
         Try
             SqlConn.Open()
-            ' Detached so writing PoolCliDesc and PoolCliListino does not run
-            ' TblMain_ColumnChanged for every row.
-            RemoveHandler DsFatture1.Fatture.ColumnChanged, AddressOf TblMain_ColumnChanged
             For Each dr As DataRow In TblDocument.Rows
                 If dr("PoolCliID") IsNot DBNull.Value AndAlso dr("PoolCliID") <> 0 Then
                     Dim CliID As Integer = dr("PoolCliID")
@@ -313,6 +313,8 @@ Partial Public Class FattureForm
                         ClientiVals = CStr(AddedCli.Item(CliID)).Split("|"c)
                     Else
                         SqlCliC.Parameters(0).Value = CliID
+                        ClientiVals(0) = ""
+                        ClientiVals(1) = ""
                         SqlCliR = SqlCliC.ExecuteReader(CommandBehavior.SingleRow)
                         SqlCliR.Read()
                         If SqlCliR.HasRows Then
@@ -332,10 +334,10 @@ Partial Public Class FattureForm
                     End If
                 End If
             Next
-            AddHandler DsFatture1.Fatture.ColumnChanged, AddressOf TblMain_ColumnChanged
         Catch ex As Exception
             MsgBox(ex.Message)
         Finally
+            AddHandler DsFatture1.Fatture.ColumnChanged, AddressOf TblMain_ColumnChanged
             SqlConn.Close()
             AddedCli = Nothing
         End Try
@@ -426,7 +428,7 @@ Partial Public Class FattureForm
             Dim CheckYear As Boolean
             ' The date must lie inside the range currently used to filter the list. Otherwise it
             ' is reverted and focus is kept.
-            If CDate(txbDocData.Text) < DateTimeDa.Value Or CDate(txbDocData.Text) > DateTimeA.Value Then
+            If CDate(txbDocData.Text) < DateTimeDa.Value.Date Or CDate(txbDocData.Text) > DateTimeA.Value Then
                 Dim MessageVis(1) As String
                 MessageVis(0) = "Die Eingabe muss zwischen " & DateTimeDa.Value.ToShortDateString & " und " & DateTimeA.Value.ToShortDateString & " liegen!"
                 MessageVis(1) = "Datumkontrolle"
