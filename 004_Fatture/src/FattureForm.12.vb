@@ -29,7 +29,7 @@ Partial Public Class FattureForm
                         drr("Sconto") = CSng(txbSconto.Text) / 100
                         ' Rounded to 4 decimals with halves away from zero. For example, price 10,
                         ' discount 0.15 and quantity 3 give 25.5.
-                        drr("Importo") = CDec(Math.Round(drr("Prezzo") * (1 - CSng(drr("Sconto"))) * drr("Quantita"), 4, MidpointRounding.AwayFromZero))
+                        drr("Importo") = CDec(Math.Round(drr("Prezzo") * (1 - CDbl(drr("Sconto"))) * drr("Quantita"), 4, MidpointRounding.AwayFromZero))
                         If IsPrezziIvati Then
                             ' With VAT-inclusive prices the amount is replaced by the sum of the
                             ' two parts from the split, so those parts always add up to the stored
@@ -115,6 +115,11 @@ Partial Public Class FattureForm
                     ErrorProvider1.SetError(txbDocNum, objData.WarnMessage)
                     ErrorProvider1.SetError(txbDocData, "")
                 End If
+            Else
+                drf("Numero") = intNumero
+                drf("Data") = New Date(intAnnoPrec, 1, 1, 0, 0, 0)
+                ErrorProvider1.SetError(txbDocNum, objData.WarnMessage)
+                ErrorProvider1.SetError(txbDocData, "")
             End If
         Else
             drf.BeginEdit()
