@@ -202,12 +202,13 @@ Partial Public Class FattureForm
         RemoveHandler DsFatture1.IntraStat.ColumnChanged, AddressOf TblIntra_ColumnChanged
 
         '*** operazione atomica
-        SqlConn.Open()
         ' All four adapters share this transaction. A failure in any Update rolls back the
         ' invoice, its lines, customer data and IntraStat together.
-        Dim TrsSql As SqlTransaction = SqlConn.BeginTransaction
+        Dim TrsSql As SqlTransaction = Nothing
 
         Try
+            SqlConn.Open()
+            TrsSql = SqlConn.BeginTransaction
             'IMPORTANTE: attenersi al giusto ordine di inserimento/cancellazione, eseguendolo all'interno di una transazione
             '     1) se LastQueryError --> esce --> gestisce l'evento su GotFocus() fuori dalla proc. --> 
             '     2) il form che gestisce tale event (ev. GotFocus) deve contenere un'altro evento (ApplicationIdle) per
@@ -263,9 +264,9 @@ Partial Public Class FattureForm
             Next
             PacchiListaTableAdapter1.Update(DsFatture1.PacchiLista)
         Catch ex As Exception
-            ' bUpdated stays False, so none of the follow-up updates, file deletion or counter
-            ' update below will run.
-            TrsSql.Rollback()
+            ' A failure before the commit leaves bUpdated False, so none of the follow-up updates,
+            ' file deletion or counter update below will run.
+            If TrsSql IsNot Nothing AndAlso Not bUpdated Then TrsSql.Rollback()
             If isFattDiretta Then
                 Dim ErrMsg = "Save Fatture: " & ex.Message
                 msgAvvisoFattDiretta.Add("! " & ErrMsg)
@@ -274,7 +275,7 @@ Partial Public Class FattureForm
                 MsgBox("Save Fatture: " & vbCrLf & ex.Message)
             End If
         Finally
-            TrsSql.Dispose()
+            If TrsSql IsNot Nothing Then TrsSql.Dispose()
             SqlConn.Close()
         End Try
 
@@ -484,7 +485,7 @@ Partial Public Class FattureForm
                 ' Detached so the per-row delete handler does not run for every line during the
                 ' mass delete. It is reattached right after.
                 RemoveHandler DsFatture1.FattureDetail.RowDeleted, AddressOf TblDetail_RowDeleted
-                For Each dr As DataRow In DsFatture1.FattureDetail.Rows
+                For Each dr As DataRow In DsFatture1.FattureDetail.Select()
                     dr.Delete()
                 Next
                 AddHandler DsFatture1.FattureDetail.RowDeleted, AddressOf TblDetail_RowDeleted
