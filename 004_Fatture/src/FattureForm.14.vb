@@ -446,7 +446,7 @@ Partial Public Class FattureForm
                                 If Not datFine = Nothing Then
                                     If dat.Month = datFine.Month Then
                                         addGiorni += 30
-                                        dat = dat.AddDays(addGiorni)
+                                        dat = dat.AddDays(30)
                                     End If
                                 End If
                                 Dim dayN As Integer = Date.DaysInMonth(dat.Year, dat.Month)
