@@ -151,6 +151,7 @@ Partial Public Class FattureForm
         Dim drC As DataRow = GetCliRow(CInt(drMain("CliID")), PoolCliID)
         If drC Is Nothing Then
             MsgBox("drC is nothing!")
+            IsLoading = False
             Return False
         Else
             InitCliValues(drC)
@@ -178,7 +179,7 @@ Partial Public Class FattureForm
         IntraStatTableAdapter1.FillByFatturaID(DsFatture1.IntraStat, CInt(drMain("ID")))
         Dim drIntra As DataRow = Nothing
         ' With more than one IntraStat row, only a message is shown and drIntra stays Nothing. The
-        ' invoice is then handled as if it had no IntraStat record.
+        ' invoice is then handled as if it had no IntraStat record, except that no new one is offered.
         If DsFatture1.IntraStat.Rows.Count > 1 Then
             'Errore
             MsgBox("Info(RetriveFatture): IntrastatRows.Count=" & DsFatture1.IntraStat.Rows.Count.ToString)
@@ -201,7 +202,7 @@ Partial Public Class FattureForm
         ' IsIntraStat for this form. Without IsIntraStat, an existing record is offered for
         ' deletion.
         If IsIntraStat Then
-            If drIntra Is Nothing Then
+            If drIntra Is Nothing AndAlso DsFatture1.IntraStat.Rows.Count = 0 Then
                 '1 chk IVA
                 Dim result As Integer = MessageBox.Show(IntraMsg(0), IntraMsg(1), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2)
                 If result = DialogResult.Yes Then
@@ -434,6 +435,7 @@ Partial Public Class FattureForm
                                         ' although the invoice is already saved.
                                         msgBlocco = fattStampa.msgBloccoFattDiretta
                                         msgAvviso = fattStampa.msgAvvisoFattDiretta
+                                        fattStampa.Dispose()
 
                                         If msgBlocco.Count > 0 Then
                                             msgAvvisoFattDiretta.Add("-> " & retCF(1) & " ausgestellt, gespeichert aber PDF-Datei Erzeugung ist gescheitert.")
