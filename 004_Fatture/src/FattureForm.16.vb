@@ -60,6 +60,8 @@ Partial Public Class FattureForm
                 msgAvvisoFattDiretta.Add(line)
             Next
             msgBlocco.Clear()
+            AddHandler DsFatture1.Fatture.ColumnChanged, AddressOf TblMain_ColumnChanged
+            Me.IsNewMainRow = False
             InfoCliente(0) = "Es ist ein Fehler in den Kundendaten von " & CStr(drCli("RagioneSoc")) & " aufgetreten. Fakturierung dieses Kunden abgebrochen."
             Return InfoCliente
         Else
@@ -158,6 +160,12 @@ Partial Public Class FattureForm
             RemoveHandler DsFatture1.FattureDetail.ColumnChanged, AddressOf TblDetail_ColumnChanged
             RemoveHandler DsFatture1.FattureDetail.RowChanged, AddressOf TblDetail_RowChanged
             For Each dr As DataRow In DsFatture1.PianoFattDetail.Rows
+                ' A line without article is reported as the missing data below are.
+                If dr("ModID") Is DBNull.Value Then
+                    msgBloccoFattDiretta.Add("! Kunde Nr. " & CliID.ToString & ": Fehlende Angaben in den Rechnungszeilen (Menge, Preis, Betrag)")
+                    msgAvvisoFattDiretta.Add("! Kunde Nr. " & CliID.ToString & ": Fehlende Angaben in den Rechnungszeilen (Menge, Preis, Betrag)")
+                    Continue For
+                End If
                 ' The WHERE clause and parameter are added per line, then removed again. Without
                 ' the restore the clause would be appended twice on the next iteration.
                 Dim sSelArtOriginalCmdText As String = Me.SqlSelectCommand11.CommandText
@@ -307,6 +315,7 @@ Partial Public Class FattureForm
 
             If frmCliQ.ShowBloccoNote Then ApriBloccoNote(CliIDSave, frmCliQ.CliForName)
         End If
+        frmCliQ.Dispose()
     End Sub
 
 #End Region
