@@ -264,9 +264,9 @@ Partial Public Class FattureForm
 								' The header discount from txbSconto is entered as a percentage
 								' and stored as a fraction, so "15" becomes 0.15. It fills only
 								' lines whose own discount is 0, and only when ScontoActive is 1
-								' or 3. CSng throws if the box text is not numeric.
-								If (ScontoActive = 1 Or ScontoActive = 3) AndAlso ((CSng(drFD.Item("Sconto")) = 0) And (CSng(txbSconto.Text) / 100 <> 0)) Then
-									drFD.Item("Sconto") = CSng(txbSconto.Text) / 100
+								' or 3. Empty or non-numeric box text counts as 0.
+								If (ScontoActive = 1 Or ScontoActive = 3) AndAlso ((CSng(drFD.Item("Sconto")) = 0) And (ScontoTestata() / 100 <> 0)) Then
+									drFD.Item("Sconto") = ScontoTestata() / 100
 									Dim dr1 As New Config.CodControl(CC)
 									' Text lines, and quantity-less price lines that are not
 									' CodImmMisure, never carry the header discount, so it is
@@ -287,7 +287,7 @@ Partial Public Class FattureForm
 									' discount 0.15 and quantity 3 give 25.5. It is recalculated
 									' only when a price exists; otherwise the amount from the
 									' delivery note is kept, or set to 0 when missing.
-									drFD.Item("Importo") = CDec(Math.Round((drFD.Item("Prezzo") * (1 - CSng(drFD.Item("Sconto"))) * drFD.Item("Quantita")), 4, MidpointRounding.AwayFromZero))
+									drFD.Item("Importo") = CDec(Math.Round((drFD.Item("Prezzo") * (1 - CDbl(drFD.Item("Sconto"))) * drFD.Item("Quantita")), 4, MidpointRounding.AwayFromZero))
 								ElseIf drFD.Item("Importo") Is DBNull.Value Then
 									drFD.Item("Importo") = 0D
 								End If
@@ -321,6 +321,8 @@ Partial Public Class FattureForm
 					End If
 				End If
 RipristinaEventi:
+				RemoveHandler DsFatture1.FattureDetail.ColumnChanging, AddressOf TblDetail_ColumnChanging
+				RemoveHandler DsFatture1.FattureDetail.ColumnChanged, AddressOf TblDetail_ColumnChanged
 				AddHandler DsFatture1.FattureDetail.ColumnChanging, AddressOf TblDetail_ColumnChanging
 				AddHandler DsFatture1.FattureDetail.ColumnChanged, AddressOf TblDetail_ColumnChanged
 				DataGridFattureDetail.ResumeLayout()
@@ -348,6 +350,11 @@ RipristinaEventi:
 		End If
 
 	End Sub
+	Private Function ScontoTestata() As Single
+		Dim S As Single
+		If Single.TryParse(txbSconto.Text, S) Then Return S
+		Return 0
+	End Function
 	Private Sub FattDaOrdineOfferta()
 		Dim WarnMsg() As String
 		' Invoicing orders or quotes directly bypasses stock updates, except for FATPRO. "No" is
