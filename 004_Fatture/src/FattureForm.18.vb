@@ -11,7 +11,7 @@ Partial Public Class FattureForm
             .Enabled = True
             .SuspendLayout()
         End With
-        ProgressBar1.Maximum = DsFatture1.BolleDetail.Rows.Count
+        ProgressBar1.Maximum = TblDetailRiporta.Rows.Count
         ProgressBar1.Value = 0
         ' Testata
         For Each drRip As DataRow In TblMainRiporta.Rows
@@ -174,7 +174,7 @@ Partial Public Class FattureForm
                                 ' ---
                                 If .Item("Prezzo") <> 0 Then
                                     ' must be CDec due to $ depends on Local format
-                                    .Item("Importo") = CDec(Math.Round(.Item("Prezzo") * (1 - CSng(.Item("Sconto"))) * .Item("Quantita"), 4, MidpointRounding.AwayFromZero))
+                                    .Item("Importo") = CDec(Math.Round(.Item("Prezzo") * (1 - CDbl(.Item("Sconto"))) * .Item("Quantita"), 4, MidpointRounding.AwayFromZero))
                                 ElseIf .Item("Importo") Is DBNull.Value Then
                                     .Item("Importo") = 0D
                                 End If
@@ -236,19 +236,23 @@ Partial Public Class FattureForm
         ' SqlConn is shared by the form and must be closed on entry, because Open on an already
         ' open connection throws.
         SqlConn.Open()
-        ' SingleRow reads only the first match, even if the join yields several.
-        Dim sqlReader As SqlClient.SqlDataReader = sqlcmd.ExecuteReader(CommandBehavior.SingleRow)
-        sqlReader.Read()
-        If sqlReader.HasRows Then
-            ReturnArr(0) = True
-            ReturnArr(1) = sqlReader.Item("CodCompress")
-            ReturnArr(2) = sqlReader.Item("IvaID")
-            ReturnArr(3) = sqlReader.Item("ContoID")
-            ReturnArr(4) = sqlReader.Item("ForID")
-            ReturnArr(5) = sqlReader.Item("Gruppo")
-        End If
-        sqlReader.Close()
-        SqlConn.Close()
+        Dim sqlReader As SqlClient.SqlDataReader = Nothing
+        Try
+            ' SingleRow reads only the first match, even if the join yields several.
+            sqlReader = sqlcmd.ExecuteReader(CommandBehavior.SingleRow)
+            sqlReader.Read()
+            If sqlReader.HasRows Then
+                ReturnArr(0) = True
+                ReturnArr(1) = sqlReader.Item("CodCompress")
+                ReturnArr(2) = sqlReader.Item("IvaID")
+                ReturnArr(3) = sqlReader.Item("ContoID")
+                ReturnArr(4) = sqlReader.Item("ForID")
+                ReturnArr(5) = sqlReader.Item("Gruppo")
+            End If
+        Finally
+            If sqlReader IsNot Nothing Then sqlReader.Close()
+            SqlConn.Close()
+        End Try
         Return ReturnArr
     End Function
 
@@ -440,6 +444,7 @@ Partial Public Class FattureForm
             Next
             NewDetailRows = Nothing
         End If
+        f.Dispose()
     End Sub
     '*********************************************************************
 
