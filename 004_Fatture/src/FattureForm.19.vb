@@ -146,8 +146,14 @@ Partial Public Class FattureForm
 	End Sub
 
 	Private Sub butProvvigStandard_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles butProvvigStandard.Click
-		' Passes 0, so every priced row's commission becomes 0.00.
+		' Passes the selected agent's standard rate (Provvigione1) to every priced row.
 		Dim NewProvvig As Decimal = 0
+		If Not ComboAgente.SelectedValue Is Nothing Then
+			Dim drA As DataRow = DsFatture1.TabAgenti.FindByID(CType(ComboAgente.SelectedValue, String))
+			If Not drA Is Nothing Then
+				NewProvvig = CType(drA("Provvigione1"), Decimal)
+			End If
+		End If
 		ApplicaNuovaProvvig(NewProvvig)
 		GroupProvvig.Visible = False
 	End Sub
@@ -510,6 +516,8 @@ Partial Public Class FattureForm
                 ' ---------------------------------------------
                 SetDocNumData(drC)
                 ComboCodiceIva.SelectedIndex = ComboCodiceIva.FindStringExact(DefIvaID)
+            ElseIf txbOSS.Text = "" Then
+                ' An empty box with no OSS value set needs no change.
             Else
                 ' Text that matches neither branch is wiped and focus is held.
                 e.Cancel = True
