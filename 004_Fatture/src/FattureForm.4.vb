@@ -97,6 +97,7 @@ Partial Public Class FattureForm
 
     Private Sub TabPagUpdated() Handles TabVend.TabPagamentiUpdated
 
+        Me.DsFatture1.TabPagamenti.Clear()
         TabPagamentiTableAdapter1.Fill(DsFatture1.TabPagamenti)
 
     End Sub
@@ -380,6 +381,9 @@ Partial Public Class FattureForm
             If ScontoActive = 0 Then
                 labSconto.Visible = False
                 txbSconto.Visible = False
+            Else
+                labSconto.Visible = True
+                txbSconto.Visible = True
             End If
 
 
