@@ -555,7 +555,7 @@ Partial Public Class FattureForm
         End If
 
         If IsPrezziIvati Then
-            ret = ChkTotRigheConTotImponibile(drMain)
+            ret = ChkTotRigheConTotImponibile(drMain) AndAlso ret
         End If
 
         Return ret
