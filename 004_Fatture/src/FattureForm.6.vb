@@ -225,9 +225,9 @@ Partial Public Class FattureForm
         CliForMisDesc = "MisCm"
         If Not drC.Item("Nazione") Is DBNull.Value Then
             strTmp = CType(drC.Item("Nazione"), String)
-            ' This is a substring match against the configured text, so any nation name contained
-            ' in that setting shows inches.
-            If Cfg.ReadCfg("NationShowInch").IndexOf(strTmp) > -1 Then
+            ' This is a substring match against the configured text, so any non-empty nation name
+            ' contained in that setting shows inches.
+            If strTmp <> "" AndAlso Cfg.ReadCfg("NationShowInch").IndexOf(strTmp) > -1 Then
                 CliForMisDesc = "MisInch"
             End If
         End If
@@ -272,11 +272,13 @@ Partial Public Class FattureForm
             FormatPrezziTot = "#,##" & strFormatPrezziDett
         End If
 
-        ' The format must contain a space. The unit price and forced amount use only the part
+        ' When the format contains a space, the unit price and forced amount use only the part
         ' before the first space, while the line amount uses the full format.
-        DataGridTextBoxColumn15.Format = strFormatPrezziDett.Substring(0, strFormatPrezziDett.IndexOf(" "))    ' prezzo unitario
+        Dim intSpazio As Integer = strFormatPrezziDett.IndexOf(" ")
+        If intSpazio < 0 Then intSpazio = strFormatPrezziDett.Length
+        DataGridTextBoxColumn15.Format = strFormatPrezziDett.Substring(0, intSpazio)    ' prezzo unitario
         DataGridTextBoxColumn16.Format = strFormatPrezziDett                                               ' importo
-        DataGridTextBoxColumn20.Format = strFormatPrezziDett.Substring(0, strFormatPrezziDett.IndexOf(" "))    ' importo forzato
+        DataGridTextBoxColumn20.Format = strFormatPrezziDett.Substring(0, intSpazio)    ' importo forzato
 
         strNomeCliente = drC("RagioneSoc")
         If Not drC.Item("Localita") Is DBNull.Value Then
@@ -428,7 +430,7 @@ Partial Public Class FattureForm
         ' 12/05/2021: iva forzata dai prezzi ivati.
         If Me.IsPrezziIvati And Not StrTmp.StartsWith("I") Then
             StrTmp = Me.DefIvaID
-            If Not CliForPartiva.StartsWith("PRIVAT") Then
+            If Not CliForPartiva.ToUpper.StartsWith("PRIVAT") Then
                 Me.IsIntraStat = False
                 Dim result() As String = New String() {"Inkongruenz: '" & CliRagioneSoc & "' ist mit MwSt.-inklusiven Preisen definiert worden, ist aber ein Geschäftskunde (keine Privatperson)." &
                     " Ändern Sie die Preisliste des Kunden oder Setzten sie Ihn als Privatperson (Mwst-ID = PRIVAT)." & vbCrLf &
@@ -478,7 +480,7 @@ Partial Public Class FattureForm
             If txt IsNot Nothing Then
                 esito = Me.IsValidEmail(txt)
             Else
-                If CliForPartiva.StartsWith("PRIVAT") Then esito = False
+                If CliForPartiva.ToUpper.StartsWith("PRIVAT") Then esito = False
             End If
             If Not esito Then
                 Dim result() As String = New String() {$"{CliRagioneSoc}: Email-Adresse Firma ungültig oder erfordert (für Privatkunden)", ""}
