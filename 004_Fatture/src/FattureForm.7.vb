@@ -309,6 +309,7 @@ Partial Public Class FattureForm
     End Sub
 
     Private Function CercaSubArt(ByVal SubArt As String, ByVal Msg As String) As Boolean
+        If BackgroundWorker1.IsBusy Then Return False
         If Msg <> "" Then
             ' The prompt and the caption are split on "|", so Msg must not contain "|". An empty
             ' Msg skips the question.
@@ -365,8 +366,11 @@ Partial Public Class FattureForm
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         Dim ArrSingArt As ArrayList = e.Argument
         ' The placeholder image is loaded from NoBild once and reused for every article without a
-        ' photo.
-        Dim NoBildIma As Bitmap = Bitmap.FromFile(NoBild)
+        ' photo. It is a copy, so the file is not held open; the image lists keep the copy.
+        Dim NoBildIma As Bitmap
+        Using ima As Image = Bitmap.FromFile(NoBild)
+            NoBildIma = New Bitmap(ima)
+        End Using
         Dim dr As DataRow
         For Each SingArt As String In ArrSingArt
             Dim arr() As String = SingArt.Split("|")
@@ -424,7 +428,9 @@ Partial Public Class FattureForm
                     Dim theMemStream As New System.IO.MemoryStream(Fotobuffer.Length)
                     theMemStream.Write(Fotobuffer, 0, Fotobuffer.Length)
 
-                    pibFoto.Image = Image.FromStream(theMemStream)
+                    Using img As Image = Image.FromStream(theMemStream)
+                        pibFoto.Image = New Bitmap(img)
+                    End Using
 
                     theMemStream.Close()
                     Return
