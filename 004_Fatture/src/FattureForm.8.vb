@@ -36,9 +36,9 @@ Partial Public Class FattureForm
             If Not DR Is Nothing Then
                 Dim CC As New Config.CodControl(CStr(DR.Item("CodControl")))
                 If CC.CodBloccoTesto Then
-                    ' The check counts only the description length, not the line break appended
-                    ' after it.
-                    If txbTestoDoc.Text.Length + CStr(DR.Item("Desc" & CliForLingua)).Length > 4000 Then
+                    ' The check counts the description length together with the line break
+                    ' appended after it.
+                    If txbTestoDoc.Text.Length + CStr(DR.Item("Desc" & CliForLingua)).Length + vbCrLf.Length > 4000 Then
                         MsgBox("Textblock kann nicht eingefügt werden: max. Länge von 4000 Zeichen würde überschritten.")
                         Exit Sub
                     End If
@@ -104,6 +104,7 @@ Partial Public Class FattureForm
                 ' edits.
                 RemoveHandler DsFatture1.FattureDetail.ColumnChanging, AddressOf TblDetail_ColumnChanging
                 RemoveHandler DsFatture1.FattureDetail.ColumnChanged, AddressOf TblDetail_ColumnChanged
+                Try
                 Dim drNew As DataRow = DsFatture1.FattureDetail.NewRow()
                 drNew.Item("FatturaID") = SelectedFatturaID
                 drNew.Item("ModID") = DR.Item("ModID")
@@ -161,7 +162,7 @@ Partial Public Class FattureForm
                 ' zero. For example, 12.50 × (1 − 0.1) × 3 = 33.75. When Prezzo is 0, any Importo
                 ' already set is kept, and only a null becomes 0.
                 If drNew.Item("Prezzo") <> 0 Then
-                    drNew.Item("Importo") = CDec(Math.Round(drNew.Item("Prezzo") * (1.0F - CSng(drNew.Item("Sconto"))) * drNew.Item("Quantita"), 4, MidpointRounding.AwayFromZero))
+                    drNew.Item("Importo") = CDec(Math.Round(drNew.Item("Prezzo") * (1.0F - CDbl(drNew.Item("Sconto"))) * drNew.Item("Quantita"), 4, MidpointRounding.AwayFromZero))
                 ElseIf drNew.Item("Importo") Is DBNull.Value Then
                     drNew.Item("Importo") = 0D
                 End If
@@ -188,8 +189,11 @@ Partial Public Class FattureForm
                     End If
                 End If
 
+                Finally
+                IsLoading = False
                 AddHandler DsFatture1.FattureDetail.ColumnChanging, AddressOf TblDetail_ColumnChanging
                 AddHandler DsFatture1.FattureDetail.ColumnChanged, AddressOf TblDetail_ColumnChanged
+                End Try
 
                 LoadPibFoto(DR, pibFoto)
 
