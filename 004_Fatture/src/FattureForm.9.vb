@@ -325,7 +325,7 @@ Partial Public Class FattureForm
                     ' away from zero. For example, 12.50 * (1 - 0.10) * 3 = 33.75.
                     If e.Row("Prezzo") <> 0 Then
                         '@@@
-                        e.Row("Importo") = CDec(Math.Round(e.Row("Prezzo") * (1 - CSng(e.Row("Sconto"))) * e.Row("Quantita"), 4, MidpointRounding.AwayFromZero))
+                        e.Row("Importo") = CDec(Math.Round(e.Row("Prezzo") * (1 - CDbl(e.Row("Sconto"))) * e.Row("Quantita"), 4, MidpointRounding.AwayFromZero))
 
                     ElseIf e.Row("Importo") Is DBNull.Value Then
                         e.Row("Importo") = 0D
@@ -391,11 +391,11 @@ Partial Public Class FattureForm
                     If New Config.CodControl(e.Row("CodControl")).CodNoQtyPrezzo Then
                         'DEBUG 2018-06-14 modificato e.OldValue <> 1 per imporre sempre Quantita=1 (se cambiata casualmente perchè abilitata)
                         If e.ProposedValue <> 1 Then
-                            RemoveHandler DsFatture1.BolleDetail.ColumnChanging, AddressOf TblDetail_ColumnChanging
-                            RemoveHandler DsFatture1.BolleDetail.ColumnChanged, AddressOf TblDetail_ColumnChanged
+                            RemoveHandler DsFatture1.FattureDetail.ColumnChanging, AddressOf TblDetail_ColumnChanging
+                            RemoveHandler DsFatture1.FattureDetail.ColumnChanged, AddressOf TblDetail_ColumnChanged
                             e.Row("Quantita") = 1
-                            AddHandler DsFatture1.BolleDetail.ColumnChanging, AddressOf TblDetail_ColumnChanging
-                            AddHandler DsFatture1.BolleDetail.ColumnChanged, AddressOf TblDetail_ColumnChanged
+                            AddHandler DsFatture1.FattureDetail.ColumnChanging, AddressOf TblDetail_ColumnChanging
+                            AddHandler DsFatture1.FattureDetail.ColumnChanged, AddressOf TblDetail_ColumnChanged
                         End If
                     End If
 
@@ -407,7 +407,7 @@ Partial Public Class FattureForm
                     '@@@
                     RemoveHandler DsFatture1.FattureDetail.ColumnChanging, AddressOf TblDetail_ColumnChanging
                     RemoveHandler DsFatture1.FattureDetail.ColumnChanged, AddressOf TblDetail_ColumnChanged
-                    e.Row("Importo") = CDec(Math.Round(e.Row("Prezzo") * (1 - CSng(e.Row("Sconto"))) * e.Row("Quantita"), 4, MidpointRounding.AwayFromZero))
+                    e.Row("Importo") = CDec(Math.Round(e.Row("Prezzo") * (1 - CDbl(e.Row("Sconto"))) * e.Row("Quantita"), 4, MidpointRounding.AwayFromZero))
 
                     If IsPrezziIvati Then
                         '@@@
@@ -430,17 +430,17 @@ Partial Public Class FattureForm
 
             End If
 
-            ' Codes with a negative Segno flip the sign of every non-zero amount typed here, so 20
-            ' becomes -20 and -20 becomes 20. Amounts recalculated at 385 and 442 are written with
+            ' Codes with a negative Segno make every non-zero amount typed here negative, so 20
+            ' and -20 both become -20. Amounts recalculated at 385 and 442 are written with
             ' the handlers removed, so they never reach this step and keep their positive sign.
             If e.Column.ColumnName = "Importo" Then
                 If e.Row("Importo") <> 0 Then
                     If New Config.CodControl(e.Row("CodControl")).Segno < 0 Then
-                        ' The handlers must be removed before the flip, or writing Importo would
-                        ' fire this handler again and undo the sign change.
+                        ' The handlers must be removed before the change, or writing Importo would
+                        ' fire this handler again.
                         RemoveHandler DsFatture1.FattureDetail.ColumnChanging, AddressOf TblDetail_ColumnChanging
                         RemoveHandler DsFatture1.FattureDetail.ColumnChanged, AddressOf TblDetail_ColumnChanged
-                        e.Row("Importo") = e.Row("Importo") * -1
+                        e.Row("Importo") = -Math.Abs(CDec(e.Row("Importo")))
                         If txbProvvigione.Text > "" Then CalcolaProvvigione(e.Row, Decimal.Parse(txbProvvigione.Text))
                         AddHandler DsFatture1.FattureDetail.ColumnChanging, AddressOf TblDetail_ColumnChanging
                         AddHandler DsFatture1.FattureDetail.ColumnChanged, AddressOf TblDetail_ColumnChanged
@@ -478,7 +478,7 @@ Partial Public Class FattureForm
                             ' at 420 skips it afterwards.
                             e.Row("DescCol") = "-"
                             e.Row("Quantita") = Quantita
-                            e.Row("Importo") = CDec(Math.Round(e.Row("Prezzo") * (1 - CSng(e.Row("Sconto"))) * e.Row("Quantita"), 4, MidpointRounding.AwayFromZero))
+                            e.Row("Importo") = CDec(Math.Round(e.Row("Prezzo") * (1 - CDbl(e.Row("Sconto"))) * e.Row("Quantita"), 4, MidpointRounding.AwayFromZero))
 
                             If IsPrezziIvati Then
                                 Dim ImportoScorp As Decimal() = ScorporaRigaImpIva(e.Row, Nothing, 8)
