@@ -139,10 +139,13 @@ Partial Public Class FattureStampa
         ' the update and re-added afterwards. It must exist on entry, since Remove throws for an
         ' unknown column.
         Me.DsFatture1.Fatture.Columns.Remove("TotFattura")
-        Me.BindingContext(DsFatture1, "Fatture").EndCurrentEdit()
-        'let's save the changes about trasporto
-        Me.daFatture.Update(Me.DsFatture1.Fatture)
-        Me.DsFatture1.Fatture.Columns.Add("TotFattura", GetType(System.Decimal), Me.TotFatturaExpression)
+        Try
+            Me.BindingContext(DsFatture1, "Fatture").EndCurrentEdit()
+            'let's save the changes about trasporto
+            Me.daFatture.Update(Me.DsFatture1.Fatture)
+        Finally
+            Me.DsFatture1.Fatture.Columns.Add("TotFattura", GetType(System.Decimal), Me.TotFatturaExpression)
+        End Try
 
         SetScrollBarEnable(Me.DataGridFatture)
         ' Moving to row 0 first makes the next assignment a real cell change, so the grid
@@ -583,6 +586,8 @@ Partial Public Class FattureStampa
         Dim pdfJobSubQueue As JobQueue
         Dim pdfj As Object
         Dim pdfErrMsg As String
+        Dim prevPrinterName As String = StampaDoc.PrinterSettings.PrinterName
+        Dim prevCopies As Short = StampaDoc.PrinterSettings.Copies
 
         pdfJobSubQueue = New JobQueue()
         pdfErrMsg = ""
@@ -591,7 +596,7 @@ Partial Public Class FattureStampa
 
             ' The queue is initialized before Print so the job sent next is caught.
             pdfJobSubQueue.Initialize()
-            ' These settings stay on the passed document after return.
+            ' These settings are restored on the passed document before return.
             StampaDoc.PrinterSettings.Copies = 1
             StampaDoc.PrinterSettings.PrinterName = "PDFCreator"
             MonoCompat.PreviewController.Release(StampaDoc)
@@ -616,10 +621,11 @@ Partial Public Class FattureStampa
         Finally
             ' Runs on every path, so the COM queue is always released.
             pdfJobSubQueue.ReleaseCom()
-            ' Set on every path that reaches the Try, including a timeout or a failed conversion.
-            ' Only the version and printer-name checks above return False, so True means the job
-            ' was attempted, not that the file exists.
-            StampaPdfDcrea = True
+            StampaDoc.PrinterSettings.PrinterName = prevPrinterName
+            StampaDoc.PrinterSettings.Copies = prevCopies
+            ' True only when the job was printed and converted without error; a timeout or a
+            ' failed conversion returns False.
+            StampaPdfDcrea = (pdfErrMsg = "")
         End Try
 
         If pdfErrMsg <> "" Then
