@@ -110,6 +110,11 @@ Partial Public Class FattureStampa
         DataViewFatture.AllowNew = False
         DataViewFattureDetail.AllowNew = False
 
+        If isFattDiretta Then
+            Me.msgAvvisoFattDiretta = New List(Of String)
+            Me.msgBloccoFattDiretta = New List(Of String)
+        End If
+
         ' Leggo la configurazione
         ReadConfiguration()
         LoadInsegnaLayout()
@@ -158,12 +163,9 @@ Partial Public Class FattureStampa
         ' flag per attivazione change
         IsFormLoaded = True
 
-        ' In unattended mode, fresh lists collect warnings and blocking errors from
-        ' CreaPDFAndMail, and the form closes without waiting for the user.
+        ' In unattended mode, the lists created before ReadConfiguration collect warnings and
+        ' blocking errors, and the form closes without waiting for the user.
         If isFattDiretta Then
-
-            Me.msgAvvisoFattDiretta = New List(Of String)
-            Me.msgBloccoFattDiretta = New List(Of String)
 
             CreaPDFAndMail(True, False)
             Me.Close()
