@@ -177,7 +177,11 @@ Partial Public Class FattureStampa
 
             rdr.Close()
         Catch exc As Exception
-
+            If Me.isFattDiretta Then
+                Me.msgAvvisoFattDiretta.Add("-> " & exc.Message)
+            Else
+                MsgBox(exc.Message)
+            End If
         Finally
                 SqlConn.Close()
         End Try
@@ -398,6 +402,8 @@ Partial Public Class FattureStampa
                     If Not CliPool_HshTbl.Item(PoolCliID) Is Nothing Then
                         RowData = CType(CliPool_HshTbl.Item(PoolCliID), String).Split("|"c)
                     Else
+                        RowData(0) = ""
+                        RowData(1) = ""
                         cmdPoolCli.Parameters(0).Value = PoolCliID
                         ' Only one reader may be open on SqlConn at a time, so each lookup reader
                         ' is closed before the next row is processed.
