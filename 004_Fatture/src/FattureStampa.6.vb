@@ -434,20 +434,23 @@ Partial Public Class FattureStampa
                 ' SqlConn is opened and closed for each lookup, so it must be closed on entry, or
                 ' Open throws.
                 SqlConn.Open()
-                Dim dr As SqlDataReader = objCommand.ExecuteReader(CommandBehavior.SingleRow)
-                dr.Read()
-                ' If no model is found, strDescComp stays empty and the line is added
-                ' uncompressed.
-                If dr.HasRows Then
+                Try
+                    Dim dr As SqlDataReader = objCommand.ExecuteReader(CommandBehavior.SingleRow)
+                    dr.Read()
+                    ' If no model is found, strDescComp stays empty and the line is added
+                    ' uncompressed.
+                    If dr.HasRows Then
 
-                    ' The column is chosen by language code. Only DescIta, DescDeu, DescEng,
-                    ' DescEsp and DescFra are selected, so CliForLingua must be one of those five
-                    ' codes.
-                    strDescComp = dr("Desc" & CliForLingua)
+                        ' The column is chosen by language code. Only DescIta, DescDeu, DescEng,
+                        ' DescEsp and DescFra are selected, so CliForLingua must be one of those five
+                        ' codes.
+                        strDescComp = dr("Desc" & CliForLingua)
 
-                End If
-                dr.Close()
-                SqlConn.Close()
+                    End If
+                    dr.Close()
+                Finally
+                    SqlConn.Close()
+                End Try
 
                 If strDescComp <> "" Then
                     Dim QtyOrig As Single
@@ -543,12 +546,16 @@ Partial Public Class FattureStampa
 
 
             SqlConn.Open()
-            Dim dr As SqlDataReader = objCommand.ExecuteReader
-            While dr.Read
-                Qty += dr("QCompo")
-            End While
-            dr.Close()
-            SqlConn.Close()
+            Try
+                Using dr As SqlDataReader = objCommand.ExecuteReader
+                    While dr.Read
+                        Qty += dr("QCompo")
+                    End While
+                    dr.Close()
+                End Using
+            Finally
+                SqlConn.Close()
+            End Try
             Qty *= drD("Quantita")
         Else
 
@@ -576,18 +583,21 @@ Partial Public Class FattureStampa
             CommandDetail.Parameters.AddWithValue("@MisID", CStr(drV("MisID")))
             CommandDetail.Parameters.AddWithValue("@ColID", CStr(drV("ColID")))
             SqlConn.Open()
-            Dim drD As SqlDataReader = CommandDetail.ExecuteReader
-            drD.Read()
-            If drD.HasRows Then
-                ' A null Info is skipped before the comparison with "", which cannot be evaluated
-                ' on DBNull.
-                If drD("Info") Is DBNull.Value Then
-                ElseIf drD("Info") <> "" Then
-                    drV("ModID") = drV("ModID") & " (" & drD("Info") & ")"
+            Try
+                Dim drD As SqlDataReader = CommandDetail.ExecuteReader
+                drD.Read()
+                If drD.HasRows Then
+                    ' A null Info is skipped before the comparison with "", which cannot be evaluated
+                    ' on DBNull.
+                    If drD("Info") Is DBNull.Value Then
+                    ElseIf drD("Info") <> "" Then
+                        drV("ModID") = drV("ModID") & " (" & drD("Info") & ")"
+                    End If
                 End If
-            End If
-            drD.Close()
-            SqlConn.Close()
+                drD.Close()
+            Finally
+                SqlConn.Close()
+            End Try
         End If
     End Sub
 
@@ -651,7 +661,7 @@ Partial Public Class FattureStampa
         drT("DescMis") = NewDescMis
         ' Sconto is used as a fraction. Example: Prezzo 10.00, Sconto 0.1 and Quantita 3 give 10 *
         ' 0.9 * 3 = 27.00. Math.Round keeps two decimals and rounds midpoints to even.
-        drT("Importo") = CDec(Math.Round(drT("Prezzo") * (1 - CType(drT("Sconto"), Single)) * drT("Quantita"), 2))
+        drT("Importo") = CDec(Math.Round(drT("Prezzo") * (1 - CType(drT("Sconto"), Double)) * drT("Quantita"), 2))
 
     End Sub
 
