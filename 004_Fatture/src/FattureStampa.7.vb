@@ -18,13 +18,16 @@ Partial Public Class FattureStampa
         Dim PrintXsize As Integer = e.MarginBounds.Width * Mult              ' non posso leggere printer.hardmargin o altro... uso margini diseg. (25)
         Dim PrintYsize As Integer = e.MarginBounds.Height * Mult             ' non posso leggere printer.hardmargin o altro... uso margini diseg. (25)
 
+        If FontBold IsNot Nothing Then FontBold.Dispose()
         FontBold = New Font(FontStd, FontStyle.Bold)
+        If FontIntestaz IsNot Nothing Then FontIntestaz.Dispose()
         FontIntestaz = New Font(FontStd.FontFamily, FontStd.Size - 2)
         ' LineH is two font heights and IntestazH one.
         LineH = FontStd.GetHeight(e.Graphics) * 2
         IntestazH = LineH / 2
         GrLineWidth = 4
         ' Column lines are drawn 2 units thinner than the borders.
+        If PenStd IsNot Nothing Then PenStd.Dispose()
         PenStd = New Pen(BrushStd.Color, GrLineWidth - 2)
 
         Dim IsSpedDiversa As Boolean = False
@@ -269,15 +272,15 @@ Partial Public Class FattureStampa
             Dim XcurrentSize As Single = 0
             ' Shrinks the font by 0.25 pt per step until the text fits the width, e.g. 10 pt
             ' becomes 9.75, then 9.5.
-            While TestoSize.Width > PrintXsize - MitRectAddX
+            While TestoSize.Width > PrintXsize - MitRectAddX AndAlso FontStd.Size - XcurrentSize > 0.25
                 XcurrentSize = XcurrentSize + 0.25
                 TestoFont = New Font(FontStd.FontFamily, FontStd.Size - XcurrentSize)
                 TestoSize = e.Graphics.MeasureString(TestoStr, TestoFont)
             End While
 
-            ' Height is capped to the space below the address block. Text beyond it is cut by the
+            ' Height is capped to the detail area left on one page. Text beyond it is cut by the
             ' DrawString rectangle.
-            Dim MaxTestoH As Single = PrintYsize - RadioMinY - PageNumberH - IntestazH - TestoOffset * 2
+            Dim MaxTestoH As Single = MainRect.Height - (IpaGroupCount + FattAccGroupCount) * LineH - PayTotalH - MainFooterH - RightBlkMargin - IntestazH - TestoOffset * 2 - 1
             If TestoSize.Height > MaxTestoH Then
                 TestoSize.Height = MaxTestoH
             End If
@@ -367,10 +370,13 @@ Partial Public Class FattureStampa
                 gmpath.CloseFigure()
                 e.Graphics.DrawPath(BorderPen, gmpath)
             End If
+            gmpath.Dispose()
+            BorderPen.Dispose()
 
         Else
             Dim BorderPen As New Pen(BrushStd.Color, GrLineWidth)
             e.Graphics.DrawRectangle(BorderPen, ReqReadyFootRect)
+            BorderPen.Dispose()
         End If
 
         '---------------------- CliFor Address
@@ -421,7 +427,9 @@ Partial Public Class FattureStampa
                 Dim TestoRect As New Rectangle(ReqReadyMainRect.X + DeltaX, MainDetailRowRec.Y + IntestazH, RightMarginOffset, TestoHeight)
                 Dim TestoRectF As RectangleF = New Rectangle(TestoRect.X + TestoOffset, TestoRect.Y + TestoOffset, TestoSize.Width + TestoOffset, TestoSize.Height + TestoOffset)
                 e.Graphics.FillRectangle(Brushes.WhiteSmoke, TestoRect)
-                e.Graphics.DrawRectangle(New Pen(New SolidBrush(Color.Gray), GrLineWidth), TestoRect)
+                Using TestoPen As New Pen(Color.Gray, GrLineWidth)
+                    e.Graphics.DrawRectangle(TestoPen, TestoRect)
+                End Using
                 e.Graphics.DrawString(TestoStr, TestoFont, Brushes.Black, TestoRectF)
             End If
         End If
@@ -495,8 +503,10 @@ Partial Public Class FattureStampa
 
             Dim ImageSize(1) As Single
             Dim LogoPath As String = PicturePath & "\Logo" & DittaKeyNbr & "\LogoWatersign.jpg"
+            Dim img As Image = Nothing
+            Dim ConstColorMatrixImgAttr As ImageAttributes = Nothing
             Try
-                Dim img As Image = Image.FromFile(LogoPath)
+                img = Image.FromFile(LogoPath)
                 ImageSize(0) = img.Width
                 ImageSize(1) = img.Height
                 Dim ImgDirectRect As Rectangle = ResizeLogo(ImageSize, DetailRect, True)
@@ -514,7 +524,7 @@ Partial Public Class FattureStampa
                    New Single() {0, 0, 0, BlendValue, 0}, _
                    New Single() {0, 0, 0, 0, 1}}
                 Dim CurrLineColorMatrixLine As ColorMatrix = New ColorMatrix(CurrLineColorMatrixElements)
-                Dim ConstColorMatrixImgAttr As ImageAttributes = New ImageAttributes
+                ConstColorMatrixImgAttr = New ImageAttributes
 
                 ConstColorMatrixImgAttr.SetColorMatrix(CurrLineColorMatrixLine, ColorMatrixFlag.Default, ColorAdjustType.Bitmap)
 
@@ -529,6 +539,9 @@ Partial Public Class FattureStampa
                 Else
                     MessageBox.Show(msg, "PrintDoc_PrintPage", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
+            Finally
+                If ConstColorMatrixImgAttr IsNot Nothing Then ConstColorMatrixImgAttr.Dispose()
+                If img IsNot Nothing Then img.Dispose()
             End Try
 
         End If
