@@ -146,6 +146,7 @@ Partial Public Class FattureStampa
             End If
 
         End If
+        FontCliRagSoc.Dispose()
     End Sub
 
     ''' <summary>
@@ -320,6 +321,8 @@ Partial Public Class FattureStampa
             If drBanca("BancaBIC") IsNot DBNull.Value Then e.Graphics.DrawString(HeadLine3Desc(2) & drBanca("BancaBIC"), FontStd1, Brushes.Black, LineRectF(2), FormatCenter)
         End If
 
+        FontStd1.Dispose()
+        FontBig.Dispose()
     End Sub
 
     ''' <summary>
