@@ -151,6 +151,7 @@ Partial Public Class FattureStampa
                         Dim FontStdSmall As New Font(FontStd.FontFamily, FontStd.Size - 3.5)
                         e.Graphics.DrawString(EsportatoreAutorizzatoTxt, FontStdSmall, Brushes.Black, New RectangleF(PrtRect.X, PrtRect.Y,
                                 PrtRect.Width - ColsW(2), LineH))
+                        FontStdSmall.Dispose()
                     End If
                 End If
         End Select
@@ -351,7 +352,7 @@ Partial Public Class FattureStampa
         If Not IsPrezziIvatiNoIva AndAlso TotRighe <> TotImpon AndAlso TotRighe <> TotFattura Then
 
             Dim mgs As String() = {"", ""}
-            If TotRighe <> TotImpon AndAlso TotRighe <> TotFattura Then
+            If Math.Round(TotRighe, 2) <> Math.Round(TotImpon, 2) AndAlso Math.Round(TotRighe, 2) <> Math.Round(TotFattura, 2) Then
                 ' With an OSS code the gap is reported as informational text. Without one it is
                 ' reported as an error.
                 If Not OssDesc Is Nothing Then
@@ -422,6 +423,7 @@ Partial Public Class FattureStampa
         ' This left edge also serves as the VAT table's right border, which PrtTabIva does not
         ' draw for its last column.
         e.Graphics.DrawLine(PenStd, PrtRect.X, PrtRect.Y, PrtRect.X, PrtRect.Y + PrtRect.Height)
+        FontTotSmall.Dispose()
 
     End Sub
 
@@ -461,6 +463,8 @@ Partial Public Class FattureStampa
         PrtRect.Y += LineHR * 3.5
         PrtRect.Height = LineHR
         e.Graphics.DrawString(SplitPayDesc(3), FontSplitDesc, Brushes.Black, PrtRect)
+        FontSplitDesc.Dispose()
+        MyPen.Dispose()
 
     End Sub
 
