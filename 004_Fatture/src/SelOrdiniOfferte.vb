@@ -369,13 +369,15 @@ Public Class SelOrdiniOfferte
         ' of a note starting with "OSS-" are compared.
         If (selezView.Count > 0 AndAlso selezView(selezView.Count - 1)("ConsegnaNote") IsNot DBNull.Value _
             AndAlso CStr(selezView(selezView.Count - 1)("ConsegnaNote")).StartsWith("OSS-")) Then
-            ossVal = CStr(selezView(selezView.Count - 1)("ConsegnaNote")).Substring(0, 13)
+            Dim lastNote As String = CStr(selezView(selezView.Count - 1)("ConsegnaNote"))
+            ossVal = lastNote.Substring(0, Math.Min(13, lastNote.Length))
         End If
 
         For Each docRowView As DataRowView In selezView
             Dim consegnaView = Nothing
             If docRowView("ConsegnaNote") IsNot DBNull.Value AndAlso CStr(docRowView("ConsegnaNote")).StartsWith("OSS-") Then
-                consegnaView = CStr(docRowView("ConsegnaNote")).Substring(0, 13)
+                Dim docNote As String = CStr(docRowView("ConsegnaNote"))
+                consegnaView = docNote.Substring(0, Math.Min(13, docNote.Length))
             End If
             ' Documents without an OSS- note compare as Nothing, so they match each other but
             ' never a document that has one.
