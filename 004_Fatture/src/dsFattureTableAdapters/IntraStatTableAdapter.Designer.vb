@@ -317,6 +317,11 @@ Namespace dsFattureTableAdapters
 				Adapter.InsertCommand.Transaction = trans
 				Adapter.DeleteCommand.Transaction = trans
 				Adapter.UpdateCommand.Transaction = trans
+				For Each cmd As Global.System.Data.SqlClient.SqlCommand In Me.CommandCollection
+					If (Not (cmd) Is Nothing) Then
+						cmd.Transaction = trans
+					End If
+				Next
 			End If
 		End Sub
 	End Class
