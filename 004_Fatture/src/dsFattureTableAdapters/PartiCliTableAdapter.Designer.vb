@@ -341,6 +341,9 @@ Namespace dsFattureTableAdapters
                 Adapter.InsertCommand.Transaction = trans
                 Adapter.DeleteCommand.Transaction = trans
                 Adapter.UpdateCommand.Transaction = trans
+                For Each cmd As Global.System.Data.SqlClient.SqlCommand In CommandCollection
+                    cmd.Transaction = trans
+                Next
             End If
         End Sub
         
