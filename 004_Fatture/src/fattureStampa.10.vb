@@ -21,6 +21,7 @@ Partial Public Class FattureStampa
             drVett = DsFatture1.TabVettori.FindByID(drM("VettoreID"))
             If drVett Is Nothing Then
                 Dim Msg As String = "Assertione failed(): vettore " & drM("VettoreID") & " not found in table vettori"
+                SpedFont.Dispose()
                 If (isFattDiretta) Then
                     msgAvvisoFattDiretta.Add("-> " & Msg)
                     Exit Sub
@@ -75,6 +76,7 @@ Partial Public Class FattureStampa
         End If
         e.Graphics.DrawString(SpedLine3Desc(1), SpedFont, Brushes.Black, New RectangleF(LineRectF(1).X, LineRectF(1).Y - InterLineSpacing, LineRectF(1).Width, LineRectF(1).Height))
         e.Graphics.DrawString(SpedLine3Desc(2), SpedFont, Brushes.Black, New RectangleF(LineRectF(2).X, LineRectF(2).Y - InterLineSpacing, LineRectF(2).Width, LineRectF(2).Height))
+        SpedFont.Dispose()
 
     End Sub
 
@@ -222,6 +224,7 @@ Partial Public Class FattureStampa
         End If
         PrtRect.Y += HeightCondText
 NextSect:
+        CondizioFont.Dispose()
         Return PrtRect.Y - StartY
     End Function
 
@@ -355,7 +358,7 @@ NextSect:
             If CondizioTxt.IndexOf("[PRIVAT]") > -1 Then
                 Dim p As String() = CondizioTxt.Split(splitChars, StringSplitOptions.RemoveEmptyEntries)
                 If p.Length = 2 Then
-                    If CStr(drCli.Item("Piva")).IndexOf("PRIVAT") > -1 Then
+                    If drCli.Item("Piva").ToString().IndexOf("PRIVAT") > -1 Then
                         ' Example: "General terms [PRIVAT]Private terms" splits at '[' into
                         ' "General terms " and "PRIVAT]Private terms"; Substring(7) drops the 7
                         ' characters "PRIVAT]". If the split does not give exactly two parts, the
@@ -453,9 +456,9 @@ NextSect:
     End Sub
 
     Private Sub txbSelFatNum_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txbSelFatNum.TextChanged
-        ' The number is inserted into the RowFilter expression as typed.
-        If txbSelFatNum.Text.Trim > "" Then
-            FatNumFilter = "Numero = " & txbSelFatNum.Text
+        ' Only a whole number goes into the RowFilter expression; other text sets no number filter.
+        If txbSelFatNum.Text.Trim > "" AndAlso Long.TryParse(txbSelFatNum.Text.Trim, Nothing) Then
+            FatNumFilter = "Numero = " & txbSelFatNum.Text.Trim
         Else
             FatNumFilter = ""
         End If
