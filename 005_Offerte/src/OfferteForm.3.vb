@@ -27,8 +27,8 @@ Partial Public Class OfferteForm
             Dim ArtRow As DataRow = DsOfferte1.SelArt.Rows.Find(ArtDetailKey)
             If Not ArtRow Is Nothing Then
                 If (New CodControl(CStr(ArtRow.Item("CodControl")))).CodBloccoTesto Then
-                    ' The limit covers the existing document text plus the new block.
-                    If txbTestoDoc.Text.Length + CStr(ArtRow.Item("Desc" & CliForLingua)).Length > 4000 Then
+                    ' The limit covers the existing document text plus the new block and its line break.
+                    If txbTestoDoc.Text.Length + CStr(ArtRow.Item("Desc" & CliForLingua)).Length + vbCrLf.Length > 4000 Then
                         MsgBox("Textblock kann nicht eingefügt werden: max. Länge von 4000 Zeichen würde überschritten.")
                         Return
                     End If
@@ -112,7 +112,7 @@ Partial Public Class OfferteForm
                 DsOfferte1.OfferteDetail.Rows.Add(r)
                 ' The text holds a percentage, for example "10" is stored as 0.1. It is set after
                 ' the row is added.
-                r.Item("Sconto") = CSng(txbSconto.Text) / 100
+                If IsNumeric(txbSconto.Text) Then r.Item("Sconto") = CSng(txbSconto.Text) / 100
                 ' Type rules override the defaults: text lines have no quantity or discount, and
                 ' measurement lines start with quantity 0.
                 If (New CodControl(CodControl)).CodTesto Then
@@ -139,7 +139,7 @@ Partial Public Class OfferteForm
                 If r.Item("Prezzo") <> 0 Then
                     ' Example: price 12.50, discount 0.10, quantity 3 gives 33.75. Lines with
                     ' price 0 keep the amount set above.
-                    r.Item("Importo") = CDec(Math.Round(r.Item("Prezzo") * (1 - CSng(r.Item("Sconto"))) * r.Item("Quantita"), 2))
+                    r.Item("Importo") = CDec(Math.Round(r.Item("Prezzo") * (1 - CDbl(r.Item("Sconto"))) * r.Item("Quantita"), 2))
                 ElseIf r.Item("Importo") Is DBNull.Value Then
                     r.Item("Importo") = 0D
                 End If
@@ -262,13 +262,16 @@ Partial Public Class OfferteForm
         MyCmd.Parameters.AddWithValue("@MisID", If(CStr(ArtDetail(1)), ""))
         MyCmd.Parameters.AddWithValue("@ColID", If(CStr(ArtDetail(2)), ""))
         SqlConn.Open()
+        Try
         Dim MyReader As SqlDataReader = MyCmd.ExecuteReader(CommandBehavior.SingleRow)
         MyReader.Read()
         If MyReader.HasRows Then
             GetQtaMagazzino = CSng(MyReader.Item("QIn")) - CSng(MyReader.Item("QOut"))
         End If
         MyReader.Close()
+        Finally
         SqlConn.Close()
+        End Try
     End Function
 
     ''' <summary>
