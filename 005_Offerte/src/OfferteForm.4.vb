@@ -165,6 +165,7 @@ Partial Public Class OfferteForm
                     Else
                         RemoveHandler DsOfferte1.OfferteDetail.ColumnChanging, AddressOf TblDetail_ColumnChanging
                         RemoveHandler DsOfferte1.OfferteDetail.ColumnChanged, AddressOf TblDetail_ColumnChanged
+                        Try
                         e.Row.RowError = ""
                         Dim ColID As String = "Prezzo"
                         If CheckPrezziA1.Checked Then ColID = "PrezzoA1"
@@ -260,7 +261,7 @@ Partial Public Class OfferteForm
                         ' for example 12.50 × 0.9 × 3 = 33.75. With Prezzo 0 any amount already
                         ' present is kept, and null becomes 0.
                         If e.Row.Item("Prezzo") <> 0 Then
-                            e.Row.Item("Importo") = CDec(Math.Round(e.Row.Item("Prezzo") * (1 - CType(e.Row.Item("Sconto"), Single)) * e.Row.Item("Quantita"), 2))
+                            e.Row.Item("Importo") = CDec(Math.Round(e.Row.Item("Prezzo") * (1 - CType(e.Row.Item("Sconto"), Double)) * e.Row.Item("Quantita"), 2))
                         Else
                             If e.Row.Item("Importo") Is DBNull.Value Then e.Row.Item("Importo") = 0D
                         End If
@@ -296,8 +297,10 @@ Partial Public Class OfferteForm
                             End If
                         End If
 
+                        Finally
                         AddHandler DsOfferte1.OfferteDetail.ColumnChanging, AddressOf TblDetail_ColumnChanging
                         AddHandler DsOfferte1.OfferteDetail.ColumnChanged, AddressOf TblDetail_ColumnChanged
+                        End Try
 
                         LoadPibFoto(ArtRif, pibFoto)
 
@@ -355,20 +358,20 @@ Partial Public Class OfferteForm
                 If e.Row.Item("Prezzo") <> 0 Then
                     RemoveHandler DsOfferte1.OfferteDetail.ColumnChanging, AddressOf TblDetail_ColumnChanging
                     RemoveHandler DsOfferte1.OfferteDetail.ColumnChanged, AddressOf TblDetail_ColumnChanged
-                    e.Row.Item("Importo") = CDec(Math.Round(e.Row.Item("Prezzo") * (1 - CType(e.Row.Item("Sconto"), Single)) * e.Row.Item("Quantita"), 2))
+                    e.Row.Item("Importo") = CDec(Math.Round(e.Row.Item("Prezzo") * (1 - CType(e.Row.Item("Sconto"), Double)) * e.Row.Item("Quantita"), 2))
                     AddHandler DsOfferte1.OfferteDetail.ColumnChanging, AddressOf TblDetail_ColumnChanging
                     AddHandler DsOfferte1.OfferteDetail.ColumnChanged, AddressOf TblDetail_ColumnChanged
                 End If
             End If
 
-            ' This applies only when the user types an amount directly, because computed amounts
-            ' are written with the handlers detached. For codes with a negative sign, a typed 50
-            ' is stored as -50.
-            If e.Column.ColumnName = "Importo" AndAlso e.Row.Item("Importo") <> 0 Then
+            ' This applies only when the user types an amount directly and no price replaced it
+            ' above; computed amounts keep their sign. For codes with a negative sign, a typed 50
+            ' or -50 is stored as -50.
+            If e.Column.ColumnName = "Importo" AndAlso e.Row.Item("Prezzo") = 0 AndAlso e.Row.Item("Importo") <> 0 Then
                 If New CodControl(e.Row.Item("CodControl")).Segno < 0 Then
                     RemoveHandler DsOfferte1.OfferteDetail.ColumnChanging, AddressOf TblDetail_ColumnChanging
                     RemoveHandler DsOfferte1.OfferteDetail.ColumnChanged, AddressOf TblDetail_ColumnChanged
-                    e.Row.Item("Importo") *= -1
+                    e.Row.Item("Importo") = -Math.Abs(CDec(e.Row.Item("Importo")))
                     AddHandler DsOfferte1.OfferteDetail.ColumnChanging, AddressOf TblDetail_ColumnChanging
                     AddHandler DsOfferte1.OfferteDetail.ColumnChanged, AddressOf TblDetail_ColumnChanged
                 End If
