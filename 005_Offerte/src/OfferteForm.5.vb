@@ -341,6 +341,7 @@ Partial Public Class OfferteForm
         ImportaDoc.ShowDialog()
 
         Dim tblDoc As DataTable = ImportaDoc.SelectedDocumentiDetail
+        ImportaDoc.Dispose()
         ' Nothing means no document lines were chosen, and the quote is left as is.
         If tblDoc IsNot Nothing Then
             RemoveHandler DsOfferte1.OfferteDetail.ColumnChanging, AddressOf TblDetail_ColumnChanging
@@ -437,23 +438,26 @@ Partial Public Class OfferteForm
             RemoveHandler DsOfferte1.OfferteDetail.RowChanged, AddressOf TblDetail_RowChanged
             ' No row or column event runs during the loop. Totali is called once afterwards
             ' instead.
+            Try
             For Each r As DataRow In DsOfferte1.OfferteDetail.Rows
                 ' Fields of deleted rows cannot be read, so those rows are skipped.
                 If r.RowState <> DataRowState.Deleted Then
                     ' Only priced rows still carrying the previous global discount (SaveSconto)
                     ' take the new one, so discounts set on single rows are kept.
-                    If r.Item("Prezzo") <> 0 AndAlso CType(r.Item("Sconto"), Single) = SaveSconto Then
+                    If r.Item("Prezzo") IsNot DBNull.Value AndAlso r.Item("Sconto") IsNot DBNull.Value AndAlso r.Item("Prezzo") <> 0 AndAlso CType(r.Item("Sconto"), Single) = SaveSconto Then
                         ' The box holds a percentage and the row a fraction, so 10 becomes 0.1.
                         ' Example: Prezzo 25 and Quantita 3 give Importo Round(25 * 0.9 * 3, 2) =
                         ' 67.5.
                         r.Item("Sconto") = CType(txbSconto.Text, Single) / 100.0!
-                        r.Item("Importo") = CDec(Round((r.Item("Prezzo") * (1.0! - CType(r.Item("Sconto"), Single))) * r.Item("Quantita"), 2))
+                        r.Item("Importo") = CDec(Round((r.Item("Prezzo") * (1.0! - CType(r.Item("Sconto"), Double))) * r.Item("Quantita"), 2))
                     End If
                 End If
             Next
+            Finally
             AddHandler DsOfferte1.OfferteDetail.ColumnChanging, AddressOf TblDetail_ColumnChanging
             AddHandler DsOfferte1.OfferteDetail.ColumnChanged, AddressOf TblDetail_ColumnChanged
             AddHandler DsOfferte1.OfferteDetail.RowChanged, AddressOf TblDetail_RowChanged
+            End Try
             Totali(True)
             ToolStripButSalva.Enabled = True
         End If
@@ -602,9 +606,10 @@ Partial Public Class OfferteForm
                 Dim gg1 As New CliForQuery.CliForQ1(PKGNAME) With {.ChkLingua = mChkLingua, .ChkListino = mChkListino, .ShowQueryPoolCli = mQueryPoolCli}
                 gg1.ShowDialog()
                 cliforQuery1ID = gg1.CliForID
+                DistID = gg1.DistributorID
+                gg1.Dispose()
                 ' Closing the customer dialog with ID 0 leaves the filter and dates untouched.
                 If cliforQuery1ID = 0 Then Exit Sub
-                DistID = gg1.DistributorID
             End If
             If cliforQuery1ID > 0 Then
                 ' A non-zero DistributorID from the dialog filters on PoolCliID instead of CliID.
