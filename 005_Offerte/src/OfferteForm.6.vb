@@ -60,7 +60,7 @@ Partial Public Class OfferteForm
         End Try
 
         If DsOfferte1.Offerte.HasErrors Then
-            MessageBox.Show(BelvevikMsg.ErrInOfferte, BelvevikMsg.ErrInOfferte, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(BelvevikMsg.ErrInOfferte, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             TblsError = True
         End If
 
@@ -200,14 +200,16 @@ Partial Public Class OfferteForm
         ' Save data
         OfferteTableAdapter1.Connection = SqlConn
         OfferteDetailTableAdapter1.Connection = SqlConn
+        Dim sqlTran As SqlClient.SqlTransaction = Nothing
+
+        Try
         SqlConn.Open()
         ' Both adapters must be enlisted in the same transaction that was opened on their shared
         ' connection, or SqlClient rejects their commands.
-        Dim sqlTran As SqlClient.SqlTransaction = SqlConn.BeginTransaction()
+        sqlTran = SqlConn.BeginTransaction()
         OfferteTableAdapter1.Transaction = sqlTran
         OfferteDetailTableAdapter1.Transaction = sqlTran
 
-        Try
             ' Order matters for the foreign key between the tables: deleted lines go before
             ' deleted headers, new headers before new lines, then modified rows. All six calls
             ' share one transaction, so any failure rolls back the whole save.
@@ -223,10 +225,10 @@ Partial Public Class OfferteForm
             sqlTran.Commit()
             UpdateOfferte = True
         Catch ex As Exception
-            sqlTran.Rollback()
+            If sqlTran IsNot Nothing Then sqlTran.Rollback()
             MsgBox("Save Offerte:" & vbCrLf & ex.Message)
         Finally
-            sqlTran.Dispose()
+            If sqlTran IsNot Nothing Then sqlTran.Dispose()
             SqlConn.Close()
         End Try
 
@@ -347,8 +349,9 @@ Partial Public Class OfferteForm
         If rv Is DBNull.Value AndAlso Not String.IsNullOrEmpty(TestoDocDefault) Then
 
             Dim SqlStr As String = ""
-            Dim rd As SqlClient.SqlDataReader
+            Dim rd As SqlClient.SqlDataReader = Nothing
             SqlConn.Open()
+            Try
             ' Prepare blocks
             For Each ModCod As String In TestoDocDefault.Split(";"c)
                 If ModCod <> "" Then
@@ -366,7 +369,10 @@ Partial Public Class OfferteForm
                     rd.Close()
                 End If
             Next
-            SqlConn.Close()
+            Finally
+                If rd IsNot Nothing Then rd.Close()
+                SqlConn.Close()
+            End Try
 
             If ListTestoDoc <> "" Then rv = ListTestoDoc
 
