@@ -233,6 +233,7 @@ Partial Public Class OfferteForm
 
         ' A form narrower than at load counts as a difference of 0.
         FormDiffWidth = 0
+        If FormInitialWidth > 0 Then SetDescModColumnWidth()
 
     End Sub
 
@@ -284,9 +285,13 @@ Partial Public Class OfferteForm
                         Dim BildInsegna As String = BildPath & "LogoInsegna" & ItemValue(0) & ".jpg"
 
                         If System.IO.File.Exists(BildInsegna) Then
-                            ImageListInsegna.Images.Add(Image.FromFile(BildInsegna))
+                            Using BildImage As Image = Image.FromFile(BildInsegna)
+                                ImageListInsegna.Images.Add(New Bitmap(BildImage))
+                            End Using
                         Else
-                            ImageListInsegna.Images.Add(Image.FromFile(NoBild))
+                            Using BildImage As Image = Image.FromFile(NoBild)
+                                ImageListInsegna.Images.Add(New Bitmap(BildImage))
+                            End Using
                         End If
 
                     End If
