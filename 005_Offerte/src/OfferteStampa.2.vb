@@ -403,7 +403,7 @@ Partial Public Class OfferteStampa
     Private Function GetPrezziIvatiInfo(TabID As String) As Boolean
         Dim qry As String
         Dim Cmd As SqlClient.SqlCommand
-        Dim rdr As SqlClient.SqlDataReader
+        Dim rdr As SqlClient.SqlDataReader = Nothing
         Dim IsPrezziIvati As Boolean = False
 
         qry = "SELECT IsPrezziIvati FROM TabListePrezzi WHERE (ID = @ID)"
@@ -411,16 +411,19 @@ Partial Public Class OfferteStampa
         Cmd.Parameters.Add("@ID", SqlDbType.NVarChar)
 
         SqlConn.Open()
-        Cmd.Parameters(0).Value = TabID
-        rdr = Cmd.ExecuteReader(CommandBehavior.SingleRow)
-        rdr.Read()
-        If rdr.HasRows Then
-            If rdr("IsPrezziIvati") IsNot DBNull.Value Then
-                IsPrezziIvati = CBool(rdr("IsPrezziIvati"))
+        Try
+            Cmd.Parameters(0).Value = TabID
+            rdr = Cmd.ExecuteReader(CommandBehavior.SingleRow)
+            rdr.Read()
+            If rdr.HasRows Then
+                If rdr("IsPrezziIvati") IsNot DBNull.Value Then
+                    IsPrezziIvati = CBool(rdr("IsPrezziIvati"))
+                End If
             End If
-        End If
-        rdr.Close()
-        SqlConn.Close()
+        Finally
+            If rdr IsNot Nothing Then rdr.Close()
+            SqlConn.Close()
+        End Try
 
         Return IsPrezziIvati
 
