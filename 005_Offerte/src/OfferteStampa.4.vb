@@ -90,6 +90,7 @@ Partial Public Class OfferteStampa
             End If
         End If
 
+        FontBoldUnder.Dispose()
     End Sub
     Private Sub PrtHeader(ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByVal PrtRect As RectangleF)
         Dim FirstLineColW() As Single = {480S, 320S, 200S}
@@ -120,6 +121,7 @@ Partial Public Class OfferteStampa
             StringFondina = Me.HeadLine1Desc(2) & CStr(drM("Numero"))
         End If
         e.Graphics.DrawString(Me.HeadLine1Desc(0), FontBig, Me.FontBrush, New RectangleF(PrtRect.X, PrtRect.Y, FirstLineColW(0), PrtRect.Height))
+        FontBig.Dispose()
         e.Graphics.DrawString(HeadLine1Desc(1) & CDate(drM("Data")).ToShortDateString, Me.FontBold, Me.FontBrush, LineRectF(1), Me.FormatCenter)
         e.Graphics.DrawString(StringFondina, Me.FontBold, Me.FontBrush, LineRectF(2), Me.FormatCenter)
 
@@ -191,6 +193,7 @@ Partial Public Class OfferteStampa
                 e.Graphics.DrawString(HeadLine3Desc(3) & drPagamento("Desc" & Me.CliForLingua).ToString, FontSmall, Me.FontBrush, LineRectF(3), Me.FormatCenter)
             End If
         End If
+        FontSmall.Dispose()
     End Sub
     ''' <summary>
     ''' Returns the height used by the current detail row. With SizeOnly set, it only measures and
@@ -234,8 +237,8 @@ Partial Public Class OfferteStampa
                 For i As Int16 = 0 To Me.ProdFieldWidth.Length - 1
                     ' SCRIVO LA CELLA 
                     If Me.ProdFieldWidth(i) > 0 Then
-                        e.Graphics.DrawString(ColName(i), Me.FontIntestaz, Me.FontBrush, New RectangleF(PrtRect.X + current_X, PrtRect.Y, Me.ProdFieldWidth(i), Me.IntestazH), Me.FormatCenter)
-                        current_X += Me.ProdFieldWidth(i)
+                        e.Graphics.DrawString(ColName(i), Me.FontIntestaz, Me.FontBrush, New RectangleF(PrtRect.X + current_X, PrtRect.Y, ColW(i), Me.IntestazH), Me.FormatCenter)
+                        current_X += ColW(i)
                     End If
                 Next
             End If
