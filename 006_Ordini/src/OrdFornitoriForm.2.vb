@@ -291,11 +291,16 @@ Partial Public Class OrdFornitoriForm
 
 	Private Sub LoadTables()
 		'Fai il bind per prelevare i dati
-		SqlConn.Open()
-		daTabArtGruppi.Fill(DsOrdini1.TabArtGruppi)
-		daOperatori.Fill(DsOrdini1.TabOperatori)
-		daTabPagamenti.Fill(DsOrdini1.TabPagamenti)
-		SqlConn.Close()
+		Try
+			SqlConn.Open()
+			daTabArtGruppi.Fill(DsOrdini1.TabArtGruppi)
+			daOperatori.Fill(DsOrdini1.TabOperatori)
+			daTabPagamenti.Fill(DsOrdini1.TabPagamenti)
+		Catch ex As Exception
+			MsgBox(ex.Message)
+		Finally
+			SqlConn.Close()
+		End Try
 
 		Try
 			' The empty first entry allows no text block to be chosen.
@@ -410,9 +415,9 @@ Partial Public Class OrdFornitoriForm
 			Case "Eng"
 				prf = "new order"
 			Case "Esp"
-				prf = "nuevo ordine"
+				prf = "nuevo pedido"
 			Case "Fra"
-				prf = "nuovo ordine"
+				prf = "nouvelle commande"
 		End Select
 		' The parts are joined without separators. A language not listed gives no prefix.
 		DataGridOrdiniForDetail.CaptionText = prf & RagioneSoc & Localita & Telefono
