@@ -348,15 +348,14 @@ Partial Public Class OrdFornitoriForm
             If e.Column.ColumnName = "Importo" Then
                 If e.Row("Importo") <> 0 Then
                     Dim CodControl As New Config.CodControl(CType(e.Row("CodControl"), String))
-                    ' A negative Segno flips the sign of an entered amount. The handlers are
-                    ' detached so the flip does not fire ColumnChanged again and flip the value
-                    ' back.
+                    ' A negative Segno makes an entered amount negative. The handlers are
+                    ' detached so the change does not fire ColumnChanged again.
                     If CodControl.Segno < 0 Then
                         With DsOrdiniFor1.OrdiniForDetail
                             RemoveHandler .ColumnChanging, AddressOf TblDetail_ColumnChanging
                             RemoveHandler .ColumnChanged, AddressOf TblDetail_ColumnChanged
                         End With
-                        e.Row("Importo") *= -1
+                        e.Row("Importo") = -Math.Abs(CDec(e.Row("Importo")))
                         With DsOrdiniFor1.OrdiniForDetail
                             AddHandler .ColumnChanging, AddressOf TblDetail_ColumnChanging
                             AddHandler .ColumnChanged, AddressOf TblDetail_ColumnChanged
@@ -447,9 +446,9 @@ Partial Public Class OrdFornitoriForm
             ft &= " AND "
         End If
         ' RowFilter reads #...# date literals month first, so the date must not be formatted in
-        ' the local culture. The upper bound is the day after DateTimeA, compared with <=. For
-        ' example, with A set to day N, the test is Data <= midnight of day N+1.
-        ft &= "(Data >= #" & DateTimeDa.Value.ToString("d", ciEnUs) & "# AND Data <= #" & DateTimeA.Value.AddDays(1).ToString("d", ciEnUs) & "#)"
+        ' the local culture. The upper bound is the day after DateTimeA, compared with <. For
+        ' example, with A set to day N, the test is Data < midnight of day N+1.
+        ft &= "(Data >= #" & DateTimeDa.Value.ToString("d", ciEnUs) & "# AND Data < #" & DateTimeA.Value.AddDays(1).ToString("d", ciEnUs) & "#)"
 
         DataViewOrdiniFor.RowFilter = ft
         If DataViewOrdiniFor.Count > 0 Then
@@ -610,7 +609,7 @@ Partial Public Class OrdFornitoriForm
 
     Private Sub TblDetail_RowChanged(ByVal sender As Object, ByVal e As System.Data.DataRowChangeEventArgs)
         If e.Action = DataRowAction.Add Then '--- this event happens also at Endedit of row, not only Add
-            Totali(True, e.Row)
+            Totali(True, Nothing)
             ToolBarButton1.Enabled = True
         Else
             Totali(True, Nothing)
