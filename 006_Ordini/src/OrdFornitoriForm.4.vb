@@ -134,6 +134,12 @@ Partial Public Class OrdFornitoriForm
         SqlConn.Open()
         Dim myTrans As SqlTransaction
         myTrans = SqlConn.BeginTransaction()
+        ' The rows are picked before any update: an inserted row comes back accepted and then
+        ' changed by its new ID, and must not be updated again in this save.
+        Dim ForAdded() As DataRow = DsOrdiniFor1.OrdiniFor.Select("", "", DataViewRowState.Added)
+        Dim DetAdded() As DataRow = DsOrdiniFor1.OrdiniForDetail.Select("", "", DataViewRowState.Added)
+        Dim ForModified() As DataRow = DsOrdiniFor1.OrdiniFor.Select("", "", DataViewRowState.ModifiedCurrent)
+        Dim DetModified() As DataRow = DsOrdiniFor1.OrdiniForDetail.Select("", "", DataViewRowState.ModifiedCurrent)
         Try
 
             Me.SqlInsertCommand1.Transaction = myTrans
@@ -145,16 +151,18 @@ Partial Public Class OrdFornitoriForm
             Me.SqlDeleteCommand2.Transaction = myTrans
 
             Me.SqlUpdateCommand9.Transaction = myTrans
+            Me.daOrdiniForDetail.AcceptChangesDuringUpdate = False
+            Me.daOrdiniFor.AcceptChangesDuringUpdate = False
             '-- Deleted rows
             Me.daOrdiniForDetail.Update(DsOrdiniFor1.OrdiniForDetail.Select("", "", DataViewRowState.Deleted))
             Me.daOrdiniFor.Update(DsOrdiniFor1.OrdiniFor.Select("", "", DataViewRowState.Deleted))
 
             '-- Added rows
-            Me.daOrdiniFor.Update(DsOrdiniFor1.OrdiniFor.Select("", "", DataViewRowState.Added))
-            Me.daOrdiniForDetail.Update(DsOrdiniFor1.OrdiniForDetail.Select("", "", DataViewRowState.Added))
+            Me.daOrdiniFor.Update(ForAdded)
+            Me.daOrdiniForDetail.Update(DetAdded)
             '-- ModifiedCurrent rows
-            Me.daOrdiniFor.Update(DsOrdiniFor1.OrdiniFor.Select("", "", DataViewRowState.ModifiedCurrent))
-            Me.daOrdiniForDetail.Update(DsOrdiniFor1.OrdiniForDetail.Select("", "", DataViewRowState.ModifiedCurrent))
+            Me.daOrdiniFor.Update(ForModified)
+            Me.daOrdiniForDetail.Update(DetModified)
 
 
             '--- Righe d'ordine da collegare al nuovo ordine fornitore
@@ -166,11 +174,19 @@ Partial Public Class OrdFornitoriForm
             daOrdiniDetail.Update(DsOrdiniFor1.OrdiniDetail)
 
             myTrans.Commit()
+            DsOrdiniFor1.OrdiniForDetail.AcceptChanges()
+            DsOrdiniFor1.OrdiniFor.AcceptChanges()
             UpdateOrdini = True
         Catch exc As Exception
             ' After a rollback the function returns False, so the stock figures and the supplier
             ' list stay as they are.
             myTrans.Rollback()
+            ' Rows inserted before the failure are marked added again, so a retry saves them.
+            For Each rows() As DataRow In New DataRow()() {ForAdded, DetAdded}
+                For Each r As DataRow In rows
+                    If r.RowState = DataRowState.Modified Then r.AcceptChanges() : r.SetAdded()
+                Next
+            Next
             MsgBox("Save Ordini:" & vbCrLf & exc.Message)
         Finally
             myTrans.Dispose()
@@ -257,8 +273,8 @@ Partial Public Class OrdFornitoriForm
         Dim drMain As DataRow = CType(bmTblMain.Current, DataRowView).Row
 
         Dim drFor As DataRow
-        ' When ToolBarButton3 is disabled the order is being shown or deleted. Otherwise it is
-        ' being added.
+        ' ToolBarButton3 (delete) is disabled for a fulfilled (Evaso) order: its lines are only
+        ' shown, with Save off, and False keeps Edita and Cancella from editing or deleting it.
         If Not ToolBarButton3.Enabled Then
             '-- Edita/cancella la riga -> riempie la tabella dettaglio
             '-- In pratica duplica la query riempimento detail
@@ -378,7 +394,7 @@ Partial Public Class OrdFornitoriForm
         '-- Select given For, otherwise open the selection Form
         Dim selForID As Integer = 0
 
-        If ListBoxFornitori.SelectedIndex <> 0 Then
+        If ListBoxFornitori.SelectedIndex > 0 Then
             ' List entries start with the supplier ID followed by a space. For example, "123 Name"
             ' gives 123.
             selForID = CType(ListBoxFornitori.SelectedItem, String).Substring(0, CType(ListBoxFornitori.SelectedItem, String).IndexOf(" "))
