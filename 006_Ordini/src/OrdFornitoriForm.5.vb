@@ -72,6 +72,7 @@ Partial Public Class OrdFornitoriForm
             drvOrd.Close()
 
         Catch ex As Exception
+            MsgBox(ex.Message)
         Finally
             ' Runs whether or not the read succeeded, so the shared connection is never left open
             ' by this method.
@@ -152,9 +153,9 @@ Partial Public Class OrdFornitoriForm
 
     Private Sub butSelBloccoTesto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butSelBloccoTesto.Click
         If ComboSelBloccoTesto.Text <> "" Then
-            ' The 4000 limit counts the current text plus the block, e.g. 3990 + 15 = 4005 is
-            ' refused.
-            If txbTestoDoc.Text.Length + ComboSelBloccoTesto.Text.Length > 4000 Then
+            ' The 4000 limit counts the current text plus the block and its line break, e.g.
+            ' 3990 + 15 + 2 = 4007 is refused.
+            If txbTestoDoc.Text.Length + ComboSelBloccoTesto.Text.Length + vbCrLf.Length > 4000 Then
                 MsgBox("Textblock kann nicht eingefügt werden: max. Länge von 4000 Zeichen würde überschritten.")
                 Return
             End If
