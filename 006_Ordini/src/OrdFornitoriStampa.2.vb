@@ -390,6 +390,21 @@ Partial Public Class OrdFornitoriStampa
         Dim Cod As New Config.CodControl(CStr(drT.Item("CodControl")))
         If Cod.LinkArticolo Then
             drT = SostCodiciCollegamentoConCodiciOriginali(drT)
+            If NewTable.DefaultView.Sort <> "" Then
+                Dim SortCols() As String = NewTable.DefaultView.Sort.Split(CChar(","))
+                Dim k(SortCols.Length - 1) As Object
+                For i As Integer = 0 To SortCols.Length - 1
+                    k(i) = drT.Item(SortCols(i).Trim)
+                Next
+                Dim ix As Integer = NewTable.DefaultView.Find(k)
+                If ix > -1 Then
+                    With NewTable.DefaultView(ix).Row
+                        .Item("Quantita") += CSng(drT.Item("Quantita"))
+                        .Item("Importo") += CDec(drT.Item("Importo"))
+                    End With
+                    Exit Sub
+                End If
+            End If
         End If
         NewTable.Rows.Add(drT)
     End Sub
@@ -548,11 +563,11 @@ Partial Public Class OrdFornitoriStampa
                 HeadLine1Desc(0) = "Supplier order"
                 HeadLine1Desc(1) = "Data: "
                 HeadLine1Desc(2) = "n.: "
-                HeadLine1Desc(3) = "Ordine"
+                HeadLine1Desc(3) = "Order"
 
-                HeadLine2Desc(0) = "Fornitore n.: "
-                HeadLine2Desc(1) = "data consegna: "
-                HeadLine2Desc(2) = "note: "
+                HeadLine2Desc(0) = "Supplier no.: "
+                HeadLine2Desc(1) = "delivery date: "
+                HeadLine2Desc(2) = "notes: "
 
                 FootDesc(0) = "Total"
 
