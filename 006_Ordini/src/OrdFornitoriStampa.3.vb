@@ -61,11 +61,14 @@ Partial Public Class OrdFornitoriStampa
         Dim PgWidth As Integer = e.MarginBounds.Width * ScaleFactor
         Dim PgHeight As Integer = e.MarginBounds.Height * ScaleFactor
 
+        If FontBold IsNot Nothing Then FontBold.Dispose()
         FontBold = New Font(FontStd, FontStyle.Bold)
+        If FontIntestaz IsNot Nothing Then FontIntestaz.Dispose()
         FontIntestaz = New Font(FontStd.FontFamily, FontStd.Size - 2)
         LineH = FontStd.GetHeight(e.Graphics) * 2
         IntestazH = LineH / 2
         GrLineWidth = 4
+        If PenStd IsNot Nothing Then PenStd.Dispose()
         PenStd = New Pen(BrushStd.Color, GrLineWidth - 2)
 
         Dim NewMainDoc As Boolean = False
@@ -168,7 +171,7 @@ Partial Public Class OrdFornitoriStampa
         Dim PrtTestoDoc As Boolean = True
 
         ' definizione tabella
-        LogoDittaRect.Height = PgY0 + TestoDocY0 - DeltaY
+        LogoDittaRect.Height = PgY0 + TestoDocY0 - DeltaY - LogoDittaRect.Y
 
         ' definizione footer
         Dim DetailLineH As Single = FontStd.GetHeight(e.Graphics) * DefDetailLineH
@@ -193,7 +196,7 @@ Partial Public Class OrdFornitoriStampa
                 customFont = New Font(FontStd.FontFamily, FontStd.Size - sFontScale)
                 customSize = e.Graphics.MeasureString(TestoDoc, customFont)
             End While
-            Dim maxDetailH As Single = PgHeight - TestoDocY0 - FooterLineH - IntestazH - customLeading * 2
+            Dim maxDetailH As Single = PgHeight - TestoDocY0 - FooterLineH - Righe_Testata * LineH - FooterH - GrLineWidth - IntestazH - customLeading * 2
             If customSize.Height > maxDetailH Then
                 customSize.Height = maxDetailH
             End If
@@ -227,7 +230,7 @@ Partial Public Class OrdFornitoriStampa
                         If CheckClientePiuPagine.Checked And PrevForID <> -1 Then Exit Do
                         PrevForID = CliID
                         ClienteStr = CliID
-                        RighePrtPag = 0
+                        If CheckClientePiuPagine.Checked Then RighePrtPag = 0
                     End If
                 End If
                 RighePrtPag += PrtDetail(e, RectScratch, PrtLineNr, ClienteStr, PrtTestoDoc)
@@ -337,7 +340,9 @@ Partial Public Class OrdFornitoriStampa
                 Dim bX_rect As New Rectangle(DetailBody.X + bX_delta, DetailRectF.Y + IntestazH, bX_w, bX_h)
                 Dim tX_rect As RectangleF = New Rectangle(bX_rect.X + customLeading, bX_rect.Y + customLeading, customSize.Width + customLeading, customSize.Height + customLeading)
                 e.Graphics.FillRectangle(Brushes.WhiteSmoke, bX_rect)
-                e.Graphics.DrawRectangle(New Pen(New SolidBrush(Color.Gray), GrLineWidth), bX_rect)
+                Using grayPen As New Pen(Color.Gray, GrLineWidth)
+                    e.Graphics.DrawRectangle(grayPen, bX_rect)
+                End Using
                 e.Graphics.DrawString(TestoDoc, customFont, Brushes.Black, tX_rect)
             End If
         End If
