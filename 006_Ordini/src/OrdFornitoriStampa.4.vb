@@ -683,6 +683,7 @@ Partial Public Class OrdFornitoriStampa
 
         Else
             strMSg(0) = "es wurde mehr als ein  Dokument gewählt! (wähle nur einen)"
+            If DocsIdToPrint.Count = 0 Then strMSg(0) = "bitte ein Dokument wählen(klicke links auf den Dokumentkopf)"
             MessageBox.Show(strMSg(0), strMSg(1), MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
     End Sub
