@@ -174,7 +174,7 @@ Partial Public Class OrdFornitoriStampa
         Finally
             ' Runs on every path, including exceptions, so the COM queue is always released.
             queue.ReleaseCom()
-            EsitoPrint = True
+            EsitoPrint = (ErrorMsg = "")
 
         End Try
 
