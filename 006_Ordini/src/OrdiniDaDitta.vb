@@ -328,13 +328,19 @@ Public Class OrdiniDaDitta
         ' Looks up this company's database, not the source one. SqlConn must be closed on entry,
         ' since it is opened and closed for each lookup.
         SqlConn.Open()
-        SDReader = SqlCmd.ExecuteReader(CommandBehavior.SingleRow)
-        SDReader.Read()
-        If SDReader.HasRows Then
-            RetFunct = True
-        End If
-        SDReader.Close()
-        SqlConn.Close()
+        Try
+            SDReader = SqlCmd.ExecuteReader(CommandBehavior.SingleRow)
+            Try
+                SDReader.Read()
+                If SDReader.HasRows Then
+                    RetFunct = True
+                End If
+            Finally
+                SDReader.Close()
+            End Try
+        Finally
+            SqlConn.Close()
+        End Try
 
         SubOrdiniData = RetFunct
     End Function
