@@ -119,10 +119,11 @@ Partial Public Class OrdiniForm
             Call SetupDataGridOrdiniDetailCaption(" von XML-Datei: " & CliRow("RagioneSoc").ToString, " - " & CliRow("Localita").ToString, " - " & CliRow("Telefono").ToString)
 
             ' The detail table's editing handlers are detached so that adding imported rows does
-            ' not run the per-cell grid logic on prices and amounts. They are attached again only
-            ' after the loop, so any early exit added inside the loop must reattach them.
+            ' not run the per-cell grid logic on prices and amounts. They are attached again after
+            ' the loop in a Finally block, so an early exit from the loop also reattaches them.
             RemoveHandler DsOrdini1.OrdiniDetail.ColumnChanging, AddressOf TblDetail_ColumnChanging ' serve a dataGrid per l'editing di tblDetail
             RemoveHandler DsOrdini1.OrdiniDetail.ColumnChanged, AddressOf TblDetail_ColumnChanged
+            Try
             For Each DetailRow As System.Data.DataRow In Me.DsOrdini1.ExportOrdiniFor.Rows
 
                 Dim ColID As String = DetailRow("ColID")
@@ -195,8 +196,10 @@ Partial Public Class OrdiniForm
                 End If
 
             Next
-            AddHandler DsOrdini1.OrdiniDetail.ColumnChanging, AddressOf TblDetail_ColumnChanging
-            AddHandler DsOrdini1.OrdiniDetail.ColumnChanged, AddressOf TblDetail_ColumnChanged
+            Finally
+                AddHandler DsOrdini1.OrdiniDetail.ColumnChanging, AddressOf TblDetail_ColumnChanging
+                AddHandler DsOrdini1.OrdiniDetail.ColumnChanged, AddressOf TblDetail_ColumnChanged
+            End Try
 
             If ListaArtNotFound.Count > 0 Then
                 ' At most 30 missing codes are listed, then one "und mehr ..." line. For example,
@@ -505,11 +508,10 @@ Partial Public Class OrdiniForm
         RemoveHandler DsOrdini1.Ordini.ColumnChanged, AddressOf TblMain_ColumnChanged
         Try
             daOrdiniDetail.Fill(DsOrdini1.OrdiniDetail)
+            SetEvasoPreparato(DsOrdini1.Ordini, DsOrdini1.OrdiniDetail)
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
-
-        SetEvasoPreparato(DsOrdini1.Ordini, DsOrdini1.OrdiniDetail)
 
         Me.DsOrdini1.OrdiniDetail.Clear()
         AddHandler DsOrdini1.OrdiniDetail.RowChanged, AddressOf TblDetail_RowChanged
@@ -593,12 +595,16 @@ Partial Public Class OrdiniForm
                 Dim SqlComm As New SqlCommand(SqlStr, Me.SqlConn)
                 SqlComm.Parameters.AddWithValue("@Info5", NameParams(3))
                 Me.SqlConn.Open()
-                Dim DataReader As SqlDataReader = SqlComm.ExecuteReader()
-                While DataReader.Read
-                    CliForID = DataReader("ID")
-                End While
-                DataReader.Close()
-                Me.SqlConn.Close()
+                Dim DataReader As SqlDataReader = Nothing
+                Try
+                    DataReader = SqlComm.ExecuteReader()
+                    While DataReader.Read
+                        CliForID = DataReader("ID")
+                    End While
+                Finally
+                    If DataReader IsNot Nothing Then DataReader.Close()
+                    Me.SqlConn.Close()
+                End Try
             End If
         End If
 
