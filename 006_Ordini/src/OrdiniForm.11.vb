@@ -146,6 +146,7 @@ Partial Public Class OrdiniForm
 
             DataGridOrdiniDetail.Focus()
         End If
+        NOrdForm.Dispose()
     End Sub
 
     Private Sub MenuOrdFornitori_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuOrdFornitori.Click
@@ -162,6 +163,7 @@ Partial Public Class OrdiniForm
         form = New Impostazioni.ImpostazioniForm
         form.TabControlName = "TabOrdini"
         form.ShowDialog()
+        form.Dispose()
     End Sub
 
     Private Sub ToolBar1_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar1.ButtonClick
