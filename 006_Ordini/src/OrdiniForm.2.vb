@@ -368,9 +368,9 @@ Partial Public Class OrdiniForm
                         ' imageList with logo images
                         Dim InsegnaLogoImagePath = logoPath & "LogoInsegna" & insegna & ".jpg"
                         If File.Exists(InsegnaLogoImagePath) Then
-                            ImageListInsegna.Images.Add(Image.FromFile(InsegnaLogoImagePath))
+                            ImageListInsegna.Images.Add(LoadImageCopy(InsegnaLogoImagePath))
                         Else
-                            ImageListInsegna.Images.Add(Image.FromFile(NoBild))
+                            ImageListInsegna.Images.Add(LoadImageCopy(NoBild))
                         End If
                     End If
                 Next
@@ -397,6 +397,12 @@ Partial Public Class OrdiniForm
             ComboInsegnaLayout.Enabled = False
         End If
     End Sub
+
+    Private Function LoadImageCopy(ByVal path As String) As Image
+        Using img As Image = Image.FromFile(path)
+            Return New Bitmap(img)
+        End Using
+    End Function
 
     Private Sub GetCurrentInsegnaLayout(ByVal SelectedInsegna As String, ByVal SelectedOperatore As String)
         ' If nothing matches, CurrInsegna stays empty and CurrLayout is left unchanged.
@@ -451,6 +457,7 @@ Partial Public Class OrdiniForm
             End If
             SetupControlsAccordingLayout()
         ElseIf insegna_layout.Length = 1 Then
+            CurrInsegna = ""
             CurrLayout = insegna_layout(0)
             SetupControlsAccordingLayout()
             ComboInsegnaLayout.SelectedIndex = -1
