@@ -240,7 +240,9 @@ Partial Public Class OrdiniForm
         AddRowCliPool!RagioneSoc = "-"
         DsOrdini1.SelCliPool.Rows.Add(AddRowCliPool)
 
+        Dim aReader As SqlDataReader = Nothing
         SqlConn.Open()           ' carica tabelle...
+        Try
 
         If IsDistributor Then                                           ' aggiunge nel command SQL
             ' The command text must contain "WHERE". IndexOf returns -1 otherwise, and Substring
@@ -268,7 +270,7 @@ Partial Public Class OrdiniForm
         ComboSpedNaz.Items.Add("")
         Dim SqlStr As String = "SELECT DescInternaz FROM TabNazioni ORDER BY DescInternaz"
         Dim Command As New SqlCommand(SqlStr, SqlConn)
-        Dim aReader As SqlDataReader = Command.ExecuteReader
+        aReader = Command.ExecuteReader
         While aReader.Read
             ComboSpedNaz.Items.Add(CStr(aReader!DescInternaz))
         End While
@@ -290,7 +292,10 @@ Partial Public Class OrdiniForm
         End While
         aReader.Close()
 
-        SqlConn.Close()
+        Finally
+            If aReader IsNot Nothing AndAlso Not aReader.IsClosed Then aReader.Close()
+            SqlConn.Close()
+        End Try
 
     End Sub
 
@@ -444,9 +449,9 @@ Partial Public Class OrdiniForm
         End If
 
         CliForMisDesc = "MisCm"                                      ' flag uso descrizione Misura
-        ' Match by substring: the nation code selects inches if it occurs anywhere in the
-        ' NationShowInch setting.
-        If drC("Nazione") IsNot DBNull.Value AndAlso Cfg.ReadCfg("NationShowInch").IndexOf(CStr(drC("Nazione"))) > -1 Then
+        ' Match by substring: a non-empty nation code selects inches if it occurs anywhere in
+        ' the NationShowInch setting.
+        If drC("Nazione") IsNot DBNull.Value AndAlso CStr(drC("Nazione")) <> "" AndAlso Cfg.ReadCfg("NationShowInch").IndexOf(CStr(drC("Nazione"))) > -1 Then
             CliForMisDesc = "MisInch"
         End If
 
@@ -480,8 +485,8 @@ Partial Public Class OrdiniForm
             FormatPrezziTot = "#,##" & FormattaPrezziTot
         End If
         ' The unit format is the text before the first space of the total format. A total format
-        ' without a space makes Substring throw.
-        FormattaPrezziUnit = FormattaPrezziTot.Substring(0, FormattaPrezziTot.IndexOf(" "c))
+        ' without a space is used whole.
+        FormattaPrezziUnit = FormattaPrezziTot.Split(" "c)(0)
 
         DataGridTextBoxColumn13.Format = FormattaPrezziUnit        ' prezzouni format in DataGrid Ordini
         DataGridTextBoxColumn14.Format = FormattaPrezziTot      ' importouni format in DataGrid Ordini
@@ -664,7 +669,7 @@ Partial Public Class OrdiniForm
 
         ' RunWorkerAsync throws InvalidOperationException while the worker is still busy.
         ' butSelArtOK stays disabled from here on.
-        BackgroundWorker1.RunWorkerAsync(MyAL)      ' lancia caricamento icone e poi abilita bottone...
+        BackgroundWorker1.RunWorkerAsync(New Object() {MyAL, DsOrdini1.SelArt.Copy()})      ' lancia caricamento icone e poi abilita bottone...
 
     End Sub
 
@@ -729,7 +734,9 @@ Partial Public Class OrdiniForm
     ' BackgroundWorker1_DoWork(): carica immagini articoli
     ' ====================================================
     Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
-        Dim MyAL As ArrayList = e.Argument
+        Dim Args() As Object = CType(e.Argument, Object())
+        Dim MyAL As ArrayList = CType(Args(0), ArrayList)
+        Dim SelArtCopy As DataTable = CType(Args(1), DataTable)
         ' One placeholder bitmap is loaded once and passed for every article.
         Dim Img As Bitmap = Bitmap.FromFile(NoBild)
 
@@ -737,8 +744,8 @@ Partial Public Class OrdiniForm
         For Each ItemString As String In MyAL
             Dim item() As String = ItemString.Split("|"c)
 
-            ' Returns Nothing if the key is no longer in SelArt.
-            TabSelArtRow = DsOrdini1.SelArt.FindByModIDMisIDColIDGruppo(item(0), item(1), item(2), item(3))
+            ' Returns Nothing if the key is not in the copy of SelArt.
+            TabSelArtRow = SelArtCopy.Rows.Find(New Object() {item(0), item(1), item(2), item(3)})
 
             LoadIco(TabSelArtRow, Img)      ' carica 1 immagine 
 
