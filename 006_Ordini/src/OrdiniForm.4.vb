@@ -53,10 +53,13 @@ Partial Public Class OrdiniForm
 
                         With ImaStream
                             .Write(ImaBuffer, 0, ImaBuffer.Length)
+                            .Position = 0
                         End With
 
-                        ImageLarge.Images.Add(System.Drawing.Image.FromStream(ImaStream))
-                        ImageSmall.Images.Add(System.Drawing.Image.FromStream(ImaStream))
+                        Using Ima As System.Drawing.Image = System.Drawing.Image.FromStream(ImaStream)
+                            ImageLarge.Images.Add(New System.Drawing.Bitmap(Ima))
+                            ImageSmall.Images.Add(New System.Drawing.Bitmap(Ima))
+                        End Using
                         ImaStream.Close()
                         Exit Sub
                     End If
@@ -81,15 +84,27 @@ Partial Public Class OrdiniForm
 
                     With ImaStream
                         .Write(ImaBuffer, 0, ImaBuffer.Length)
+                        .Position = 0
                     End With
 
-                    pibFoto.Image = System.Drawing.Image.FromStream(ImaStream)
+                    Using Ima As System.Drawing.Image = System.Drawing.Image.FromStream(ImaStream)
+                        SetPibFotoImage(Ima)
+                    End Using
                     ImaStream.Close()
                     Exit Sub
                 End If
             End If
         Next
-        pibFoto.Image = System.Drawing.Image.FromFile(NoBild)
+        Using Ima As System.Drawing.Image = System.Drawing.Image.FromFile(NoBild)
+            SetPibFotoImage(Ima)
+        End Using
+    End Sub
+    Private Sub SetPibFotoImage(ByVal Ima As System.Drawing.Image)
+        Dim OldIma As System.Drawing.Image = pibFoto.Image
+        pibFoto.Image = New System.Drawing.Bitmap(Ima)
+        If OldIma IsNot Nothing Then
+            OldIma.Dispose()
+        End If
     End Sub
 
     Private Sub butLVDetail_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles butLVDetail.Click
@@ -205,6 +220,7 @@ Partial Public Class OrdiniForm
                             ItemQtaMagaz = GetQtaMagazzino(ItemArtCFV)
                         End If
                         Dim ItemDescMod As String = AddRow("Desc" & CliForLingua)
+                        Dim ItemSconto As Single = CType(Me.txbSconto.Text, Single) / 100
 
                         'start aggiunta
                         RemoveHandler DsOrdini1.OrdiniDetail.ColumnChanging, AddressOf TblDetail_ColumnChanging
@@ -243,8 +259,8 @@ Partial Public Class OrdiniForm
                         DsOrdini1.OrdiniDetail.Rows.Add(NewRow)
 
                         ' txbSconto holds a percentage, so "10" gives 0.1. It must parse as a
-                        ' number, and by this point the row has already been added to the table.
-                        NewRow("Sconto") = CType(Me.txbSconto.Text, Single) / 100
+                        ' number, and it is read before the row is added to the table.
+                        NewRow("Sconto") = ItemSconto
                         ' Line types override the defaults. Text lines get no quantity and no
                         ' discount. CodImmMisure lines get no quantity. CodNoQtyPrezzo lines get
                         ' the code's default quantity and no discount.
@@ -274,7 +290,7 @@ Partial Public Class OrdiniForm
                         ' example, 12.50 × (1 − 0.1) × 3 = 33.75. Math.Round rounds halves to even
                         ' by default.
                         If NewRow("Prezzo") <> 0 Then
-                            NewRow("Importo") = CDec(Math.Round(NewRow("Prezzo") * (1 - CSng(NewRow("Sconto"))) * NewRow("Quantita"), 2))
+                            NewRow("Importo") = CDec(Math.Round(NewRow("Prezzo") * (1 - CDbl(NewRow("Sconto"))) * NewRow("Quantita"), 2))
                         Else
                             ' Zero-price rows keep the Importo set above; only a null Importo
                             ' becomes 0.
@@ -310,9 +326,9 @@ Partial Public Class OrdiniForm
             Case "Eng"
                 Caption = "new order"
             Case "Esp"
-                Caption = "nuevo ordine"
+                Caption = "nuevo pedido"
             Case "Fra"
-                Caption = "nuovo ordine"
+                Caption = "nouvelle commande"
         End Select
 
         DataGridOrdiniDetail.CaptionText = Caption & RagioneSoc & Localita & Telefono
