@@ -187,6 +187,8 @@ Partial Public Class OrdiniForm
                             AddHandler DsOrdini1.OrdiniDetail.ColumnChanging, AddressOf TblDetail_ColumnChanging
                             AddHandler DsOrdini1.OrdiniDetail.ColumnChanged, AddressOf TblDetail_ColumnChanged
                             vals(3) = e.Row("Gruppo") 'current value 
+                        Else
+                            vals(3) = e.Row("Gruppo") 'current value 
                         End If
                         cod = arr(1)
                         If cod <> "" Then
@@ -407,6 +409,7 @@ Partial Public Class OrdiniForm
                         ' method leaves.
                         RemoveHandler DsOrdini1.OrdiniDetail.ColumnChanging, AddressOf TblDetail_ColumnChanging
                         RemoveHandler DsOrdini1.OrdiniDetail.ColumnChanged, AddressOf TblDetail_ColumnChanged
+                        Try
                         e.Row("OrdineID") = SelectedOrdineID
                         'ma nn posso modificare prezzo quantita e sconto?
                         e.Row("ModID") = rowA.Item("ModID")
@@ -475,14 +478,16 @@ Partial Public Class OrdiniForm
                         End If
                         If e.Row("Prezzo") <> 0 Then
                             'qty ora è single
-                            e.Row("Importo") = CDec(Math.Round(e.Row("Prezzo") * (1 - CType(e.Row("Sconto"), Single)) * e.Row("Quantita"), 2))
+                            e.Row("Importo") = CDec(Math.Round(e.Row("Prezzo") * (1 - CType(e.Row("Sconto"), Double)) * e.Row("Quantita"), 2))
                         Else
                             If e.Row("Importo") Is DBNull.Value Then
                                 e.Row("Importo") = Decimal.Zero
                             End If
                         End If
+                        Finally
                         AddHandler DsOrdini1.OrdiniDetail.ColumnChanging, AddressOf TblDetail_ColumnChanging
                         AddHandler DsOrdini1.OrdiniDetail.ColumnChanged, AddressOf TblDetail_ColumnChanged
+                        End Try
                         LoadPibFoto(rowA, pibFoto)
 
                         ' IsSkipToField allows the jump once. Moving the cell raises
