@@ -56,23 +56,23 @@ Partial Public Class OrdiniForm
                     RemoveHandler DsOrdini1.OrdiniDetail.ColumnChanging, AddressOf TblDetail_ColumnChanging
                     RemoveHandler DsOrdini1.OrdiniDetail.ColumnChanged, AddressOf TblDetail_ColumnChanged
                     ' Sconto is a fraction, not a percent: Prezzo 10, Sconto 0.15, Quantita 3
-                    ' gives 10 * 0.85 * 3 = 25.50. The product is computed in Single and rounded
+                    ' gives 10 * 0.85 * 3 = 25.50. The product is computed in Double and rounded
                     ' to 2 decimals. A zero price leaves a hand-entered Importo untouched.
-                    e.Row("Importo") = CDec(Math.Round(CSng(e.Row("Prezzo")) * (1 - CSng(e.Row("Sconto"))) * CSng(e.Row("Quantita")), 2))
+                    e.Row("Importo") = CDec(Math.Round(CDbl(e.Row("Prezzo")) * (1 - CDbl(e.Row("Sconto"))) * CDbl(e.Row("Quantita")), 2))
                     AddHandler DsOrdini1.OrdiniDetail.ColumnChanging, AddressOf TblDetail_ColumnChanging
                     AddHandler DsOrdini1.OrdiniDetail.ColumnChanged, AddressOf TblDetail_ColumnChanged
                 End If
             End If
 
             ' Runs only when the edited column is Importo, after the block above may already have
-            ' recomputed it from the price; codes with a negative Segno then get the amount
-            ' negated.
+            ' recomputed it from the price; codes with a negative Segno then get a negative
+            ' amount, whatever sign was typed.
             If e.Column.ColumnName = "Importo" AndAlso
                 e.Row("Importo") <> 0 AndAlso
                 New Config.CodControl(CStr(e.Row("CodControl"))).Segno < 0 Then
                 RemoveHandler DsOrdini1.OrdiniDetail.ColumnChanging, AddressOf TblDetail_ColumnChanging
                 RemoveHandler DsOrdini1.OrdiniDetail.ColumnChanged, AddressOf TblDetail_ColumnChanged
-                e.Row("Importo") *= -1
+                e.Row("Importo") = -Math.Abs(CDec(e.Row("Importo")))
                 AddHandler DsOrdini1.OrdiniDetail.ColumnChanging, AddressOf TblDetail_ColumnChanging
                 AddHandler DsOrdini1.OrdiniDetail.ColumnChanged, AddressOf TblDetail_ColumnChanged
             End If
@@ -101,7 +101,7 @@ Partial Public Class OrdiniForm
                     ' processed.
                     e.Row("DescCol") = "-"
                     e.Row("Quantita") = QtaMQ
-                    e.Row("Importo") = CDec(Math.Round(CSng(e.Row("Prezzo")) * (1 - CSng(e.Row("Sconto"))) * CSng(e.Row("Quantita")), 2))
+                    e.Row("Importo") = CDec(Math.Round(CDbl(e.Row("Prezzo")) * (1 - CDbl(e.Row("Sconto"))) * CDbl(e.Row("Quantita")), 2))
                     AddHandler DsOrdini1.OrdiniDetail.ColumnChanging, AddressOf TblDetail_ColumnChanging
                     AddHandler DsOrdini1.OrdiniDetail.ColumnChanged, AddressOf TblDetail_ColumnChanged
                 End If
@@ -234,11 +234,14 @@ Partial Public Class OrdiniForm
         SqlSelectCommand13.Parameters.AddWithValue("@MisID", If(CStr(ArtDetailKey(1)), ""))
         SqlSelectCommand13.Parameters.AddWithValue("@ColID", If(CStr(ArtDetailKey(2)), ""))
         ' Fill adds to the rows already in SelArt; it does not clear the table.
-        daSelArt.Fill(DsOrdini1.SelArt)
-        SqlSelectCommand13.CommandText = SelCmdSql
-        SqlSelectCommand13.Parameters.RemoveAt("@ModID")
-        SqlSelectCommand13.Parameters.RemoveAt("@MisID")
-        SqlSelectCommand13.Parameters.RemoveAt("@ColID")
+        Try
+            daSelArt.Fill(DsOrdini1.SelArt)
+        Finally
+            SqlSelectCommand13.CommandText = SelCmdSql
+            SqlSelectCommand13.Parameters.RemoveAt("@ModID")
+            SqlSelectCommand13.Parameters.RemoveAt("@MisID")
+            SqlSelectCommand13.Parameters.RemoveAt("@ColID")
+        End Try
     End Sub
 
     ''' <summary>
@@ -257,6 +260,7 @@ Partial Public Class OrdiniForm
 
         ' The shared SqlConn must be closed on entry.
         SqlConn.Open()
+        Try
 
         Dim rd As SqlDataReader = cmd.ExecuteReader
         While rd.Read
@@ -278,7 +282,9 @@ Partial Public Class OrdiniForm
 
         End If
 
-        SqlConn.Close()
+        Finally
+            SqlConn.Close()
+        End Try
         Return {CodControl, Gruppo, ColID}
 
     End Function
@@ -297,6 +303,7 @@ Partial Public Class OrdiniForm
         ' Uses the shared SqlConn, which must be closed on entry, because Open on an open
         ' connection throws.
         SqlConn.Open()
+        Try
 
         Dim rd As SqlDataReader = cmd.ExecuteReader(CommandBehavior.SingleRow)
         rd.Read()
@@ -305,7 +312,9 @@ Partial Public Class OrdiniForm
         End If
         rd.Close()
 
-        SqlConn.Close()
+        Finally
+            SqlConn.Close()
+        End Try
 
         Return Res
     End Function
@@ -371,7 +380,7 @@ Partial Public Class OrdiniForm
         If myHitTestInfo.Type = DataGrid.HitTestType.Cell AndAlso myHitTestInfo.Row < myCurrencyManager.Count Then
             If myHitTestInfo.Column >= 3 And myHitTestInfo.Column <= 6 Then
                 Dim IsUtensile As Boolean = False
-                Dim DatiDetail As DataRowView = CType(myCurrencyManager.Current, DataRowView)
+                Dim DatiDetail As DataRowView = CType(myCurrencyManager.List(myHitTestInfo.Row), DataRowView)
                 If Not DatiDetail("CodControl") Is System.DBNull.Value Then
                     If New Config.CodControl(CStr(DatiDetail("CodControl"))).CodImmMisure Then
                         IsUtensile = True
@@ -502,10 +511,10 @@ Partial Public Class OrdiniForm
         End If
         If NewFilter > "" Then NewFilter += " AND "
         ' RowFilter date literals need M/d/yyyy, hence the en-US culture. "d" drops the time, so
-        ' the range runs from midnight of the from-date to midnight after the to-date and keeps
-        ' the whole last day.
+        ' the range runs from midnight of the from-date to just before midnight after the to-date
+        ' and keeps the whole last day.
         NewFilter += "(Data >= #" & DateTimeDa.Value.ToString("d", ciEnUs) & "# AND " &
-                        "Data <= #" & (DateTimeA.Value.AddDays(1)).ToString("d", ciEnUs) & "#)"
+                        "Data < #" & (DateTimeA.Value.AddDays(1)).ToString("d", ciEnUs) & "#)"
         DataViewOrdini.RowFilter = NewFilter
         MonoCompat.CurrencyManagerReset.Clamp(bmTblMain)
         If DataViewOrdini.Count > 0 Then
@@ -533,6 +542,7 @@ Partial Public Class OrdiniForm
             ' Removed while PoolCliDesc and PoolCliListino are filled, so these writes do not run
             ' TblMain_ColumnChanged.
             RemoveHandler DsOrdini1.Ordini.ColumnChanged, AddressOf TblMain_ColumnChanged
+            Try
             For Each RowMain As DataRow In TblDocument.Rows
 
                 If Not RowMain("PoolCliID") Is System.DBNull.Value AndAlso RowMain("PoolCliID") <> 0 Then
@@ -540,6 +550,7 @@ Partial Public Class OrdiniForm
                     If Not HashCli.Item(PoolCliID) Is Nothing Then
                         CliInfo = CStr(HashCli.Item(PoolCliID)).Split(CChar("|"))
                     Else
+                        CliInfo = New String() {"", ""}
                         cmd.Parameters(0).Value = PoolCliID
                         dr = cmd.ExecuteReader(CommandBehavior.SingleRow)
                         dr.Read()
@@ -555,7 +566,9 @@ Partial Public Class OrdiniForm
                     If CliInfo(1) <> "" Then RowMain("PoolCliListino") = CliInfo(1)
                 End If
             Next
-            AddHandler DsOrdini1.Ordini.ColumnChanged, AddressOf TblMain_ColumnChanged
+            Finally
+                AddHandler DsOrdini1.Ordini.ColumnChanged, AddressOf TblMain_ColumnChanged
+            End Try
 
         Catch ex As Exception
             MsgBox(ex.Message)
