@@ -42,7 +42,7 @@ Partial Public Class OrdiniForm
                             rDetail("Sconto") = CType(txbSconto.Text, Single) / 100
                             ' Example: Prezzo 10, discount text "15" (0.15) and Quantita 3 give 10
                             ' × 0.85 × 3 = 25.50, rounded to 2 decimals.
-                            rDetail("Importo") = CType(Math.Round(rDetail("Prezzo") * (1 - CType(rDetail("Sconto"), Single)) * rDetail("Quantita"), 2), Decimal)
+                            rDetail("Importo") = CType(Math.Round(rDetail("Prezzo") * (1 - CType(rDetail("Sconto"), Double)) * rDetail("Quantita"), 2), Decimal)
                         End If
                     End If
                 End If
@@ -380,7 +380,7 @@ Partial Public Class OrdiniForm
                         End If
                     End If
 
-                    ErrIva = SubEccedenzaIvaConti(drD, ArrIvaID, ArrContoID, IvaID, ContoID, CodControl, DefIvaID, DefNoIvaID)
+                    ErrIva = SubEccedenzaIvaConti(drD, ArrIvaID, ArrContoID, IvaID, ContoID, CodControl, DefIvaID, DefNoIvaID) Or ErrIva
                 End If
             End If
         Next
