@@ -204,7 +204,7 @@ Partial Public Class OrdiniForm
                 ' The RowDeleted handler is detached while every detail row is deleted. The Prezzo
                 ' column error is cleared first, because ADO's parent/child checks do not treat a
                 ' row with a RowError as deleted.
-                For Each drC As DataRow In DsOrdini1.OrdiniDetail.Rows
+                For Each drC As DataRow In DsOrdini1.OrdiniDetail.Select()
                     drC.SetColumnError("Prezzo", "")
                     drC.Delete()
                 Next
@@ -261,7 +261,7 @@ Partial Public Class OrdiniForm
                 ' Text rows are skipped. For every other row the delivered quantity is set to the
                 ' ordered one. SetEvasoPreparato then recomputes Evaso from these quantities after
                 ' the save.
-                If Not New Config.CodControl(CType(drOrDet("CodControl"), String)).CodTesto AndAlso drOrDet("QEvaso") <> drOrDet("Quantita") Then
+                If drOrDet.RowState <> DataRowState.Deleted AndAlso Not New Config.CodControl(CType(drOrDet("CodControl"), String)).CodTesto AndAlso drOrDet("QEvaso") <> drOrDet("Quantita") Then
                     drOrDet("QEvaso") = drOrDet("Quantita")
                 End If
             Next
@@ -654,9 +654,9 @@ Partial Public Class OrdiniForm
                     Case "Eng"  '*** English
                         labDetID = " order "
                     Case "Esp"  '*** Español
-                        labDetID = " ordine "
+                        labDetID = " pedido "
                     Case "Fra"  '*** Français
-                        labDetID = " ordine "
+                        labDetID = " commande "
                 End Select
                 DataGridOrdiniDetail.CaptionText = labDetID & "(" & _
                     drOrdini.Item("ID").ToString & ") " & _
