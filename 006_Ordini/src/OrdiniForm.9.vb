@@ -278,6 +278,7 @@ Partial Public Class OrdiniForm
             ' e non è il documento della giusta insegna
             If IsToChkPrezziRiportati And CurrLayout <> "universal" Then ChkPrezziRiportati()
         End If
+        Sel.Dispose()
 
     End Sub
 
