@@ -164,6 +164,7 @@ Partial Public Class OrdiniStampa
                 ' preview window.
                 PrintPreviewDlg.Size = CType(New Point(768, 1024), Size) ' risoluzione video
                 PrintPreviewDlg.ShowDialog()
+                PrintPreviewDlg.Dispose()
             Else
                 PrintDoc.PrinterSettings.Copies = Convert.ToInt16(NumericNbrOfCopies.Value)
                 PrintDialog1.Document = PrintDoc
