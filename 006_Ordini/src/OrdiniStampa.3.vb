@@ -326,6 +326,7 @@ Partial Public Class OrdiniStampa
                     If HashCli(CliID) IsNot Nothing Then
                         CliInfo = CStr(HashCli(CliID)).Split(CChar("|"))
                     Else
+                        CliInfo = New String() {"", ""}
                         CommCliSel.Parameters(0).Value = CliID
                         ' A connection allows one open reader unless MARS is enabled, so the
                         ' reader is closed before the next lookup in the loop.
@@ -455,7 +456,7 @@ Partial Public Class OrdiniStampa
                 End If
                 If DiffQuant <> CSng(dr("Quantita")) Then
                     dr("Quantita") = DiffQuant
-                    If DiffQuant <> 0 Then dr("Importo") = CDec(Math.Round(dr("Prezzo") * CSng(dr("Quantita")) * (1 - CSng(dr("Sconto"))), 2))
+                    If DiffQuant <> 0 Then dr("Importo") = CDec(Math.Round(dr("Prezzo") * CDbl(dr("Quantita")) * (1 - CDbl(dr("Sconto"))), 2))
                 End If
             Next
             ' Lines fully delivered now have Quantita 0, and this filter hides them from the
@@ -514,7 +515,7 @@ Partial Public Class OrdiniStampa
             drT.Item("DescMis") = StrMisure
             ' Sconto is a fraction, and no rounding is applied here. Example: Quantita 4, Prezzo
             ' 5, Sconto 0.25 gives 15.
-            drT.Item("Importo") = Convert.ToSingle(CDec(drT.Item("Quantita") * drT.Item("Prezzo"))) * (1 - CSng(drT.Item("Sconto")))
+            drT.Item("Importo") = CDec(drT.Item("Quantita")) * CDec(drT.Item("Prezzo")) * (1 - CDec(drT.Item("Sconto")))
 
         End If
     End Sub
