@@ -501,17 +501,19 @@ Partial Public Class OrdiniStampa
         SqlCmd.Parameters.Clear()
         SqlCmd.Parameters.AddWithValue("@ID", IvaCodeDaUsare)
         NewSqlConn.Open()
+        Try
+            drNaz = SqlCmd.ExecuteReader()
+            drNaz.Read()
+            If drNaz.HasRows Then
+                NewIvaCol(0) = drNaz("ID")
+                NewIvaCol(1) = drNaz("Iva" & Suff)
+                NewIvaCol(2) = drNaz("Aliquota")
+            End If
 
-        drNaz = SqlCmd.ExecuteReader()
-        drNaz.Read()
-        If drNaz.HasRows Then
-            NewIvaCol(0) = drNaz("ID")
-            NewIvaCol(1) = drNaz("Iva" & Suff)
-            NewIvaCol(2) = drNaz("Aliquota")
-        End If
-
-        drNaz.Close()
-        NewSqlConn.Close()
+            drNaz.Close()
+        Finally
+            NewSqlConn.Close()
+        End Try
         Return NewIvaCol
     End Function
 
