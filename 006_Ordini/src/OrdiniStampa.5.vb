@@ -86,7 +86,7 @@ Partial Public Class OrdiniStampa
 
             ' A distributor's pool customer is priced from the pool's price list. Everyone else
             ' uses the customer's own Listino.
-            If (IsDistributor And (drM.Item("PoolCliID") IsNot Nothing AndAlso CInt(drM.Item("PoolCliID")) <> 0)) Then
+            If (IsDistributor AndAlso (drM.Item("PoolCliID") IsNot DBNull.Value AndAlso CInt(drM.Item("PoolCliID")) <> 0)) Then
                 If drM.Item("PoolCliListino") Is DBNull.Value Then
                     ListinoDesc = "Poolkunde Nr. " & CStr(drM.Item("PoolCliID"))
                 Else
@@ -201,7 +201,7 @@ Partial Public Class OrdiniStampa
             BoxDestW = 1150
             BoxDestRect = New Rectangle(MargLeft + MargWidth - BoxDestW, MargTop + BoxDestY, BoxDestW, BoxDestH)
 
-            RectDestPrt = New RectangleF(BoxDestRect.X + RIFIDCOL, BoxDestRect.Y + FontStd.GetHeight(e.Graphics) / 2, BoxDestRect.Width, DescH)
+            RectDestPrt = New RectangleF(BoxDestRect.X + RIFIDCOL, BoxDestRect.Y + FontStd.GetHeight(e.Graphics) / 2, BoxDestRect.Width - RIFIDCOL, DescH)
 
             RectFoglioPosizione = New Rectangle(0, 0, MargWidth - BoxDestRect.Width - BoxDestX + MargLeft, 0)
         Else
@@ -356,6 +356,7 @@ Partial Public Class OrdiniStampa
                                        RectOrdini.Height - GrLineWidth))
 
             e.Graphics.DrawRectangle(DittaPen, New Rectangle(BoxFooterRect.X, BoxFooterRect.Y, BoxFooterRect.Width, BoxFooterRect.Height))
+            DittaPen.Dispose()
         End If
 
         PrtCliente(e, RectDestPrt, IsSpedDiffRagSoc, IsSpedTelefonoEmail)
@@ -411,7 +412,11 @@ Partial Public Class OrdiniStampa
 
                     ' Stampa la nota in background dentro la cella
                     e.Graphics.FillRectangle(Brushes.WhiteSmoke, RectTestoBox)
-                    e.Graphics.DrawRectangle(New Pen(New SolidBrush(System.Drawing.Color.Gray), GrLineWidth), RectTestoBox)
+                    Using GrayBrush As New SolidBrush(System.Drawing.Color.Gray)
+                        Using GrayPen As New Pen(GrayBrush, GrLineWidth)
+                            e.Graphics.DrawRectangle(GrayPen, RectTestoBox)
+                        End Using
+                    End Using
 
                     e.Graphics.DrawString(TestoDoc, FontTitoloDoc, Brushes.Black, RectTesto)
 
