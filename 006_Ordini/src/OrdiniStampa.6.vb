@@ -40,6 +40,7 @@ Partial Public Class OrdiniStampa
             End If
         End If
         e.Graphics.DrawString(HeadLine1Desc(0), FontTitolo, Brushes.Black, New RectangleF(PrtRect.X, PrtRect.Y, ColWidth(0), PrtRect.Height))
+        FontTitolo.Dispose()
         e.Graphics.DrawString(HeadLine1Desc(1) & CDate(drM("Data")).ToShortDateString, FontBold, Brushes.Black, DrawLineF(1), FormatCenter)
         e.Graphics.DrawString(TagNumero, FontBold, Brushes.Black, DrawLineF(2), FormatCenter)
 
@@ -83,7 +84,9 @@ Partial Public Class OrdiniStampa
             Dim drPag As DataRow = DsOrdini1.TabPagamenti.FindByID(CStr(drM("PagamentoID")))
             ' The description column is picked by language suffix, "Desc" followed by
             ' CliForLingua.
-            e.Graphics.DrawString(HeadLine2Desc(2) & drPag("Desc" & CliForLingua).ToString, FontStd, Brushes.Black, DrawLineF(2), FormatCenter)
+            If drPag IsNot Nothing Then
+                e.Graphics.DrawString(HeadLine2Desc(2) & drPag("Desc" & CliForLingua).ToString, FontStd, Brushes.Black, DrawLineF(2), FormatCenter)
+            End If
         End If
 
         PrtRect.Y = PrtRect.Y + PrtRect.Height
@@ -481,10 +484,11 @@ Partial Public Class OrdiniStampa
                     If img.Length > 0 Then
                         Dim ms As New MemoryStream(img.Length)
                         ms.Write(img, 0, img.Length)
+                        ms.Position = 0
                         LoadingPicture = CType(Bitmap.FromStream(ms), Bitmap)
-                        ms.Close()
                         FFoto = PrtCfg.ResizePicture(LoadingPicture, FotoModelloSize, True, False)
                         LoadingPicture.Dispose()
+                        ms.Close()
                     End If
                 End If
 
