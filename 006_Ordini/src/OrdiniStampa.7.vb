@@ -81,6 +81,7 @@ Partial Public Class OrdiniStampa
 
         End If
 
+        FontCondizio.Dispose()
         Return PrtRect.Y - RetVal
     End Function
 
@@ -414,7 +415,7 @@ Partial Public Class OrdiniStampa
         Dim DataRowCur As DataRow
         Dim RowDest As DataRow
 
-        CurrRows = CType(bmTblMain.Current, DataRowView).Row
+        If bmTblMain.Count > 0 Then CurrRows = CType(bmTblMain.Current, DataRowView).Row
 
         If CurrRows IsNot Nothing Then
             CustomOrdiniCliID = CType(CurrRows("CliID"), Integer)
@@ -609,6 +610,7 @@ Partial Public Class OrdiniStampa
                 PdfFileNrDoc = DocID
                 PdfFileNrDocArr = {CauParti, ""}
                 If DocNumero <> "" Then PdfFileNrDoc = DocNumero
+                If DocNumero <> "" Then DocNumero = " " & DocNumero    ' parts date and number in the mail subject
 
                 Dim drCauParti As DataRow = DsOrdini1.TabCauParti.FindByID(CauPartiID)
 
