@@ -267,6 +267,8 @@ Partial Public Class OrdiniWebForm
         Return CliCliWebHash
     End Function
 
+    Private NoBildImg As System.Drawing.Image
+
     ''' <summary>
     ''' FotoCol is preferred over FotoIco, and the first non-empty one wins. The NoBild file is the
     ''' fallback, so exactly one image goes into each list.
@@ -282,17 +284,23 @@ Partial Public Class OrdiniWebForm
                 If ImgBytes.Length > 0 Then
                     Dim ms As New MemoryStream(ImgBytes.Length)
                     ms.Write(ImgBytes, 0, ImgBytes.Length)
+                    ms.Position = 0
 
-                    ImageLarge.Images.Add(System.Drawing.Image.FromStream(ms))
-                    ImageSmall.Images.Add(System.Drawing.Image.FromStream(ms))
+                    Using Ima As System.Drawing.Image = System.Drawing.Image.FromStream(ms)
+                        ImageLarge.Images.Add(New System.Drawing.Bitmap(Ima))
+                        ImageSmall.Images.Add(New System.Drawing.Bitmap(Ima))
+                    End Using
                     ms.Close()
                     Exit Sub
                 End If
             End If
         Next
 
-        ImageLarge.Images.Add(System.Drawing.Image.FromFile(NoBild))
-        ImageSmall.Images.Add(System.Drawing.Image.FromFile(NoBild))
+        ' Loaded once and shared by every line without a photo; the image lists read it later, so
+        ' it is not disposed.
+        If NoBildImg Is Nothing Then NoBildImg = System.Drawing.Image.FromFile(NoBild)
+        ImageLarge.Images.Add(NoBildImg)
+        ImageSmall.Images.Add(NoBildImg)
     End Sub
 
     Private Sub SetTransferButEnableState()
@@ -398,7 +406,7 @@ Partial Public Class OrdiniWebForm
         End If
 
         MessageBox.Show(InsertMsgParts(0), InsertMsgParts(1), MessageBoxButtons.OK, MessageBoxIcon.Information)
-        Dim CliForForm As New ClientiFornitori.CliForForm("Elriren")
+        Using CliForForm As New ClientiFornitori.CliForForm("Elriren")
         CliForForm.NewCliFor = True
         CliForForm.CliForTyp = "Clienti"
         CliForForm.CliForCaption = "Kunden"
@@ -444,6 +452,7 @@ Partial Public Class OrdiniWebForm
         Else
             Return 0
         End If
+        End Using
     End Function
 
     Private Sub ChkChangedShopCli(ByVal CliID As Integer)
@@ -518,6 +527,8 @@ Partial Public Class OrdiniWebForm
                                        MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, _
                                        MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
                         daClienti.Update(DsOrdini1.Clienti)
+                    Else
+                        MergedCliFor.RejectChanges()
                     End If
                 End If
 
@@ -642,10 +653,10 @@ Partial Public Class OrdiniWebForm
                     For Ind As Integer = 0 To (MergedDataFields.Length - 1)
                         ' copy field from Elriren Clienti, only if is empty in Clienteweb or if not empty in Clienti must be the same of in Clienteasweb
                         If Ind > 13 Then
-                            If (rowCliFor(MergedDataFields(Ind)) Is DBNull.Value OrElse _
-                                    CStr(rowCliFor(MergedDataFields(Ind))).Trim = "") And _
-                               (rowCliWeb(MergedDataFields(Ind)) Is DBNull.Value OrElse _
-                                    CStr(rowCliWeb(MergedDataFields(Ind))).Trim = "") Then
+                            If (rowCliWeb(MergedDataFields(Ind)) Is DBNull.Value OrElse _
+                                    CStr(rowCliWeb(MergedDataFields(Ind))).Trim = "") OrElse _
+                               (rowCliFor(MergedDataFields(Ind)) IsNot DBNull.Value AndAlso _
+                                    CStr(rowCliFor(MergedDataFields(Ind))) = CStr(rowCliWeb(MergedDataFields(Ind)))) Then
 
                             Else
                                 rowCliFor(MergedDataFields(Ind)) = rowCliWeb(MergedDataFields(Ind))
