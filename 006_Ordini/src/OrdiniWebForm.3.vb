@@ -241,6 +241,7 @@ Partial Public Class OrdiniWebForm
 						End Select
 					End If
 					If Messaggio(0) <> "" Then MessageBox.Show(Messaggio(0), Messaggio(1), MessageBoxButtons.OK, MessageBoxIcon.Error)
+					mClientiDiffForm.Dispose()
 				Else
 					ChkChangedShopCli(iCliID)
 				End If
@@ -299,6 +300,7 @@ Partial Public Class OrdiniWebForm
 				End If
 			End If
         End If
+        mForm.Dispose()
     End Sub
 
 	Private Sub butDeleteOrdiniWeb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butDeleteOrdiniWeb.Click
