@@ -214,6 +214,7 @@ Partial Public Class OrdiniWebForm
 
         ' The connection is opened once for all fills below, so each adapter reuses it instead of
         ' opening and closing per order.
+        Try
         SqlConn.Open()
         daOrdiniWeb.Fill(DsOrdini1.OrdiniWeb)
         daSelOrdiniWeb.Fill(DsOrdini1.SelOrdiniWeb)
@@ -279,7 +280,10 @@ Partial Public Class OrdiniWebForm
         bm = Me.BindingContext(DsOrdini1.Clienti.DefaultView)
         bm.Position = bm.Count - 1
 
-        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+        Finally
+            SqlConn.Close()
+            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+        End Try
     End Sub
 
     Private Sub ClearOrdiniWeb()
