@@ -360,6 +360,7 @@ Public Class SelOfferte
     End Sub
 
     Private Sub butRiporta_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butRiporta.Click
+        OfferteBindingSource.EndEdit()
         If InsegnaLayoutEnabled Then
             ' On mismatch nothing is changed and the dialog stays open.
             If Not InsegnaLayoutUguali() Then
