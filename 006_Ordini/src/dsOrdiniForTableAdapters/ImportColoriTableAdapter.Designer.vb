@@ -142,8 +142,8 @@ Namespace dsOrdiniForTableAdapters
             Me._adapter.InsertCommand.Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("@Selez", Global.System.Data.SqlDbType.Bit, 0, Global.System.Data.ParameterDirection.Input, 0, 0, "Selez", Global.System.Data.DataRowVersion.Current, false, Nothing, "", "", ""))
             Me._adapter.UpdateCommand = New Global.System.Data.SqlClient.SqlCommand()
             Me._adapter.UpdateCommand.Connection = Me.Connection
-            Me._adapter.UpdateCommand.CommandText = "UPDATE [ImportColori] SET [ForID] = @ForID, [ImportColore] = @ImportColore, [Bet"& _ 
-                "verID] = @IxsatraID, [ColID] = @ColID, [ColIDDesc] = @ColIDDesc, [Selez] = @Selez"& _ 
+            Me._adapter.UpdateCommand.CommandText = "UPDATE [ImportColori] SET [ForID] = @ForID, [ImportColore] = @ImportColore, [Ixsa"& _ 
+                "traID] = @IxsatraID, [ColID] = @ColID, [ColIDDesc] = @ColIDDesc, [Selez] = @Selez"& _ 
                 " WHERE (([ForID] = @Original_ForID) AND ([ImportColore] = @Original_ImportColore"& _ 
                 ") AND ((@IsNull_IxsatraID = 1 AND [IxsatraID] IS NULL) OR ([IxsatraID] = @Original_"& _ 
                 "IxsatraID)) AND ((@IsNull_ColID = 1 AND [ColID] IS NULL) OR ([ColID] = @Original_"& _ 
