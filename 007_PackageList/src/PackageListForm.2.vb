@@ -135,12 +135,16 @@ Partial Public Class PackageListForm
         Dim strSQLNazioni As String = "SELECT NazioneID, NazEUFormat, DescInternaz FROM TabNazioni"
         Dim cmdNazioni As New SqlCommand(strSQLNazioni, SqlConn)
         SqlConn.Open()
-        Dim dr As SqlDataReader = cmdNazioni.ExecuteReader()
-        While dr.Read()
-            ' Maps DescInternaz to NazioneID. A duplicate DescInternaz makes Hashtable.Add throw.
-            HashNazioni.Add(dr("DescInternaz"), dr("NazioneID"))
-        End While
-        SqlConn.Close()
+        Try
+            Using dr As SqlDataReader = cmdNazioni.ExecuteReader()
+                While dr.Read()
+                    ' Maps DescInternaz to NazioneID. A duplicate DescInternaz makes Hashtable.Add throw.
+                    HashNazioni.Add(dr("DescInternaz"), dr("NazioneID"))
+                End While
+            End Using
+        Finally
+            SqlConn.Close()
+        End Try
 
         Me.TabVettoriTableAdapter1.Fill(Me.DsPackageList1.TabVettori)
         For Each drVett As DataRow In Me.DsPackageList1.TabVettori.Rows
