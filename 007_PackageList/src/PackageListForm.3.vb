@@ -177,7 +177,7 @@ Partial Public Class PackageListForm
             ' The " -> (neu)" marker from 168 must be cut off before the text is split into date
             ' and carrier.
             Dim foundAt As Integer = str.IndexOf(" ->")
-            If foundAt > -1 Then str = str.Substring(0, foundAt - 1)
+            If foundAt > -1 Then str = str.Substring(0, foundAt)
 
 
             ' This assumes the current culture's "g" date takes exactly 16 characters, as in a
@@ -452,11 +452,14 @@ Partial Public Class PackageListForm
         Dim vPos As Integer = e.MarginBounds.Top * EUScaleFactor
         Dim nrWidth As Integer = e.MarginBounds.Width * EUScaleFactor
         Dim nrHeight As Integer = e.MarginBounds.Height * EUScaleFactor
+        If FontBold IsNot Nothing Then FontBold.Dispose()
         FontBold = New Font(FontStd, FontStyle.Bold)
+        If FontIntestaz IsNot Nothing Then FontIntestaz.Dispose()
         FontIntestaz = New Font(FontStd.FontFamily, FontStd.Size - 2)
 
         Dim PrtRectHeight As Single = FontStd.GetHeight(e.Graphics) * 2
         GrLineWidth = 4
+        If PenStd IsNot Nothing Then PenStd.Dispose()
         PenStd = New Pen(BrushStd.Color, GrLineWidth - 2)
         Dim RectSizePageNumber As Single = 40
         Dim PrtRectPageNumberHeight As Single = PrtRectHeight
@@ -551,6 +554,7 @@ Partial Public Class PackageListForm
 
             e.Graphics.DrawString(PacchiListaHeader(2) & Date.Now.ToString("g"), FontStd, Brushes.Black, strpos, FormatRight)
         End If
+        fnt.Dispose()
 
         PrtRectH = (Math.Max(LogoSize(1), PrtRectF.Height * 3)) + PrtRectF.Height
         relpos = PrtRectF.Height * 0.7
