@@ -169,12 +169,13 @@ Partial Public Class PackageListForm
     End Sub
 
     Private Sub ToolStripButPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButPreview.Click
-        Dim PrnPreviewDialog As New PrintPreviewDialog
-        With PrnPreviewDialog
-            .WindowState = FormWindowState.Maximized
-            .Document = PrintDoc
-            .ShowDialog()
-        End With
+        Using PrnPreviewDialog As New PrintPreviewDialog
+            With PrnPreviewDialog
+                .WindowState = FormWindowState.Maximized
+                .Document = PrintDoc
+                .ShowDialog()
+            End With
+        End Using
     End Sub
 
     Private Sub ToolStripButStampa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButStampa.Click
