@@ -396,7 +396,7 @@ Public Class ListiniDetail
                     End If
             End Select
         End If
-        If e.Button = MouseButtons.Right Then
+        If e.Button = MouseButtons.Right AndAlso hti.Row > -1 Then
             If MessageBox.Show("Font löschen?" & vbCrLf & "wenn hier kein Font angegeben wird, so gilt die Fonteinstellung im Preislistenlayout", "Einstellung löschen", MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
                 DataGridLDetail.Item(hti.Row, DGFONTCOLUMN) = System.DBNull.Value
             End If
@@ -601,7 +601,10 @@ Public Class ListiniDetail
                 Try
                     System.IO.File.Move(PicturePath & "\Pricelist" & DittaKeyNbr & "\" & FirstName, PicturePath & "\Pricelist" & DittaKeyNbr & "\" & SecondName)
                 Catch ex As Exception
-                    MsgBox(ioex.Message)
+                    For Each row As DataRow In DsPrezzi1.ListiniDetail.Rows
+                        If row.RowState <> DataRowState.Deleted AndAlso row("FotoGruppoPath").ToString() = SecondName Then row("FotoGruppoPath") = FirstName
+                    Next
+                    MsgBox(ex.Message)
                 End Try
             End Try
         Next
@@ -702,11 +705,14 @@ Public Class ListiniDetail
             drListiniDtl("ListinoID") = ListinoID
             drListiniDtl("Ordine") = nextOrdine
             ' The copy goes by index from column 2 on. This relies on the SELECT listing its
-            ' columns in the same order as the ListiniDetail table. FotoGruppoPath is copied
-            ' unchanged.
+            ' columns in the same order as the ListiniDetail table. A stored FotoGruppoPath
+            ' becomes the full path of the source picture, so the save copies it.
             For i As Int32 = 2 To (DsPrezzi1.ListiniDetail.Columns.Count - 1)  ' Exclude ListinoID, Ordine
                 drListiniDtl(i) = dr(i)
             Next i
+            If drListiniDtl("FotoGruppoPath") IsNot System.DBNull.Value AndAlso CType(drListiniDtl("FotoGruppoPath"), String).IndexOf("\"c) = -1 Then
+                drListiniDtl("FotoGruppoPath") = PicturePath & "\Pricelist" & DittaKeyNbr & "\" & CType(drListiniDtl("FotoGruppoPath"), String)
+            End If
             DsPrezzi1.ListiniDetail.Rows.Add(drListiniDtl)
             nextOrdine += 1
         End While
