@@ -17,7 +17,7 @@ Partial Public Class PrezziForm
         ' an exception after the button and grid above have already been disabled and hidden.
         Dim tabListePrezzi As String = GetTabReale(ComboExpListePrezzi.Text)
         If tabListePrezzi = "" Then
-            Throw New Exception("Assertion failed(butXml_Click): tabListePrezzi " & ComboListePrezzi.Text & " not found!")
+            Throw New Exception("Assertion failed(butXml_Click): tabListePrezzi " & ComboExpListePrezzi.Text & " not found!")
         End If
         'wn TabArtGruppi Check
         Dim Lingue() As String = {"Ita", "Deu", "Eng", "Esp", "Fra"}
@@ -271,10 +271,10 @@ Partial Public Class PrezziForm
                     DataViewImport.RowFilter = ""
                 ElseIf RowExpPriceList("AGruppo") = "" Then
                     'wn ab einder Gruppe alles
-                    DataViewImport.RowFilter = "Gruppo = '" & CStr(RowExpPriceList("DaGruppo")) & "'"
+                    DataViewImport.RowFilter = "Gruppo = '" & CStr(RowExpPriceList("DaGruppo")).Replace("'", "''") & "'"
                 Else
                     'wn range Selection
-                    DataViewImport.RowFilter = "Gruppo >= '" & CStr(RowExpPriceList("DaGruppo")) & "' AND Gruppo <= '" & CStr(RowExpPriceList("AGruppo")) & "'"
+                    DataViewImport.RowFilter = "Gruppo >= '" & CStr(RowExpPriceList("DaGruppo")).Replace("'", "''") & "' AND Gruppo <= '" & CStr(RowExpPriceList("AGruppo")).Replace("'", "''") & "'"
                 End If
 
                 SubExportPrezzi(DataViewImport, CStr(RowExpPriceList("FileName")), picFol, tabListePrezzi, RowExpPriceList, Visibilita)
@@ -443,14 +443,20 @@ Partial Public Class PrezziForm
                     ' The connection is opened per lookup and closed after the reader, so it is
                     ' not held open between rows.
                     SqlConn.Open()
-                    Dim rdrImageDetail As SqlDataReader = ImageDetCommand.ExecuteReader(CommandBehavior.SingleRow)
-                    rdrImageDetail.Read()
-                    If rdrImageDetail.HasRows AndAlso 0 Then
-                        Dim dirIco As New FileInfo(FotoIco)
-                        totSize += dirIco.Length
-                    End If
-                    rdrImageDetail.Close()
-                    SqlConn.Close()
+                    Try
+                        Dim rdrImageDetail As SqlDataReader = ImageDetCommand.ExecuteReader(CommandBehavior.SingleRow)
+                        Try
+                            rdrImageDetail.Read()
+                            If rdrImageDetail.HasRows AndAlso 0 Then
+                                Dim dirIco As New FileInfo(FotoIco)
+                                totSize += dirIco.Length
+                            End If
+                        Finally
+                            rdrImageDetail.Close()
+                        End Try
+                    Finally
+                        SqlConn.Close()
+                    End Try
                 End If
             End If
             ' Steps for every row, including skipped ones, so the bar tracks progress through
