@@ -39,6 +39,7 @@ Partial Public Class PrezziForm
         Dim StGrupLoaded As String = ""
         Dim StModFotoLoaded As String = ""
         Dim StFontLoaded As String = ""
+        Dim ListinoFont As Hashtable = Nothing
         Dim TabPrezzoNonOk As New System.Collections.ArrayList
 
         Dim TargetFile As String
@@ -243,13 +244,12 @@ Partial Public Class PrezziForm
                 If Me.RadioFormatJpg.Checked = True Then
                     If CStr(de1("ModID")) <> StModLoaded Then
                         StModLoaded = de1("ModID")
-                        Dim ListinoFont As Hashtable
-                        ListinoFont = Nothing
                         If StGrupLoaded <> CStr(de1("Gruppo")) Then
                             StGrupLoaded = de1("Gruppo")
+                            ListinoFont = Nothing
                             If Me.RadioSelListino.Checked = True Then
                                 If Me.DsPrezzi1.ListiniDetail.Rows.Count > 0 Then
-                                    Me.DataViewListiniDetail.RowFilter = "Gruppo = '" & CStr(de1("Gruppo")) & "'"
+                                    Me.DataViewListiniDetail.RowFilter = "Gruppo = '" & CStr(de1("Gruppo")).Replace("'", "''") & "'"
                                     ' Only exactly one matching detail row supplies font and
                                     ' options. With zero or several matches, the previous font or
                                     ' SelListinoFont is used.
@@ -416,9 +416,13 @@ Partial Public Class PrezziForm
 
                         Try
                             ErrMsg = Me.WriteExcelCsv(TargetFile & ".csv")
-                            drTE("IsExported") = True
+                            If (ErrMsg <> "") Then
+                                MessageBox.Show(ErrMsg, "Excel", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                            Else
+                                drTE("IsExported") = True
+                            End If
                         Catch ex As Exception
-                            MessageBox.Show(ErrMsg, "Excel", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                            MessageBox.Show(ex.Message, "Excel", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         End Try
                     End If
                 End If
