@@ -199,6 +199,10 @@ Partial Public Class PrezziForm
                 '
             Catch ex As Exception
                 MsgBox(ex.Message)
+                NewBK.Saved = True
+                ReleaseExcel(ExcelApp, WSheet, NewWs, NewBK)
+                WriteExcelXls = "ERROR: " + ex.Message
+                Exit Function
             Finally
                 ' Close is repeated in Finally so an exception in the loop still releases the
                 ' connection. Closing a closed SqlConnection does not throw.
@@ -217,6 +221,7 @@ Partial Public Class PrezziForm
                 ExcelApp.Quit()
             Catch ex As System.Runtime.InteropServices.COMException
                 WriteExcelXls = "Error saving Excel file: " + ex.Message
+                ReleaseExcel(ExcelApp, WSheet, NewWs, NewBK)
                 Exit Function
             End Try
             '
@@ -224,9 +229,17 @@ Partial Public Class PrezziForm
         End If
     End Function
 
+    Private Sub ReleaseExcel(ByVal ExcelApp As Microsoft.Office.Interop.Excel.Application, ByVal ParamArray ComObjs() As Object)
+        For Each ComObj As Object In ComObjs
+            If ComObj IsNot Nothing AndAlso Marshal.IsComObject(ComObj) Then Marshal.ReleaseComObject(ComObj)
+        Next
+        ExcelApp.Quit()
+        If Marshal.IsComObject(ExcelApp) Then Marshal.ReleaseComObject(ExcelApp)
+    End Sub
+
     ''' <summary>
-    ''' DestFile is used exactly as passed, with no extension added. The return value is always
-    ''' empty, and errors are reported only by message box.
+    ''' DestFile is used exactly as passed, with no extension added. Returns "" when the file was
+    ''' written, otherwise the error message, which the caller shows.
     ''' </summary>
     Private Function WriteExcelCsv(ByVal DestFile As String) As String
 
@@ -321,7 +334,7 @@ Partial Public Class PrezziForm
                 SqlConn.Close()
             End If
         Catch ex As Exception
-            MsgBox(ex.Message)
+            WriteExcelCsv = ex.Message
         Finally
             If ExportExcelAdvanced Then SqlConn.Close()
         End Try
@@ -576,7 +589,11 @@ Partial Public Class PrezziForm
             DataGridPrezziExport.DataSource = Nothing
             DataGridPrezziExport.DataMember = ""
             Cursor.Current = Cursors.WaitCursor
-            DsPExchange1.ImportData.ReadXml(OpenFileDialog1.FileName)
+            Try
+                DsPExchange1.ImportData.ReadXml(OpenFileDialog1.FileName)
+            Catch ex As Exception
+                MsgBox(ex.Message)
+            End Try
             DataGridPrezziExport.DataSource = DsPExchange1
             DataGridPrezziExport.DataMember = "ImportData"
             Cursor.Current = Cursors.Default
