@@ -274,13 +274,16 @@ Partial Public Class PrezziForm
         ' One open connection is shared by the four fills. A DataAdapter opens and closes a closed
         ' connection by itself, which would happen four times otherwise.
         SqlConn.Open()
-        '--------------------------------------------------------------------------------
-        Me.daListePrezzi.Fill(Me.DsPrezzi1, "TabListePrezzi")
-        Me.daColori.Fill(Me.DsPrezzi1, "TabColori")
-        Me.daListini.Fill(Me.DsPrezzi1, "Listini")
-        Me.daMisure.Fill(Me.DsPrezzi1, "TabMisure")
-        '================================================================================
-        SqlConn.Close()
+        Try
+            '--------------------------------------------------------------------------------
+            Me.daListePrezzi.Fill(Me.DsPrezzi1, "TabListePrezzi")
+            Me.daColori.Fill(Me.DsPrezzi1, "TabColori")
+            Me.daListini.Fill(Me.DsPrezzi1, "Listini")
+            Me.daMisure.Fill(Me.DsPrezzi1, "TabMisure")
+            '================================================================================
+        Finally
+            SqlConn.Close()
+        End Try
 
 
         For Each Dr In DsPrezzi1.Fornitori.Rows
@@ -488,14 +491,16 @@ Partial Public Class PrezziForm
 
             End If
         End If
-        Me.daSelArt.Fill(Me.DsPrezzi1.SelArt)
-
-        SqlSelectCommand5.CommandText = OldCmdText
-        ' The @ModID parameter is removed again, because the restored base query and the other
-        ' branches have no placeholder for it.
-        If ModIDParam IsNot Nothing Then
-            SqlSelectCommand5.Parameters.Remove(ModIDParam)
-        End If
+        Try
+            Me.daSelArt.Fill(Me.DsPrezzi1.SelArt)
+        Finally
+            SqlSelectCommand5.CommandText = OldCmdText
+            ' The @ModID parameter is removed again, because the restored base query and the other
+            ' branches have no placeholder for it.
+            If ModIDParam IsNot Nothing Then
+                SqlSelectCommand5.Parameters.Remove(ModIDParam)
+            End If
+        End Try
     End Sub
     Private Sub LoadListViewMod()
         Dim BuildVal As Boolean
@@ -512,7 +517,7 @@ Partial Public Class PrezziForm
 
         If ComboFornitore.Text <> AllFornitori Then
             If txbModID.Text <> "" Then
-                MyDV.RowFilter = "ModID LIKE '" & txbModID.Text & "%'"
+                MyDV.RowFilter = "ModID LIKE '" & txbModID.Text.Replace("'", "''") & "%'"
             Else
                 If ComboGruppo.SelectedValue IsNot Nothing Then
                     NewFilter = CStr(ComboGruppo.SelectedValue)
@@ -553,8 +558,10 @@ Partial Public Class PrezziForm
                 End If
 
                 If BuildVal Then
-                    ImageSmallPrez.Images.Add(Image.FromFile(NoBild))
-                    ImageLargePrez.Images.Add(Image.FromFile(NoBild))
+                    Using NoBildImg As Image = Image.FromFile(NoBild)
+                        ImageSmallPrez.Images.Add(New Bitmap(NoBildImg))
+                        ImageLargePrez.Images.Add(New Bitmap(NoBildImg))
+                    End Using
                 End If
 
                 ImgCounter += 1
