@@ -31,6 +31,7 @@ Partial Public Class PrezziForm
         ErrMsgCount = 0
 
         TblPInfo.AllModelli = False
+        Try
         ' "-" means no size filter. Any other MisID lists every model in that size.
         If MisID <> "-" Then
             TblPInfo.AllModelli = True
@@ -70,6 +71,9 @@ Partial Public Class PrezziForm
             Throw New Exception("Assertion failed(BuildTablePrezzi): tabListePrezzi " + TabID + " not found!")
         End If
 
+        If TblPInfo.FotoLow IsNot Nothing AndAlso TblPInfo.FotoLow IsNot pibFoto.Image Then
+            TblPInfo.FotoLow.Dispose()
+        End If
         TblPInfo.FotoLow = Nothing
         TblPInfo.FotoMidPath = ""
         TblPInfo.FotoHigPath = ""
@@ -102,6 +106,7 @@ Partial Public Class PrezziForm
             BuildErrMsg(Resp, MsgMisID)
         End If
 
+        Finally
         'reprise of query string saved
         If TblPInfo.AllModelli Then
             SqlSelectCommand3.CommandText = SqlSelectCommand3Text
@@ -109,6 +114,7 @@ Partial Public Class PrezziForm
                 SqlSelectCommand3.Parameters.RemoveAt("@MisID")
             End If
         End If
+        End Try
 
         If MsgMisID <> "" Then
             PrtErr &= MsgMisID
@@ -217,12 +223,17 @@ Partial Public Class PrezziForm
                                             Dim BildStream As New MemoryStream(BildByte.Length)
                                             Dim BildFoto As Bitmap
                                             BildStream.Write(BildByte, 0, BildByte.Length)
-                                            BildFoto = New Bitmap(BildStream)
+                                            Using TmpFoto As New Bitmap(BildStream)
+                                                BildFoto = New Bitmap(TmpFoto)
+                                            End Using
                                             BildStream.Close()
                                             ' SetResolution changes only the stored dpi, not the
                                             ' pixels. It sets the physical size when the image is
                                             ' drawn at its own resolution.
                                             BildFoto.SetResolution(300.0F, 300.0F)
+                                            If TblPInfo.FotoLow IsNot Nothing Then
+                                                TblPInfo.FotoLow.Dispose()
+                                            End If
                                             TblPInfo.FotoLow = BildFoto
                                         End If
                                     End If
