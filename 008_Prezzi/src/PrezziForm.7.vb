@@ -102,6 +102,7 @@ Partial Public Class PrezziForm
                 cm.Position = IdxListino
                 Exit For
             End If
+            dr = Nothing
         Next
 
         If dr IsNot Nothing Then
@@ -597,7 +598,7 @@ Partial Public Class PrezziForm
                         ListViewPrint.Items(CurrRow).Selected = True
                         Me.BuildTablePrezzi(Me.ListViewPrint, drListiniDetail("MisID").ToString, MyFotoColId, MyResolution)
                         PosYNextMod = PrtDetailOneMod(e, New RectangleF(PosX, PosY, RectW, RectH - PageFooterHeight - PosY) _
-                                                            , drListiniDetail("Font"), drListiniDetail("FotoResolution").ToString, True, PosTop, OptHash)
+                                                            , drListiniDetail("Font"), MyResolution, True, PosTop, OptHash)
                         ListViewPrint.Items(CurrRow).Selected = False
                         ' A result of zero or less means the current model fit completely. Its
                         ' absolute value is the height used, and printing moves on to the next
