@@ -101,7 +101,9 @@ Partial Public Class PrezziForm
 
             Dim GruppoRectF As New RectangleF(Bounds.X, Bounds.Y, Bounds.Width, HeightPrinted)
 
-            e.Graphics.FillRectangle(New SolidBrush(txbColorGruppiHeader.BackColor), GruppoRectF)
+            Using GruppoBrush As New SolidBrush(txbColorGruppiHeader.BackColor)
+                e.Graphics.FillRectangle(GruppoBrush, GruppoRectF)
+            End Using
             e.Graphics.DrawString(TitoloGrup, PrtFont, Brushes.White, GruppoRectF, StringFormatC)
 
             ' Adds 30% of the font height as space under the band. For example, 20 becomes 26.
@@ -224,6 +226,8 @@ Partial Public Class PrezziForm
         Dim LeftFoto As Single, TopFoto As Single, NewHFoto As Single, NewWFoto As Single
         Dim FotoRectF As RectangleF
         Dim foto As Image = Nothing
+        Dim FotoFromFile As Boolean = False
+        Dim FotoGap As Single = 0
 
         Dim BoundX As Single = Bounds.X
         Dim BoundY As Single = Bounds.Y
@@ -255,6 +259,7 @@ Partial Public Class PrezziForm
                         Dim FMidPath = PicturePath & "\MidRes" & DittaKeyNbr & "\" & TblPInfo.FotoMidPath
                         Try
                             foto = Image.FromFile(FMidPath)
+                            FotoFromFile = True
                         Catch ex As Exception
                             MsgPicFileNotFound(BelvevikMsg.NoMyResImage, FMidPath)
                         End Try
@@ -264,6 +269,7 @@ Partial Public Class PrezziForm
                         Dim FHigPath = PicturePath & "\HigRes" & DittaKeyNbr & "\" & TblPInfo.FotoHigPath
                         Try
                             foto = Image.FromFile(FHigPath)
+                            FotoFromFile = True
                         Catch ex As Exception
                             MsgPicFileNotFound(BelvevikMsg.NoMyResImage, FHigPath)
                         End Try
@@ -297,7 +303,10 @@ Partial Public Class PrezziForm
         Next
 
         ' From here NewWFoto counts the photo plus the InterlineX gap to the table.
-        If NewWFoto > 0 And Bounds.Width >= NewWFoto + TotColW Then NewWFoto += InterlineX
+        If NewWFoto > 0 And Bounds.Width >= NewWFoto + TotColW Then
+            NewWFoto += InterlineX
+            FotoGap = InterlineX
+        End If
 
         RigaIntestazLinesN = SetRigaIntestazLines(e.Graphics, RigaIntestaz, PrintFont)
 
@@ -389,7 +398,7 @@ Partial Public Class PrezziForm
             ' Every layout except the stacked one returns here without drawing, after only closing
             ' the current row.
             If TipoStampa <> "TabSottoFoto" Then
-                If foto IsNot Nothing And IsPriceList = True Then foto.Dispose()
+                If foto IsNot Nothing And (IsPriceList = True Or FotoFromFile = True) Then foto.Dispose()
                 Return PrintedHeight
             End If
         End If
@@ -407,7 +416,7 @@ Partial Public Class PrezziForm
         ' Not enough height is left, so the needed height is returned, nothing is drawn and the
         ' next call starts a new row.
         If Bounds.Height < SePage Then
-            If foto IsNot Nothing And IsPriceList = True Then foto.Dispose()
+            If foto IsNot Nothing And (IsPriceList = True Or FotoFromFile = True) Then foto.Dispose()
             PrintedHeight += SePage
             ResetRiga()
             Return PrintedHeight
@@ -433,11 +442,11 @@ Partial Public Class PrezziForm
             End Select
             FotoRectF = New RectangleF(0, 0, foto.Width, foto.Height)
             ' The drawn width leaves out the InterlineX gap counted in NewWFoto.
-            FotoDrawnRectF = New RectangleF(BoundX, BoundY, NewWFoto - InterlineX, NewHFoto)
+            FotoDrawnRectF = New RectangleF(BoundX, BoundY, NewWFoto - FotoGap, NewHFoto)
             e.Graphics.DrawImage(foto, FotoDrawnRectF, FotoRectF, GraphicsUnit.Pixel)
             ' Stored relative to Bounds and including the gap, for placing the next model.
             LastFotoRectF = New RectangleF(BoundX - Bounds.X, BoundY - Bounds.Y, NewWFoto, NewHFoto)
-            If IsPriceList = True Then foto.Dispose()
+            If IsPriceList = True Or FotoFromFile = True Then foto.Dispose()
         End If
 
         BoundX = LeftFoto + Bounds.X
@@ -475,12 +484,16 @@ Partial Public Class PrezziForm
                 ' Captions hold one line per language, separated by "|".
                 Dim Testo() As String = TblPrezzi.Columns.Item(RigaFont(0)).Caption.Split("|")
                 For n As Integer = 0 To Testo.Length - 1
-                    e.Graphics.FillRectangle(New SolidBrush(txbColorTabPrezziDesc.BackColor), Area)
+                    Using DescBrush As New SolidBrush(txbColorTabPrezziDesc.BackColor)
+                        e.Graphics.FillRectangle(DescBrush, Area)
+                    End Using
                     e.Graphics.DrawString(Testo(n), PrintFont, Brushes.Black, Area, StringFormat)
                     Area.Y += PrintFont.GetHeight(e.Graphics)
                 Next
             Else
-                e.Graphics.FillRectangle(New SolidBrush(txbColorTabPrezziDesc.BackColor), Area)
+                Using DescBrush As New SolidBrush(txbColorTabPrezziDesc.BackColor)
+                    e.Graphics.FillRectangle(DescBrush, Area)
+                End Using
                 e.Graphics.DrawString(TblPrezzi.Columns.Item(RigaFont(0)).Caption, PrintFont, Brushes.Black, Area, StringFormat)
             End If
         Next
@@ -490,7 +503,9 @@ Partial Public Class PrezziForm
         Dim stringFormat2 As New StringFormat()
         stringFormat2.Alignment = StringAlignment.Center
         ' The band covers the title row and the extra language lines.
-        e.Graphics.FillRectangle(New SolidBrush(txbColorTabPrezziHeader.BackColor), PrZoneRectF)
+        Using HeaderBrush As New SolidBrush(txbColorTabPrezziHeader.BackColor)
+            e.Graphics.FillRectangle(HeaderBrush, PrZoneRectF)
+        End Using
         If Is3LangDesc = True Then
             ' Three-language mode needs ModDescAdd to hold items 0 to 2.
             e.Graphics.DrawString(TblPInfo.ModID & " - " & TblPInfo.ModDescAdd(0), BoldFont, Brushes.White, PrZoneModRectF, stringFormat2)
@@ -550,6 +565,7 @@ Partial Public Class PrezziForm
         e.Graphics.DrawRectangle(TabGroupRectPen, TabStartX, BoundY, TotColW, RigheTotH)
 
         RectanglePen.Dispose()
+        TabGroupRectPen.Dispose()
 
         ' The height includes half the row gap, so a table placed below keeps that spacing.
         LastPrezziRectF = New RectangleF(TabStartX - Bounds.X, BoundY - Bounds.Y, TotColW, RigheTotH + InterlineY / 2)
