@@ -158,12 +158,16 @@ Partial Public Class PrezziForm
                     ' drawn one font height below the previous.
                     Dim ArrLang() As String = TblPrezzi.Columns(ArrColInt(0)).Caption.Split("|"c)
                     For k As Integer = 0 To ArrLang.Length - 1
-                        e.Graphics.FillRectangle(New SolidBrush(txbColorTabPrezziDesc.BackColor), RectCol)
+                        Using DescBrush As New SolidBrush(txbColorTabPrezziDesc.BackColor)
+                            e.Graphics.FillRectangle(DescBrush, RectCol)
+                        End Using
                         e.Graphics.DrawString(ArrLang(k), FontStd, Brushes.Black, RectCol, StrFormat)
                         RectCol.Y += FontStd.GetHeight(e.Graphics)
                     Next
                 Else
-                    e.Graphics.FillRectangle(New SolidBrush(txbColorTabPrezziDesc.BackColor), RectCol)
+                    Using DescBrush As New SolidBrush(txbColorTabPrezziDesc.BackColor)
+                        e.Graphics.FillRectangle(DescBrush, RectCol)
+                    End Using
                     e.Graphics.DrawString(TblPrezzi.Columns(ArrColInt(0)).Caption, FontStd, Brushes.Black, RectCol, StrFormat)
                 End If
             Next
@@ -173,7 +177,9 @@ Partial Public Class PrezziForm
             Dim RectHeader As RectangleF = New RectangleF(CType(Rect2Red, Single), CType(Y, Single), CType(WTot, Single), (RowSingleHeight + HDescLangQ))
             Dim RectMis As RectangleF = New RectangleF(CType(Rect2Red, Single), CType(Y, Single), CType(WTot, Single), RowSingleHeight)
 
-            e.Graphics.FillRectangle(New SolidBrush(txbColorTabPrezziHeader.BackColor), RectHeader)
+            Using HeaderBrush As New SolidBrush(txbColorTabPrezziHeader.BackColor)
+                e.Graphics.FillRectangle(HeaderBrush, RectHeader)
+            End Using
             ' GruppoAdd must hold at least three entries, one per language.
             If Is3LangDesc = True And TblPInfo.GruppoAdd IsNot Nothing Then
                 e.Graphics.DrawString(TblPInfo.GruppoAdd(0) & " - " & TblPInfo.MisDesc, FontHeader, Brushes.White, RectMis, StrFormatMod)
@@ -233,6 +239,7 @@ Partial Public Class PrezziForm
             Dim RedPen As New Pen(Color.Black, 6)
             e.Graphics.DrawRectangle(RedPen, Rect2Red, CType(Y, Single), CType(WTot, Single), HTot)
             MyPen.Dispose()
+            RedPen.Dispose()
 
         End If
 
@@ -398,7 +405,7 @@ Partial Public Class PrezziForm
                     If WordInCel(iRow) > "" Then
                         Riga = RowTot & WordInCel(iRow) & " "
                         If eg.MeasureString(Riga, FontStd).Width > WidthCol Then
-                            RowTot = ""
+                            RowTot = WordInCel(iRow) & " "
                             RowN += 1
                             If RowN > MaxLine Then MaxLine = RowN
                         Else
@@ -489,6 +496,8 @@ Partial Public Class PrezziForm
                 DestW = CType(WTot, Integer)
                 DestH = CType(HTot, Integer)
 
+                Gr1.Dispose()
+                BmpImage.Dispose()
                 BmpImage = New Bitmap(DestW, DestH)
                 BmpImage.SetResolution(300, 300)
                 Gr1 = Graphics.FromImage(BmpImage)
@@ -511,14 +520,18 @@ Partial Public Class PrezziForm
                     Else
                         StrFormat.Alignment = StringAlignment.Near
                     End If
-                    Gr1.FillRectangle(New SolidBrush(txbColorTabPrezziDesc.BackColor), RectCol)
+                    Using DescBrush As New SolidBrush(txbColorTabPrezziDesc.BackColor)
+                        Gr1.FillRectangle(DescBrush, RectCol)
+                    End Using
                     Gr1.DrawString(TblPrezzi.Columns(ArrColInt(0)).Caption, FontStd, Brushes.Black, RectCol, StrFormat)
                 Next
 
                 Dim StrFormatMod As New StringFormat
                 StrFormatMod.Alignment = StringAlignment.Center
                 Dim RectHeader As New RectangleF(CType(x2, Single), CType(y, Single), CType(WTot, Single), CType(RowSingleHeight, Single))
-                Gr1.FillRectangle(New SolidBrush(txbColorTabPrezziHeader.BackColor), RectHeader)
+                Using HeaderBrush As New SolidBrush(txbColorTabPrezziHeader.BackColor)
+                    Gr1.FillRectangle(HeaderBrush, RectHeader)
+                End Using
                 Gr1.DrawString(TblPInfo.Gruppo & " - " & TblPInfo.MisDesc, FontHeader, Brushes.White, RectHeader, StrFormatMod)
                 For r As Integer = 0 To TblPrezzi.Rows.Count - 1
                     x = x2
@@ -553,11 +566,12 @@ Partial Public Class PrezziForm
                 For i As Integer = 0 To ArrCol.Count - 1
                     ArrColInt = CType(ArrCol(i), Integer())
                     x += ArrColInt(1)
-                    Gr1.DrawLine(MyPen, x, y + RowSingleHeight, x, y + RowSingleHeight * (TblPrezzi.Rows.Count + 2))
+                    Gr1.DrawLine(MyPen, x, y + RowSingleHeight, x, y + RowSingleHeight * (TblPrezzi.Rows.Count + 1 + MaxLine2))
                 Next
                 Dim RedPen As New Pen(Color.Black, 6)
                 Gr1.DrawRectangle(RedPen, x2, y, WTot, HTot)
                 MyPen.Dispose()
+                RedPen.Dispose()
             Else
 
                 Dim ArrCol As New ArrayList
@@ -578,6 +592,8 @@ Partial Public Class PrezziForm
                 DestW = CType(WTot, Integer)
                 DestH = CType(HTot, Integer)
 
+                Gr1.Dispose()
+                BmpImage.Dispose()
                 BmpImage = New Bitmap(DestW, DestH)
                 BmpImage.SetResolution(300, 300)
                 Gr1 = Graphics.FromImage(BmpImage)
@@ -613,12 +629,16 @@ Partial Public Class PrezziForm
                     If Is3LangCol Then
                         Dim ArrLang() As String = TblPrezzi.Columns(ArrColInt(0)).Caption.Split("|"c)
                         For k As Integer = 0 To ArrLang.Length - 1
-                            Gr1.FillRectangle(New SolidBrush(txbColorTabPrezziDesc.BackColor), RectCol)
+                            Using DescBrush As New SolidBrush(txbColorTabPrezziDesc.BackColor)
+                                Gr1.FillRectangle(DescBrush, RectCol)
+                            End Using
                             Gr1.DrawString(ArrLang(k), FontStd, Brushes.Black, RectCol, StrFormat)
                             RectCol.Y += FontStd.GetHeight(Gr1)
                         Next
                     Else
-                        Gr1.FillRectangle(New SolidBrush(txbColorTabPrezziDesc.BackColor), RectCol)
+                        Using DescBrush As New SolidBrush(txbColorTabPrezziDesc.BackColor)
+                            Gr1.FillRectangle(DescBrush, RectCol)
+                        End Using
                         Gr1.DrawString(TblPrezzi.Columns(ArrColInt(0)).Caption, FontStd, Brushes.Black, RectCol, StrFormat)
                     End If
 
@@ -628,7 +648,9 @@ Partial Public Class PrezziForm
                 StrFormatMod.Alignment = StringAlignment.Center
                 Dim RectHeader As RectangleF = New RectangleF(CType(x2, Single), CType(y, Single), CType(WTot, Single), CType(RowSingleHeight + HDescLangQ, Single))
                 Dim RectMis As RectangleF = New RectangleF(CType(x2, Single), CType(y, Single), CType(WTot, Single), CType(RowSingleHeight, Single))
-                Gr1.FillRectangle(New SolidBrush(txbColorTabPrezziHeader.BackColor), RectHeader)
+                Using HeaderBrush As New SolidBrush(txbColorTabPrezziHeader.BackColor)
+                    Gr1.FillRectangle(HeaderBrush, RectHeader)
+                End Using
                 If Is3LangDesc Then
                     ' ModDescAdd must hold three entries. Lines step by the standard font height
                     ' while drawn in the header font.
@@ -689,7 +711,9 @@ Partial Public Class PrezziForm
                 Dim RedPen As New Pen(Color.Black, 6)
                 Gr1.DrawRectangle(RedPen, x2, y, WTot, HTot)
                 MyPen.Dispose()
+                RedPen.Dispose()
             End If
+            Gr1.Dispose()
         End If
 
         Return BmpImage
