@@ -891,6 +891,9 @@ Namespace dsFattureTableAdapters
                 Me.Adapter.InsertCommand.Transaction = trans
                 Me.Adapter.DeleteCommand.Transaction = trans
                 Me.Adapter.UpdateCommand.Transaction = trans
+                For Each cmd As Global.System.Data.SqlClient.SqlCommand In Me.CommandCollection
+                    cmd.Transaction = trans
+                Next
             End If
         End Sub
     End Class
