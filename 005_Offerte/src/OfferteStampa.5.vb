@@ -585,11 +585,12 @@ Partial Public Class OfferteStampa
 
             PrintJobs = New JobQueue()
             StrError = String.Empty
+            Dim PrevPrinterName As String = StampaDoc.PrinterSettings.PrinterName
+            Dim PrevCopies As Short = StampaDoc.PrinterSettings.Copies
 
             Try
                 PrintJobs.Initialize()
-                ' These settings stay on the shared PrintDoc after this call; StampaOfferte sets
-                ' Copies again before a normal print.
+                ' These settings are restored on the shared PrintDoc in Finally.
                 StampaDoc.PrinterSettings.Copies = 1
                 StampaDoc.PrinterSettings.PrinterName = "PDFCreator"
                 StampaDoc.Print()
@@ -606,6 +607,8 @@ Partial Public Class OfferteStampa
             Finally
                 ' Releasing here runs on every path, including the timeout and any exception.
                 PrintJobs.ReleaseCom()
+                StampaDoc.PrinterSettings.PrinterName = PrevPrinterName
+                StampaDoc.PrinterSettings.Copies = PrevCopies
                 ' The PDF is done only when no step reported an error.
                 Ret = (StrError = "")
             End Try
