@@ -171,13 +171,16 @@ Partial Public Class OfferteStampa
         Dim MarginY As Integer = e.MarginBounds.Top * Mult
         Dim MarginWidth As Integer = e.MarginBounds.Width * Mult
         Dim MarginHeight As Integer = e.MarginBounds.Height * Mult
+        If FontBold IsNot Nothing Then FontBold.Dispose()
         FontBold = New Font(FontStd, FontStyle.Bold)
+        If FontIntestaz IsNot Nothing Then FontIntestaz.Dispose()
         FontIntestaz = New Font(FontStd.FontFamily, FontStd.Size - 2)
         ' The line height is twice the font height in document units, and the header gap is half a
         ' line.
         LineH = FontStd.GetHeight(e.Graphics) * 2
         IntestazH = LineH / 2
         GrLineWidth = 4
+        If PenStd IsNot Nothing Then PenStd.Dispose()
         PenStd = New Pen(BrushStd.Color, GrLineWidth - 2)
         Dim HasManualDest As Boolean = False
         Dim HasAddInfoDest As Boolean = False
@@ -356,16 +359,16 @@ Partial Public Class OfferteStampa
             TestoDoc = CStr(drM("TestoDoc")).Trim
             stringSize = e.Graphics.MeasureString(TestoDoc, FontFooter)
             Dim FontSzLimit As Single = 0
-            ' The font shrinks in steps of 0.25 points until the text fits the table width. A size
-            ' that reaches zero makes the Font constructor throw.
-            While stringSize.Width > MarginWidth - yHeaderMainTbl
+            ' The font shrinks in steps of 0.25 points until the text fits the table width, but
+            ' not to zero, where the Font constructor throws.
+            While stringSize.Width > MarginWidth - yHeaderMainTbl AndAlso FontStd.Size - FontSzLimit > 0.25
                 FontSzLimit += 0.25
                 FontFooter = New Font(FontStd.FontFamily, FontStd.Size - FontSzLimit)
                 stringSize = e.Graphics.MeasureString(TestoDoc, FontFooter)
             End While
-            Dim maxHtestoDoc As Single = MarginHeight - yDetailMainTbl - TotaleH - IntestazH - TestoDocH * 2
+            Dim maxHtestoDoc As Single = MarginHeight - yDetailMainTbl - TotaleH - DefMainRow * LineH - DefPageFooter - IntestazH - TestoDocH * 2 - 1
             ' The height is capped so the boxed text plus its padding of 16 above and below can
-            ' still fit under the table header.
+            ' still fit in the detail box of one page.
             If stringSize.Height > maxHtestoDoc Then stringSize.Height = maxHtestoDoc
         End If
         ' This is the height left for detail rows: the printable height minus the table offset,
@@ -437,6 +440,7 @@ Partial Public Class OfferteStampa
             ' The shading is inset by half the pen width so it does not cover the border line.
             PrtSfondo(e, New Rectangle(RectMainTblDetail.X + GrLineWidth / 2, RectMainTblDetail.Y + GrLineWidth / 2, RectMainTblDetail.Width - GrLineWidth, RectMainTblDetail.Height - GrLineWidth))
             e.Graphics.DrawRectangle(PenRect, New Rectangle(RectMainTblFooter.X, RectMainTblFooter.Y, RectMainTblFooter.Width, RectMainTblFooter.Height))
+            PenRect.Dispose()
         End If
 
         PrtCliente(e, CliBox, HasManualDest, HasAddInfoDest)
@@ -477,7 +481,9 @@ Partial Public Class OfferteStampa
                     Dim RectstrInfo = New Rectangle(RectMainTblDetail.X + extraX, DetailRect.Y + IntestazH, strWidth, strHeight)
                     Dim RectStr = New Rectangle(RectstrInfo.X + TestoDocH, RectstrInfo.Y + TestoDocH, stringSize.Width + TestoDocH, stringSize.Height + TestoDocH)
                     e.Graphics.FillRectangle(Brushes.WhiteSmoke, RectstrInfo)
-                    e.Graphics.DrawRectangle(New Pen(New SolidBrush(Color.Gray), GrLineWidth), RectstrInfo)
+                    Using PenStr As New Pen(Color.Gray, GrLineWidth)
+                        e.Graphics.DrawRectangle(PenStr, RectstrInfo)
+                    End Using
                     e.Graphics.DrawString(TestoDoc, FontFooter, FontBrush, RectStr)
                 End If
             End If
@@ -535,7 +541,8 @@ Partial Public Class OfferteStampa
         If isSfondoWaterSign Then
             Dim DimsLogo(1) As Single
             Dim FileLogo As String = PicturePath & "\Logo" & DittaKeyNbr & "\LogoWatersign.jpg"
-            Dim logoWsgn As Image
+            Dim logoWsgn As Image = Nothing
+            Dim imageAtt As System.Drawing.Imaging.ImageAttributes = Nothing
             Dim RectLogo As Rectangle
             Try
                 logoWsgn = Image.FromFile(FileLogo)
@@ -551,16 +558,18 @@ Partial Public Class OfferteStampa
                                                 New Single() {0, 0, 0, alphaPerc, 0}, _
                                                 New Single() {0, 0, 0, 0, 1}}
                 Dim colorMatrix As New System.Drawing.Imaging.ColorMatrix(matrixItems)
-                Dim imageAtt As New System.Drawing.Imaging.ImageAttributes()
+                imageAtt = New System.Drawing.Imaging.ImageAttributes()
                 imageAtt.SetColorMatrix(colorMatrix, Imaging.ColorMatrixFlag.[Default], Imaging.ColorAdjustType.Bitmap)
 
                 '-----------------> draw image
                 e.Graphics.DrawImage(logoWsgn, RectLogo, 0, 0, logoWsgn.Width, logoWsgn.Height, GraphicsUnit.Pixel, imageAtt)
-                '----------------> dispose image
-                logoWsgn.Dispose()
 
             Catch ex As Exception
                 MsgBox("Bilddatei " & FileLogo & " nicht mehr vorhanden!")
+            Finally
+                '----------------> dispose image
+                If imageAtt IsNot Nothing Then imageAtt.Dispose()
+                If logoWsgn IsNot Nothing Then logoWsgn.Dispose()
             End Try
 
         End If
