@@ -104,7 +104,7 @@ Partial Public Class BolleForm
                             ' Importo 20 * 0.85 * 3 = 51.00.
                             If CSng(dr("Sconto")) = SaveSconto Then
                                 dr("Sconto") = CSng(txbSconto.Text) / 100
-                                dr("Importo") = CDec(Math.Round(dr("Prezzo") * (1 - CSng(dr("Sconto"))) * dr("Quantita"), 2))
+                                dr("Importo") = CDec(Math.Round(dr("Prezzo") * (1 - CDbl(dr("Sconto"))) * CDbl(dr("Quantita")), 2))
                             End If
                         End If
                     End If
