@@ -149,17 +149,17 @@ Partial Public Class BolleForm
                     ' Sconto is a fraction: Prezzo 12.50, Sconto 0.1 and Quantita 3 give 12.50 *
                     ' 0.9 * 3 = 33.75. Math.Round uses banker's rounding at a midpoint.
                     If drNew("Prezzo") <> 0 Then
-                        drNew("Importo") = Math.Round(drNew("Prezzo") * (1.0F - drNew("Sconto")) * drNew("Quantita"), 2)
+                        drNew("Importo") = Math.Round(drNew("Prezzo") * (1.0 - drNew("Sconto")) * CDbl(drNew("Quantita")), 2)
                     Else
                         ' Without a unit price the amount comes from the order line. A full
                         ' quantity, or an order quantity of 0, takes the whole Importo, so the
                         ' next branch never divides by zero.
                         If (drNew("Quantita") = drOD("Quantita")) Or (drOD("Quantita") = 0) Then
-                            drNew("Importo") = Math.Round(drOD("Importo") * (1.0F - drNew("Sconto")), 2)
+                            drNew("Importo") = Math.Round(drOD("Importo") * (1.0 - drNew("Sconto")), 2)
                         Else
                             ' Partial quantity: the order's Importo is scaled per unit. Importo
                             ' 100 for 4 pieces and 3 open gives 75 before the discount.
-                            drNew("Importo") = Math.Round((drOD("Importo") / drOD("Quantita")) * (1.0F - drNew("Sconto")) * drNew("Quantita"), 2)
+                            drNew("Importo") = Math.Round((drOD("Importo") / CDbl(drOD("Quantita"))) * (1.0 - drNew("Sconto")) * CDbl(drNew("Quantita")), 2)
                         End If
                     End If
 
