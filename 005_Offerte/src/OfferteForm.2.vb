@@ -82,9 +82,9 @@ Partial Public Class OfferteForm
 
         Me.CliForMisDesc = "MisCm"
         If Not drC("Nazione") Is DBNull.Value Then
-            ' This is a substring match against the setting, so any Nazione value contained
-            ' anywhere in NationShowInch switches to inch sizes.
-            If Cfg.ReadCfg("NationShowInch").IndexOf(CStr(drC("Nazione"))) > -1 Then Me.CliForMisDesc = "MisInch"
+            ' This is a substring match against the setting, so any non-empty Nazione value
+            ' contained anywhere in NationShowInch switches to inch sizes.
+            If CStr(drC("Nazione")) <> "" AndAlso Cfg.ReadCfg("NationShowInch").IndexOf(CStr(drC("Nazione"))) > -1 Then Me.CliForMisDesc = "MisInch"
         End If
 
         Me.txbSconto.Text = "0"
