@@ -81,7 +81,7 @@ Partial Public Class OrdiniStampa
                 GoTo Fine
             Finally
                 pdfApp.ReleaseCom()
-                StampaPDF = True
+                StampaPDF = (S = "")
             End Try
 Fine:
             ' An empty S means the PDF was produced, and no message is shown.
