@@ -206,6 +206,12 @@ Public Class BolleTests
         Assert.Equal("Holzwerk Alpin,Krippenhaus Bayern", Ui.Run(Function() String.Join(",", F.DataViewBolle.Cast(Of DataRowView)().Select(Function(r) r("RagioneSoc")).OrderBy(Function(x) x))))
         Ui.Run(Sub() F.RadioEvaso.Checked = True)
         Assert.Equal(invoiced.ToString(), Ui.Run(Function() String.Join(",", F.DataViewBolle.Cast(Of DataRowView)().Select(Function(r) r("ID")))))
+        ' The end date is the last day listed: the notes of the next day are not.
+        Ui.Run(Sub()
+                   F.RadioDaEvadere.Checked = True
+                   F.DateTimeA.Value = Date.Today.AddDays(-1)
+               End Sub)
+        Assert.Equal("Krippenhaus Bayern", Ui.Run(Function() String.Join(",", F.DataViewBolle.Cast(Of DataRowView)().Select(Function(r) r("RagioneSoc")))))
     End Sub
 
     ' Job 3: the chosen note opens with its lines and its total.
@@ -307,6 +313,7 @@ Public Class BolleTests
     ' is refused in the "universal" layout.
     <Fact>
     Public Sub Job09_PicksArticlesFromTheCatalogue()
+        Db.Exec("UPDATE Clienti SET Nazione = N'' WHERE ID = 1")   ' no country: sizes in cm
         Open()
         NewCommissione("Holzwerk Alpin")
         Ui.Run(Sub() F.ComboGruppo.SelectedValue = "LATERNE")
@@ -317,7 +324,7 @@ Public Class BolleTests
         Ui.Run(Sub() F.ComboGruppo.SelectedValue = "KRIPPE")
         Ui.Run(Sub() F.butSelArtOK.PerformClick())
         Assert.True(Ui.WaitFor(Function() F.butSelArtOK.Enabled))
-        Assert.Equal(2, Ui.Run(Function() F.ListViewArt.Items.Count))
+        Assert.Equal("KR100 Hirte 10 cm natur|KR100 Hirte 12 cm natur", Ui.Run(Function() String.Join("|", F.ListViewArt.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))))
         Ui.Run(Sub() F.ListViewArt.Items(1).Selected = True)
         Assert.Equal("Dieser Artikel ist im Dokumentlayout ""universal"" nicht erlaubt!", Messages())
         Assert.Equal("LA01,1,40", Ui.Run(Function() String.Join(" | ", F.DataViewDetail.Cast(Of DataRowView)().Select(Function(r) r("ModID") & "," & r("Quantita") & "," & r("Importo")))))
@@ -348,6 +355,12 @@ Public Class BolleTests
         Assert.StartsWith("Kodex XY9 nicht vorhanden!", Messages())
         Assert.Equal("KR100,4,30,120", Shown())
         Assert.StartsWith("120", Ui.Run(Function() F.labTotaleBolla.Text))
+        ' Amounts above 100,000 keep their cents.
+        Db.Exec("UPDATE Prezzi SET Prezzo = 21428.59 WHERE ModID = N'LA01'")
+        Db.Exec("UPDATE Prezzi SET Prezzo = 30000.03 WHERE ModID = N'KR100' AND MisID = N'10'")
+        TypeLine("LA01", "-", "-", 7)
+        TypeLine("KR100", "10", "NA", 5)
+        Assert.Equal("KR100,4,30,120 | LA01,7,21428.59,150000.13 | KR100,5,30000.03,150000.15", Shown())
     End Sub
 
     ' Job 11: a new header discount re-prices the lines that had the old one; a line discounted by hand keeps its own.
@@ -723,6 +736,23 @@ Public Class BolleTests
         Assert.Equal("", Messages())
     End Sub
 
+    ' Jobs 2 and 30: each note names its own pool customer; one whose pool customer is gone names no other.
+    <Fact>
+    Public Sub Job02_30_EachNoteNamesItsOwnPoolCustomer()
+        Dim a As Integer = Note(1, "PRECOMM", Date.Today, "LA01,-,-,1,40")
+        Dim b As Integer = Note(1, "PRECOMM", Date.Today, "KR100,10,NA,2,25")
+        Db.Exec("UPDATE Bolle SET PoolCliID = 2 WHERE ID = @p0", a)
+        Db.Exec("UPDATE Bolle SET PoolCliID = 9 WHERE ID = @p0", b)
+        Db.Exec("INSERT INTO Control (VarName, VarValue) VALUES (N'BoolQryPoolCliSenzaDistributor', N'True')")
+        Dim pools As Func(Of DataView, String) = Function(v) Ui.Run(Function() String.Join("|", v.Cast(Of DataRowView)().OrderBy(Function(r) CInt(r("ID"))).Select(Function(r) r("PoolCliDesc").ToString())))
+        Open()
+        Ui.Run(Sub() F.MenuEdit.PerformClick())
+        Assert.Equal("2 - Krippenhaus Bayern|9 - ", pools(F.DataViewBolle))
+        Ui.Run(Sub() F.MenuStampa.PerformClick())
+        Dim p As Bolle.BolleStampa = Ui.Run(Function() Application.OpenForms.OfType(Of Bolle.BolleStampa)().First())
+        Assert.Equal("Krippenhaus Bayern|", pools(p.DataViewBolle))
+    End Sub
+
     ' Job 31: the preview of the chosen note shows its page; a customer without phone, province or
     ' address previews as well.
     <Fact>
@@ -751,6 +781,18 @@ Public Class BolleTests
         Ui.Run(Sub() p.butStampa.PerformClick())
         Dim text As String = PdfText(PdfFolder, since, "Laterne")
         Assert.Matches("Holzwerk Alpin(.|\n)*Kommissionsschein(.|\n)*KR100/10/NA +Hirte +10 cm +natur +2 +25[.,]00 +50[.,]00(.|\n)*LA01 +Laterne +3 +40[.,]00 +120[.,]00(.|\n)*170[.,]00", text)
+    End Sub
+
+    ' Job 32 for a transport document whose shipping terms are not in their table: it prints with its lines.
+    <Fact>
+    Public Sub Job32_TransportDocumentWithUnknownShippingTermsIsPrinted()
+        Dim id As Integer = Note(2, "PRETRASP", Date.Today, "KR100,10,NA,2,25", "LA01,-,-,3,40")
+        Db.Exec("UPDATE Bolle SET Numero = 12, Porto = N'FRANCO' WHERE ID = @p0", id)
+        Dim p As Bolle.BolleStampa = OpenPrintWindow()
+        PrintOk()
+        Dim since As Date = Date.Now
+        Ui.Run(Sub() p.butStampa.PerformClick())
+        Assert.Matches("KR100/10/NA +Hirte(.|\n)*LA01 +Laterne +3", PdfText(PdfFolder, since, "Laterne"))
     End Sub
 
     ' Job 33: a saved transport document opens the print window on that note alone.
