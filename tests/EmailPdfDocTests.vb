@@ -441,6 +441,26 @@ Public Class EmailPdfDocTests
         Assert.False(File.Exists(stored))
     End Sub
 
+    ' With the operator's signature image the body goes as HTML: of a text of several paragraphs the
+    ' first becomes the heading whole, the others follow as they are.
+    <Fact>
+    Public Sub HtmlBodyKeepsTheHeadingAndEveryParagraph()
+        SetCfg("EnableInsegnaLayout" & New Config.Config().GetDittaKeyNbr(), "0")
+        SetCfg("PicturePath", Dir)
+        Directory.CreateDirectory(Path.Combine(Dir, "Email"))
+        Using b As New Drawing.Bitmap(40, 20)
+            b.Save(Path.Combine(Dir, "Email", "SignatureImage_MROSSI.png"), Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Db.Exec("UPDATE EmailText SET TextDeu = @p0 WHERE CauPartiID = N'OFF'", "Sehr geehrte {Firma}," & vbCrLf & vbCrLf & "A" & vbCrLf & vbCrLf & "anbei unser Angebot.")
+        Dim f As EmailTextForm = Doc("OFF", "Clienti", 1, MakePdf("PDF_Angebote", "Angebot_2026-3-5_#7_KN1.pdf"))
+        ShowDialog(f, Sub()
+                          f.ComboOperatore.SelectedIndex = f.ComboOperatore.FindStringExact("MROSSI")
+                          f.butSelectOk.PerformClick()
+                      End Sub)
+        Dim mail As String = Mails(1, "Subject: OFF 7 " & Tag).Single()
+        Assert.Contains("<h3>Sehr geehrte Firma Huber GmbH,</h3><p>A</p><p>anbei unser Angebot.</p>", mail)
+    End Sub
+
     ' Job 10: the PDFCreator download link hands its address to the shell; with no browser here Mono
     ' reports that it cannot start one (the address itself is not exposed).
     <Fact>
