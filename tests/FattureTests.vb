@@ -283,6 +283,13 @@ Public Class FattureTests
         Assert.Equal("FAT 5 100 I20 20 40 E10 0", Saved(id))
         Assert.Equal("160", Num(Db.Query("SELECT Importo1 FROM PartiCli WHERE DocID = @p0", id).Rows(0)(0)))
         Assert.Equal("", Messages())
+        ' A line amount above 100,000 keeps its cents: 7 x 21,428.59 = 150,000.13.
+        EditInvoice(f, 5)
+        Ui.Run(Sub()
+                   TypeCell(f.DataGridFattureDetail, 1, "Prezzo", "21428.59")
+                   TypeCell(f.DataGridFattureDetail, 1, "Quantita", "7")
+               End Sub)
+        Assert.Equal("150000.13", Ui.Run(Function() CDec(f.DsFatture1.FattureDetail.Rows(1)("Importo")).ToString(Globalization.CultureInfo.InvariantCulture)))
     End Sub
 
     ' 4. A pro-forma: cause FATPRO, prefix "P", its own numbering.
@@ -365,6 +372,9 @@ Public Class FattureTests
         SetCfg("SelDocFattureDaOrdini", "1")
         SetCfg("MagActive", "0")
         Dim o As Integer = AddSource("Ordini", 0, "Holzwerk Alpin", {"KR100", "12", "NA", "1", "30", "I20"}, {"LA01", "-", "-", "2", "40", "I20"})
+        ' A delivery note that begins like an OSS key but is shorter than one.
+        Db.Exec("UPDATE Ordini SET ConsegnaNote = N'OSS-AT' WHERE ID = @p0", o)
+        Db.Exec("INSERT INTO Control (VarName, VarValue) VALUES (N'BoolOssEnable', N'True')")
         Dim f As FattureForm = Open()
         Picks.Enqueue("Holzwerk Alpin")
         OnOther = Function(d)
@@ -472,6 +482,51 @@ Public Class FattureTests
         Assert.Equal(Date.Today.AddDays(60), CDate(r("ScadData2")).Date)
         Assert.Equal("0.1 N81,0.1 N81", String.Join(",", Db.Query("SELECT Sconto, IvaID FROM FattureDetail").Rows.Cast(Of DataRow)().Select(Function(x) Num(x(0)) & " " & CStr(x(1)))))
         Assert.Equal("", Messages())
+    End Sub
+
+    ' 12. "Standardprovision" gives each priced line the agent's standard rate of its amount.
+    <Fact>
+    Public Sub AgentsStandardCommissionIsApplied()
+        Db.Exec("INSERT INTO TabAgenti (ID, Cognome, Provvigione1, Provvigione2) VALUES (N'AG1', N'Huber', 10, 0)")
+        Dim f As FattureForm = Open()
+        NewDoc(f, f.MenuFattImmediata, "Holzwerk Alpin", {"KR100", "10", "NA", "2"}, {"LA01", "-", "-", "1"})
+        Ui.Run(Sub()
+                   f.ComboAgente.SelectedValue = "AG1"
+                   f.butChangeProvvig.PerformClick()
+                   f.butProvvigStandard.PerformClick()
+               End Sub)
+        Save(f)
+        Assert.Equal("KR100 5,LA01 4", String.Join(",", Db.Query("SELECT ModID, Provvigione FROM FattureDetail ORDER BY ModID").Rows.Cast(Of DataRow)().Select(Function(r) r(0) & " " & Num(r(1)))))
+        Assert.Equal("", Messages())
+    End Sub
+
+    ' 12. End-of-month payment in three instalments: a due date in the month of the one before moves
+    ' to the next month's end, one month further each time.
+    <Fact>
+    Public Sub EndOfMonthInstalmentsMoveOneMonthEach()
+        Dim d As New Date(Date.Today.Year - 1, 3, 10)
+        SetCfg("DocEditPeriodo", CStr((Date.Today - d).Days + 5))
+        Db.Exec("INSERT INTO TabPagamenti (ID, DescDeu, ScontoCond, FineMese, [Scadenze#], GiorniScad1, GiorniScad2, GiorniScad3) VALUES (N'FM', N'Monatsende', 0, 1, 3, 30, 35, 40)")
+        Dim id As Integer = AddInvoice("FAT", 8, d, "Holzwerk Alpin", {"KR100", "10", "NA", "2", "25", "I20"}, {"LA01", "-", "-", "1", "40", "E10"})
+        Dim f As FattureForm = Open()
+        EditInvoice(f, 8)
+        Ui.Run(Sub() f.ComboPagamID.SelectedValue = "FM")
+        Save(f)
+        Dim r As DataRow = Db.Query("SELECT * FROM Fatture WHERE ID = @p0", id).Rows(0)
+        Assert.Equal("04-30 05-31 06-30", String.Join(" ", {1, 2, 3}.Select(Function(i) CDate(r("ScadData" & i)).ToString("MM-dd"))))
+    End Sub
+
+    ' 12. Invoicing in the previous year: the new invoice takes that year's first number and its
+    ' first of January, beside an invoice of this year.
+    <Fact>
+    Public Sub InvoiceInThePreviousYear()
+        AddInvoice("FAT", 1, Date.Today, "Holzwerk Alpin", {"KR100", "10", "NA", "1", "25", "I20"})
+        Dim f As FattureForm = Open()
+        NewDoc(f, f.MenuFattImmediata, "Holzwerk Alpin", {"KR100", "10", "NA", "2"}, {"LA01", "-", "-", "1"})
+        Ui.Run(Sub() f.CheckAnnoPrec.Checked = True)
+        Save(f)
+        Assert.Equal("1 " & New Date(Date.Today.Year - 1, 1, 1).ToShortDateString() & ",1 " & Date.Today.ToShortDateString(),
+                     String.Join(",", Db.Query("SELECT Numero, Data FROM Fatture ORDER BY Data").Rows.Cast(Of DataRow)().Select(Function(r) r(0) & " " & CDate(r(1)).ToShortDateString())))
     End Sub
 
     ' Waits for the file the PDFCreator job moves into place.
@@ -585,6 +640,17 @@ Public Class FattureTests
         Assert.Equal("FAT 1 50 I20 10 40 E10 0", Saved(id))
         Assert.Equal(id & " 1 False", String.Join(" ", Db.Query("SELECT FatturaID, FatturaNumero, Selezionato FROM FattureAuto").Rows(0).ItemArray))
         Assert.True(WaitFile(Path.Combine(root, "PDF_Rechnungen", "Rechnung_" & Date.Today.Year & "-" & Date.Today.Month & "-" & Date.Today.Day & "_#1_KN" & Cli("Holzwerk Alpin") & ".pdf")), String.Join(vbLf, f.msgAvvisoFattDiretta))
+    End Sub
+
+    ' 15. A plan line without article is reported as a line with missing data; the other lines are
+    ' invoiced.
+    <Fact>
+    Public Sub BillingPlanLineWithoutArticleIsReported()
+        AddPlan("Holzwerk Alpin", "W-2", Date.Today, {"KR100", "2", "25", "50"}, {Nothing, "1", "40", "40"}, {"LA01", "1", "40", "40"})
+        Dim f As FattureForm = Ui.Run(Function() New FattureForm With {.isFattDiretta = True, .isFattDirettaTestOk = True, .FattDirettaDataEsecuzione = Date.Today})
+        Ui.Run(Sub() f.ShowDialog())
+        Assert.Equal("! Kunde Nr. " & Cli("Holzwerk Alpin") & ": Fehlende Angaben in den Rechnungszeilen (Menge, Preis, Betrag)", String.Join(vbLf, f.msgBloccoFattDiretta))
+        Assert.Equal(2, Db.Query("SELECT * FROM FattureDetail").Rows.Count)
     End Sub
 
     ' Opens the invoice list's context menu on the invoice with the number and clicks the item.
@@ -724,6 +790,9 @@ Public Class FattureTests
         Assert.Equal("1,2,3", Listed(p))
         Ui.Run(Sub() p.txbSelFatNum.Text = "2")
         Assert.Equal("2", Listed(p))
+        ' A letter typed after the number is no number: the list is not cut by it.
+        Ui.Run(Sub() p.txbSelFatNum.Text = "2a")
+        Assert.Equal("1,2,3", Listed(p))
         Ui.Run(Sub() p.txbSelFatNum.Text = "")
         Picks.Enqueue("Krippenhaus Bayern")
         Ui.Run(Sub() p.CheckCliente.Checked = True)
@@ -811,6 +880,24 @@ Public Class FattureTests
         Assert.True(WaitFile(name(6, "Krippenhaus Bayern")), Messages())
         Assert.Matches("KR100/10/NA +Hirte +10 cm +natur +2 +25[.,]00 +50[.,]00 EUR +I20", PdfText(name(5, "Holzwerk Alpin")))
         Assert.Matches("KR100/12/NA +Hirte +12 cm +natur +3 +30[.,]00 +90[.,]00 EUR +N41", PdfText(name(6, "Krippenhaus Bayern")))
+    End Sub
+
+    ' 25. Unattended, as the direct invoicing opens it, the print window writes the invoice's PDF and
+    ' closes; the warnings of the settings read on opening come back with it.
+    <Fact>
+    Public Sub UnattendedPdfKeepsTheSettingWarnings()
+        Dim root As String = PdfRoot()
+        SetCfg("ScontoActive", "1")
+        SetCfg("FattProductFieldWidth", "14,30,8,8,8,10,0,10,6")
+        SetCfg("FattProductFieldWidthAlt", "14,30,8,8,8,10,0,10,6")
+        Dim id As Integer = AddInvoice("FAT", 5, Date.Today, "Holzwerk Alpin", {"KR100", "10", "NA", "2", "25", "I20"}, {"LA01", "-", "-", "1", "40", "E10"})
+        Dim p As FattureStampa = Ui.Run(Function() New FattureStampa With {.FatturaID = id, .isFattDiretta = True})
+        Ui.Run(Sub() p.ShowDialog())
+        Assert.Empty(p.msgBloccoFattDiretta)
+        Assert.Contains(p.msgAvvisoFattDiretta, Function(m) m.Contains("""woodcarvings"""))
+        Assert.Contains(p.msgAvvisoFattDiretta, Function(m) m.Contains("""universal"""))
+        Assert.True(WaitFile(Path.Combine(root, "PDF_Rechnungen", "Rechnung_" & Date.Today.Year & "-" & Date.Today.Month & "-" & Date.Today.Day & "_#5_KN" & Cli("Holzwerk Alpin") & ".pdf")), String.Join(vbLf, p.msgAvvisoFattDiretta))
+        Assert.Equal("", Messages())
     End Sub
 
     ' The messages the mail receiver got since then whose text holds the words.
@@ -1058,6 +1145,24 @@ Public Class FattureTests
         Assert.Equal({"W-1 90 True", "W-2 80 True"}, Db.Query("SELECT ContrattoID, Importo, Selezionato FROM FattureAuto WHERE DataEsecuzione = @p0 ORDER BY ContrattoID", due).Rows.Cast(Of DataRow)().Select(Function(r) r(0) & " " & Num(r(1)) & " " & CStr(r(2))).ToArray())
     End Sub
 
+    ' New due dates are offered within each plan's own notice days, else within the setting's (5): a
+    ' plan without its own takes the setting's, not that of the plan before it; a plan due on 29
+    ' February (taken in a leap year) does not stop the window in other years.
+    <Fact>
+    Public Sub NewDueDatesWithinEachPlansNoticeDays()
+        AddPlanOnly("Holzwerk Alpin", "W-1", Date.Today.AddDays(20), {"KR100", "2", "25", "50"})
+        AddPlanOnly("Krippenhaus Bayern", "W-2", Date.Today.AddDays(10), {"LA01", "2", "40", "80"})
+        AddPlanOnly("Krippenhaus Bayern", "W-3", Date.Today.AddDays(1), {"LA01", "1", "40", "40"})
+        Db.Exec("UPDATE PianoFatturazione SET GiorniNotifica = 30 WHERE ContrattoID = N'W-1'")
+        Db.Exec("UPDATE PianoFatturazione SET GiorniNotifica = NULL WHERE ContrattoID = N'W-2'")
+        Db.Exec("UPDATE PianoFatturazione SET Periodicita = @p0 WHERE ContrattoID = N'W-3'", "2902," & Date.Today.AddDays(1).ToString("ddMM"))
+        Dim a As FattureAutoForm = OpenAuto()
+        Dim offered As Date() = Ui.Run(Function() a.ComboNuoveScadenze.Items.Cast(Of Object)().Select(Function(o) CDate(o)).ToArray())
+        Assert.Contains(Date.Today.AddDays(20), offered)
+        Assert.Contains(Date.Today.AddDays(1), offered)
+        Assert.DoesNotContain(Date.Today.AddDays(10), offered)
+    End Sub
+
     ' 35. The test run of the day's billing orders lists the invoice it would make and the order
     ' whose line is wrong (amount not quantity x price), and saves nothing; the execution then
     ' invoices the good order only after the wrong one is unselected.
@@ -1086,6 +1191,26 @@ Public Class FattureTests
                    a.butFattureDirectExecute.PerformClick()
                End Sub)
         Assert.Equal("FAT 1 50 I20 10 0  0", Saved(CInt(Db.Query("SELECT ID FROM Fatture").Rows(0)(0))))
+    End Sub
+
+    ' The test run started after the view was switched from the open billing orders to all of them,
+    ' the due date still chosen: it reports the orders of that date too.
+    <Fact>
+    Public Sub TestRunAfterSwitchingToAllOrders()
+        AddPlan("Holzwerk Alpin", "W-1", Date.Today, {"KR100", "2", "25", "50"})
+        AddPlan("Krippenhaus Bayern", "W-2", Date.Today, {"LA01", "2", "40", "80"})
+        Dim a As FattureAutoForm = OpenAuto()
+        Ui.Run(Sub()
+                   ShowTab(a.ComboScadenze)
+                   a.RadioFattAutoAperte.Checked = True
+                   a.ComboScadenze.SelectedIndex = a.ComboScadenze.Items.Cast(Of Object)().ToList().FindIndex(Function(o) IsDate(o) AndAlso CDate(o) = Date.Today)
+                   a.RadioFattAutoAll.Checked = True
+                   a.butFattureDirectTest.PerformClick()
+               End Sub)
+        Dim result As String = Ui.Run(Function() String.Join(vbLf, a.ListBoxResult.Items.Cast(Of Object)()))
+        Assert.Contains("Holzwerk Alpin", result)
+        Assert.Contains("Krippenhaus Bayern", result)
+        Assert.Equal(0, Db.Query("SELECT * FROM Fatture").Rows.Count)
     End Sub
 
     ' 36. The automatic invoicing's log (written by the scheduled run): the lines of the period, and
@@ -1197,6 +1322,20 @@ Public Class FattureTests
         Assert.Matches("<Descrizione>Laterne", t)
     End Sub
 
+    ' A customer's declaration of intent without its receipt date: the invoice whose first line is
+    ' taxed and whose second is under the declaration (N82) is refused with the message, no file.
+    <Fact>
+    Public Sub EInvoiceWithAnUnreadableDeclarationOfIntentIsRefused()
+        Db.Exec("UPDATE TabListePrezzi SET Valuta = N'€'")
+        Db.Exec("UPDATE Clienti SET DichIntento = @p0 WHERE RagioneSoc = N'Holzwerk Alpin'", Date.Today.Year & " PROT4711")
+        Dim id As Integer = AddInvoice("FAT", 1, Date.Today, "Holzwerk Alpin", {"KR100", "10", "NA", "2", "25", "I20"}, {"LA01", "-", "-", "1", "40", "N82"})
+        Dim e As E_FatturaForm = Nothing
+        OpenEInvoice(e)
+        CreateXml(e)
+        Assert.Contains("Dichiarazione d'intento non leggibile", Ui.Run(Function() String.Join(vbLf, e.ListBoxResult.Items.Cast(Of Object)())))
+        Assert.Equal(DBNull.Value, Db.Query("SELECT FE_XmlNome FROM Fatture WHERE ID = @p0", id).Rows(0)(0))
+    End Sub
+
     ' Makes the XML files of the invoices of the e-invoice window (no sending).
     Private Shared Sub CreateXml(e As E_FatturaForm)
         Ui.Answers.Enqueue(DialogResult.Yes)
@@ -1224,6 +1363,26 @@ Public Class FattureTests
         Assert.True(mail IsNot Nothing, Ui.Run(Function() String.Join(vbLf, e.ListBoxResult.Items.Cast(Of Object)())) & Messages())
         Assert.Contains("To: " & Ui.Run(Function() e.txbFE_PecSdi.Text), mail)
         Assert.True(CBool(Db.Query("SELECT FE_trasmesso FROM Fatture WHERE ID = @p0", id).Rows(0)(0)))
+    End Sub
+
+    ' Two invoices to send, the XML file of one gone: nothing is sent, and the window shows both as
+    ' not transmitted (what its next save writes).
+    <Fact>
+    Public Sub InvoicesNotSentStayUntransmitted()
+        Db.Exec("UPDATE TabListePrezzi SET Valuta = N'€'")
+        For Each kv In {({"StrDittaPECUsername", "krippenwerk"}), ({"StrDittaPECPassword", "secret"}), ({"StrFE_PecSdi", "sdi01@pec.example.com"})}
+            Db.Exec("INSERT INTO Control (VarName, VarValue) VALUES (@p0, @p1)", kv(0), kv(1))
+        Next
+        AddInvoice("FAT", 1, Date.Today, "Holzwerk Alpin", {"KR100", "10", "NA", "2", "25", "I20"})
+        Dim gone As Integer = AddInvoice("FAT", 2, Date.Today, "Holzwerk Alpin", {"LA01", "-", "-", "1", "40", "E10"})
+        Dim e As E_FatturaForm = Nothing
+        Dim xml As String = OpenEInvoice(e)
+        CreateXml(e)
+        File.Delete(Path.Combine(xml, CStr(Db.Query("SELECT FE_XmlNome FROM Fatture WHERE ID = @p0", gone).Rows(0)(0))))
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        Ui.Run(Sub() e.butMailFileXml.PerformClick())
+        Assert.Contains("inesistente", Ui.Run(Function() String.Join(vbLf, e.ListBoxResult.Items.Cast(Of Object)())))
+        Assert.Equal("False False", Ui.Run(Function() String.Join(" ", e.DsFatture1.Fatture.Rows.Cast(Of DataRow)().Select(Function(r) CBool(r("FE_trasmesso")).ToString()))))
     End Sub
 
     ' 41. The XML files of last month to the accountant (monthly): last month's period is offered and
