@@ -186,6 +186,26 @@ Public Class IxriLinTests
     End Sub
 
     <Fact>
+    Public Sub XmlInternetVisibilityIsStoredInTheControlCode()
+        Seed()
+        ' K200 is not shown on the internet; K100 is.
+        Dim file1 As String = Path.Combine(Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), NameOf(IxriLinTests))).FullName, "sichtbar.xml")
+        Dim xml As String = File.ReadAllText(Path.Combine(Data, "preise.xml"))
+        Dim k200 As Integer = xml.IndexOf("<ModelID>K200</ModelID>")
+        File.WriteAllText(file1, xml.Substring(0, k200) & xml.Substring(k200).Replace("<VisInternet>true", "<VisInternet>false"))
+        Dim f As BvImportForm = Open()
+        Try
+            Answer(file1, AddressOf MapAndSave)
+            Tool(f, 0)
+            Build(f)
+            ' Byte 6 of the control code (07 for the type) gets the internet bit 08 or keeps it clear.
+            Assert.Equal({"1-K100 0F", "1-K200 07"}, Ui.Run(Function() f.DsImport1.ArtDetail.Rows.Cast(Of DataRow)().Select(Function(r) r("ModID") & " " & CStr(r("CodControl")).Substring(6, 2)).Distinct().OrderBy(Function(x) x).ToArray()))
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub XmlFileWithOneGroupOpensTheMappingDialog()
         Seed()
         Dim file1 As String = Path.Combine(Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), NameOf(IxriLinTests))).FullName, "eine-gruppe.xml")
@@ -304,6 +324,30 @@ Public Class IxriLinTests
             Assert.Equal({"K400|Ochs|10|Natur|14,5", "K410|Esel|20||13"},
                          Ui.Run(Function() f.ListBoxImport.Items.Cast(Of String)().Select(Function(l) l.Replace(vbTab, "|")).ToArray()))
             Assert.Equal({"Natur"}, Ui.Run(Function() f.DsImport1.ImportColori.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("ImportColore"))).ToArray()))
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CsvLineWithEmptyLeadingFieldsKeepsItsColumns()
+        Seed()
+        Dim file1 As String = Path.Combine(Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), NameOf(IxriLinTests))).FullName, "leerfelder.csv")
+        Dim ansi As Text.Encoding = Text.Encoding.GetEncoding(1252)
+        File.WriteAllLines(file1, File.ReadAllLines(Path.Combine(Data, "lieferant.csv"), ansi).Take(2).Concat({";;10;Natur;9,00"}), ansi)
+        Dim f As BvImportForm = Open()
+        Try
+            Answer(file1,
+                   Sub(d)
+                       Dim a As AltriImport = CType(d, AltriImport)
+                       a.ComboFornitore.SelectedValue = 1
+                       a.butStep2.PerformClick()
+                       a.butStep3.PerformClick()
+                   End Sub)
+            Tool(f, 2)
+            ' The second line has no code and no description: its size, colour and price stay in their columns.
+            Assert.Equal({"K300|Hirte stehend|10|Natur|8,50", "||10|Natur|9,00"},
+                         Ui.Run(Function() f.ListBoxImport.Items.Cast(Of String)().Select(Function(l) l.Replace(vbTab, "|")).ToArray()))
         Finally
             Close(f)
         End Try
@@ -443,6 +487,27 @@ Public Class IxriLinTests
     End Sub
 
     <Fact>
+    Public Sub OwnCodePriceModeUpdatesEverySizeOfTheModel()
+        Seed()
+        ' The own model A700 carries the supplier's K100 in sizes 10 and 20 under sizes of its own.
+        Db.Exec("INSERT INTO Modelli (ID, Tipo, Gruppo, DescDeu, ForID) VALUES ('A700', '100 articolo prop', 'FIG', 'Krippe eigen', 0)")
+        For Each s As String() In {New String() {"S1", "10", "10"}, New String() {"S2", "20", "20"}}
+            Db.Exec("INSERT INTO ArtDetail (ModID, MisID, ColID, CodControl, ForModID, ForMisID) VALUES ('A700', @p0, '1', '0F01030700         0000000000000', 'K100', @p1)", s(0), s(1))
+            Db.Exec("INSERT INTO Prezzi (TabID, ModID, MisID, ColID, Prezzo) VALUES ('BASE', 'A700', @p0, '1', @p1)", s(0), CDec(s(2)))
+        Next
+        Dim f As BvImportForm = Open()
+        Try
+            LoadXml(f, AddressOf MapOk)
+            Ui.Run(Sub() f.RadioSoloPrezziCodProprio.Checked = True)
+            Build(f)
+            Ui.Run(Sub() f.butSave.PerformClick())
+            Assert.Equal("S1 1 12.5 10|S2 1 22 20", Rows("SELECT MisID, ColID, Prezzo, PrezzoBack FROM Prezzi WHERE ModID = 'A700' ORDER BY MisID"))
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ExistingAndNewModelsAreMarked()
         Seed()
         Db.Exec("INSERT INTO ArtDetail (ModID, MisID, ColID) VALUES ('1-K100', '20', '1')")
@@ -472,6 +537,29 @@ Public Class IxriLinTests
             Ui.Run(Sub() f.ButRejectIxsatra.PerformClick())
             Assert.Equal("0 0 0 False", Ui.Run(Function() f.DsImport1.Modelli.Count & " " & f.DsImport1.ArtDetail.Count & " " & f.DsImport1.Prezzi.Count & " " & f.butSave.Enabled))
             Assert.Equal("0", Rows("SELECT COUNT(*) FROM Modelli"))
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SaveReportsAndKeepsTheRowsTheDatabaseRefused()
+        Seed()
+        Dim f As BvImportForm = Open()
+        Try
+            LoadXml(f, AddressOf MapAndSave)
+            Build(f)
+            ' Meanwhile someone else has entered both models.
+            Db.Exec("INSERT INTO Modelli (ID, Tipo, Gruppo, DescDeu, ForID) VALUES ('1-K100', '200 articolo for', 'FIG', 'Krippe anders', 1)")
+            Db.Exec("INSERT INTO Modelli (ID, Tipo, Gruppo, DescDeu, ForID) VALUES ('1-K200', '200 articolo for', 'FIG', 'Hirte anders', 1)")
+            Ui.Run(Sub() f.butSave.PerformClick())
+            Dim msg As String = Msgs().Last()
+            Assert.StartsWith("Nicht gespeichert:", msg)
+            Assert.Equal(2, msg.Split({vbCrLf & "Modelli: "}, StringSplitOptions.None).Length - 1)
+            ' The refused rows stay built and can be saved again; the others were saved.
+            Assert.Equal({"1-K100", "1-K200"}, Ui.Run(Function() f.DsImport1.Modelli.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("ID"))).OrderBy(Function(x) x).ToArray()))
+            Assert.True(Ui.Run(Function() f.butSave.Enabled))
+            Assert.Equal("4", Rows("SELECT COUNT(*) FROM ArtDetail"))
         Finally
             Close(f)
         End Try
