@@ -457,6 +457,11 @@ Public Class OfferteTests
                    f.DataGridOfferteDetail.CurrentCell = New DataGridCell(3, 0)
                End Sub)
         Assert.Equal({"LA01 - - 2 40 0 80", "VP15 - - 0 0 0 15", "GU10 - - 0 0 0 -10"}, Lines(f))
+        ' An amount typed on the discount line stays a deduction, with or without its minus sign.
+        Ui.Run(Sub() TypeCell(f.DataGridOfferteDetail, 2, 9, "-12"))
+        Assert.Equal("GU10 - - 0 0 0 -12", Lines(f)(2))
+        Ui.Run(Sub() TypeCell(f.DataGridOfferteDetail, 2, 9, "10"))
+        Assert.Equal("GU10 - - 0 0 0 -10", Lines(f)(2))
         Assert.Equal("85.00 EUR", Ui.Run(Function() f.labTotaleDoc.Text))
         Assert.DoesNotContain("Preis", Messages())
         Ui.Run(Sub() f.ToolStripButSalva.PerformClick())
