@@ -294,6 +294,38 @@ Public Class OrdFornitoriTests
         Return ""
     End Function
 
+    ' The orders listed for editing end with the day set as "to": those of that day are listed, one
+    ' of the next day (at midnight) is not.
+    <Fact>
+    Public Sub EditListEndsWithTheDaySetAsTo()
+        Catalogue()
+        SupplierOrder(1, "LA01,-,-,4,18,2")
+        SupplierOrder(2, "ST05,-,-,5,4,1")
+        Dim late As Integer = SupplierOrder(1, "KR100,10,NA,2,12,1")
+        Db.Exec("UPDATE OrdiniFor SET Data = @p0 WHERE ID = @p1", Date.Today.AddDays(1), late)
+        Messages()
+        Open()
+        Ui.Run(Sub() F.MenuEdit.PerformClick())
+        Ui.Run(Sub()
+                   F.BindingContext(F.DataViewOrdiniFor).Position = 0
+                   F.DateTimeA.Value = Date.Today
+               End Sub)
+        Assert.Equal("1:Holzschnitzerei Gröden | 2:Laternenbau Tirol", Ui.Run(Function() String.Join(" | ", F.DataViewOrdiniFor.Cast(Of DataRowView)().Select(Function(r) r("ID") & ":" & r("RagioneSoc")))))
+        Assert.Equal("", Messages())
+    End Sub
+
+    ' Lines of an article linked to another size are printed as that size, added up into one line.
+    <Fact>
+    Public Sub LinesOfALinkedArticleAreAddedUp()
+        Catalogue()
+        Db.Exec("UPDATE ArtDetail SET CodControl = @p0, LinkModID = N'KR100', LinkMisID = N'12', LinkColID = N'NA' WHERE ModID = N'KR100' AND MisID = N'10'", Art.Substring(0, 8) & "20" & Art.Substring(10))
+        SupplierOrder(1, "KR100,10,NA,2,12,1", "LA01,-,-,4,18,2", "KR100,10,NA,1,12,2")
+        Messages()
+        Dim p As Ordini.OrdFornitoriStampa = OpenPrint()
+        Assert.Equal("KR100/12/3/36 | LA01/-/4/72", Ui.Run(Function() String.Join(" | ", CType(p.DataGridOrdiniForDetail.DataSource, DataView).Cast(Of DataRowView)().Select(Function(r) r("ModID") & "/" & r("MisID") & "/" & Num(r("Quantita")) & "/" & Num(r("Importo"))))))
+        Assert.Equal("", Messages())
+    End Sub
+
     ' Job 31: the print window lists the orders of the period (those still to send alone when asked);
     ' the chosen order shows its page in the preview and is printed with its lines and total.
     <Fact>
