@@ -386,6 +386,29 @@ Public Class OrdiniStampaTests
         Assert.Matches("Krippenhaus Bayern(.|\n)*LA01 +Laterne +4 +40[.,]00 +160[.,]00", PdfText(Path.Combine(root, "PDF_Bestellungen"), Date.Now.AddMinutes(-1), "Laterne"))
     End Sub
 
+    ' An order stored without a pool customer (NULL) and one whose payment term is no longer in the
+    ' table are printed like the others, each with its lines.
+    <Fact>
+    Public Sub PrintsOrdersWithoutPoolCustomerOrKnownPaymentTerm()
+        Db.Exec("UPDATE Clienti SET RagioneSoc = N'Krippenhof Poolfrei' WHERE ID = 2")
+        Db.Exec("UPDATE Clienti SET RagioneSoc = N'Schnitzerei Altzahlung' WHERE ID = 1")
+        Dim a As Integer = Order(2, Date.Today, "KR100,10,NA,2,25", "LA01,-,-,3,40")
+        Dim b As Integer = Order(1, Date.Today, "LA01,-,-,1,40", "KR100,10,NA,4,25")
+        Db.Exec("UPDATE Ordini SET PoolCliID = NULL WHERE ID = @p0", a)
+        Db.Exec("UPDATE Ordini SET PagamentoID = N'ALT30' WHERE ID = @p0", b)
+        Dim p As Ordini.OrdiniStampa = OpenPrint()
+        Ui.Run(Sub()
+                   p.DataGridOrdini.Select(0)
+                   p.DataGridOrdini.Select(1)
+               End Sub)
+        PrintOk()
+        Dim since As Date = Date.Now
+        Ui.Run(Sub() p.butStampa.PerformClick())
+        Assert.Matches("Krippenhof Poolfrei(.|\n)*KR100/10/NA +Hirte +10 cm +natur +2 +25[.,]00 +50[.,]00(.|\n)*LA01 +Laterne +3 +40[.,]00 +120[.,]00", PdfText(PdfFolder, since, "Krippenhof Poolfrei"))
+        Assert.Matches("Schnitzerei Altzahlung(.|\n)*LA01 +Laterne +1 +40[.,]00 +40[.,]00(.|\n)*KR100/10/NA +Hirte +10 cm +natur +4 +25[.,]00 +100[.,]00", PdfText(PdfFolder, since, "Schnitzerei Altzahlung"))
+        Assert.Equal("", Messages())
+    End Sub
+
     ' The remainder for the customer shows what is not yet delivered of each line, and leaves out the
     ' lines delivered in full.
     <Fact>
