@@ -216,6 +216,26 @@ Public Class OrdiniTests
         Assert.Equal("1,MAIN", String.Join(",", Db.Query("SELECT CliID, MagID FROM Ordini").Rows(0).ItemArray))
     End Sub
 
+    ' Job 2: a customer whose price list is not in the list table gets a new order after the
+    ' warning, with the plain price format, and two lines are typed and saved.
+    <Fact>
+    Public Sub Job02_NewOrderForACustomerWithoutAKnownPriceList()
+        Setting("OrdNoPrtAfterSave", "1")
+        Catalogue()
+        Db.Exec("UPDATE Clienti SET Listino = N'ALT' WHERE RagioneSoc = N'Krippenhaus Bayern'")
+        Messages()
+        Open()
+        PickCustomer("Krippenhaus Bayern")
+        Ui.Run(Sub() F.MenuNewOrdine.PerformClick())
+        Assert.Equal("FormatPrezzi(InitCliValues) returns nothing!" & ControlChars.NewLine & "set to '0.00'", Messages())
+        TypeLine("KR100", "10", "NA", 2)
+        TypeLine("LA01", "-", "-", 3)
+        Messages()
+        Toolbar(0)
+        Assert.Equal("KR100,10,NA,2 | LA01,-,-,3", String.Join(" | ", Db.Query("SELECT ModID, MisID, ColID, Quantita FROM OrdiniDetail ORDER BY ID").Rows.Cast(Of DataRow)().Select(Function(r) String.Join(",", r(0), r(1), r(2), CDec(r(3)).ToString("0")))))
+        Assert.Equal("2", CStr(Db.Query("SELECT CliID FROM Ordini").Rows(0)(0)))
+    End Sub
+
     Private Function Shown() As String
         Return Ui.Run(Function() String.Join(" | ", F.DataViewOrdiniDetail.Cast(Of DataRowView)().Select(Function(r) String.Join(",", r("ModID"), r("Quantita"), CDec(r("Prezzo")).ToString("0.##", Globalization.CultureInfo.InvariantCulture), CDec(r("Importo")).ToString("0.##", Globalization.CultureInfo.InvariantCulture)))))
     End Function
