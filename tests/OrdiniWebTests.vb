@@ -278,6 +278,27 @@ Public Class OrdiniWebTests
         Assert.Equal("7,2,0,True | 7,2,0,True | 8,1,,False", Rows(Db, "SELECT Numero, CliID, CliWebID, Trasferito FROM OrdiniWeb ORDER BY ID"))
     End Sub
 
+    ' The shop data taken over (Yes) for the other customer keep that customer's delivery address
+    ' where the web customer has none, and the delivery place equal in both is not offered.
+    <Fact>
+    Public Sub TakenOverShopDataKeepTheDeliveryAddress()
+        ShopOrders()
+        Db.Exec("UPDATE Clienti SET SpedNome = N'Lager Bayern', SpedInd = N'Hafenstr. 3', SpedLoc = N'Meran' WHERE ID = 2")
+        Shop.Exec("UPDATE ClientiWeb SET SpedLoc = N'Meran' WHERE ID = 501")
+        OpenWebOrders()
+        Menu(Function() Web.MenuOrdiniNuovi)
+        ClickRow(Function() Web.DataGridClientiWeb, 0)
+        Messages()
+        PickName = "Krippenhaus Bayern"
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        Ui.Run(Sub() Web.ButTransferOtherCli.PerformClick())
+        Transferred()
+        Dim m As String = Messages()
+        Assert.StartsWith("Folgende verschiedene Stammdatenfelder von ""Anna Huber"" können in ""Krippenhaus Bayern"" übertragen werden:", m)
+        Assert.DoesNotContain("Bestimmungsort", m)
+        Assert.Equal("Lauben 5,Lager Bayern,Hafenstr. 3,Meran", Rows(Db, "SELECT Indirizzo, SpedNome, SpedInd, SpedLoc FROM Clienti WHERE ID = 2"))
+    End Sub
+
     ' A customer with another price list is offered only after a warning; No leaves the order as it was.
     <Fact>
     Public Sub AnotherPriceListIsRefusedOnNo()
