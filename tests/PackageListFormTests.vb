@@ -215,6 +215,24 @@ Public Class PackageListFormTests
         Assert.Equal("1,1,1, | 2,2,1,", Shown())
     End Sub
 
+    ' Job 4: a new list chosen in the list box shows its own carrier, also where another carrier's
+    ' name starts as its own does (TNT and TNS Logistik).
+    <Fact>
+    Public Sub Job04_NewListsShowTheirOwnCarrier()
+        Db.Exec("INSERT INTO TabVettori (ID, RagioneSoc, Nazione) VALUES (N'TNS', N'TNS Logistik', N'ITALIA')")
+        Db.Exec("INSERT INTO TabVettori (ID, RagioneSoc, Nazione) VALUES (N'TNT', N'TNT', N'ITALIA')")
+        Invoice(105, 1, 4, "TNS", "1", "2")
+        Invoice(106, 1, 1, "TNT", "1", "5")
+        Open()
+        BuildAll()
+        SelectList("TNT -> (neu)")
+        Assert.Equal("TNT", Ui.Run(Function() F.ComboVettorePackList.SelectedValue))
+        Assert.Equal("1,6,5,", Shown())
+        SelectList("TNS Logistik -> (neu)")
+        Assert.Equal("TNS", Ui.Run(Function() F.ComboVettorePackList.SelectedValue))
+        Assert.Equal("4,5,2,", Shown())
+    End Sub
+
     ' Job 5: dimensions typed into the grid give the volume weight; a volume weight typed that is no
     ' number is reported and emptied; a parcel added by hand takes the list's carrier and date and the
     ' customer of the invoice chosen.
