@@ -659,6 +659,14 @@ Public Class PrezziTests
         Assert.Equal("K100/10/Coloriert=15.00,K100/10/Natur=12.50,K100/20/Natur=22.00,K200/20/Coloriert=33.00,K200/20/Natur=30.00",
                      Ui.Run(Function() String.Join(",", F.DsPExchange1.ImportData.Rows.Cast(Of DataRow)().Select(Function(r) r("ModelID") & "/" & r("SizeID") & "/" & r("ColorID") & "=" & r("Price")))).Replace(",", "|").Replace("|00", ".00").Replace("|50", ".50").Replace("|", ","))
         Assert.Contains("HWA_only.xml", Ui.Run(Function() F.DataGridPrezziExport.CaptionText))
+        ' A workbook picked through the offered Excel filter is no export file: said so, the grid stays bound.
+        Dim workbook As String = Path.Combine(folder, "HWA_Prices.xlsx")
+        IO.File.WriteAllBytes(workbook, {&H50, &H4B, 3, 4, 20, 0, 6, 0, 8, 0})
+        Messages()
+        AnswerFileDialog(workbook)
+        Ui.Run(Sub() F.butOpenImportData.PerformClick())
+        Assert.NotEqual("", Messages())
+        Assert.Equal("ImportData 0", Ui.Run(Function() F.DataGridPrezziExport.DataMember & " " & F.DsPExchange1.ImportData.Count))
     End Sub
 
     ' Job 16: the export folder chosen in the folder dialog, and the export options saved as defaults.
@@ -936,6 +944,28 @@ Public Class PrezziTests
         Assert.Equal("", Messages())
     End Sub
 
+    ' Job 28, fonts: a right click on a row clears its font once confirmed; one on the column
+    ' headers asks nothing and clears nothing.
+    <Fact>
+    Public Sub Job28_ClearsTheFontOfTheRowClicked()
+        Katalog()
+        Db.Exec("UPDATE ListiniDetail SET Font = @p0 WHERE ListinoID = @p1", "Arial;9;Bold", "KATALOG")
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        InComposition(Sub(l)
+                          l.ComboListini.SelectedValue = "KATALOG"
+                          l.BindingContext(l.DataGridLDetail.DataSource, l.DataGridLDetail.DataMember).Position = 1
+                          Dim cell As Rectangle = l.DataGridLDetail.GetCellBounds(1, 1)
+                          Raise(l.DataGridLDetail, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, cell.X + 4, cell.Y + 4, 0))
+                          Raise(l.DataGridLDetail, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, cell.X + 4, l.DataGridLDetail.GetCellBounds(0, 1).Y - 4, 0))
+                          l.BindingContext(l.DataGridLDetail.DataSource, l.DataGridLDetail.DataMember).EndCurrentEdit()
+                          l.butSave.PerformClick()
+                      End Sub)
+        Ui.Answers.Clear()
+        Assert.Equal("1:Arial;9;Bold | 2:", String.Join(" | ", Db.Query("SELECT Ordine, Font FROM ListiniDetail WHERE ListinoID = @p0 ORDER BY Ordine", "KATALOG").Rows.Cast(Of DataRow)().Select(Function(r) r("Ordine") & ":" & r("Font").ToString())))
+        Assert.Equal(1, Messages().Split("|"c).Length)
+    End Sub
+
     ' Job 29: a group picture chosen for a row of one size is copied on saving as
     ' "<layout>_<Ordine>" into the price-list pictures; removed (confirmed), the row loses it.
     <Fact>
@@ -984,6 +1014,32 @@ Public Class PrezziTests
                       End Sub)
         Assert.Equal("1:KRIPPE:-:NAT: | 2:FIGUR:10:NAT: | 3:KRIPPE:-:NAT:", Composition("STANDARD"))
         Assert.Equal("1:FIGUR:10:NAT: | 2:KRIPPE:-:NAT:", Composition("KATALOG"))
+    End Sub
+
+    ' Job 31, with group pictures: the copied rows get pictures of their own, copied from the other
+    ' layout's, which keeps its pictures.
+    <Fact>
+    Public Sub Job31_CopiesTheCompositionWithItsGroupPictures()
+        Katalog()
+        Db.Exec("UPDATE ListiniDetail SET FotoGruppoPath = @p0 WHERE ListinoID = @p1 AND Ordine = 1", "KATALOG_1.jpg", "KATALOG")
+        Db.Exec("UPDATE ListiniDetail SET FotoGruppoPath = @p0 WHERE ListinoID = @p1 AND Ordine = 2", "KATALOG_2.jpg", "KATALOG")
+        Picture(PricelistFolder() & "\KATALOG_1.jpg", Color.Red)
+        Picture(PricelistFolder() & "\KATALOG_2.jpg", Color.Blue)
+        InComposition(Sub(l)
+                          l.ComboListini.SelectedValue = "STANDARD"
+                          l.ComboCopiaListini.SelectedValue = "KATALOG"
+                          l.butCopiaComposizione.PerformClick()
+                          l.butSave.PerformClick()
+                      End Sub)
+        Assert.Equal("1:KRIPPE:-:NAT: | 2:FIGUR:10:NAT:STANDARD_2.jpg | 3:KRIPPE:-:NAT:STANDARD_3.jpg", Composition("STANDARD"))
+        Assert.Equal("1:FIGUR:10:NAT:KATALOG_1.jpg | 2:KRIPPE:-:NAT:KATALOG_2.jpg", Composition("KATALOG"))
+        For Each p As String In {"KATALOG_1:R", "STANDARD_2:R", "KATALOG_2:B", "STANDARD_3:B"}
+            Using b As New Bitmap(New MemoryStream(IO.File.ReadAllBytes(PricelistFolder() & "\" & p.Split(":"c)(0) & ".jpg")))
+                Dim c As Color = b.GetPixel(5, 5)
+                Assert.True(If(p.EndsWith("R"), c.R > 150 AndAlso c.B < 100, c.B > 150 AndAlso c.R < 100), p)
+            End Using
+        Next
+        Assert.Equal("", Messages())
     End Sub
 
     ' Job 32: on saving, the pictures of moved rows are renamed after their new numbers, and the
