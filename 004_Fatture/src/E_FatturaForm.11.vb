@@ -296,7 +296,6 @@ Partial Public Class E_FatturaForm
 
         ElseIf ComboCommPeriodicita.Text = "trimestrale" Then
             Diff = 3
-            Dim PrevMonth As Integer = dt.Month - 1
             Select Case dt.Month
                 Case Is <= 3
                     Month = 10

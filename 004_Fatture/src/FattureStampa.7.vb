@@ -530,8 +530,6 @@ Partial Public Class FattureStampa
 
                 e.Graphics.DrawImage(img, ImgDirectRect, 0, 0, img.Width, img.Height, GraphicsUnit.Pixel, ConstColorMatrixImgAttr)
 
-                img.Dispose()
-
             Catch ex As Exception
                 Dim msg As String = "Bilddatei " & LogoPath & " nicht mehr vorhanden!"
                 If isFattDiretta Then
