@@ -1087,6 +1087,13 @@ Public Class FattureTests
         Return CType(Ui.OpenEntryForm("Fatture.FattureAutoForm"), FattureAutoForm)
     End Function
 
+    ' Today's due date chosen among the open billing orders, as the user picks it (on the UI thread).
+    Private Shared Sub PickTodayAmongOpenOrders(a As FattureAutoForm)
+        ShowTab(a.ComboScadenze)
+        a.RadioFattAutoAperte.Checked = True
+        a.ComboScadenze.SelectedIndex = a.ComboScadenze.Items.Cast(Of Object)().ToList().FindIndex(Function(o) IsDate(o) AndAlso CDate(o) = Date.Today)
+    End Sub
+
     ' 33. A billing plan with a line: a due day in the wrong format is refused, corrected it is saved
     ' with the line's amount.
     <Fact>
@@ -1171,13 +1178,8 @@ Public Class FattureTests
         AddPlan("Holzwerk Alpin", "W-1", Date.Today, {"KR100", "2", "25", "50"})
         AddPlan("Krippenhaus Bayern", "W-2", Date.Today, {"LA01", "2", "40", "90"})
         Dim a As FattureAutoForm = OpenAuto()
-        Dim pick = Sub()
-                       ShowTab(a.ComboScadenze)
-                       a.RadioFattAutoAperte.Checked = True
-                       a.ComboScadenze.SelectedIndex = a.ComboScadenze.Items.Cast(Of Object)().ToList().FindIndex(Function(o) IsDate(o) AndAlso CDate(o) = Date.Today)
-                   End Sub
         Ui.Run(Sub()
-                   pick()
+                   PickTodayAmongOpenOrders(a)
                    a.butFattureDirectTest.PerformClick()
                End Sub)
         Dim result As String = Ui.Run(Function() String.Join(vbLf, a.ListBoxResult.Items.Cast(Of Object)()))
@@ -1187,7 +1189,7 @@ Public Class FattureTests
         Db.Exec("UPDATE FattureAuto SET Selezionato = 0 WHERE ContrattoID = N'W-2'")
         Ui.Run(Sub()
                    a.butReloadData.PerformClick()
-                   pick()
+                   PickTodayAmongOpenOrders(a)
                    a.butFattureDirectExecute.PerformClick()
                End Sub)
         Assert.Equal("FAT 1 50 I20 10 0  0", Saved(CInt(Db.Query("SELECT ID FROM Fatture").Rows(0)(0))))
@@ -1201,9 +1203,7 @@ Public Class FattureTests
         AddPlan("Krippenhaus Bayern", "W-2", Date.Today, {"LA01", "2", "40", "80"})
         Dim a As FattureAutoForm = OpenAuto()
         Ui.Run(Sub()
-                   ShowTab(a.ComboScadenze)
-                   a.RadioFattAutoAperte.Checked = True
-                   a.ComboScadenze.SelectedIndex = a.ComboScadenze.Items.Cast(Of Object)().ToList().FindIndex(Function(o) IsDate(o) AndAlso CDate(o) = Date.Today)
+                   PickTodayAmongOpenOrders(a)
                    a.RadioFattAutoAll.Checked = True
                    a.butFattureDirectTest.PerformClick()
                End Sub)

@@ -96,6 +96,14 @@ Public Class IxriLinTests
         End SyncLock
     End Function
 
+    ''' <summary>In the import wizard: supplier 1, then its second and third steps.</summary>
+    Private Shared Sub SupplierOneThroughTheWizard(d As Form)
+        Dim a As AltriImport = CType(d, AltriImport)
+        a.ComboFornitore.SelectedValue = 1
+        a.butStep2.PerformClick()
+        a.butStep3.PerformClick()
+    End Sub
+
     ''' <summary>In the mapping dialog: creates the missing sizes, colours and groups, selects all and saves.</summary>
     Private Shared Sub MapAndSave(d As Form)
         Dim a As AnteprimaImport = CType(d, AnteprimaImport)
@@ -312,13 +320,7 @@ Public Class IxriLinTests
         Seed()
         Dim f As BvImportForm = Open()
         Try
-            Answer(Path.Combine(Data, "leerzelle.xlsx"),
-                   Sub(d)
-                       Dim a As AltriImport = CType(d, AltriImport)
-                       a.ComboFornitore.SelectedValue = 1
-                       a.butStep2.PerformClick()
-                       a.butStep3.PerformClick()
-                   End Sub)
+            Answer(Path.Combine(Data, "leerzelle.xlsx"), AddressOf SupplierOneThroughTheWizard)
             Tool(f, 2)
             ' The second row has no colour: its size and price stay in their columns.
             Assert.Equal({"K400|Ochs|10|Natur|14,5", "K410|Esel|20||13"},
@@ -337,13 +339,7 @@ Public Class IxriLinTests
         File.WriteAllLines(file1, File.ReadAllLines(Path.Combine(Data, "lieferant.csv"), ansi).Take(2).Concat({";;10;Natur;9,00"}), ansi)
         Dim f As BvImportForm = Open()
         Try
-            Answer(file1,
-                   Sub(d)
-                       Dim a As AltriImport = CType(d, AltriImport)
-                       a.ComboFornitore.SelectedValue = 1
-                       a.butStep2.PerformClick()
-                       a.butStep3.PerformClick()
-                   End Sub)
+            Answer(file1, AddressOf SupplierOneThroughTheWizard)
             Tool(f, 2)
             ' The second line has no code and no description: its size, colour and price stay in their columns.
             Assert.Equal({"K300|Hirte stehend|10|Natur|8,50", "||10|Natur|9,00"},

@@ -275,6 +275,16 @@ Public Class PrezziTests
         Rethrow()
     End Sub
 
+    ' The composition of layout KATALOG appended to STANDARD in the editor, and saved.
+    Private Sub CopyKatalogIntoStandard()
+        InComposition(Sub(l)
+                          l.ComboListini.SelectedValue = "STANDARD"
+                          l.ComboCopiaListini.SelectedValue = "KATALOG"
+                          l.butCopiaComposizione.PerformClick()
+                          l.butSave.PerformClick()
+                      End Sub)
+    End Sub
+
     ' The rows of a layout's composition: "Ordine:Gruppo:MisID:FotoColID:FotoGruppoPath" each.
     Private Function Composition(id As String) As String
         Return String.Join(" | ", Db.Query("SELECT * FROM ListiniDetail WHERE ListinoID = @p0 ORDER BY Ordine", id).Rows.Cast(Of DataRow)().Select(
@@ -1006,12 +1016,7 @@ Public Class PrezziTests
     <Fact>
     Public Sub Job31_CopiesTheCompositionFromAnotherLayout()
         Katalog()
-        InComposition(Sub(l)
-                          l.ComboListini.SelectedValue = "STANDARD"
-                          l.ComboCopiaListini.SelectedValue = "KATALOG"
-                          l.butCopiaComposizione.PerformClick()
-                          l.butSave.PerformClick()
-                      End Sub)
+        CopyKatalogIntoStandard()
         Assert.Equal("1:KRIPPE:-:NAT: | 2:FIGUR:10:NAT: | 3:KRIPPE:-:NAT:", Composition("STANDARD"))
         Assert.Equal("1:FIGUR:10:NAT: | 2:KRIPPE:-:NAT:", Composition("KATALOG"))
     End Sub
@@ -1025,12 +1030,7 @@ Public Class PrezziTests
         Db.Exec("UPDATE ListiniDetail SET FotoGruppoPath = @p0 WHERE ListinoID = @p1 AND Ordine = 2", "KATALOG_2.jpg", "KATALOG")
         Picture(PricelistFolder() & "\KATALOG_1.jpg", Color.Red)
         Picture(PricelistFolder() & "\KATALOG_2.jpg", Color.Blue)
-        InComposition(Sub(l)
-                          l.ComboListini.SelectedValue = "STANDARD"
-                          l.ComboCopiaListini.SelectedValue = "KATALOG"
-                          l.butCopiaComposizione.PerformClick()
-                          l.butSave.PerformClick()
-                      End Sub)
+        CopyKatalogIntoStandard()
         Assert.Equal("1:KRIPPE:-:NAT: | 2:FIGUR:10:NAT:STANDARD_2.jpg | 3:KRIPPE:-:NAT:STANDARD_3.jpg", Composition("STANDARD"))
         Assert.Equal("1:FIGUR:10:NAT:KATALOG_1.jpg | 2:KRIPPE:-:NAT:KATALOG_2.jpg", Composition("KATALOG"))
         For Each p As String In {"KATALOG_1:R", "STANDARD_2:R", "KATALOG_2:B", "STANDARD_3:B"}
