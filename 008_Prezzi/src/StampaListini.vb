@@ -341,8 +341,8 @@ Public Class StampaListini
         Dim FilterDr As DataRow = Nothing
 
         For i As Integer = 0 To DsPrezzi1.Listini.DefaultView.Count - 1
-            FilterDr = DsPrezzi1.Listini.Rows(i)
-            If FilterDr("ID") = ComboListino.SelectedValue Then
+            If DsPrezzi1.Listini.Rows(i)("ID") = ComboListino.SelectedValue Then
+                FilterDr = DsPrezzi1.Listini.Rows(i)
                 bm.Position = i
                 Exit For
             End If
@@ -407,9 +407,9 @@ Public Class StampaListini
             Dim sF As String = GetP.FormatPrezzi
             If sF IsNot Nothing Then
                 ' The price format is cut at the first space, so "0.00 EUR" yields "#,##0.00". If
-                ' sF has no space, IndexOf returns -1 and Substring throws.
+                ' sF has no space, the whole format is used.
                 FormatPrezzi = "#,##" & sF
-                FormatPrezzi = FormatPrezzi.Substring(0, FormatPrezzi.IndexOf(" "))
+                If FormatPrezzi.IndexOf(" ") > -1 Then FormatPrezzi = FormatPrezzi.Substring(0, FormatPrezzi.IndexOf(" "))
             End If
 
             ' For a list that is not calculated on its own, rows come from the table named first
@@ -494,7 +494,7 @@ Public Class StampaListini
             End If
 
             If CType(e, MouseEventArgs).Button = Windows.Forms.MouseButtons.Right Then
-                If c.Value IsNot DBNull.Value Then
+                If c.ColumnIndex = DataGridVListiniDetail.Columns("FontDGVTextBoxColumn").Index AndAlso c.Value IsNot DBNull.Value Then
                     If MessageBox.Show("Font löschen?" & vbCrLf & "wenn hier kein Font angegeben wird, so gilt die Fonteinstellung im Preislistenlayout", "Einstellung löschen", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
                         c.Value = DBNull.Value
                     End If
@@ -606,7 +606,9 @@ Public Class StampaListini
         End If
 
         Dim HHeader As Single
+        Dim IsPageUsed As Boolean = False
         If CurrListiniDetail < ListiniDetailBindingSource.Count Then
+            IsPageUsed = True
             SizeOnly = False
             HHeader = PrtHeader(e, New RectangleF(PrtLMg, PrtTMg, PrtWidth, PrtHeight), SizeOnly)
 
@@ -624,8 +626,9 @@ Public Class StampaListini
             Dim PrtRect As RectangleF
             Dim HDetail As Single
             Dim HGruppoHeader As Single
-            ' This is the height left under the page header and above the footer. A table taller
-            ' than this could never fit on any page and is rejected in BuildTablePrezzi.
+            ' This is the height left under the page header and above the footer. It is reduced by
+            ' the group header and the empty line of each group; a table taller than that could
+            ' never fit on any page and is rejected in BuildTablePrezzi.
             Dim MaxTabH As Integer = CInt(PrtHeight - HFooter - PosY)
 
 
@@ -639,6 +642,7 @@ Public Class StampaListini
 
                         HGruppoHeader = PrtGruppoHeader(e, New RectangleF(PosX, PosY, PrtWidth, PrtHeight), drLD, False)
                         PosY += HGruppoHeader
+                        MaxTabH = CInt(Math.Floor(PrtHeight - HFooter - PosY - New Config.Printing().GetFontFromText(drPG("Font")).GetHeight(e.Graphics)))
 
                         ' Each model is measured first and drawn only if it fits above the footer.
                         ' If it does not fit, IdxModID is not advanced, so the same model is
@@ -692,6 +696,10 @@ Public Class StampaListini
         ' After the last group, the closing pages follow, continuing from CurrHeaderPage 2. When
         ' specific rows are selected, only those groups print and no cover pages are printed.
         If Not IsSelectedDetail AndAlso CurrListiniDetail = ListiniDetailBindingSource.Count Then
+            If IsPageUsed AndAlso HasClosingPages() Then
+                e.HasMorePages = True
+                Exit Sub
+            End If
             IsCopertinaTesta = False
             PrintHeaderPages(e, PrtRectFullPage, IsCopertinaTesta)
         End If
@@ -851,7 +859,7 @@ Public Class StampaListini
                 End If
                 ' The placeholder image stays in use when there is no ArtImage row, no stored
                 ' value for the chosen resolution, or a file that cannot be read.
-                imgMax = Image.FromFile(NoBild)
+                SwapImage(imgMax, Image.FromFile(NoBild))
                 Dim zoom As Single = drPG("FotoZoom")
                 Dim sRes As String = drPG("FotoResolution")
                 Dim fFoto As Boolean = False
@@ -874,7 +882,7 @@ Public Class StampaListini
                                     If dr.Item("FotoMid") IsNot DBNull.Value Then
                                         sFile = PicturePath & "\" & "MidRes" & DittaKeyNbr & "\" & dr.Item("FotoMid")
                                         Try
-                                            imgMax = Image.FromFile(sFile)
+                                            SwapImage(imgMax, Image.FromFile(sFile))
                                             fFoto = True
                                         Catch ex As Exception
                                             AddPrtErr(MsgPicFileNotFound(BelvevikMsg.NoMyResImage, sFile))
@@ -886,7 +894,7 @@ Public Class StampaListini
                                         Dim ms As New MemoryStream(bArr.Length)
                                         ms.Write(bArr, 0, bArr.Length)
                                         Dim bm As New Bitmap(ms)
-                                        imgMax = New Config.Printing().ZoomPicture(bm, 1)
+                                        SwapImage(imgMax, New Config.Printing().ZoomPicture(bm, 1))
                                         ms.Close()
                                         bm.Dispose()
                                         fFoto = True
@@ -899,9 +907,9 @@ Public Class StampaListini
                                     If dr.Item("FotoHig") IsNot DBNull.Value Then
                                         sFile = PicturePath & "\" & "HigRes" & DittaKeyNbr & "\" & dr.Item("FotoHig")
                                         Try
-                                            imgMax = Image.FromFile(sFile)
+                                            SwapImage(imgMax, Image.FromFile(sFile))
                                             If imgMax.Width * zoom > WidthMax Or imgMax.Height * zoom > WidthMax Then
-                                                imgMax = New Config.Printing().ResizePicture(imgMax, WidthMax, False, False)
+                                                SwapImage(imgMax, New Config.Printing().ResizePicture(imgMax, WidthMax, False, False))
 
                                             End If
                                             fFoto = True
@@ -913,7 +921,7 @@ Public Class StampaListini
                                     If dr.Item("FotoMid") IsNot DBNull.Value Then
                                         sFile = PicturePath & "\" & "MidRes" & DittaKeyNbr & "\" & dr.Item("FotoMid")
                                         Try
-                                            imgMax = Image.FromFile(sFile)
+                                            SwapImage(imgMax, Image.FromFile(sFile))
                                             fFoto = True
                                         Catch ex As Exception
                                             AddPrtErr(MsgPicFileNotFound(BelvevikMsg.NoMyResImage, sFile))
@@ -927,9 +935,9 @@ Public Class StampaListini
                                 If dr.Item("FotoHig") IsNot DBNull.Value Then
                                     sFile = PicturePath & "\" & "HigRes" & DittaKeyNbr & "\" & dr.Item("FotoHig")
                                     Try
-                                        imgMax = Image.FromFile(sFile)
+                                        SwapImage(imgMax, Image.FromFile(sFile))
                                         If imgMax.Width * zoom > WidthMax Or imgMax.Height * zoom > WidthMax Then
-                                            imgMax = New Config.Printing().ResizePicture(imgMax, WidthMax, False, False)
+                                            SwapImage(imgMax, New Config.Printing().ResizePicture(imgMax, WidthMax, False, False))
 
                                         End If
                                         fFoto = True
@@ -946,7 +954,7 @@ Public Class StampaListini
 
                 ' Zoom is applied only to a real photo, never to the placeholder.
                 If zoom <> 1 And fFoto Then
-                    imgMax = New Config.Printing().ZoomPicture(imgMax, zoom)
+                    SwapImage(imgMax, New Config.Printing().ZoomPicture(imgMax, zoom))
                 End If
 
                 If imgMax IsNot Nothing Then
@@ -1268,6 +1276,8 @@ Public Class StampaListini
 
             End If
             If IsExport Then
+                g.Dispose()
+                img.Dispose()
                 Dim itX As Integer = CInt(TabRect.Width) + 1
                 Dim itY As Integer = CInt(CInt(subTabH) + (RowH * ColCount) + 1)
                 img = New Bitmap(itX, itY)
@@ -1386,6 +1396,7 @@ Public Class StampaListini
             Dim L As Long = 94
             SavePicture(img, DestPicFolder & "\" & sFoto & ".jpg", L)
 
+            g.Dispose()
             img.Dispose()
         End If
 
@@ -1486,6 +1497,12 @@ Public Class StampaListini
         Return fRet
 
     End Function
+    Private Sub SwapImage(ByRef img As Bitmap, ByVal newImg As Image)
+        Dim oldImg As Image = img
+        img = newImg
+        If oldImg IsNot Nothing AndAlso oldImg IsNot newImg Then oldImg.Dispose()
+    End Sub
+
     Private Function GetEncoderInfo() As Imaging.ImageCodecInfo
         Dim encoders() As Imaging.ImageCodecInfo
         Dim j As Integer
@@ -1498,6 +1515,14 @@ Public Class StampaListini
         Next
         Return Nothing
 
+    End Function
+
+    Private Function HasClosingPages() As Boolean
+        Dim sBase As String = PicturePath & "\" & "Pricelist" & DittaKeyNbr & "\" & CType(ListiniBindingSource.Current, DataRowView)("ID")
+        For p As Integer = 2 To 3
+            If File.Exists(sBase & FotoLocal(LinguaIdx, p + 1) & ".jpg") OrElse File.Exists(sBase & FotoLocal(0, p + 1) & ".jpg") Then Return True
+        Next
+        Return False
     End Function
 
     Private Sub PrintHeaderPages(ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByVal RectFullPage As RectangleF, ByVal IsCopertinaTesta As Boolean)
@@ -1847,7 +1872,7 @@ Public Class StampaListini
                 End If
             End If
             ' The images are written as a side effect of rendering the preview. IsExport stays set
-            ' until the preview button clears it.
+            ' until the preview or print button clears it.
             IsExport = True
             Dim printPreviewDialog1 As New PrintPreviewDialog
             printPreviewDialog1.Document = PrintPriceList
@@ -1878,6 +1903,7 @@ Public Class StampaListini
         If PrintDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             fpage = PrintDialog1.PrinterSettings.FromPage
             tpage = PrintDialog1.PrinterSettings.ToPage
+            IsExport = False
             Call New Config.Printing().PrintIncludeUnprintableBorders(PrintPriceList, VarCulture)
         End If
 
