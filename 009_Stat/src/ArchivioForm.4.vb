@@ -72,6 +72,7 @@ Partial Public Class ArchivioForm
 
 
             TabCompo.Dispose()
+            ArrRaggrupArt.Remove(ModID)
 
 
             Return errTesto
@@ -198,7 +199,8 @@ Partial Public Class ArchivioForm
                             ' In the customer view a nested group is expanded only when it does
                             ' not manage its own prices. Otherwise it is loaded as one article.
                             If New CodControl(retMod).CodRaggrArticoli And New CodControl(retMod).GestPrezzi = False Then
-                                ModelliRaggrArticoli(TipoLoad, rowCompo("CompoID"), ArtID, ColoreID)
+                                Dim errSub As String = ModelliRaggrArticoli(TipoLoad, rowCompo("CompoID"), ArtID, ColoreID)
+                                If errTesto = "" Then errTesto = errSub
                             Else
                                 ' Components carry quantity only, with price and amount 0.
                                 ' Quantity is QCompo times the document quantity, e.g. 2 per group
@@ -211,7 +213,8 @@ Partial Public Class ArchivioForm
                             ' In the item view every nested group is expanded, whatever its price
                             ' handling.
                             If New CodControl(retMod).CodRaggrArticoli Then
-                                ModelliRaggrArticoli(TipoLoad, rowCompo("CompoID"), ArtID, ColoreID)
+                                Dim errSub As String = ModelliRaggrArticoli(TipoLoad, rowCompo("CompoID"), ArtID, ColoreID)
+                                If errTesto = "" Then errTesto = errSub
                             Else
                                 LoadSelArcArticoli(rowCompo("CompoID"), ArtID, ColoreID, CSng(rowCompo("QCompo")) * ArcElab.Quantita, 0, 0, DescMod, DescMis, DescCol)
                                 CompoLoadedCount += 1
@@ -225,6 +228,7 @@ Partial Public Class ArchivioForm
             Next
 
             TabCompo.Dispose()
+            ArrRaggrupArt.Remove(ModID)
             Return errTesto
 
         End If
@@ -489,7 +493,7 @@ Partial Public Class ArchivioForm
                 ' date plus one day keeps documents dated on the last day, and the US short date
                 ' matches the #...# literal of DataView expressions.
                 condDate = condDate & "(DataDoc >= #" & DateTimeDaGen.Value.ToString("d", ciEnUs) & "# AND " &
-                     "DataDoc <= #" & DateTimeAGen.Value.AddDays(1).ToString("d", ciEnUs) & "#)"
+                     "DataDoc < #" & DateTimeAGen.Value.AddDays(1).ToString("d", ciEnUs) & "#)"
             End If
         End If
 
@@ -580,9 +584,9 @@ Partial Public Class ArchivioForm
             ' The model ID matches at the start or at the end of the code, depending on the radio
             ' button.
             If RadioModIDBeginGen.Checked = True Then
-                condModLike = "LIKE '" & txbModIDGen.Text & "%'"
+                condModLike = "LIKE '" & txbModIDGen.Text.Replace("'", "''") & "%'"
             Else
-                condModLike = "LIKE '%" & txbModIDGen.Text & "'"
+                condModLike = "LIKE '%" & txbModIDGen.Text.Replace("'", "''") & "'"
             End If
             If condDate <> "" Then
                 condDate = condDate & " AND "
@@ -604,7 +608,7 @@ Partial Public Class ArchivioForm
             If condDate <> "" Then
                 condDate = condDate & " AND "
             End If
-            condDate = condDate + "DescUnica LIKE '%" & txbDescUnicaGen.Text & "%'"
+            condDate = condDate + "DescUnica LIKE '%" & txbDescUnicaGen.Text.Replace("'", "''") & "%'"
         End If
 
 
@@ -657,9 +661,9 @@ Partial Public Class ArchivioForm
         If txbModIDCli.Text <> "" Then
             Dim condModLike As String = ""
             If RadioModIDBeginCli.Checked = True Then
-                condModLike = "LIKE '" & txbModIDCli.Text & "%'"
+                condModLike = "LIKE '" & txbModIDCli.Text.Replace("'", "''") & "%'"
             Else
-                condModLike = "LIKE '%" & txbModIDCli.Text & "'"
+                condModLike = "LIKE '%" & txbModIDCli.Text.Replace("'", "''") & "'"
             End If
             If condDate <> "" Then
                 condDate = condDate & " AND "
@@ -680,7 +684,7 @@ Partial Public Class ArchivioForm
             If condDate <> "" Then
                 condDate = condDate & " AND "
             End If
-            condDate = condDate + "DescUnica LIKE '%" & txbDescUnicaCli.Text & "%'"
+            condDate = condDate + "DescUnica LIKE '%" & txbDescUnicaCli.Text.Replace("'", "''") & "%'"
         End If
 
         SelArcClientiBindingSource.Filter = condDate
@@ -722,9 +726,9 @@ Partial Public Class ArchivioForm
         If txbModIDArt.Text <> "" Then
             Dim condModLike As String = ""
             If RadioModIDBeginArt.Checked = True Then
-                condModLike = "LIKE '" & txbModIDArt.Text & "%'"
+                condModLike = "LIKE '" & txbModIDArt.Text.Replace("'", "''") & "%'"
             Else
-                condModLike = "LIKE '%" & txbModIDArt.Text & "'"
+                condModLike = "LIKE '%" & txbModIDArt.Text.Replace("'", "''") & "'"
             End If
             If condDate <> "" Then
                 condDate = condDate & " AND "
