@@ -69,9 +69,8 @@ Partial Public Class ArchivioForm
             ' Integer.Parse throws if the combo holds text that is not a whole number.
             SelAnnoClienti = Integer.Parse(ComboAnnoClienti.Text)
             ' The period covers NumericNumAnniCli whole years ending with the chosen year. With
-            ' 2023 and 2 years it runs from 1 Jan 2022 00:00:01 to 31 Dec 2023 23:59:59. A
-            ' document stamped exactly at midnight on the first day falls before the start.
-            DateTimeDaClienti.Value = New Date((SelAnnoClienti - NumericNumAnniCli.Value) + 1, 1, 1, 0, 0, 1)
+            ' 2023 and 2 years it runs from 1 Jan 2022 00:00:00 to 31 Dec 2023 23:59:59.
+            DateTimeDaClienti.Value = New Date((SelAnnoClienti - NumericNumAnniCli.Value) + 1, 1, 1, 0, 0, 0)
             DateTimeAClienti.Value = New Date(SelAnnoClienti, 12, 31, 23, 59, 59)
         End If
     End Sub
@@ -134,7 +133,7 @@ Partial Public Class ArchivioForm
     Private Sub SetPeriodoArticoliInizioFine()
         If ComboAnnoArticoli.Text <> "" Then
             SelAnnoArticoli = Integer.Parse(ComboAnnoArticoli.Text)
-            DateTimeDaArticoli.Value = New Date((SelAnnoArticoli - NumericNumAnniArt.Value) + 1, 1, 1, 0, 0, 1)
+            DateTimeDaArticoli.Value = New Date((SelAnnoArticoli - NumericNumAnniArt.Value) + 1, 1, 1, 0, 0, 0)
             DateTimeAArticoli.Value = New Date(SelAnnoArticoli, 12, 31, 23, 59, 59)
         End If
     End Sub
@@ -454,6 +453,7 @@ Partial Public Class ArchivioForm
         ' Moves the title down a fifth of the band so it sits below the frame line.
         LTestataData.Y = LTestataData.Y + LineH / 5
         e.Graphics.DrawString(DescTestata + "  " + AnnoStr + ", " + DataStr, FontTitle, Brushes.Black, LTestataData, FormatCenter)
+        FontTitle.Dispose()
 
         Dim h3 As Single = PrtRectF.Height
         Dim OffLine = (PrtRectF.Height / 2)
