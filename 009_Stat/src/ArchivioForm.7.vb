@@ -33,8 +33,11 @@ Partial Public Class ArchivioForm
         SqlSelectCommand5.CommandText &= " WHERE ((Sconto IS NULL) AND Prezzo <> 0 AND ABS((Prezzo * Quantita) - Importo) >= 0.01)" &
             "OR ((Sconto IS NOT NULL) AND Prezzo <> 0 AND ABS((Prezzo * Quantita * (1 - Sconto)) - Importo) >= 0.01)" & _
             "  OR (Quantita = 0 AND Importo <>0)"
-        daArchivio.Fill(DsStat1.Archivio)
-        SqlSelectCommand5.CommandText = str
+        Try
+            daArchivio.Fill(DsStat1.Archivio)
+        Finally
+            SqlSelectCommand5.CommandText = str
+        End Try
 
         labRowsCount.Text = DsStat1.Archivio.Rows.Count.ToString
     End Sub
@@ -64,9 +67,9 @@ Partial Public Class ArchivioForm
                         ' Sconto is a fraction. For example, 3 × (1 − 0.2) × 10.00 = 24.00. A zero
                         ' discount takes the plain branch. Rounding to cents matches the 0.01
                         ' tolerance of the query.
-                        .Item("Importo") = CDec(Math.Round(.Item("Quantita") * (1 - CSng(.Item("Sconto"))) * .Item("Prezzo"), 2))
+                        .Item("Importo") = CDec(Math.Round(CDec(.Item("Quantita")) * (1 - CDec(.Item("Sconto"))) * CDec(.Item("Prezzo")), 2))
                     Else
-                        .Item("Importo") = CDec(Math.Round(.Item("Quantita") * .Item("Prezzo"), 2))
+                        .Item("Importo") = CDec(Math.Round(CDec(.Item("Quantita")) * CDec(.Item("Prezzo")), 2))
                     End If
                 End If
                 SommaImportiPost += CDec(.Item("Importo"))
