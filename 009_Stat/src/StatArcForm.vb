@@ -142,6 +142,13 @@ Public Class StatArcForm
 
     End Sub
 
+    Private Sub QuitExcel(ByVal ExcelApp As Microsoft.Office.Interop.Excel.Application, ByVal ExcelWorkbook As Microsoft.Office.Interop.Excel.Workbook)
+        ExcelWorkbook.Saved = True
+        ExcelApp.Quit()
+        If IsComObject(ExcelWorkbook) Then ReleaseComObject(ExcelWorkbook)
+        If IsComObject(ExcelApp) Then ReleaseComObject(ExcelApp)
+    End Sub
+
     Private Function WriteExcelFile(ByVal DestFile As String) As Boolean
 
         Dim MsgInfo() As String = {"", "Erstelle Excel Datei"}
@@ -195,11 +202,12 @@ Public Class StatArcForm
 
                 If ExcelWorksheet Is Nothing Then
                     MsgBox("Excel: cannot create a new Worksheet!")
+                    QuitExcel(ExcelApp, ExcelWorkbook)
                     Exit Function
                 End If
 
                 ' Grassetto
-                ExcelWorksheet.Range("A1", "S1").Font.Bold = True
+                ExcelWorksheet.Range("A1", "Z1").Font.Bold = True
 
                 ' colonne menù
                 RowNbr = 1
@@ -251,6 +259,7 @@ Public Class StatArcForm
             ' The default button is No, so pressing Enter cancels the export.
             Select Case MessageBox.Show(MsgInfo(0), MsgInfo(1), MessageBoxButtons.YesNo, MessageBoxIcon.Error, MessageBoxDefaultButton.Button2)
                 Case System.Windows.Forms.DialogResult.No
+                    QuitExcel(ExcelApp, ExcelWorkbook)
                     Exit Function
             End Select
         End If
@@ -270,6 +279,7 @@ Public Class StatArcForm
             MsgInfo(0) = "Die Exceldatei '" & DestFile & "' konnte nicht gespeichert werden!" & vbCrLf & _
                          ex.Message
             MessageBox.Show(MsgInfo(0), "Export in Exceldatei", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            QuitExcel(ExcelApp, ExcelWorkbook)
         End Try
 
         Return RetOk
@@ -297,13 +307,14 @@ Public Class StatArcForm
         ' The picker values are passed as they are, including their time of day.
         SqlSelectCommand1.Parameters(0).Value = DateTimeDa.Value
         SqlSelectCommand1.Parameters(1).Value = DateTimeA.Value
+        Me.DsStat1.SelArchivio.Clear()
         daSelArchivio.Fill(Me.DsStat1.SelArchivio)
 
         ProgressBarExport.Maximum = DsStat1.SelArchivio.Rows.Count
         ' Assumes about 11 rows per second. Example: 1500 rows give CInt(136.36) = 136 seconds,
-        ' SecMin = CInt(2.27) = 2, and 16 seconds remain.
+        ' SecMin = 136 \ 60 = 2, and 16 seconds remain.
         Dim TotSec As Integer = CInt(DsStat1.SelArchivio.Rows.Count / 11)
-        Dim SecMin As Integer = CInt(TotSec / 60)
+        Dim SecMin As Integer = TotSec \ 60
         TotSec -= (SecMin * 60)
         labInfoExport.Text = DsStat1.SelArchivio.Rows.Count.ToString & " Einträge: zirka " & SecMin.ToString & " Minuten, " & TotSec.ToString & " Skunden"
         Me.Refresh()
