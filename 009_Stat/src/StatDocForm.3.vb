@@ -204,10 +204,10 @@ Partial Public Class StatDocForm
                             If ColorsOk Then
                                 ' ho controllato le exclude e i colori/tessuti, adesso calcolo la provvigione
                                 dRow = DsStat1.TabAgenti.FindByID(ResString)
-                                ' A stored non-zero commission is kept; only a zero value is
+                                ' A stored non-zero commission is kept; only a zero or null value is
                                 ' replaced by the agent rate. An agent not found in TabAgenti
                                 ' leaves the row unchanged.
-                                If dRow IsNot Nothing AndAlso CDec(row("Provvigione")) = 0 Then
+                                If dRow IsNot Nothing AndAlso (row("Provvigione") Is DBNull.Value OrElse CDec(row("Provvigione")) = 0) Then
                                     ' Math.Round without a mode rounds half to even. Example:
                                     ' Importo 250.00 at rate 8 gives 250.00 * 8 / 100 = 20.00, and
                                     ' 0.125 would become 0.12.
