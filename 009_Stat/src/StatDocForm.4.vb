@@ -181,17 +181,20 @@ Partial Public Class StatDocForm
             Dim Tots(3) As Decimal
             For Each drv As DataRowView In DataViewDetail
                 Try
-                    Tots(0) += CDec(drv("Quantita"))
-                    Tots(1) += CDec(drv("Importo"))
+                    Dim ProvvQEvaso As Decimal
+                    If TipoDocumento = "Ordini" Then
+                        ProvvQEvaso = CDec(drv("QEvaso"))
+                    Else
+                        ProvvQEvaso = CDec(drv("Provvigione"))
+                    End If
                     ' Sconto is a fraction, and the discounted amount is rounded to 2 decimals per
                     ' line before summing: Importo 100 with Sconto 0.15 adds 85.00. The total can
                     ' therefore differ slightly from rounding the summed amount.
-                    Tots(2) += Math.Round((CDec(drv("Importo")) * (1 - CDec(drv("Sconto")))), 2)
-                    If TipoDocumento = "Ordini" Then
-                        Tots(3) += CDec(drv("QEvaso"))
-                    Else
-                        Tots(3) += CDec(drv("Provvigione"))
-                    End If
+                    Dim ImportoSco As Decimal = Math.Round((CDec(drv("Importo")) * (1 - CDec(drv("Sconto")))), 2)
+                    Tots(0) += CDec(drv("Quantita"))
+                    Tots(1) += CDec(drv("Importo"))
+                    Tots(2) += ImportoSco
+                    Tots(3) += ProvvQEvaso
                 Catch ex As Exception
                 End Try
             Next
@@ -490,6 +493,7 @@ Partial Public Class StatDocForm
 
         'qui disegna il rettangolo che rappresenta l'area x la stampa delle linee di pdf
         e.Graphics.DrawRectangle(PenBolder, BodyFooterArea)
+        PenBolder.Dispose()
 
         ' prepara il rettangolo del dettaglio per l'eventuale cliente (estrapola 1 LineH sotto l'intestazione vera)
         Dim DetailRectF As New RectangleF(BodyMainArea.X + GrLineWidth - 2,
@@ -531,12 +535,12 @@ Partial Public Class StatDocForm
            CheckPerCliente.Checked Then
             If CompCliente <> 0 Then
 
-                Dim lineHeight = PrtCliente(e, DetailRectF, LineCounter, 0, True)
+                Dim lineHeight = PrtCliente(e, DetailRectF, Math.Max(LineCounter, 1), 0, True)
 
                 If DetailRectF.Y + lineHeight > BodyMainArea.Y + BodyMainArea.Height Then
                     e.HasMorePages = True
                 Else
-                    lineHeight = PrtCliente(e, DetailRectF, LineCounter, 0, False)
+                    lineHeight = PrtCliente(e, DetailRectF, Math.Max(LineCounter, 1), 0, False)
 
                 End If
 
@@ -630,6 +634,8 @@ Partial Public Class StatDocForm
         PrtRectF.Height = LineH
         e.Graphics.DrawString(filter1s, FontStd, Brushes.Black, PrtRectF, FormatCenter)
 
+        PenHeaderRect.Dispose()
+        FontHeader.Dispose()
         Return HeightHeader
 
     End Function
@@ -653,6 +659,7 @@ Partial Public Class StatDocForm
         End If
 
         If SizeOnly Then
+            FontCliente.Dispose()
             Return HeightRow * LineNumber
         End If
 
@@ -701,6 +708,7 @@ Partial Public Class StatDocForm
             End If
         End If
 
+        FontCliente.Dispose()
         Return HeightRow * LineNumber
 
     End Function
