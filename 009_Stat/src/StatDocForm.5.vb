@@ -14,6 +14,9 @@ Partial Public Class StatDocForm
         Dim decTotali(3) As Decimal
 
         For Each drv As DataRowView In DataViewTemp
+            ' A row without commission or purchase amount was reported as ignored when loading,
+            ' and the totals on screen leave it out too.
+            If (TipoDocumento = "Fatture" AndAlso drv("Provvigione") Is DBNull.Value) OrElse (Category = "sportswear" AndAlso drv("ImportoAcq") Is DBNull.Value) Then Continue For
             decTotali(0) += CType(drv("Quantita"), Decimal)
             decTotali(1) += CType(drv("Importo"), Decimal)
             If TipoDocumento = "Fatture" Then
@@ -125,7 +128,7 @@ Partial Public Class StatDocForm
             End If
         End If
         Dim TestataH As Single = 0
-        If SizeOnly Then
+        If SizeOnly And Not Me.RadioSoloRighe.Checked Then
             'stampo iniz. ord se cambia
             If (Not GetID = CompOrdine) Then
                 'prtotestata
