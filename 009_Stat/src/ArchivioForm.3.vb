@@ -12,8 +12,8 @@ Partial Public Class ArchivioForm
         ' Three steps: date setup, fill and array initialisation.
         ProgressBarGen.Maximum = 3
         SelAnnoGen = Int32.Parse(ComboAnnoGen.Text)
-        ' The year is bounded from 1 Jan 00:00:01 to 31 Dec 23:59:59 inclusive.
-        DataInizioGen = New Date(SelAnnoGen, 1, 1, 0, 0, 1)
+        ' The year is bounded from 1 Jan 00:00:00 to 31 Dec 23:59:59 inclusive.
+        DataInizioGen = New Date(SelAnnoGen, 1, 1, 0, 0, 0)
         DataFineGen = New Date(SelAnnoGen, 12, 31, 23, 59, 59)
         ProgressBarGen.PerformStep()
 
