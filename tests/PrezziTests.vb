@@ -71,8 +71,8 @@ Public Class PrezziTests
         Next
     End Sub
 
-    Private Shared Function Jpeg(c As Color) As Byte()
-        Using bmp As New Bitmap(40, 30), ms As New MemoryStream()
+    Private Shared Function Jpeg(c As Color, Optional height As Integer = 30) As Byte()
+        Using bmp As New Bitmap(40, height), ms As New MemoryStream()
             Graphics.FromImage(bmp).Clear(c)
             bmp.Save(ms, Imaging.ImageFormat.Jpeg)
             Return ms.ToArray()
@@ -1104,6 +1104,63 @@ Public Class PrezziTests
         Assert.Equal("", Messages())
     End Sub
 
+    ' Job 33, closing pictures: the two closing pages of the layout follow the page of the last
+    ' group, each on a page of its own.
+    <Fact>
+    Public Sub Job33_PrintsTheClosingPicturesOnPagesOfTheirOwn()
+        Katalog()
+        Picture(PricelistFolder() & "\KATALOGPaginaPath.jpg", Color.Green)
+        Picture(PricelistFolder() & "\KATALOGPagina1Path.jpg", Color.Red)
+        Dim st As StampaListini = OpenStampa()
+        Ui.Run(Sub() st.ComboListino.SelectedValue = "KATALOG")
+        Assert.Equal(4, PreviewPages(Sub() st.butPreviewPriceList.PerformClick()))
+        Assert.Equal("", Messages())
+    End Sub
+
+    ' Job 33, a model too tall for a page under its group's header (its photo is 2940 units high: the
+    ' page leaves 3012 under the page header, 2868 under the group header and the blank line): it is
+    ' left out with a warning, and the list ends (the pages are counted and cut off at 20).
+    <Fact>
+    Public Sub Job33_LeavesOutAModelTooTallForAPage()
+        Katalog()
+        Model("F400", "FIGUR", "Engel", 2, {"10", "NAT", 9D})
+        Db.Exec("INSERT INTO ArtImage (ModID, ColID, FotoLow) VALUES (@p0, @p1, @p2)", "F400", "NAT", Jpeg(Color.Gold, 2940))
+        Dim st As StampaListini = OpenStampa()
+        Dim pages As Integer = 0
+        Ui.Run(Sub()
+                   st.ComboListino.SelectedValue = "KATALOG"
+                   Dim doc As Printing.PrintDocument = CType(GetType(StampaListini).GetProperty("PrintPriceList", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(st), Printing.PrintDocument)
+                   AddHandler doc.PrintPage, Sub(s, e)
+                                                 pages += 1
+                                                 If pages >= 20 Then e.HasMorePages = False
+                                             End Sub
+               End Sub)
+        Assert.Equal(2, PreviewPages(Sub() st.butPreviewPriceList.PerformClick()))
+        Assert.Contains("Artikel F400: Bild zu groß: ausgelassen!", Messages())
+    End Sub
+
+    ' Job 33, fonts: a right click on a filled cell of the composition asks to clear it only in the
+    ' font column; the group and the zoom of the row clicked stay.
+    <Fact>
+    Public Sub Job33_ClearsOnlyTheFontOfTheCompositionRowClicked()
+        Katalog()
+        Dim st As StampaListini = OpenStampa()
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        Ui.Run(Sub()
+                   st.ComboListino.SelectedValue = "KATALOG"
+                   Dim g As DataGridView = st.DataGridVListiniDetail
+                   For Each col As String In {"GruppoDGVComboBoxColumn", "FotoZoomDataGridViewTextBoxColumn"}
+                       g.CurrentCell = g(col, 1)
+                       Dim r As Rectangle = g.GetCellDisplayRectangle(g.CurrentCell.ColumnIndex, 1, False)
+                       Raise(g, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, r.X + 4, r.Y + 4, 0))
+                   Next
+               End Sub)
+        Ui.Answers.Clear()
+        Assert.Equal("KRIPPE 100", Ui.Run(Function() st.DsPrezzi1.ListiniDetail.Rows(1)("Gruppo") & " " & st.DsPrezzi1.ListiniDetail.Rows(1)("FotoZoom")))
+        Assert.Equal("", Messages())
+    End Sub
+
     ' Job 34: the personalised price list exported as JPEG files into "<layout>_Bilder" of the folder
     ' chosen: the model photos and the price tables.
     <Fact>
@@ -1123,6 +1180,13 @@ Public Class PrezziTests
         Assert.Equal({"F300_NAT.jpg", "F300_PriceTab0.jpg", "K100_COL.jpg", "K100_PriceTab0.jpg", "K200_COL.jpg", "K200_PriceTab0.jpg"},
                      Directory.GetFiles(Path.Combine(folder, "KATALOG_Bilder")).Select(Function(x) Path.GetFileName(x)).OrderBy(Function(x) x).ToArray())
         Assert.Equal("", Messages())
+        ' A print after the export puts the price tables on the pages again, not into files.
+        ConfirmDialogs()
+        Dim since As Date = Date.Now
+        Ui.Run(Sub() st.butPrtPriceList.PerformClick())
+        Dim text As String = PdfText(since, "Ende Katalog")
+        Assert.Matches("10 cm +7[.,]00", text)
+        Assert.Matches("20 cm +22[.,]00", text)
     End Sub
 
     ' Job 35: the layout, price list, price period, languages and column width of the personalised
@@ -1186,6 +1250,21 @@ Public Class PrezziTests
         Ui.Run(Sub() F.butListini.PerformClick())
         Rethrow()
         Assert.Equal("KATALOG", shown.Last())
+    End Sub
+
+    ' Job 36, deleting: the layout shown, deleted in the editor opened from the print window, leaves
+    ' no layout chosen and the output buttons off.
+    <Fact>
+    Public Sub Job36_DeletesTheLayoutShownFromThePrintWindow()
+        Katalog()
+        Dim st As StampaListini = OpenStampa()
+        Ui.Run(Sub() st.ComboListino.SelectedValue = "KATALOG")
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        InDialog(Sub(l As Listini) l.butDelete.PerformClick())
+        Ui.Run(Sub() st.butListini.PerformClick())
+        Rethrow()
+        Assert.Null(Layout("KATALOG"))
+        Assert.Equal("-1 False False False", Ui.Run(Function() String.Join(" ", st.ComboListino.SelectedIndex, st.butPrtPriceList.Enabled, st.butPreviewPriceList.Enabled, st.butExport.Enabled)))
     End Sub
 
 #End Region
