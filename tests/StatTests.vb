@@ -284,6 +284,7 @@ Public Class StatTests
         Db.Exec("INSERT INTO Prezzi (TabID, ModID, MisID, ColID, Prezzo) VALUES (N'EK', N'F200', N'12', N'NAT', 12)")
         Dim restore As Action = Setting("Category", "sportswear")
         Dim restore2 As Action = Setting("ImpDefListino", "EK")
+        ConfirmDialogs()
         Dim f As Form = OpenLoaded(True)
         Try
             Dim lines As DataTable = Ui.Run(Function() Member(Of Stat.dsStat)(f, "DsStat1").SelOrdFornitori)
@@ -297,6 +298,20 @@ Public Class StatTests
             Assert.Equal(DBNull.Value, lines.Rows(3)("PrezzoAcq"))
             Assert.Contains("F200 Hirte Natur - Kunde Nr. 2", Messages())
             Assert.Contains("Zeilen wurden ignoriert", Messages())
+
+            ' The lines of an agent's order that have no commission at all get his rate as well.
+            Dim ord As Integer = NewOrder(1, New Date(Year, 6, 3), "MR")
+            OrderLine(ord, "K100", "40", "KRIPPE", 3, 50D, 0D, 0)
+            OrderLine(ord, "F200", "12", "FIGUR", 2, 20D, 0D, 0)
+            Db.Exec("UPDATE OrdiniDetail SET Provvigione = NULL WHERE OrdineID = @p0", ord)
+            Click(f, "butEndQuery")
+            Click(f, "butSelPeriodoOk")
+            Assert.Equal({12D, 3.2D}, lines.Rows.Cast(Of DataRow)().Skip(5).Select(Function(r) CDec(r("Provvigione"))).ToArray())
+            ' The report prints; like the totals on screen, its totals leave out the ignored line
+            ' without purchase amount.
+            Dim since As Date = Date.Now
+            ToolBarClick(f, 2)
+            Assert.Matches("Summe\s+12\s+420\.00\s+252\.00", PrintedPdf(since, "EK-Betrag"))
         Finally
             restore()
             restore2()
@@ -353,6 +368,18 @@ Public Class StatTests
             Dim pdf As String = PrintedPdf(since, "Auswertung Fakturierungen")
             Assert.Matches("Tischlerei Berg\s+1\s+50\.00\s+0\.00", pdf)
             Assert.Matches("Holzwerk Alpin\s+2\s+40\.00\s+0\.00", pdf)
+
+            ' A line without commission is reported as ignored, and the report prints its totals
+            ' without it.
+            Db.Exec("UPDATE FattureDetail SET Provvigione = NULL WHERE ModID = N'F200' AND FatturaID = (SELECT MIN(ID) FROM Fatture)")
+            Click(f, "butEndQuery")
+            Click(f, "butSelPeriodoOk")
+            Threading.Thread.Sleep(1000) ' so that the first report's file is too old to be taken
+            since = Date.Now
+            ToolBarClick(f, 2)
+            pdf = PrintedPdf(since, "Auswertung Fakturierungen")
+            Assert.Matches("Holzwerk Alpin\s+2\s+100\.00\s+8\.00", pdf)
+            Assert.Matches("Summe\s+5\s+190\.00\s+8\.00", pdf)
         Finally
             Close(fat)
         End Try
@@ -613,6 +640,7 @@ Public Class StatTests
     <Fact>
     Public Sub GeneralAnalysisFiltersTheYearWithTotalsInEuro()
         SeedArchive()
+        Db.Exec("UPDATE Archivio SET DescUnica = N'Krippe ''Alpin''' WHERE ModID = N'K100'")
         Dim f As Form = OpenArchive()
         Try
             Click(f, "butLoadDataGen")
@@ -623,6 +651,15 @@ Public Class StatTests
             Assert.Equal({"2", "140.00 €"}, {Text(f, "labTotRigheVisualGen"), Text(f, "labTotImportiGen")})
             Ui.Run(Sub() Find(Of ComboBox)(f, "ComboListePrezziGen").SelectedIndex = 0)
             Ui.Run(Sub() Find(Of TextBox)(f, "txbCapGen").Text = "39")
+            Assert.Equal({"2", "220.00 €"}, {Text(f, "labTotRigheVisualGen"), Text(f, "labTotImportiGen")})
+            ' An apostrophe in the description filter is text; the end date keeps out the next day.
+            Ui.Run(Sub() Find(Of TextBox)(f, "txbDescUnicaGen").Text = "'Alp")
+            Assert.Equal({"1", "100.00 €"}, {Text(f, "labTotRigheVisualGen"), Text(f, "labTotImportiGen")})
+            Ui.Run(Sub()
+                       Find(Of TextBox)(f, "txbDescUnicaGen").Text = ""
+                       Find(Of TextBox)(f, "txbCapGen").Text = ""
+                       Find(Of DateTimePicker)(f, "DateTimeAGen").Value = New Date(Year, 4, 8)
+                   End Sub)
             Assert.Equal({"2", "220.00 €"}, {Text(f, "labTotRigheVisualGen"), Text(f, "labTotImportiGen")})
         Finally
             Close(f)
@@ -655,6 +692,15 @@ Public Class StatTests
     <Fact>
     Public Sub CustomerDetailSplitsSetsIntoComponents()
         SeedArchive()
+        ' The other customer's set GROSS holds the sets STALL and HOF, which both hold SET1.
+        For Each m As String() In {New String() {"STALL", "K100", Nothing}, New String() {"HOF", "F200", "40=12"}}
+            Db.Exec("INSERT INTO Modelli (ID, Gruppo, DescIta, DescDeu, DescEng, Tipo) VALUES (@p0, N'KRIPPE', @p0, @p0, @p0, N'310 articolo raggr.proprio')", m(0))
+            Db.Exec("INSERT INTO TabArtComponenti (ModID, CompoID, QCompo) VALUES (@p0, N'SET1', 1)", m(0))
+            Db.Exec("INSERT INTO TabArtComponenti (ModID, CompoID, QCompo, MisCompo) VALUES (@p0, @p1, 1, @p2)", m(0), m(1), m(2))
+            Db.Exec("INSERT INTO TabArtComponenti (ModID, CompoID, QCompo) VALUES (N'GROSS', @p0, 1)", m(0))
+        Next
+        Db.Exec("INSERT INTO Modelli (ID, Gruppo, DescIta, DescDeu, DescEng, Tipo) VALUES (N'GROSS', N'KRIPPE', N'Gross', N'Gross', N'Gross', N'310 articolo raggr.proprio')")
+        ArchiveLine(New Date(Year, 6, 1), 9, 2, "GROSS", "40", 1, 300D, 300D, "KRIPPE", "BASE", Set1)
         Dim f As Form = OpenArchive(1)
         Try
             Ui.Run(Sub() Find(Of CheckBox)(f, "CheckModelliRaggrArtCli").Checked = True)
@@ -666,6 +712,11 @@ Public Class StatTests
             Assert.Equal({"0", "100", "120"}, Rows(view, "Importo"))
             Assert.Equal({"0", "25", "0"}, Rows(view, "Prezzo"))
             Assert.Equal({"3", "220.00 EUR", "5"}, {Text(f, "labTotRigheVisualCli"), Text(f, "labTotImportiCli"), Text(f, "labTotQuantitaCli")})
+            ' Both sets of GROSS are split, SET1 in each of them.
+            Ui.Run(Sub() Find(Of ComboBox)(f, "ComboClientiClienti").SelectedItem = "Tischlerei Berg")
+            Assert.Equal({"F200", "GROSS", "K100"}, Rows(view, "ModID"))
+            Assert.Equal({"9", "0", "6"}, Rows(view, "Quantita"))
+            Assert.DoesNotContain("Sammelkodexe", Messages())
         Finally
             Close(f)
         End Try
@@ -697,6 +748,31 @@ Public Class StatTests
             Assert.Equal({"F200", "K100"}, Rows(view, "ModID"))
             Ui.Run(Sub() Find(Of RadioButton)(f, "RadioArtModColMis").Checked = True)
             Assert.Equal("ColID, ModID, MisID", Ui.Run(Function() view.Sort))
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    ' Jobs 13 to 15. A period begins at midnight: documents of 1 January 00:00 count in each analysis.
+    <Fact>
+    Public Sub EachAnalysisCountsTheDocumentsOfNewYearsMidnight()
+        SeedArchive()
+        ArchiveLine(New Date(Year, 1, 1), 9, 1, "K100", "40", 3, 50D, 150D, "KRIPPE", "BASE", Art)
+        ArchiveLine(New Date(Year - 1, 1, 1), 10, 2, "F200", "12", 2, 20D, 40D, "FIGUR", "BASE", Art)
+        Dim f As Form = OpenArchive()
+        Try
+            Click(f, "butLoadDataGen")
+            Ui.Run(Sub() Find(Of ComboBox)(f, "ComboClientiGen").SelectedItem = " alle Kunden")
+            Assert.Equal({"6", "555.00 €"}, {Text(f, "labTotRigheVisualGen"), Text(f, "labTotImportiGen")})
+            Ui.Run(Sub()
+                       Find(Of TabControl)(f, "TabControl1").SelectedIndex = 1
+                       Find(Of RadioButton)(f, "RadioClientiSomme").Checked = True
+                   End Sub)
+            Click(f, "butLoadDataClienti")
+            Assert.Equal({"200", "240"}, Rows(Member(Of BindingSource)(f, "SelArcClientiBindingSource"), "ImportoA1"))
+            Ui.Run(Sub() Find(Of TabControl)(f, "TabControl1").SelectedIndex = 2)
+            Click(f, "butLoadDataArticoli")
+            Assert.Equal("13", Text(f, "labTotQuantitaArt"))
         Finally
             Close(f)
         End Try
@@ -772,6 +848,14 @@ Public Class StatTests
             Assert.Equal({"1:90", "5:50"}, saved.Rows.Cast(Of DataRow)().Select(Function(r) r("ID") & ":" & CDec(r("Importo")).ToString("0")).ToArray())
             Click(f, "butIncongLoad")
             Assert.Equal("0", Text(f, "labRowsCount"))
+
+            ' Large amounts are repaired to the cent, with and without discount.
+            ArchiveLine(New Date(Year, 6, 1), 9, 1, "K100", "40", 7, 21428.59D, 150000D, "KRIPPE", "BASE", Art)
+            ArchiveLine(New Date(Year, 6, 1), 9, 1, "F200", "12", 3, 55555.57D, 150000D, "FIGUR", "BASE", Art)
+            Db.Exec("UPDATE Archivio SET Sconto = 0.1 WHERE NumDoc = 9 AND ModID = N'F200'")
+            Click(f, "butIncongLoad")
+            Click(f, "butIncongRepair")
+            Assert.Equal({150000.13D, 150000.04D}, arc.Rows.Cast(Of DataRow)().Select(Function(r) CDec(r("Importo"))).ToArray())
         Finally
             Close(f)
         End Try
@@ -796,6 +880,13 @@ Public Class StatTests
                        Find(Of CheckBox)(f, "CheckOpenExcel").Checked = False
                    End Sub)
             Dim name As String = Ui.Run(Function() Find(Of TextBox)(f, "txbExcelFileName").Text)
+            ' An export of two years cancelled at the warnings leaves none of its rows to the next.
+            Ui.Run(Sub() Find(Of DateTimePicker)(f, "DateTimeDa").Value = New Date(Year - 1, 1, 1))
+            Ui.Answers.Enqueue(DialogResult.No)
+            Click(f, "butGo")
+            Assert.DoesNotContain("konnte nicht gestartet", Messages())
+            Ui.Run(Sub() Find(Of DateTimePicker)(f, "DateTimeDa").Value = New Date(Year, 1, 1))
+            ClearMessages()
             Ui.Answers.Enqueue(DialogResult.Yes)
             Click(f, "butGo")
             Assert.Contains("Fehler in der Zeile ID = 4", Messages())
