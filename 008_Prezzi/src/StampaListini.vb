@@ -626,10 +626,10 @@ Public Class StampaListini
             Dim PrtRect As RectangleF
             Dim HDetail As Single
             Dim HGruppoHeader As Single
-            ' This is the height left under the page header and above the footer. It is reduced by
-            ' the group header and the empty line of each group; a table taller than that could
-            ' never fit on any page and is rejected in BuildTablePrezzi.
-            Dim MaxTabH As Integer = CInt(PrtHeight - HFooter - PosY)
+            ' This is the height left under the page header, the group header and the empty line
+            ' above a table, and above the footer. A table taller than that could never fit on any
+            ' page and is rejected in BuildTablePrezzi.
+            Dim MaxTabH As Integer
 
 
             Do While CurrListiniDetail < ListiniDetailBindingSource.Count
@@ -642,7 +642,8 @@ Public Class StampaListini
 
                         HGruppoHeader = PrtGruppoHeader(e, New RectangleF(PosX, PosY, PrtWidth, PrtHeight), drLD, False)
                         PosY += HGruppoHeader
-                        MaxTabH = CInt(Math.Floor(PrtHeight - HFooter - PosY - New Config.Printing().GetFontFromText(drPG("Font")).GetHeight(e.Graphics)))
+                        Dim HEmptyLine As Single = New Config.Printing().GetFontFromText(drPG("Font")).GetHeight(e.Graphics)
+                        MaxTabH = CInt(Math.Floor(PrtHeight - HFooter - PosY - HEmptyLine))
 
                         ' Each model is measured first and drawn only if it fits above the footer.
                         ' If it does not fit, IdxModID is not advanced, so the same model is
@@ -650,7 +651,7 @@ Public Class StampaListini
                         ' PrintGruppo row, so ArrModID and IdxModID survive across pages.
                         Do While IdxModID < ArrModID.Count
                             ' An empty line in the group font goes above each table.
-                            PosY += New Config.Printing().GetFontFromText(drPG("Font")).GetHeight(e.Graphics)
+                            PosY += HEmptyLine
                             PrtRect = New RectangleF(PosX, PosY, PrtWidth, PrtHeight - HFooter - PosY)
                             HDetail = BuildTablePrezzi(e, PrtRect, drPG, True, MaxTabH)
 
