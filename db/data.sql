@@ -27,7 +27,7 @@ INSERT INTO TabCauParti (ID, CauIta, CauDeu, CauEng, CauEsp, CauFra, IsManual, I
 INSERT INTO TabCauParti (ID, CauIta, CauDeu, CauEng, CauEsp, CauFra, IsManual, IsHidden, Colonna) VALUES (N'PARTI', N'Estratto conto', N'Kontoauszug', N'Statement of account', N'Extracto de cuenta', N'Relevé de compte', 0, 0, 0)
 INSERT INTO TabCauParti (ID, CauIta, CauDeu, CauEng, CauEsp, CauFra, IsManual, IsHidden, Colonna) VALUES (N'SOLLEC', N'Sollecito', N'Mahnung', N'Payment reminder', N'Recordatorio de pago', N'Rappel de paiement', 0, 0, 0)
 GO
--- TabArtTipi: the article types the code assigns by ID (001_IxriLin), with the control codes whose
+-- TabArtTipi: the article types the code assigns by ID (IxriLin), with the control codes whose
 -- first six characters the import matches (0F0103 ..., see Config.CodControl for the layout)
 INSERT INTO TabArtTipi (ID, CodControl, TipoIta, TipoDeu, TipoEng, TipoEsp, TipoFra) VALUES (N'100 articolo prop', N'0F01030700         0000000000000', N'articolo prop', N'articolo prop', N'articolo prop', N'articolo prop', N'articolo prop')
 INSERT INTO TabArtTipi (ID, CodControl, TipoIta, TipoDeu, TipoEng, TipoEsp, TipoFra) VALUES (N'110 articolo prop no col', N'0B01030700         0000000000000', N'articolo prop no col', N'articolo prop no col', N'articolo prop no col', N'articolo prop no col', N'articolo prop no col')
@@ -57,7 +57,7 @@ INSERT INTO TabAgenti (ID, Cognome, Nome, Provvigione1, Provvigione2) VALUES (N'
 INSERT INTO TabVettori (ID, RagioneSoc) VALUES (N'-', N'-')
 INSERT INTO TabPorto (ID, DescIta, DescDeu, DescEng, DescEsp, DescFra) VALUES (N'-', N'-', N'-', N'-', N'-', N'-')
 GO
--- TabIva: the VAT codes 004_Fatture and 006_Ordini pick by ID (default, exempt, EU, San Marino,
+-- TabIva: the VAT codes Fatture and Ordini pick by ID (default, exempt, EU, San Marino,
 -- Vatican, export, declaration of intent, split payment)
 INSERT INTO TabIva (ID, IvaIta, IvaDeu, IvaEng, Aliquota, PercIndetraibile, NaturaIva) VALUES (N'I20', N'Imponibile 20%', N'MwSt. 20%', N'VAT 20%', 20, 0, N'- ')
 INSERT INTO TabIva (ID, IvaIta, IvaDeu, IvaEng, Aliquota, PercIndetraibile, NaturaIva) VALUES (N'E10', N'Esente art. 10', N'Steuerbefreit Art. 10', N'Exempt art. 10', 0, 0, N'N4')
@@ -75,15 +75,15 @@ INSERT INTO TabNazioni (NazioneID, NazEUFormat, DescInternaz) VALUES (N'DE', N'D
 INSERT INTO TabNazioni (NazioneID, NazEUFormat, DescInternaz) VALUES (N'SM', N'SM', N'SAN MARINO')
 INSERT INTO TabNazioni (NazioneID, NazEUFormat, DescInternaz) VALUES (N'VA', N'VA', N'CITTA DEL VATICANO')
 GO
--- 006_Ordini: the transport cause the orders preset (VENDITA)
+-- Ordini: the transport cause the orders preset (VENDITA)
 INSERT INTO TabCauTrasp (ID, DescIta, DescDeu, DescEng, DescEsp, DescFra) VALUES (N'VENDITA', N'Vendita', N'Verkauf', N'Sale', N'Venta', N'Vente')
 GO
--- 004_Fatture: '-' is the ID the invoices store for no bank and no receipt type (the bank '-' has the
+-- Fatture: '-' is the ID the invoices store for no bank and no receipt type (the bank '-' has the
 -- nation '-', so that it is never a customer's default bank)
 INSERT INTO TabBanche (ID, BancaDesc, BancaNaz) VALUES (N'-', N'-', N'-')
 INSERT INTO TabRicevute (ID, DescIta, DescDeu, DescEng) VALUES (N'-', N'-', N'-', N'-')
 GO
--- 001_IxriLin: supplier 0 is the company's own production; the legacy article import books the
+-- IxriLin: supplier 0 is the company's own production; the legacy article import books the
 -- articles it reads to it and needs its abbreviation (CliForSiglaID)
 INSERT INTO Fornitori (ID, RagioneSoc, CliForSiglaID, Status) VALUES (0, N'Eigenwerk', N'EW', 0)
 GO

@@ -450,7 +450,7 @@ CREATE TABLE Control (
     VarValue nvarchar(max) NULL
 )
 GO
--- 005_Offerte
+-- Offerte
 CREATE TABLE Offerte (
     ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Data datetime NOT NULL,
@@ -508,8 +508,8 @@ CREATE TABLE OfferteDetail (
     RifID int NOT NULL
 )
 GO
--- 009_Stat
--- Sales archive: one line per sold article, written by the delivery notes (002_Bolle) when ArchActive
+-- Stat
+-- Sales archive: one line per sold article, written by the delivery notes (Bolle) when ArchActive
 -- is on; analysed, corrected and exported by the statistics.
 CREATE TABLE Archivio (
     ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
@@ -561,7 +561,7 @@ FROM Archivio
     LEFT OUTER JOIN TabListePrezzi ON Archivio.TabID = TabListePrezzi.ID
 GO
 
--- 001_IxriLin
+-- IxriLin
 CREATE TABLE ArtGruppi (
     ModID nvarchar(16) NOT NULL,
     MisID nvarchar(8) NOT NULL,
@@ -625,7 +625,7 @@ CREATE TABLE ImportImage (
     CONSTRAINT PK_ImportImage PRIMARY KEY (ModelID, ColorID)
 )
 GO
--- 007_PackageList
+-- PackageList
 CREATE TABLE PacchiLista (
     ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     VettoreID nvarchar(10) NOT NULL,
@@ -646,7 +646,7 @@ CREATE TABLE PacchiLista (
     DataRitiro datetime NULL
 )
 GO
--- 003_EmailPdfDoc
+-- EmailPdfDoc
 CREATE TABLE EmailDoc (
     ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     IndirizzoDa nvarchar(250) NOT NULL,
@@ -682,7 +682,7 @@ CREATE TABLE SollecitiDetail (
     FattData datetime NOT NULL
 )
 GO
--- 008_Prezzi
+-- Prezzi
 -- Price-list layouts: fonts, margins, the file names of the header, cover, page and back pictures
 -- (under PicturePath\Pricelist<n>) and the header and footer texts per language.
 CREATE TABLE Listini (
@@ -741,7 +741,7 @@ FROM ArtDetail
     LEFT OUTER JOIN TabColori ON ArtDetail.ColID = TabColori.ID
     LEFT OUTER JOIN ArtImage ON ArtDetail.ModID = ArtImage.ModID AND ArtDetail.ColID = ArtImage.ColID
 GO
--- 006_Ordini
+-- Ordini
 -- Customer orders: header and lines. LayoutInsegna is "sign;layout" or "layout"; BollaID is the
 -- delivery note or invoice that took the order over; OrdiniForID the supplier order of a line.
 CREATE TABLE Ordini (
@@ -956,7 +956,7 @@ FROM OrdiniDetail
     LEFT OUTER JOIN TabColori ON OrdiniDetail.ColID = TabColori.ID
     LEFT OUTER JOIN ArtDetail ON OrdiniDetail.ModID = ArtDetail.ModID AND OrdiniDetail.MisID = ArtDetail.MisID AND OrdiniDetail.ColID = ArtDetail.ColID
 GO
--- 004_Fatture
+-- Fatture
 -- Invoices, pro-forma invoices (FATPRO) and receipts (FATRIC): header with up to three VAT codes and
 -- revenue accounts, three instalments, shipping data, the e-invoice state (FE_*), the one-stop-shop
 -- key (OSS) and the billing order it was made from (FA_*). PartiID is its customer ledger row.
@@ -1181,7 +1181,7 @@ CREATE TABLE CliForNote (
 )
 GO
 
--- 002_Bolle
+-- Bolle
 -- Delivery notes (CauPartiID PREDIST, PRECOMM, PRETRASP, PRECASH): header and lines. FatturaID/Fattura
 -- are set by the invoice that took the note over; LayoutInsegna is "sign;layout" or "layout";
 -- OrdID/OrdDetailID link a line to the order (or OrdID to the offer) it was taken from.

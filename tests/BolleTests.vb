@@ -1,4 +1,4 @@
-' 002_Bolle, the delivery notes: each job of the window as the start opens it (Bolle.BolleForm) and of
+' Bolle, the delivery notes: each job of the window as the start opens it (Bolle.BolleForm) and of
 ' its print window (Bolle.BolleStampa), on notes made for the try; then the rules the jobs rest on.
 Imports System.Drawing
 Imports System.IO

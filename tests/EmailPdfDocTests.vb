@@ -1,4 +1,4 @@
-' 003_EmailPdfDoc, e-mail of document PDFs: each job of the e-mail form (opened as the printing forms
+' EmailPdfDoc, e-mail of document PDFs: each job of the e-mail form (opened as the printing forms
 ' open it with a document, or from the outbox) and of the outbox (as the start opens it), on rows and
 ' files made for the try, with the mails read back from the local receiver's folder; then the rules
 ' the jobs rest on (address check, template per type and language, PDF path rewriting).

@@ -1,4 +1,4 @@
-' 004_Fatture, the invoices: each job of the invoice window, its print window, the automatic invoicing
+' Fatture, the invoices: each job of the invoice window, its print window, the automatic invoicing
 ' and the e-invoices, run from the start on rows made for the try; then the rules the jobs rest on.
 Imports System.IO
 Imports System.Reflection

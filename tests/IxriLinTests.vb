@@ -1,4 +1,4 @@
-' 001_IxriLin, the supplier article and price import: each import job from the start, on the files of
+' IxriLin, the supplier article and price import: each import job from the start, on the files of
 ' tests/data/IxriLin, with the dialogs answered as a user would.
 Imports System.IO
 Imports System.Reflection

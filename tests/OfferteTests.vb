@@ -1,4 +1,4 @@
-' 005_Offerte, the offers: each job of the offer window and of its list and print window, run from the
+' Offerte, the offers: each job of the offer window and of its list and print window, run from the
 ' start on rows made for the try, then the rules the jobs rest on (totals, discounts, surcharge line,
 ' stock light, the fulfilled offer that is not deleted, the printed total, the PDF that cannot be written).
 Imports System.Drawing

@@ -1,4 +1,4 @@
-' 006_Ordini, the supplier orders: built from the open lines of the customer orders whose articles
+' Ordini, the supplier orders: built from the open lines of the customer orders whose articles
 ' the supplier delivers, edited, saved with the link of each customer line, browsed and deleted,
 ' fetched, printed, exported as PDF and XML and mailed, as the order window's menu opens them.
 Imports System.IO

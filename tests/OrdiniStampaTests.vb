@@ -1,4 +1,4 @@
-' 006_Ordini, the order print (Ordini.OrdiniStampa): each of its jobs as the order window's menu and
+' Ordini, the order print (Ordini.OrdiniStampa): each of its jobs as the order window's menu and
 ' its save open it, on orders made for the try; then the VAT rules of the printed totals.
 Imports System.Drawing
 Imports System.IO

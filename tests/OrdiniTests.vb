@@ -1,4 +1,4 @@
-' 006_Ordini, the customer orders: the order window opens from the start with its lists filled from
+' Ordini, the customer orders: the order window opens from the start with its lists filled from
 ' the database, and its menus open the order print, the supplier orders and the web orders; the
 ' copy from another company is offered only with the MoreComp option (none here).
 Imports System.Threading

@@ -1,4 +1,4 @@
-' 006_Ordini, the web orders (jobs 34-37: OrdiniWebForm, opened from the order window's menu as a
+' Ordini, the web orders (jobs 34-37: OrdiniWebForm, opened from the order window's menu as a
 ' dialog) and the copy of orders from another company (job 38: OrdiniDaDitta). The web shop is a
 ' catalog of its own on the SQL Server stand-in, named by the setting ShopConnection1.
 Imports System.Data.SqlClient

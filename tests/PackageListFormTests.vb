@@ -1,4 +1,4 @@
-' 007_PackageList: each job of the package-list window as the start opens it (PackageList.PackageListForm),
+' PackageList: each job of the package-list window as the start opens it (PackageList.PackageListForm),
 ' on invoices and delivery notes made for the try; then the rules the jobs rest on (volume weight, one
 ' parcel row per package, documents already in a list, the list filter).
 Imports System.Drawing

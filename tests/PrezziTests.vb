@@ -1,4 +1,4 @@
-' 008_Prezzi, price sheets and price lists: each job of the price window as the start opens it
+' Prezzi, price sheets and price lists: each job of the price window as the start opens it
 ' (Prezzi.PrezziForm) and of the layout, composition and personalised-print windows it opens, on
 ' models, sizes, colours and pictures made for the try.
 Imports System.Drawing
@@ -563,7 +563,7 @@ Public Class PrezziTests
         Return folder
     End Function
 
-    ' The rows of an export file as 001_IxriLin's import reads them: "Model/Size/Colour=Price" each.
+    ' The rows of an export file as IxriLin's import reads them: "Model/Size/Colour=Price" each.
     Private Shared Function Imported(file As String) As String
         Dim ds As New IxriLin.PExchange()
         ds.ReadXml(file)
@@ -873,7 +873,7 @@ Public Class PrezziTests
     <Fact>
     Public Sub Job25_SavesLayoutsAndTheirImages()
         Directory.Delete(Path.Combine(Root, "pics"), True)
-        FileIO.FileSystem.CopyDirectory(Path.Combine(RepoRoot(), "000_Start", "src", "Pictures"), Path.Combine(Root, "pics"))
+        FileIO.FileSystem.CopyDirectory(Path.Combine(RepoRoot(), "Start", "Pictures"), Path.Combine(Root, "pics"))
         Katalog()
         For Each layout As String In {"SOMMER", "WINTER"}
             Dim header As String = PictureFile(layout & ".png", If(layout = "SOMMER", Color.Red, Color.Green))

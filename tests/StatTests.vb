@@ -1,4 +1,4 @@
-' 009_Stat, the statistics: the order and invoice statistics window as the start, the order window
+' Stat, the statistics: the order and invoice statistics window as the start, the order window
 ' (StatOrdini) and the invoice window (StatFatture) open it, with its loads, filters, totals,
 ' print and settings; the archive analysis and the Excel export, whose menus only the enterprise
 ' package shows, opened by the test itself.

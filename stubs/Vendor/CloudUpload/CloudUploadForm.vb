@@ -1,5 +1,5 @@
 ' Stand-in for the vendor's cloud uploader CloudUpload.CloudUploadForm, which the price module
-' (008_Prezzi, export page) opens to send the exported price files to the catalogue portal. That
+' (Prezzi, export page) opens to send the exported price files to the catalogue portal. That
 ' program and the portal are not reachable here: this plain window says so and closes.
 Namespace CloudUpload
 

@@ -5,9 +5,9 @@
 ' Layout read here. The fixed points come from the parts: characters 0-1 are a hex byte whose 0x08
 ' bit marks an article that is not a display stand, and the article types "0F0103…" (with size and
 ' colour), "0B…" (no colour), "09…" (no size or colour), "…0100…"/"…0200…" (linked / grouped) of
-' 001_IxriLin; characters 6-7 a hex byte whose 0x08 bit is the internet visibility (001_IxriLin);
+' IxriLin; characters 6-7 a hex byte whose 0x08 bit is the internet visibility (IxriLin);
 ' characters 18-19 the sign of the codes without quantity and price ("01200006011 0   00-1" in
-' 009_Stat); characters 20-23 the year stamped by the import. The rest follows the same hex-byte form.
+' Stat); characters 20-23 the year stamped by the import. The rest follows the same hex-byte form.
 '   0-1   hex  0x01 ArtModello, 0x02 ArtMisura, 0x04 ArtColore, 0x08 article (not a display stand)
 '   2-3   hex  0x01 CodNormale, 0x02 CodRaggrArticoli, 0x04 CodRaggrPrezzi, 0x08 CodTesto,
 '              0x10 CodImmMisure, 0x20 CodNoQtyPrezzo, 0x40 CodManualDesc, 0x80 CodBloccoTesto

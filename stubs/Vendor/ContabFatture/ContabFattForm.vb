@@ -1,5 +1,5 @@
 ' Stand-in for the vendor's accounting posting program ContabFatture (ContabFattForm, and ContabDatev
-' for the DATEV export), which the invoices part (004_Fatture, menu "Buchhaltung") opens to post the
+' for the DATEV export), which the invoices part (Fatture, menu "Buchhaltung") opens to post the
 ' invoices. It is a program of its own that is not installed here: these plain windows say so and close.
 Namespace ContabFatture
 

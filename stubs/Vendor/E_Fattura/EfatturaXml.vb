@@ -1,5 +1,5 @@
 ' Stand-in for the vendor's FatturaPA writer and reader E_Fattura.EfatturaXml: writes an
-' electronic invoice (FatturaElettronica, filled by 004_Fatture's E_FatturaForm) as a FatturaPA 1.2
+' electronic invoice (FatturaElettronica, filled by Fatture's E_FatturaForm) as a FatturaPA 1.2
 ' XML file in FE_FileXmlCartella, reads such files back (to send them, and for the archive of issued
 ' invoices) and reads the SDI's receipts and notices. The code tables it offers (document types, tax
 ' regimes, VAT exemption natures) are those of the FatturaPA specification. Problems go to msgBlocco

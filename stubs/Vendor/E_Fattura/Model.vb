@@ -1,5 +1,5 @@
 ' Stand-in for the vendor's FatturaPA model (namespace E_Fattura): the parts of an Italian electronic
-' invoice that 004_Fatture's E_FatturaForm fills, as plain classes with the fields it sets and reads.
+' invoice that Fatture's E_FatturaForm fills, as plain classes with the fields it sets and reads.
 ' All values are texts as they go into the XML (dates "yyyy-MM-dd", amounts with a point). Each part
 ' carries the messages of its checks (Msg: "!" blocking, "-" warning) and ErroreBlocco.
 Namespace E_Fattura

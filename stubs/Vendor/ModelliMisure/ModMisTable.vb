@@ -1,5 +1,5 @@
 ' Stand-in for the vendor's ModelliMisure.ModMisTable: the price table of the price module
-' (008_Prezzi), one row per model and size and one price column per colour. The print, preview and
+' (Prezzi), one row per model and size and one price column per colour. The print, preview and
 ' Word code of the price sheet reads it by column: ordinals 0 to 4 are ModID, MisID, DescMis,
 ' Gruppo and Desc, every further column is the price of one colour (named by its ColID, captioned
 ' with the colour's description in the chosen language, or "Deu|Ita|Eng" in three-language mode).

@@ -1,4 +1,4 @@
-' Stand-in for the vendor's OutlookImport.OutlookImpForm, which the e-invoice window (004_Fatture,
+' Stand-in for the vendor's OutlookImport.OutlookImpForm, which the e-invoice window (Fatture,
 ' E_FatturaForm) opens to save the attachments of the SDI's PEC mails from Outlook into the folder of
 ' the receipts. Outlook is a host program that is not here: this plain window says so, imports
 ' nothing (AllegatiImportatiCount stays 0) and closes.

@@ -1,5 +1,5 @@
 ' Stand-in for the vendor's price-processing program PrezziElab.PrezziElabForm, which the price module
-' (008_Prezzi, menu "Bearbeiten") opens as a window of its own. That program is not on this machine:
+' (Prezzi, menu "Bearbeiten") opens as a window of its own. That program is not on this machine:
 ' this plain window says so and closes.
 Namespace PrezziElab
 

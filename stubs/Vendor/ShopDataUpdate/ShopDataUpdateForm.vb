@@ -1,5 +1,5 @@
 ' Stand-in for the vendor's web-shop synchroniser ShopDataUpdate.ShopDataUpdateForm, which the web
-' orders (006_Ordini, OrdiniWebForm) call to download the new orders and customers of the web shop
+' orders (Ordini, OrdiniWebForm) call to download the new orders and customers of the web shop
 ' into OrdiniWeb and ClientiWeb. The shop keeps them in a database of its own with the same two tables
 ' (the shop-side adapters on "SqlConnRemote" left in OrdFornitoriStampa show them); the setting
 ' "ShopConnection<n>" (n: the company number) holds its connection string, here a catalog on the SQL

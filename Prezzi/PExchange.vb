@@ -7,7 +7,7 @@ Imports System.Runtime.Serialization
 ''' The parts of the typed DataSet PExchange that its designer files lack: the DataSet itself, the
 ''' constructors and columns of ImportData, the rest of ImportImage (keyed on ModelID and ColorID),
 ''' ImportSpWear, TabArtGruppi (keyed on ID), TblExport, the row classes and the row-change events.
-''' PExchange is the price-export XML that the supplier import of 001_IxriLin reads back: the
+''' PExchange is the price-export XML that the supplier import of IxriLin reads back: the
 ''' DataSet name, its namespace and the tables ImportData, ImportImage and ImportSpWear with their
 ''' columns are the same as there; TabArtGruppi and TblExport (the split of an export into files)
 ''' are this module's own.
@@ -252,7 +252,7 @@ Partial Public Class PExchange
 
 #Region " ImportSpWear "
 
-    ''' <summary>Prices per supplier, model, size and colour with the four price kinds (same columns as in 001_IxriLin).</summary>
+    ''' <summary>Prices per supplier, model, size and colour with the four price kinds (same columns as in IxriLin).</summary>
     Public Class ImportSpWearDataTable
         Inherits Global.System.Data.TypedTableBase(Of ImportSpWearRow)
 
