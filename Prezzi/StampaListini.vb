@@ -1431,13 +1431,13 @@ Public Class StampaListini
         For i As Integer = 0 To DetOption.Length - 1
             sData = DetOption(i).Split("="c)
             If sData.Length = 2 Then
-                Dim oo As Integer = 0
+                Dim OptionValue As Integer = 0
                 If IsNumeric(sData(1)) Then
-                    oo = sData(1)
+                    OptionValue = sData(1)
                 Else
                     MessageBox.Show("die Option " & sData(1) & " ist im falschen Format!" & vbCrLf & "Option wird ignoriert!", "Kontrolle der Optionen", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
-                hash.Add(sData(0), oo)
+                hash.Add(sData(0), OptionValue)
             End If
         Next
         Return hash
