@@ -1182,13 +1182,13 @@ Public Class StampaListini
             End If
 
 
-            Dim XX As Integer = 0
+            Dim StartIdx As Integer = 0
             Dim ii As Integer = 0
             For Each Y As Integer In arSubTabW
                 HeaderRect.Width = CInt(arMaxWidth(ii))
-                HeaderRect.Y = SubBuildTablePrezzi(e, XX, Y, arColID, arMisID, arColIDCount, arMaxWidth, HeaderRect, LblFont, ItemH, StartH, ColSizeW, ColPriceW, TestaW)
+                HeaderRect.Y = SubBuildTablePrezzi(e, StartIdx, Y, arColID, arMisID, arColIDCount, arMaxWidth, HeaderRect, LblFont, ItemH, StartH, ColSizeW, ColPriceW, TestaW)
                 ii += 1
-                XX = Y + 1
+                StartIdx = Y + 1
                 HeaderRect.Y += ItemH
 
             Next
