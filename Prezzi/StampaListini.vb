@@ -1339,7 +1339,7 @@ Public Class StampaListini
             End If
         Next
 
-        Dim sd As String = DataViewSelPrezziShop(0)("ModID")
+        Dim ModID As String = DataViewSelPrezziShop(0)("ModID")
         Dim RowX As Integer = 0
         For Each sMisID As String In ArrMisID
             HeaderRect.X = OrigRect.X
@@ -1359,7 +1359,7 @@ Public Class StampaListini
                     g.DrawRectangle(PenLine, HeaderRect.X, HeaderRect.Y, HeaderRect.Width, HeaderRect.Height)
                     HeaderRect.X += PrezziHeaderW
                 Else
-                    Dim arSrch() As String = {sd, sMisID, ArrColID(hdrX)}
+                    Dim arSrch() As String = {ModID, sMisID, ArrColID(hdrX)}
                     ' The key order must match the Sort set in BuildTablePrezzi. A missing
                     ' size/colour combination returns -1 and leaves the cell empty, and so does a
                     ' zero price.
@@ -1393,7 +1393,7 @@ Public Class StampaListini
         If IsExport And (Not (img Is Nothing)) Then
             ' Each block becomes "ModID_PriceTabN.jpg", where N is the block's first colour index,
             ' saved at quality 94.
-            Dim sFoto As String = ValidFileName(sd & "_PriceTab" & StartIdx, True)
+            Dim sFoto As String = ValidFileName(ModID & "_PriceTab" & StartIdx, True)
             Dim L As Long = 94
             SavePicture(img, DestPicFolder & "\" & sFoto & ".jpg", L)
 
