@@ -213,12 +213,12 @@ Partial Public Class PrezziForm
     ''' </summary>
     Private Sub Form_Closing(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
         DisposeImages()
-        Dim gvTmp As String = ReadCfg("DefQueryGruppo")
+        Dim StoredGruppo As String = ReadCfg("DefQueryGruppo")
         Dim lvTmp As String = ReadCfg("DefQueryListino")
 
         ' The group is written only when one is selected and it differs from the stored value.
         If ComboGruppo.SelectedValue IsNot Nothing Then
-            If gvTmp <> ComboGruppo.SelectedValue.ToString Then WriteCfg("DefQueryGruppo", ComboGruppo.SelectedValue.ToString)
+            If StoredGruppo <> ComboGruppo.SelectedValue.ToString Then WriteCfg("DefQueryGruppo", ComboGruppo.SelectedValue.ToString)
         End If
 
     End Sub
