@@ -214,7 +214,7 @@ Partial Public Class PrezziForm
     Private Sub Form_Closing(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
         DisposeImages()
         Dim StoredGruppo As String = ReadCfg("DefQueryGruppo")
-        Dim lvTmp As String = ReadCfg("DefQueryListino")
+        Dim StoredListino As String = ReadCfg("DefQueryListino")
 
         ' The group is written only when one is selected and it differs from the stored value.
         If ComboGruppo.SelectedValue IsNot Nothing Then
