@@ -30,7 +30,7 @@ Partial Public Class PrezziForm
         ' The bar advances once per selected row, including rows that are skipped.
         Me.ProgressBarExport.Maximum = DataViewSelImportData.Count
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
-        Dim de1 As DataRowView
+        Dim RowSel As DataRowView
         Dim StModelID_ColorID As New System.Collections.ArrayList
         Dim IcountRowJpg As Integer = 0
         Dim NewDrEx As DataRow
@@ -55,18 +55,18 @@ Partial Public Class PrezziForm
         Me.DsPExchange1.ImportImage.Clear()
         Me.DsPExchange1.TabArtGruppi.Clear()
         Refresh()
-        For Each de1 In DataViewSelImportData
+        For Each RowSel In DataViewSelImportData
             OkExport = True
             ' A new GetPrezzi is created for each row so no keys or results carry over from the
             ' last article.
             Me.GetP = New GetPrezzi.GetPrezzi
 
             Me.GetP.ConnStr = Me.SqlConn.ConnectionString
-            Me.GetP.PrezziKeys.CodControl = de1("CodControl")
+            Me.GetP.PrezziKeys.CodControl = RowSel("CodControl")
             Me.GetP.PrezziKeys.TabID = ListinoID
-            Me.GetP.PrezziKeys.ModID = de1("ModID").ToString
-            Me.GetP.PrezziKeys.MisID = de1("MisID").ToString
-            Me.GetP.PrezziKeys.ColID = de1("ColID").ToString
+            Me.GetP.PrezziKeys.ModID = RowSel("ModID").ToString
+            Me.GetP.PrezziKeys.MisID = RowSel("MisID").ToString
+            Me.GetP.PrezziKeys.ColID = RowSel("ColID").ToString
             Me.GetP.ChkZeroInSammel = True
             Me.GetP.ChkCompoInAllMisure = Me.CompoInAllMisure
             Me.GetP.ChkPrezzoAnno = Me.ExpAnno
@@ -77,11 +77,11 @@ Partial Public Class PrezziForm
             ' Otherwise every row with a message is skipped, but its text is added only once per
             ' ModID.
             If Me.GetP.GPMessage <> "" AndAlso Me.CheckCompoPrezzo0NoMsgExp.Checked = False Then
-                If TabPrezzoNonOk.Contains(de1("ModID").ToString) = False Then
+                If TabPrezzoNonOk.Contains(RowSel("ModID").ToString) = False Then
 
                     BuildErrMsg(Me.GetP.GPMessage, ErrMsg)
 
-                    TabPrezzoNonOk.Add(de1("ModID").ToString)
+                    TabPrezzoNonOk.Add(RowSel("ModID").ToString)
                 End If
                 OkExport = False
             End If
@@ -91,12 +91,12 @@ Partial Public Class PrezziForm
                 If Me.RadioFormatXml.Checked = True Then
                     ' aggiungo riga relativa al gruppo Articolo, ma devo crearla appositamente 
                     ' perchè mi potrebbe mancare la compilazione di alcune descrizioni  
-                    If Me.DsPExchange1.TabArtGruppi.FindByID(de1("Gruppo")) Is Nothing Then
+                    If Me.DsPExchange1.TabArtGruppi.FindByID(RowSel("Gruppo")) Is Nothing Then
                         ' carico i codici mancanti
                         Dim CmdText As String = Me.SqlSelectCommand2.CommandText
                         ' Doubling single quotes keeps a group code containing an apostrophe valid
                         ' inside the SQL literal.
-                        Dim CodFind As String = CType(de1("Gruppo"), String).Replace("'", "''")
+                        Dim CodFind As String = CType(RowSel("Gruppo"), String).Replace("'", "''")
                         ' ID = '123'
                         Me.SqlSelectCommand2.CommandText &= " WHERE ID = '" & CodFind & "'"
                         Me.daTabArtGruppi.Fill(Me.DsPExchange1.TabArtGruppi)
@@ -118,18 +118,18 @@ Partial Public Class PrezziForm
                     Case "PrezzoElab"
                         Prezzo = Me.GetP.PrezziImporti.PrezzoElab
                 End Select
-                Dim StModelIDComplete As String = de1("ModID")
+                Dim StModelIDComplete As String = RowSel("ModID")
                 ' Keeps only what follows the first hyphen, so "AB-1234" becomes "1234". Without a
                 ' hyphen IndexOf gives -1, nothing is removed and the full ModID is used.
-                Dim StModelID As String = CStr(de1("ModID")).Remove(0, CStr(de1("ModID")).IndexOf("-"c) + 1)
+                Dim StModelID As String = CStr(RowSel("ModID")).Remove(0, CStr(RowSel("ModID")).IndexOf("-"c) + 1)
 
 
                 ' cerco foto in tabella Modelli
                 Dim NewDrImage As DataRow = Nothing
                 ' Only a change of ModID from the previous row triggers the photo lookup. A model
                 ' that reappears after another model is looked up again.
-                If StModFotoLoaded <> CStr(de1("ModID")) Then
-                    StModFotoLoaded = de1("ModID")
+                If StModFotoLoaded <> CStr(RowSel("ModID")) Then
+                    StModFotoLoaded = RowSel("ModID")
                     If Me.RadioPictureXml.Checked = True Or Me.RadioFormatJpg.Checked = True Then
                         ' carico solo tabella immagine
                         NewDrImage = Me.DsPExchange1.ImportImage.FindByModelIDColorID(StModelID, StModelID)
@@ -176,28 +176,28 @@ Partial Public Class PrezziForm
 
                 If Me.RadioPictureXml.Checked = True Then
                     ' aggiungo ArtImage
-                    If StModelID_ColorID.Contains(CStr(de1("ModID")) & "%" & CStr(de1("ColID"))) = False Then
-                        StModelID_ColorID.Add(CStr(de1("ModID")) & "%" & CStr(de1("ColID")))
+                    If StModelID_ColorID.Contains(CStr(RowSel("ModID")) & "%" & CStr(RowSel("ColID"))) = False Then
+                        StModelID_ColorID.Add(CStr(RowSel("ModID")) & "%" & CStr(RowSel("ColID")))
                         ' carico tabella immagine
                         Dim drSql As New SqlClient.SqlCommand
                         drSql.Connection = Me.SqlConn
                         drSql.CommandText = "SELECT FotoIco, FotoLow, FotoMid, FotoHig" _
                                             & " FROM ArtImage WHERE (ModID=@ModID" _
                                             & " AND ColID=@ColID)"
-                        drSql.Parameters.AddWithValue("@ModID", de1("ModID"))
-                        drSql.Parameters.AddWithValue("@ColID", de1("ColID"))
+                        drSql.Parameters.AddWithValue("@ModID", RowSel("ModID"))
+                        drSql.Parameters.AddWithValue("@ColID", RowSel("ColID"))
                         Me.SqlConn.Open()
                         Dim Rdr As SqlClient.SqlDataReader = drSql.ExecuteReader(CommandBehavior.SingleRow)
                         Rdr.Read()
                         If Rdr.HasRows = True Then
                             ' Colour images are keyed by the translated colour text, so ColIDs
                             ' sharing a text share the first image found.
-                            NewDrImage = Me.DsPExchange1.ImportImage.FindByModelIDColorID(StModelID, de1("Col" & Me.SelectedExpLingua))
+                            NewDrImage = Me.DsPExchange1.ImportImage.FindByModelIDColorID(StModelID, RowSel("Col" & Me.SelectedExpLingua))
                             If NewDrImage Is Nothing Then
                                 NewDrImage = Me.DsPExchange1.ImportImage.NewRow
 
                                 NewDrImage("ModelID") = StModelID
-                                NewDrImage("ColorID") = de1("Col" & Me.SelectedExpLingua)
+                                NewDrImage("ColorID") = RowSel("Col" & Me.SelectedExpLingua)
 
                                 NewDrImage("FotoCol") = Rdr("FotoIco")
                                 NewDrImage("FotoLow") = Rdr("FotoLow")
@@ -233,23 +233,23 @@ Partial Public Class PrezziForm
 
 
                         Else
-                            CaricoPro = de1("Proprieta")
+                            CaricoPro = RowSel("Proprieta")
                         End If
                     End If
                 ElseIf Me.RadioFormatExcel.Checked = True Then
-                    CaricoPro = de1("ModID")
+                    CaricoPro = RowSel("ModID")
                 End If
 
 
                 If Me.RadioFormatJpg.Checked = True Then
-                    If CStr(de1("ModID")) <> StModLoaded Then
-                        StModLoaded = de1("ModID")
-                        If StGrupLoaded <> CStr(de1("Gruppo")) Then
-                            StGrupLoaded = de1("Gruppo")
+                    If CStr(RowSel("ModID")) <> StModLoaded Then
+                        StModLoaded = RowSel("ModID")
+                        If StGrupLoaded <> CStr(RowSel("Gruppo")) Then
+                            StGrupLoaded = RowSel("Gruppo")
                             ListinoFont = Nothing
                             If Me.RadioSelListino.Checked = True Then
                                 If Me.DsPrezzi1.ListiniDetail.Rows.Count > 0 Then
-                                    Me.DataViewListiniDetail.RowFilter = "Gruppo = '" & CStr(de1("Gruppo")).Replace("'", "''") & "'"
+                                    Me.DataViewListiniDetail.RowFilter = "Gruppo = '" & CStr(RowSel("Gruppo")).Replace("'", "''") & "'"
                                     ' Only exactly one matching detail row supplies font and
                                     ' options. With zero or several matches, the previous font or
                                     ' SelListinoFont is used.
@@ -286,10 +286,10 @@ Partial Public Class PrezziForm
                         Me.TblPInfo.FotoHigPath = ""
                         Me.TblPInfo.AllModelli = False
                         Me.TblPInfo.ModID = StModLoaded
-                        Me.TblPInfo.ModDesc = de1("Desc" & Me.SelectedExpLingua)
+                        Me.TblPInfo.ModDesc = RowSel("Desc" & Me.SelectedExpLingua)
                         ' The additional descriptions are always in the order Deu, Ita, Eng,
                         ' whatever language is selected.
-                        Me.TblPInfo.ModDescAdd = New String() {de1("DescDeu"), de1("DescIta"), de1("DescEng")}
+                        Me.TblPInfo.ModDescAdd = New String() {RowSel("DescDeu"), RowSel("DescIta"), RowSel("DescEng")}
 
                         Dim Ritorno As String
                         Ritorno = SubBuildTablePrezzi(Nothing, ListinoID, "", "", Me.SelectedExpLingua)
@@ -317,36 +317,36 @@ Partial Public Class PrezziForm
                     ' language. Two ColIDs with the same text collapse into one row and the first
                     ' one wins, so the exported row count can be lower than the number of selected
                     ' rows.
-                    NewDrEx = Me.DsPExchange1.ImportData.FindBySupplierIDModelIDSizeIDColorID(Me.ComboForSigla.Text, StModelID, de1("MisID"), de1("Col" & Me.SelectedExpLingua))
+                    NewDrEx = Me.DsPExchange1.ImportData.FindBySupplierIDModelIDSizeIDColorID(Me.ComboForSigla.Text, StModelID, RowSel("MisID"), RowSel("Col" & Me.SelectedExpLingua))
                     If NewDrEx Is Nothing Then
                         NewDrEx = Me.DsPExchange1.ImportData.NewRow
 
                         With NewDrEx
                             .Item("SupplierID") = Me.ComboForSigla.Text
                             .Item("ModelID") = StModelID
-                            .Item("SizeID") = de1("MisID")
-                            .Item("ColorID") = de1("Col" & Me.SelectedExpLingua)
+                            .Item("SizeID") = RowSel("MisID")
+                            .Item("ColorID") = RowSel("Col" & Me.SelectedExpLingua)
                             ' The "0.00" format always gives two decimals, so 12.5 becomes
                             ' "12.50". The decimal separator follows the current culture.
                             .Item("Price") = Prezzo.ToString(CheckZeroPrice)
                             .Item("Valuta") = drListino("Valuta")
                             For Each aLingua As String In {"Ita", "Deu", "Eng", "Esp", "Fra"}
-                                .Item("Group" & aLingua) = CStr(de1("Grup" & aLingua)).Trim
-                                .Item("Desc" & aLingua) = CStr(de1("Desc" & aLingua)).Trim
-                                .Item("Color" & aLingua) = CStr(de1("Col" & aLingua)).Trim
+                                .Item("Group" & aLingua) = CStr(RowSel("Grup" & aLingua)).Trim
+                                .Item("Desc" & aLingua) = CStr(RowSel("Desc" & aLingua)).Trim
+                                .Item("Color" & aLingua) = CStr(RowSel("Col" & aLingua)).Trim
                                 ' For Excel every Color column holds the ColID, while the row key
                                 ' above still uses the translated text.
                                 If Me.RadioFormatExcel.Checked = True Then
-                                    .Item("Color" & aLingua) = CStr(de1("ColID"))
+                                    .Item("Color" & aLingua) = CStr(RowSel("ColID"))
                                 End If
                             Next
-                            .Item("SizeCm") = de1("MisCm")
-                            .Item("SizeInch") = de1("MisInch")
-                            .Item("ArtCode") = de1("CodControl")
+                            .Item("SizeCm") = RowSel("MisCm")
+                            .Item("SizeInch") = RowSel("MisInch")
+                            .Item("ArtCode") = RowSel("CodControl")
                             .Item("ArtProp") = CaricoPro
                             .Item("Version") = 5.0F
-                            .Item("VisInternet") = New Config.CodControl(de1("CodControl")).VisibileInternet
-                            .Item("PhotoFileName") = StModelID + "_" + de1("ColID") + ".jpg"
+                            .Item("VisInternet") = New Config.CodControl(RowSel("CodControl")).VisibileInternet
+                            .Item("PhotoFileName") = StModelID + "_" + RowSel("ColID") + ".jpg"
 
                         End With
 
@@ -356,7 +356,7 @@ Partial Public Class PrezziForm
                         Try
                             Me.DsPExchange1.ImportData.Rows.Add(NewDrEx)
                         Catch ex As Exception
-                            MsgBox(CStr(de1("ModID")) & ": " & ex.Message)
+                            MsgBox(CStr(RowSel("ModID")) & ": " & ex.Message)
                         End Try
                     End If
                 End If
