@@ -1719,15 +1719,15 @@ Public Class StampaListini
 
         TotalFooterH += FooterH
 
-        Dim sLeg As String = ""
+        Dim sLang As String = ""
         Dim sText As String = ""
         Dim sPagina As String = ""
         For i As Integer = 0 To CheckedListLingue.Items.Count - 1
             If CheckedListLingue.GetItemCheckState(i) = CheckState.Checked Then
-                sLeg = CStr(CheckedListLingue.Items(i)).Substring(0, 3)
+                sLang = CStr(CheckedListLingue.Items(i)).Substring(0, 3)
                 ' The words for all checked languages are joined, for example "Seite/pagina 3".
                 ' Esp and Fra use "page".
-                Select Case sLeg
+                Select Case sLang
                     Case "Deu"
                         sPagina = "Seite"
                     Case "Ita"
@@ -1740,7 +1740,7 @@ Public Class StampaListini
                 If sText <> "" Then sText &= "/"
                 sText &= sPagina
 
-                If drv("FText" & sLeg) IsNot DBNull.Value Then
+                If drv("FText" & sLang) IsNot DBNull.Value Then
                     TotalFooterH += fontFooterHeight
                 End If
             End If
@@ -1750,10 +1750,10 @@ Public Class StampaListini
             Dim rect As New RectangleF(Bounds.X, Bounds.Y + Bounds.Height - TotalFooterH, Bounds.Width, fontFooterHeight)
             For i As Integer = 0 To CheckedListLingue.Items.Count - 1
                 If CheckedListLingue.GetItemCheckState(i) = CheckState.Checked Then
-                    sLeg = CStr(CheckedListLingue.Items(i)).Substring(0, 3)
-                    If drv("FText" & sLeg) IsNot DBNull.Value Then
+                    sLang = CStr(CheckedListLingue.Items(i)).Substring(0, 3)
+                    If drv("FText" & sLang) IsNot DBNull.Value Then
 
-                        e.Graphics.DrawString(drv("FText" & sLeg), fontFooter, Brushes.Black, rect, FormatCenter)
+                        e.Graphics.DrawString(drv("FText" & sLang), fontFooter, Brushes.Black, rect, FormatCenter)
                         rect.Y = rect.Y + fontFooterHeight
                     End If
                 End If
