@@ -231,7 +231,7 @@ Partial Public Class PrezziForm
 
         Dim BoundX As Single = Bounds.X
         Dim BoundY As Single = Bounds.Y
-        Dim SePage As Single, i As Integer
+        Dim NeededHeight As Single, i As Integer
         Dim Gap As Integer = 6
         Dim BorderW As Integer = 1
         Dim PrintFont, BoldFont As Font
@@ -404,20 +404,20 @@ Partial Public Class PrezziForm
         End If
         Select Case TipoStampa
             Case "TabSottoFoto"
-                SePage = NewHFoto + RigheTotH + InterlineY
+                NeededHeight = NewHFoto + RigheTotH + InterlineY
                 If Bounds.Y <> yCurrStart Then
-                    SePage += InterlineY
+                    NeededHeight += InterlineY
                 End If
             Case "", "LastTab+Foto"
-                SePage = Math.Max(RigheTotH + InterlineY, NewHFoto)
+                NeededHeight = Math.Max(RigheTotH + InterlineY, NewHFoto)
             Case "LastFoto+Tab"
-                SePage = Math.Max(TopFoto + RigheTotH, TopFoto + RigheTotH / 2 + NewHFoto / 2)
+                NeededHeight = Math.Max(TopFoto + RigheTotH, TopFoto + RigheTotH / 2 + NewHFoto / 2)
         End Select
         ' Not enough height is left, so the needed height is returned, nothing is drawn and the
         ' next call starts a new row.
-        If Bounds.Height < SePage Then
+        If Bounds.Height < NeededHeight Then
             If foto IsNot Nothing And (IsPriceList = True Or FotoFromFile = True) Then foto.Dispose()
-            PrintedHeight += SePage
+            PrintedHeight += NeededHeight
             ResetRiga()
             Return PrintedHeight
         End If
