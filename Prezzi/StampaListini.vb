@@ -1394,8 +1394,8 @@ Public Class StampaListini
             ' Each block becomes "ModID_PriceTabN.jpg", where N is the block's first colour index,
             ' saved at quality 94.
             Dim sFoto As String = ValidFileName(ModID & "_PriceTab" & StartIdx, True)
-            Dim L As Long = 94
-            SavePicture(img, DestPicFolder & "\" & sFoto & ".jpg", L)
+            Dim Quality As Long = 94
+            SavePicture(img, DestPicFolder & "\" & sFoto & ".jpg", Quality)
 
             g.Dispose()
             img.Dispose()
