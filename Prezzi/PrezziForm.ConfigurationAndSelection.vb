@@ -237,7 +237,7 @@ Partial Public Class PrezziForm
         Me.daFornitori.Fill(Me.DsPrezzi1.Fornitori)
         Dr = DsPrezzi1.Fornitori.NewRow()
         ' -1 is the same value LoadSelArt takes as "no supplier".
-        Dr("ID") = -1
+        Dr("ID") = ALLFORID
         Dr("DittaID") = "ditta"
         Dr("Status") = 0
         Dr("RagioneSoc") = AllFornitori
@@ -441,7 +441,7 @@ Partial Public Class PrezziForm
             ' With all suppliers, SelArt is reloaded from the database for the group. With one
             ' supplier, SelArt already holds all its articles and is only filtered in the view.
             If ComboFornitore.Text = AllFornitori Then
-                LoadSelArt(Gruppo, "", -1)
+                LoadSelArt(Gruppo, "", ALLFORID)
             Else
                 If ComboGruppo.SelectedValue IsNot Nothing Then
                     NewFilter = CStr(ComboGruppo.SelectedValue)
@@ -573,7 +573,7 @@ Partial Public Class PrezziForm
         ListViewPrint.Items.Clear()
         ' This replaces the SelArt rows that the screen list also works on, always loading by
         ' group whatever supplier is chosen.
-        LoadSelArt(Gruppo, "", -1)
+        LoadSelArt(Gruppo, "", ALLFORID)
         Dim AL As New ArrayList
         Dim ImgCounter As Integer = 0
         For Each DRw As DataRow In DsPrezzi1.SelArt.Rows

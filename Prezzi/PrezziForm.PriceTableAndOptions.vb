@@ -635,7 +635,7 @@ Partial Public Class PrezziForm
 
         ' A typed model ID loads that single article only when all suppliers are chosen.
         If txbModID.Text <> "" And ComboFornitore.Text = AllFornitori Then
-            LoadSelArt("", txbModID.Text, -1)
+            LoadSelArt("", txbModID.Text, ALLFORID)
         End If
         LoadListViewMod()
         If ListViewMod.Items.Count = 0 Then
