@@ -208,7 +208,7 @@ Partial Public Class PrezziForm
         ' needs at least 11 string-compatible columns. FillComboMisure skips group "!", and the
         ' category loop skips category "!".
         For i As Integer = 0 To 10
-            Dr(i) = "!"
+            Dr(i) = ALLGRUPPIID
         Next
         Dr("Grup" & VarCulture) = AllGruppi
         Dr("VisInternet") = False
@@ -435,7 +435,7 @@ Partial Public Class PrezziForm
         ComboMisura.Items.Clear()
         ComboMisura.Items.Add("-")
         ' Empty and "!" groups load nothing, so only "-" is offered.
-        If Gruppo > "" And Gruppo <> "!" Then
+        If Gruppo > "" And Gruppo <> ALLGRUPPIID Then
             MyDV = New DataView(DsPrezzi1.SelArt)
             MyDV.RowFilter = ""
             ' With all suppliers, SelArt is reloaded from the database for the group. With one
