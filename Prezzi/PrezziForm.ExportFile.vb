@@ -344,7 +344,7 @@ Partial Public Class PrezziForm
                             .Item("SizeInch") = RowSel("MisInch")
                             .Item("ArtCode") = RowSel("CodControl")
                             .Item("ArtProp") = CaricoPro
-                            .Item("Version") = 5.0F
+                            .Item("Version") = DATAEXPORTVERSION
                             .Item("VisInternet") = New Config.CodControl(RowSel("CodControl")).VisibileInternet
                             .Item("PhotoFileName") = StModelID + "_" + RowSel("ColID") + ".jpg"
 
