@@ -689,7 +689,7 @@ Partial Public Class PrezziForm
 
             If FontDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 ' The font is kept as name;size;style, for example "Arial;10;Bold".
-                txbFont.Text = FontDialog1.Font.Name & ";" & FontDialog1.Font.Size.ToString & ";" & FontDialog1.Font.Style.ToString
+                txbFont.Text = FontDialog1.Font.Name & FLDSEP & FontDialog1.Font.Size.ToString & FLDSEP & FontDialog1.Font.Style.ToString
                 CurrFont = FontDialog1.Font
             End If
         End If

@@ -190,7 +190,7 @@ Partial Public Class PrezziForm
 
             ' FontP is read as "name;size;style" and needs all three fields. The style must be a
             ' FontStyle name.
-            Dim Attributi() As String = Split(FontP, ";")
+            Dim Attributi() As String = Split(FontP, FLDSEP)
             ' Collection items are 1-based: item 1 is the regular font and item 2 its bold
             ' variant. A style that is already bold yields the same font twice.
             If Attributi(2).IndexOf("Bold") = -1 Then
