@@ -174,8 +174,8 @@ Partial Public Class PrezziForm
 
             Dim StrFormatMod As New StringFormat
             StrFormatMod.Alignment = StringAlignment.Center
-            Dim RectHeader As RectangleF = New RectangleF(CType(Rect2Red, Single), CType(Y, Single), CType(WTot, Single), (RowSingleHeight + HDescLangQ))
-            Dim RectMis As RectangleF = New RectangleF(CType(Rect2Red, Single), CType(Y, Single), CType(WTot, Single), RowSingleHeight)
+            Dim RectHeader As RectangleF = New RectangleF(Rect2Red, Y, WTot, (RowSingleHeight + HDescLangQ))
+            Dim RectMis As RectangleF = New RectangleF(Rect2Red, Y, WTot, RowSingleHeight)
 
             Using HeaderBrush As New SolidBrush(txbColorTabPrezziHeader.BackColor)
                 e.Graphics.FillRectangle(HeaderBrush, RectHeader)
@@ -237,7 +237,7 @@ Partial Public Class PrezziForm
             Dim HTot As Integer = RowSingleHeight * (LastRow - FirstRow + TotLineN + 1)
             ' Thick outer frame drawn last so it covers line ends at the edges.
             Dim RedPen As New Pen(Color.Black, 6)
-            e.Graphics.DrawRectangle(RedPen, Rect2Red, CType(Y, Single), CType(WTot, Single), HTot)
+            e.Graphics.DrawRectangle(RedPen, Rect2Red, Y, WTot, HTot)
             MyPen.Dispose()
             RedPen.Dispose()
 
@@ -528,7 +528,7 @@ Partial Public Class PrezziForm
 
                 Dim StrFormatMod As New StringFormat
                 StrFormatMod.Alignment = StringAlignment.Center
-                Dim RectHeader As New RectangleF(CType(x2, Single), CType(y, Single), CType(WTot, Single), CType(RowSingleHeight, Single))
+                Dim RectHeader As New RectangleF(x2, y, WTot, CType(RowSingleHeight, Single))
                 Using HeaderBrush As New SolidBrush(txbColorTabPrezziHeader.BackColor)
                     Gr1.FillRectangle(HeaderBrush, RectHeader)
                 End Using
@@ -646,8 +646,8 @@ Partial Public Class PrezziForm
 
                 Dim StrFormatMod As New StringFormat
                 StrFormatMod.Alignment = StringAlignment.Center
-                Dim RectHeader As RectangleF = New RectangleF(CType(x2, Single), CType(y, Single), CType(WTot, Single), CType(RowSingleHeight + HDescLangQ, Single))
-                Dim RectMis As RectangleF = New RectangleF(CType(x2, Single), CType(y, Single), CType(WTot, Single), CType(RowSingleHeight, Single))
+                Dim RectHeader As RectangleF = New RectangleF(x2, y, WTot, CType(RowSingleHeight + HDescLangQ, Single))
+                Dim RectMis As RectangleF = New RectangleF(x2, y, WTot, CType(RowSingleHeight, Single))
                 Using HeaderBrush As New SolidBrush(txbColorTabPrezziHeader.BackColor)
                     Gr1.FillRectangle(HeaderBrush, RectHeader)
                 End Using
@@ -697,7 +697,7 @@ Partial Public Class PrezziForm
                 Dim MyPen As New Pen(Color.Black, 1)
                 ' The first line lies under the caption band; later lines separate the rows.
                 For ir As Integer = 1 To TblPrezzi.Rows.Count
-                    Gr1.DrawLine(MyPen, CType(x2, Single), CType(y + MyHeigth + HDescLangQ + ir * RowSingleHeight, Single), x2 + WTot, CType(y + MyHeigth + HDescLangQ + ir * RowSingleHeight, Single))
+                    Gr1.DrawLine(MyPen, x2, CType(y + MyHeigth + HDescLangQ + ir * RowSingleHeight, Single), x2 + WTot, CType(y + MyHeigth + HDescLangQ + ir * RowSingleHeight, Single))
 
                 Next
                 x = x2
