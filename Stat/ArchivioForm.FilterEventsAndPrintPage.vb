@@ -383,7 +383,7 @@ Partial Public Class ArchivioForm
         Dim UDetailHeight As Single = LineH
 
         e.HasMorePages = False
-        While CurrRow < PrintDocBindingSorce.Count
+        While CurrRow < PrintDocBindingSource.Count
 
             ' A row that would cross the bottom of the area goes to the next page instead.
             If CurrYPos + UDetailHeight > RectDefHeader.Y + RectDefHeader.Height Then
@@ -400,7 +400,7 @@ Partial Public Class ArchivioForm
             CurrYPos = CurrYPos + UDetailHeight
         End While
         ' The footer goes directly below the last row, only on the page where the rows run out.
-        If CurrRow = PrintDocBindingSorce.Count Then
+        If CurrRow = PrintDocBindingSource.Count Then
             PrtFooter(e, New RectangleF(RectDefHeader.X, CurrYPos, RectDefHeader.Width, UDetailHeight))
         End If
 
@@ -430,7 +430,7 @@ Partial Public Class ArchivioForm
                     ' Takes the name from the first row of the current page, so at least one row
                     ' must exist. DescTestata keeps this name for the rest of the run because
                     ' Termini runs only on the first page.
-                    Dim drv As DataRowView = CType(PrintDocBindingSorce.Item(CurrRow), DataRowView)
+                    Dim drv As DataRowView = CType(PrintDocBindingSource.Item(CurrRow), DataRowView)
                     Dim ragsoc As String = drv.Item("RagioneSoc")
                     DescTestata = ragsoc
                 End If

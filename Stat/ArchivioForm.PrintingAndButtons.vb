@@ -38,9 +38,9 @@ Partial Public Class ArchivioForm
         LinePos = (New Printing).FitToWidth(LinePos, PrtRectF.Width)
         Dim LnRect() As Drawing.Rectangle = (New Printing).GetLineRect(PrtRectF, LinePos)
         Dim LnRectF() As Drawing.RectangleF = (New Printing).GetLineRectF(PrtRectF, LinePos)
-        ' CurrRow must be below the row count of PrintDocBindingSorce. It advances by one per
+        ' CurrRow must be below the row count of PrintDocBindingSource. It advances by one per
         ' call, at the end of this method.
-        Dim RowV As DataRowView = PrintDocBindingSorce.Item(CurrRow)
+        Dim RowV As DataRowView = PrintDocBindingSource.Item(CurrRow)
         For LineIdx As Integer = 0 To LinePos.Length - 1
             e.Graphics.DrawRectangle(PenStd, LnRect(LineIdx))
             If Not RowV.Item(FldPropName(LineIdx)) Is DBNull.Value Then
@@ -341,16 +341,16 @@ Partial Public Class ArchivioForm
         Call GeneraleEnableControls(False)
     End Sub
     Private Sub butPreviewGen_Click(sender As System.Object, e As System.EventArgs) Handles butPreviewGen.Click
-        ' TipoStampa and PrintDocBindingSorce must be set before the preview, because page
+        ' TipoStampa and PrintDocBindingSource must be set before the preview, because page
         ' rendering reads both to choose columns and rows.
         TipoStampa = "generale"
-        PrintDocBindingSorce = SelArchivioBindingSource
+        PrintDocBindingSource = SelArchivioBindingSource
         PrintDoc.DefaultPageSettings.Landscape = True
         Call Preview()
     End Sub
     Private Sub butStampaGen_Click(sender As System.Object, e As System.EventArgs) Handles butStampaGen.Click
         TipoStampa = "generale"
-        PrintDocBindingSorce = SelArchivioBindingSource
+        PrintDocBindingSource = SelArchivioBindingSource
         PrintDoc.DefaultPageSettings.Landscape = True
         Call Stampa()
     End Sub
@@ -363,13 +363,13 @@ Partial Public Class ArchivioForm
     End Sub
     Private Sub ButPreviewClienti_Click(sender As System.Object, e As System.EventArgs) Handles ButPreviewClienti.Click
         TipoStampa = "clienti"
-        PrintDocBindingSorce = SelArcClientiBindingSource
+        PrintDocBindingSource = SelArcClientiBindingSource
         PrintDoc.DefaultPageSettings.Landscape = False
         Call Preview()
     End Sub
     Private Sub butStampaClienti_Click(sender As System.Object, e As System.EventArgs) Handles butStampaClienti.Click
         TipoStampa = "clienti"
-        PrintDocBindingSorce = SelArcClientiBindingSource
+        PrintDocBindingSource = SelArcClientiBindingSource
         PrintDoc.DefaultPageSettings.Landscape = False
         Call Stampa()
     End Sub
@@ -382,7 +382,7 @@ Partial Public Class ArchivioForm
     End Sub
     Private Sub butPreviewArticoli_Click(sender As System.Object, e As System.EventArgs) Handles butPreviewArticoli.Click
         TipoStampa = "articoli"
-        PrintDocBindingSorce = SelArcArticoliBindingSource
+        PrintDocBindingSource = SelArcArticoliBindingSource
         ' More than one year adds year columns, so the layout switches to landscape. A single year
         ' fits in portrait.
         If NumericNumAnniArt.Value > 1 Then
@@ -394,7 +394,7 @@ Partial Public Class ArchivioForm
     End Sub
     Private Sub butStampaArticoli_Click(sender As System.Object, e As System.EventArgs) Handles butStampaArticoli.Click
         TipoStampa = "articoli"
-        PrintDocBindingSorce = SelArcArticoliBindingSource
+        PrintDocBindingSource = SelArcArticoliBindingSource
         If NumericNumAnniArt.Value > 1 Then
             PrintDoc.DefaultPageSettings.Landscape = True
         Else

@@ -89,7 +89,7 @@ Partial Public Class ArchivioForm
     Private ArrColoriArticoli As ArrayList
     Private SaveSelArcArticoliBindingSourceSort As String
     Private TipoStampa As String
-    Private PrintDocBindingSorce As BindingSource
+    Private PrintDocBindingSource As BindingSource
     Private FormatTotali As String
     ''' <summary>
     ''' Font, SolidBrush, Pen and StringFormat each hold a GDI+ handle that is freed only by Dispose
