@@ -184,12 +184,12 @@ Partial Public Class ArchivioForm
 
             If RadioClientiSomme.Checked = True Then
                 SelArcClientiBindingSource.Filter = ""
-                Dim B As Integer = 0
+                Dim Rank As Integer = 0
                 ' The filter is cleared first so every row gets a rank. Ranks follow the binding
                 ' source's current sort order.
                 For Each Drv As DataRowView In SelArcClientiBindingSource
-                    B += 1
-                    Drv("Rank") = B
+                    Rank += 1
+                    Drv("Rank") = Rank
                 Next
                 SelArcClientiBindingSource.Position = 0
 
@@ -279,15 +279,15 @@ Partial Public Class ArchivioForm
             ComboColoriArt.SelectedIndex = ComboColoriArt.FindStringExact(AllColori)
             ProgressBarArticoli.PerformStep()
 
-            Dim B As Integer = 0
+            Dim Rank As Integer = 0
             Dim Dif As Single = 0
             SelArcArticoliBindingSource.Filter = ""
             ' The filter is cleared first so every row gets a rank and percentages. Ranks follow
             ' the binding source's current sort order.
             For Each Drv As DataRowView In SelArcArticoliBindingSource
-                B += 1
+                Rank += 1
                 With Drv
-                    .Item("Rank") = B
+                    .Item("Rank") = Rank
                     If NumericNumAnniArt.Value > 1 Then
                         ' Columns QuantitaA0 to QuantitaA(n-1) and Percent1 to Percent(n-1) must
                         ' exist for n = NumericNumAnniArt. With n = 1 no comparison is made.
