@@ -455,12 +455,12 @@ Partial Public Class ArchivioForm
         e.Graphics.DrawString(DescTestata + "  " + AnnoStr + ", " + DataStr, FontTitle, Brushes.Black, LTestataData, FormatCenter)
         FontTitle.Dispose()
 
-        Dim h3 As Single = PrtRectF.Height
+        Dim HeaderHeight As Single = PrtRectF.Height
         Dim OffLine = (PrtRectF.Height / 2)
         PrtRectF.Y = PrtRectF.Y + PrtRectF.Height
         PrtRectF.Height = OffLine
 
-        h3 = h3 + OffLine
+        HeaderHeight = HeaderHeight + OffLine
 
         ' LinePos is replaced by the fitted widths, so later pages pass the already-fitted values.
         LinePos = New Config.Printing().FitToWidth(LinePos, PrtRectF.Width)
@@ -472,7 +472,7 @@ Partial Public Class ArchivioForm
             e.Graphics.DrawString(HeaderDesc(i), FontIntestaz, Brushes.Black, linesTitle(i), FormatCenter)
         Next
 
-        Return h3
+        Return HeaderHeight
 
     End Function
 
