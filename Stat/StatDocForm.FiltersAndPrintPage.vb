@@ -471,12 +471,12 @@ Partial Public Class StatDocForm
                                               HeightFooter)
 
         'x sportswear write lefts fields (ris, giac, prev, con) in a 'distributed' lines
-        Dim FF() As Single = FitToWidth(ProdFieldWidth, BodyMainArea.Width)
+        Dim FittedWidths() As Single = FitToWidth(ProdFieldWidth, BodyMainArea.Width)
         'reckon length of text field to width of lefts fields
         For y As Integer = 0 To ChkFitFieldName.Length - 1
             ' The fitted widths of the checked text columns are kept so detail rows can wrap their
             ' text to the width actually available.
-            ChkFitFieldWidth(y) = FF(ChkFitFieldIdx(y))
+            ChkFitFieldWidth(y) = FittedWidths(ChkFitFieldIdx(y))
         Next
 
         Dim PenBolder As New Pen(BrushStd.Color, GrLineWidth)
