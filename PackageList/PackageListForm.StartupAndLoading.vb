@@ -473,15 +473,11 @@ Partial Public Class PackageListForm
     End Sub
 
     Private Sub DataGridVBolle_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs) Handles DataGridVBolle.DataError
-        Dim msg As String = e.Exception.Message
-        Dim capt As String = "Datenfehler"
-        MessageBox.Show(msg, capt, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        MessageBox.Show(e.Exception.Message, "Datenfehler", MessageBoxButtons.OK, MessageBoxIcon.Warning)
     End Sub
 
     Private Sub DataGridVFatture_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs) Handles DataGridVFatture.DataError
-        Dim msg As String = e.Exception.Message
-        Dim capt As String = "Datenfehler"
-        MessageBox.Show(msg, capt, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        MessageBox.Show(e.Exception.Message, "Datenfehler", MessageBoxButtons.OK, MessageBoxIcon.Warning)
     End Sub
 
     Private Sub DataGridVPackList_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs) Handles DataGridVPackList.DataError
@@ -493,9 +489,7 @@ Partial Public Class PackageListForm
             dgv.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = DBNull.Value
         End If
 
-        Dim msg As String = e.Exception.Message
-        Dim capt As String = "Datenfehler"
-        MessageBox.Show(msg, capt, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        MessageBox.Show(e.Exception.Message, "Datenfehler", MessageBoxButtons.OK, MessageBoxIcon.Warning)
     End Sub
 
     Private Sub SetButSalvaEnabledState()
