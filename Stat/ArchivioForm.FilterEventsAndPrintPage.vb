@@ -431,8 +431,7 @@ Partial Public Class ArchivioForm
                     ' must exist. DescTestata keeps this name for the rest of the run because
                     ' Termini runs only on the first page.
                     Dim drv As DataRowView = CType(PrintDocBindingSource.Item(CurrRow), DataRowView)
-                    Dim ragsoc As String = drv.Item("RagioneSoc")
-                    DescTestata = ragsoc
+                    DescTestata = drv.Item("RagioneSoc")
                 End If
 
             Case "articoli"

@@ -92,8 +92,7 @@ Public Class StatArcForm
 
     Private Sub butExcelBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butExcelBrowse.Click
         If FolderBrowserDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-            Dim strSelectedPath As String = FolderBrowserDialog1.SelectedPath
-            txbExcelPath.Text = strSelectedPath
+            txbExcelPath.Text = FolderBrowserDialog1.SelectedPath
         End If
     End Sub
 

@@ -104,8 +104,7 @@ Partial Public Class StatDocForm
     Private Function PrtDetail(ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByVal PrtRect As System.Drawing.RectangleF, ByVal LineCounter As Integer, ByVal SizeOnly As Boolean) As Single
         Dim GetID As Integer
 
-        Dim DataView As DataView = DataViewStampa
-        Dim DataRowV As DataRowView = DataView(Me.CurrRowDetail)
+        Dim DataRowV As DataRowView = DataViewStampa(Me.CurrRowDetail)
 
         Dim IntestH As Single = 0
         Dim RowH As Single = 0
