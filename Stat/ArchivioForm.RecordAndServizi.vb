@@ -58,8 +58,8 @@ Partial Public Class ArchivioForm
             End With
         Next
 
-        For Each que As DataRowView In ArchivioBindingSource
-            With que.Row
+        For Each drv As DataRowView In ArchivioBindingSource
+            With drv.Row
                 ' Rows with zero price keep their amount but still count in the after-total.
                 If .Item("Prezzo") <> 0 Then
                     'ricalcolo importo
