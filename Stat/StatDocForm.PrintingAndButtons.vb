@@ -656,10 +656,10 @@ Partial Public Class StatDocForm
                 End If
 
             Case 1
-                Dim P As New PrintPreviewDialog
-                P.Document = Me.PrintDoc
-                P.Size = New Point(768, 1024)
-                P.Show()
+                Dim PreviewDialog As New PrintPreviewDialog
+                PreviewDialog.Document = Me.PrintDoc
+                PreviewDialog.Size = New Point(768, 1024)
+                PreviewDialog.Show()
             Case 2
                 ' The Decimal value from the up-down control is converted to Int16 before being
                 ' used as the copy count.
