@@ -1,4 +1,0 @@
-Partial Public Class PackageListForm
-    Inherits System.Windows.Forms.Form
-
-End Class

@@ -1,4 +1,0 @@
-Partial Class StatDocForm
-    Inherits System.Windows.Forms.Form
-
-End Class
