@@ -1,5 +1,5 @@
 ' The Windows Forms designer part of BolleForm that came without its file: InitializeComponent creates
-' the controls and components that BolleForm.designer.vb, .2.vb and the other parts declare, binds
+' the controls and components that BolleForm.designer.vb, .Controls.vb and the other parts declare, binds
 ' them to dsBolle and DataViewBolle, gives the data adapters their SQL (BolleForm.resx) and builds
 ' the grids' table styles in the column order the code indexes, the menus and the toolbar in the
 ' order its handlers switch on. Also the controls and fields the code uses without declaring them.
