@@ -1,5 +1,5 @@
 ' The Windows Forms designer part of BolleStampa that came without its file: InitializeComponent creates
-' the controls and components that BolleStampa.vb, .Designer.vb and .2.Designer.vb declare, binds the
+' the controls and components that BolleStampa.vb, .Designer.vb and .Controls.Designer.vb declare, binds the
 ' shipping fields to the current note, gives the data adapters their SQL (BolleStampa.resx) and builds
 ' the grids' table styles in the column order the code indexes.
 Imports System.ComponentModel
