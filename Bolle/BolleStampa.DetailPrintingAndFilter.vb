@@ -372,17 +372,17 @@ Partial Public Class BolleStampa
 
     Private Sub ControlsShiftUp(ByVal ShiftUp As Boolean)
         Dim GroupShift As Integer = GroupSpedizione.Size.Height
-        Dim vrte As Short = 0
+        Dim ActionAmount As Short = 0
         If ShiftUp Then
-            If Not IsControlShifted Then vrte = -1
+            If Not IsControlShifted Then ActionAmount = -1
             IsControlShifted = True
         Else
-            If IsControlShifted Then vrte = 1
+            If IsControlShifted Then ActionAmount = 1
             IsControlShifted = False
         End If
-        If vrte <> 0 Then
+        If ActionAmount <> 0 Then
             DataGridBolleDetail.Size = New Size(DataGridBolleDetail.Size.Width, _
-                                                DataGridBolleDetail.Size.Height + GroupShift * vrte)
+                                                DataGridBolleDetail.Size.Height + GroupShift * ActionAmount)
         End If
     End Sub
 
