@@ -415,25 +415,25 @@ Partial Public Class BolleForm
 
                     GruppoID = RowAnagr.Item("CodControl")
 
-                    Dim LP_Qry1 As Object = e.Row("Quantita")
+                    Dim NewQuantita As Object = e.Row("Quantita")
                     ' The discount box holds a percentage, for example "10" gives 0.1.
                     Dim LP_Qry2 As Object = CType(txbSconto.Text, Single) / 100
                     Dim LP_Qry3 As Object = e.Row("Importo")
                     ' Only new rows, not yet added to the table, get a default quantity. A nonzero
                     ' VenditeQdefArt overrides it for normal codes.
                     If e.Row.RowState = DataRowState.Detached Then
-                        LP_Qry1 = CType(New Config.CodControl(GruppoID).QDefault, Single)
+                        NewQuantita = CType(New Config.CodControl(GruppoID).QDefault, Single)
                         If Not VenditeQdefArt = 0 Then
                             If New Config.CodControl(GruppoID).CodNormale Then
-                                LP_Qry1 = VenditeQdefArt
+                                NewQuantita = VenditeQdefArt
                             End If
                         End If
                     End If
 
                     If New Config.CodControl(GruppoID).CodTesto Then
-                        LP_Qry1 = 0.0F : LP_Qry2 = 0.0F : LP_Qry3 = 0D
+                        NewQuantita = 0.0F : LP_Qry2 = 0.0F : LP_Qry3 = 0D
                     ElseIf Not New Config.CodControl(GruppoID).CodImmMisure AndAlso New Config.CodControl(GruppoID).CodNoQtyPrezzo Then
-                        LP_Qry1 = CType(New Config.CodControl(GruppoID).QDefault, Single)
+                        NewQuantita = CType(New Config.CodControl(GruppoID).QDefault, Single)
                         LP_Qry2 = 0.0F
                         If Not PrezzoProIndex = 0 Then
                             LP_Qry3 = PrezzoProIndex
@@ -458,7 +458,7 @@ Partial Public Class BolleForm
                         e.Row("DescMis") = "" : e.Row("DescCol") = ""
                     End If
 
-                    e.Row("Quantita") = LP_Qry1
+                    e.Row("Quantita") = NewQuantita
                     e.Row("Prezzo") = PrezzoProIndex
                     e.Row("Sconto") = LP_Qry2
                     e.Row("Importo") = LP_Qry3
