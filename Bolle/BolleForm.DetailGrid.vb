@@ -418,7 +418,7 @@ Partial Public Class BolleForm
                     Dim NewQuantita As Object = e.Row("Quantita")
                     ' The discount box holds a percentage, for example "10" gives 0.1.
                     Dim NewSconto As Object = CType(txbSconto.Text, Single) / 100
-                    Dim LP_Qry3 As Object = e.Row("Importo")
+                    Dim NewImporto As Object = e.Row("Importo")
                     ' Only new rows, not yet added to the table, get a default quantity. A nonzero
                     ' VenditeQdefArt overrides it for normal codes.
                     If e.Row.RowState = DataRowState.Detached Then
@@ -431,15 +431,15 @@ Partial Public Class BolleForm
                     End If
 
                     If New Config.CodControl(GruppoID).CodTesto Then
-                        NewQuantita = 0.0F : NewSconto = 0.0F : LP_Qry3 = 0D
+                        NewQuantita = 0.0F : NewSconto = 0.0F : NewImporto = 0D
                     ElseIf Not New Config.CodControl(GruppoID).CodImmMisure AndAlso New Config.CodControl(GruppoID).CodNoQtyPrezzo Then
                         NewQuantita = CType(New Config.CodControl(GruppoID).QDefault, Single)
                         NewSconto = 0.0F
                         If Not PrezzoProIndex = 0 Then
-                            LP_Qry3 = PrezzoProIndex
+                            NewImporto = PrezzoProIndex
                             PrezzoProIndex = 0
                         Else
-                            LP_Qry3 = ImportoPercentSuSomma(GruppoID)
+                            NewImporto = ImportoPercentSuSomma(GruppoID)
                         End If
                     End If
 
@@ -461,7 +461,7 @@ Partial Public Class BolleForm
                     e.Row("Quantita") = NewQuantita
                     e.Row("Prezzo") = PrezzoProIndex
                     e.Row("Sconto") = NewSconto
-                    e.Row("Importo") = LP_Qry3
+                    e.Row("Importo") = NewImporto
 
                     ' Order link and progress fields are initialised only for new rows, so
                     ' existing rows keep their order link.
