@@ -406,18 +406,18 @@ Partial Public Class BolleStampa
 
         e.HasMorePages = False
 
-        Dim DetailPrintAsPrintAsHT As Single
+        Dim DetailRowHeight As Single
         While (CurrRowDetail < TblCompressa.DefaultView.Count)
             ' The first call, with True, is used only for its returned height to test the fit. The
             ' row is then printed with False.
-            DetailPrintAsPrintAsHT = PrtDetail(e, DestinazFinaleRect, RowPos, True)
-            If (DestinazFinaleRect.Y + DetailPrintAsPrintAsHT + IntestazH > DescrRect.Y + DescrRect.Height) Then
+            DetailRowHeight = PrtDetail(e, DestinazFinaleRect, RowPos, True)
+            If (DestinazFinaleRect.Y + DetailRowHeight + IntestazH > DescrRect.Y + DescrRect.Height) Then
                 ' di nota  tratt quando descr insufficente poteva restare una pag solo nota. Ok
                 e.HasMorePages = True
                 Exit While
             Else
-                DetailPrintAsPrintAsHT = PrtDetail(e, DestinazFinaleRect, RowPos, False)
-                DestinazFinaleRect.Y += DetailPrintAsPrintAsHT
+                DetailRowHeight = PrtDetail(e, DestinazFinaleRect, RowPos, False)
+                DestinazFinaleRect.Y += DetailRowHeight
             End If
 
             RowPos += 1
