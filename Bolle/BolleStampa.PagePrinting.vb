@@ -481,7 +481,7 @@ Partial Public Class BolleStampa
     Private Sub PrtSfondo(ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByVal DetailRect As Rectangle)
         Dim FitWidth = FitToWidth(ProdFieldWidth, DetailRect.Width)
 
-        Dim xmg = 0
+        Dim ColOffset = 0
         Dim col As Short = 0
 
         For i As Short = 0 To FitWidth.Length() - 1
@@ -491,14 +491,14 @@ Partial Public Class BolleStampa
                 ' No line is drawn before the first column, because the table border already
                 ' covers it.
                 If RadioSfondoRighe.Checked = True AndAlso col > 0 Then
-                    e.Graphics.DrawLine(PenStd, DetailRect.X + xmg, DetailRect.Y, DetailRect.X + xmg, DetailRect.Y + DetailRect.Height)
+                    e.Graphics.DrawLine(PenStd, DetailRect.X + ColOffset, DetailRect.Y, DetailRect.X + ColOffset, DetailRect.Y + DetailRect.Height)
                 End If
 
 
                 If RadioSfondoRetino.Checked = True Then
                     Dim ColRect As Rectangle = DetailRect
                     ColRect.Width = FitWidth(i)
-                    ColRect.X += xmg
+                    ColRect.X += ColOffset
 
                     ' The column fills alternate between grey and yellow.
                     If col Mod 2 = 0 Then
@@ -509,7 +509,7 @@ Partial Public Class BolleStampa
 
                 End If
 
-                xmg += CInt(FitWidth(i))
+                ColOffset += CInt(FitWidth(i))
                 col += 1
             End If
         Next
