@@ -213,14 +213,14 @@ Partial Public Class BolleForm
         Dim result(1) As String
         result(0) = ""
         result(1) = ""
-        Dim SqlDo As New SqlConnection
-        SqlDo.ConnectionString = SqlConn.ConnectionString
+        Dim OwnSqlConn As New SqlConnection
+        OwnSqlConn.ConnectionString = SqlConn.ConnectionString
         Dim cmd As New SqlCommand
-        cmd.Connection = SqlDo
+        cmd.Connection = OwnSqlConn
         cmd.CommandText = "SELECT dbo.Modelli.Gruppo, dbo.Modelli.ForID, dbo.TabArtTipi.CodControl FROM dbo.Modelli INNER JOIN dbo.TabArtTipi ON dbo.Modelli.Tipo = dbo.TabArtTipi.ID WHERE (dbo.Modelli.ID = @ModID)"
         cmd.Parameters.AddWithValue("@ModID", If(ModID, ""))
         Try
-            SqlDo.Open()
+            OwnSqlConn.Open()
 
             Dim SqlRead As SqlDataReader = cmd.ExecuteReader()
             While SqlRead.Read
@@ -232,7 +232,7 @@ Partial Public Class BolleForm
         Catch ex As Exception
             MsgBox(ex.Message)
         Finally
-            SqlDo.Close()
+            OwnSqlConn.Close()
         End Try
         Return result
     End Function
