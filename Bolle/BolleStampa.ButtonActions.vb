@@ -589,9 +589,9 @@ Partial Public Class BolleStampa
     End Sub
 
     Private Sub butPackageList_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butPackageList.Click
-        Dim InflateForm As PackageList.PackageListForm
-        InflateForm = New PackageList.PackageListForm
-        InflateForm.Show()
+        Dim PackListForm As PackageList.PackageListForm
+        PackListForm = New PackageList.PackageListForm
+        PackListForm.Show()
 
     End Sub
 
