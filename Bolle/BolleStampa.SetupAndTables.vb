@@ -20,7 +20,7 @@ Partial Public Class BolleStampa
                                         ByVal SelectedOperatore As String)
         Dim ArInsegnaLayout() As String
         Dim ArInsegnaLayoutComb() As String
-        Dim IX_Listino As Integer
+        Dim IX_IL As Integer
         Dim Lng_IL As Integer
         Dim Lng_IL_Comb As Integer
 
@@ -36,8 +36,8 @@ Partial Public Class BolleStampa
         If InsegnaLayoutCombinaz <> Nothing Then
             ArInsegnaLayout = CStr(InsegnaLayoutCombinaz).Split("|"c)
             Lng_IL = ArInsegnaLayout.Length - 1
-            For IX_Listino = 0 To Lng_IL
-                ArInsegnaLayoutComb = ArInsegnaLayout(IX_Listino).Split(";")
+            For IX_IL = 0 To Lng_IL
+                ArInsegnaLayoutComb = ArInsegnaLayout(IX_IL).Split(";")
                 Lng_IL_Comb = ArInsegnaLayoutComb.Length - 1
                 ' AndAlso binds tighter than OrElse, so a combination matches either by Insegna
                 ' (needs at least 2 fields) or by operator in the third field (needs at least 3
