@@ -380,7 +380,7 @@ Partial Public Class BolleStampa
     Private Sub DataGridBolle_Click(ByVal sender As Object, _
     ByVal e As System.EventArgs) Handles DataGridBolle.Click
 
-        Dim Mypoint As Point = CType(DataGridBolle.PointToClient(Control.MousePosition), System.Drawing.Point)
+        Dim Mypoint As Point = DataGridBolle.PointToClient(Control.MousePosition)
         Dim hti As DataGrid.HitTestInfo = DataGridBolle.HitTest(Mypoint)
         Dim row As Integer = hti.Row
         Dim column As Integer = hti.Column
