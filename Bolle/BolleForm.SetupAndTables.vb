@@ -206,9 +206,7 @@ Partial Public Class BolleForm
     '
     Private Sub SetToolTip()
         '
-        Dim MTip As String
-        MTip = "zeigt die Restbestellung an, von welcher dieser Auftrag übernommen wurde"
-        Me.ToolTip1.SetToolTip(Me.butDisplayOrd, MTip)
+        Me.ToolTip1.SetToolTip(Me.butDisplayOrd, "zeigt die Restbestellung an, von welcher dieser Auftrag übernommen wurde")
         '
     End Sub
     '
