@@ -22,7 +22,6 @@ Partial Public Class BolleStampa
         Dim ArInsegnaLayoutComb() As String
         Dim IX_IL As Integer
         Dim Lng_IL As Integer
-        Dim Lng_IL_Comb As Integer
 
         ' Only the Insegna is reset. When nothing matches, CurrLayout keeps whatever value it had
         ' before.
@@ -38,7 +37,6 @@ Partial Public Class BolleStampa
             Lng_IL = ArInsegnaLayout.Length - 1
             For IX_IL = 0 To Lng_IL
                 ArInsegnaLayoutComb = ArInsegnaLayout(IX_IL).Split(";")
-                Lng_IL_Comb = ArInsegnaLayoutComb.Length - 1
                 ' AndAlso binds tighter than OrElse, so a combination matches either by Insegna
                 ' (needs at least 2 fields) or by operator in the third field (needs at least 3
                 ' fields, compared case-insensitively). The loop never exits early, so the last
