@@ -22,7 +22,7 @@ Partial Public Class FattureForm
 #Region "Variabili Pubbliche"
 
     ' When isFattDiretta is set, messages go to msgAvvisoFattDiretta / msgBloccoFattDiretta
-    ' (declared in FattureForm.4.vb) instead of dialogs. Blocking errors go to msgBloccoFattDiretta
+    ' (declared in FattureForm.Loading.vb) instead of dialogs. Blocking errors go to msgBloccoFattDiretta
     ' as well as msgAvvisoFattDiretta.
 
 #End Region
