@@ -231,7 +231,7 @@ Partial Public Class FattureForm
     Private Sub SetupFattureRowNew(ByVal CliForID As Integer, ByVal PoolCliID As Integer)
         Dim drF As DataRow, drC As DataRow
         Dim userN As String, EvsoperatoreID As String
-        Dim pericoli() As String
+        Dim arSetupFromClientiForn() As String
 
         DateTimeA.Value = System.DateTime.Now.AddDays(2)
         ' The tables are cleared before the customer is read, so a failed lookup leaves the form
@@ -282,14 +282,14 @@ Partial Public Class FattureForm
             drF("BancaID") = "-"
             SetupDefaultBanca(drF, drC)
             drF("FE_trasmesso") = False
-            pericoli = New String() {"PagamentoID", "AgenteID", "VettoreID", "Porto", "SpedNome", "SpedInd", "SpedLoc", "SpedCap", "SpedProv", "SpedNaz", "SpedTel", "SpedEmail"}
-            For izzo As Int16 = 0 To pericoli.Length - 1
+            arSetupFromClientiForn = New String() {"PagamentoID", "AgenteID", "VettoreID", "Porto", "SpedNome", "SpedInd", "SpedLoc", "SpedCap", "SpedProv", "SpedNaz", "SpedTel", "SpedEmail"}
+            For izzo As Int16 = 0 To arSetupFromClientiForn.Length - 1
                 ' Customer values that are null or start with "pool#" are not copied. The four
                 ' code fields then get "-", and the shipping fields stay null.
-                If Not drC(pericoli(izzo)) Is DBNull.Value AndAlso Not CStr(drC(pericoli(izzo))).StartsWith("pool#") Then
-                    drF(pericoli(izzo)) = drC(pericoli(izzo))
-                ElseIf pericoli(izzo) = "PagamentoID" Or pericoli(izzo) = "AgenteID" Or pericoli(izzo) = "VettoreID" Or pericoli(izzo) = "Porto" Then
-                    drF(pericoli(izzo)) = "-"
+                If Not drC(arSetupFromClientiForn(izzo)) Is DBNull.Value AndAlso Not CStr(drC(arSetupFromClientiForn(izzo))).StartsWith("pool#") Then
+                    drF(arSetupFromClientiForn(izzo)) = drC(arSetupFromClientiForn(izzo))
+                ElseIf arSetupFromClientiForn(izzo) = "PagamentoID" Or arSetupFromClientiForn(izzo) = "AgenteID" Or arSetupFromClientiForn(izzo) = "VettoreID" Or arSetupFromClientiForn(izzo) = "Porto" Then
+                    drF(arSetupFromClientiForn(izzo)) = "-"
                 End If
             Next
             ' When a shipping name exists without a shipping phone, the customer's phone is used.
