@@ -283,13 +283,13 @@ Partial Public Class FattureForm
             SetupDefaultBanca(drF, drC)
             drF("FE_trasmesso") = False
             arSetupFromClientiForn = New String() {"PagamentoID", "AgenteID", "VettoreID", "Porto", "SpedNome", "SpedInd", "SpedLoc", "SpedCap", "SpedProv", "SpedNaz", "SpedTel", "SpedEmail"}
-            For izzo As Int16 = 0 To arSetupFromClientiForn.Length - 1
+            For i As Int16 = 0 To arSetupFromClientiForn.Length - 1
                 ' Customer values that are null or start with "pool#" are not copied. The four
                 ' code fields then get "-", and the shipping fields stay null.
-                If Not drC(arSetupFromClientiForn(izzo)) Is DBNull.Value AndAlso Not CStr(drC(arSetupFromClientiForn(izzo))).StartsWith("pool#") Then
-                    drF(arSetupFromClientiForn(izzo)) = drC(arSetupFromClientiForn(izzo))
-                ElseIf arSetupFromClientiForn(izzo) = "PagamentoID" Or arSetupFromClientiForn(izzo) = "AgenteID" Or arSetupFromClientiForn(izzo) = "VettoreID" Or arSetupFromClientiForn(izzo) = "Porto" Then
-                    drF(arSetupFromClientiForn(izzo)) = "-"
+                If Not drC(arSetupFromClientiForn(i)) Is DBNull.Value AndAlso Not CStr(drC(arSetupFromClientiForn(i))).StartsWith("pool#") Then
+                    drF(arSetupFromClientiForn(i)) = drC(arSetupFromClientiForn(i))
+                ElseIf arSetupFromClientiForn(i) = "PagamentoID" Or arSetupFromClientiForn(i) = "AgenteID" Or arSetupFromClientiForn(i) = "VettoreID" Or arSetupFromClientiForn(i) = "Porto" Then
+                    drF(arSetupFromClientiForn(i)) = "-"
                 End If
             Next
             ' When a shipping name exists without a shipping phone, the customer's phone is used.
