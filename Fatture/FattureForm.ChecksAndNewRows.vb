@@ -230,7 +230,7 @@ Partial Public Class FattureForm
     ' ========================================================================================================================
     Private Sub SetupFattureRowNew(ByVal CliForID As Integer, ByVal PoolCliID As Integer)
         Dim drF As DataRow, drC As DataRow
-        Dim userN As String, EvsoperatoreID As String
+        Dim userN As String, OperatoreID As String
         Dim arSetupFromClientiForn() As String
 
         DateTimeA.Value = System.DateTime.Now.AddDays(2)
@@ -259,7 +259,7 @@ Partial Public Class FattureForm
             userN = Environment.UserName
             ' OperatoreID keeps at most 10 characters, so a 14-character user name is cut to its
             ' first 10.
-            EvsoperatoreID = userN.Substring(0, Min(10, userN.Length))
+            OperatoreID = userN.Substring(0, Min(10, userN.Length))
 
             drF = DsFatture1.Fatture.NewRow
             drF("CauPartiID") = TipoFatturaID
@@ -276,7 +276,7 @@ Partial Public Class FattureForm
             drF("ScadData1") = DBNull.Value : drF("ScadData2") = DBNull.Value : drF("ScadData3") = DBNull.Value
             drF("RicBanca1") = 0 : drF("RicBanca2") = 0 : drF("RicBanca3") = 0
             drF("RicevutaID") = "-"
-            drF("OperatoreID") = EvsoperatoreID
+            drF("OperatoreID") = OperatoreID
             ' "-" stands for "no bank". SetupDefaultBanca falls back to DefBancaID only while the
             ' value is still "-".
             drF("BancaID") = "-"
