@@ -430,8 +430,8 @@ Partial Public Class FattureForm
     End Sub
 
     Private Sub salva()
-        Dim kCalledBy As Boolean = False
-        If TblsError(kCalledBy) Then
+        Dim IsFatturaDeleted As Boolean = False
+        If TblsError(IsFatturaDeleted) Then
             Exit Sub
         End If
         Dim drFatturaCur As DataRowView = CType(bmTblMain.Current, System.Data.DataRowView)
