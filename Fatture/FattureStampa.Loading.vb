@@ -268,9 +268,9 @@ Partial Public Class FattureStampa
     Private Sub DataGridFattureDetail_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridFattureDetail.MouseMove
 
         If HorMoveDown = False Then
-            Dim ztpDGDeltaMove As Integer = e.Y
+            Dim DGDeltaMove As Integer = e.Y
 
-            If ztpDGDeltaMove > 0 AndAlso ztpDGDeltaMove < 4 Then
+            If DGDeltaMove > 0 AndAlso DGDeltaMove < 4 Then
                 If HorMove Then
                 Else
                     Me.Cursor = Cursors.HSplit
@@ -287,12 +287,12 @@ Partial Public Class FattureStampa
             ' The lower limit is 0, or the height of GroupSpedizione when that group is hidden.
             If GroupSpedizione.Visible = False Then minHeigntToMoveDown += GroupSpedizione.Height
 
-            Dim ztpDGDeltaMove As Integer = e.Y
+            Dim DGDeltaMove As Integer = e.Y
 
             ' A move is applied only while the upper grid stays taller than 60 px and the detail
             ' grid stays above its minimum. For example, e.Y = -10 with an upper height of 100
             ' gives 90 > 60, so the move is allowed.
-            If ((ztpDGDeltaMove < 0 AndAlso DataGridFatture.Height + ztpDGDeltaMove > maxHeigntToMoveDown) Or (ztpDGDeltaMove > 0 AndAlso DataGridFattureDetail.Height - ztpDGDeltaMove > minHeigntToMoveDown)) Then
+            If ((DGDeltaMove < 0 AndAlso DataGridFatture.Height + DGDeltaMove > maxHeigntToMoveDown) Or (DGDeltaMove > 0 AndAlso DataGridFattureDetail.Height - DGDeltaMove > minHeigntToMoveDown)) Then
                 Me.DataGridFattureDetail.Location = New Point(DataGridFattureDetail.Location.X, DataGridFattureDetail.Location.Y + e.Y)
                 With DataGridFattureDetail
                     .Height -= e.Y
