@@ -158,9 +158,9 @@ Partial Public Class FattureForm
         End If
 
         'SETUP INDIRIZZO SPEDIZIONE
-        Dim ercINDSPED As String() = ChkIndirizzoSpedizione(drC, drMain)
-        If ercINDSPED(0) <> "" Then
-            Dim result As Integer = MessageBox.Show(ercINDSPED(0), ercINDSPED(1), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        Dim MsgErr As String() = ChkIndirizzoSpedizione(drC, drMain)
+        If MsgErr(0) <> "" Then
+            Dim result As Integer = MessageBox.Show(MsgErr(0), MsgErr(1), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
 
         'SETUP CODICE IVA OSS
