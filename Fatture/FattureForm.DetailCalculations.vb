@@ -211,7 +211,7 @@ Partial Public Class FattureForm
         Dim Qta As Decimal = CType(Row.Item("Quantita"), Decimal)
 
         ' A zero net price falls back to the row amount.
-        If CType(Prezzo, Decimal) = 0 Then Prezzo = Row.Item("Importo")
+        If Prezzo = 0 Then Prezzo = Row.Item("Importo")
 
         Dim Imponibile, Iva As Decimal
         Imponibile = 0
@@ -234,7 +234,7 @@ Partial Public Class FattureForm
             ' Example: Prezzo 121, default 19, row 21 gives Imponibile 101.68 and Iva 21.35,
             ' so Ret(2) is -2.03. OssKey needs at least 9 characters here, or Substring
             ' throws.
-            If Not OssKey Is Nothing AndAlso OssKey.Substring(4, 5) = "OWNER" AndAlso CType(Prezzo, Decimal) <> 0 Then
+            If Not OssKey Is Nothing AndAlso OssKey.Substring(4, 5) = "OWNER" AndAlso Prezzo <> 0 Then
                 Imponibile = Math.Round(Prezzo / (1 + (CType(dr19.Item("Aliquota"), Decimal) / 100)), Curr_RoundValue)
                 Iva = Math.Round(((Prezzo / (1 + (CType(dr19.Item("Aliquota"), Decimal) / 100))) * Aliquota / 100), Curr_RoundValue)
             End If
