@@ -87,7 +87,7 @@ Partial Public Class FattureForm
             Dim bmDetail As BindingManagerBase = Me.BindingContext(DataGridFattureDetail.DataSource, DataGridFattureDetail.DataMember)
             TblsError = CheckPrezzoZero(DsFatture1.FattureDetail.DefaultView, bmDetail)
             If TblsError Then
-                DataGridFattureDetail.CurrentCell = New DataGridCell(bmDetail.Position, 7)
+                DataGridFattureDetail.CurrentCell = New DataGridCell(bmDetail.Position, PREZZOCOL)
             End If
         End If
 
@@ -104,7 +104,7 @@ Partial Public Class FattureForm
                             MessageBox.Show("Kontozuweisung (" & TipoAttribIvaConti & ") aktiv: geben Sie den Kontenkodex ein!", "Kontozuweisung Kontrolle", MessageBoxButtons.OK, MessageBoxIcon.Hand)
                             TblsError = True
                             bmDetail.Position = i
-                            DataGridFattureDetail.CurrentCell = New DataGridCell(bmDetail.Position, 11)
+                            DataGridFattureDetail.CurrentCell = New DataGridCell(bmDetail.Position, CONTOIDCOL)
                             Exit For
                         End If
                     End If
@@ -125,7 +125,7 @@ Partial Public Class FattureForm
                         If MessageBox.Show(me1(0), me1(1), MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
                             TblsError = True
                             bmDetail.Position = i
-                            DataGridFattureDetail.CurrentCell = New DataGridCell(bmDetail.Position, 11)
+                            DataGridFattureDetail.CurrentCell = New DataGridCell(bmDetail.Position, CONTOIDCOL)
                             Exit For
                         End If
                     End If

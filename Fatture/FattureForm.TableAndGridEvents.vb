@@ -480,7 +480,7 @@ Partial Public Class FattureForm
             End If
             ' A new row that is not yet attached and already has a nonzero price skips to the next
             ' row when the cursor reaches column 7.
-            If cc = 7 AndAlso VenditeQdefArt <> 0 Then
+            If cc = PREZZOCOL AndAlso VenditeQdefArt <> 0 Then
                 Dim drv As DataRowView = CType(Me.BindingContext(DataGridFattureDetail.DataSource, DataGridFattureDetail.DataMember).Current, DataRowView)
                 If drv.Row.RowState = DataRowState.Detached AndAlso drv.Item("Prezzo") IsNot DBNull.Value AndAlso drv.Item("Prezzo") <> 0 Then
                     DataGridFattureDetail.CurrentCell = New DataGridCell(DataGridFattureDetail.CurrentCell.RowNumber + 1, 0)
@@ -518,7 +518,7 @@ Partial Public Class FattureForm
                         End If
                     End If
                     ' When both flags are set, the jump to the next row wins.
-                    If cc = 7 Then 'artic. senza Qty art.
+                    If cc = PREZZOCOL Then 'artic. senza Qty art.
                         If New Config.CodControl(CodControl).CodNoQtyPrezzo Then
                             DataGridFattureDetail.CurrentCell = New DataGridCell(DataGridFattureDetail.CurrentCell.RowNumber, DataGridFattureDetail.CurrentCell.ColumnNumber + NextColNbr)
                         End If
