@@ -497,7 +497,7 @@ Partial Public Class FattureStampa
     ''' Prints StampaDoc to PDFCreator and converts the job to PdfFullPath.
     ''' </summary>
     Private Function StampaPDF(PdfFullPath As String, StampaDoc As System.Drawing.Printing.PrintDocument) As Boolean
-        Dim StampaPdfDcrea As Boolean
+        Dim EsitoPrint As Boolean
 
         'codice da inserire dentro al "Sub Stampa" indicare nel help
         'for the documentation check the Imports PDFCreatorCoM project reference
@@ -508,7 +508,7 @@ Partial Public Class FattureStampa
         Dim PDFCreatorCurrProp() As String
         Dim MsgPdfCrea() As String
 
-        StampaPdfDcrea = False
+        EsitoPrint = False
 
         PDFCreatorCurrProp = Me.Cfg.GetPDFCreatorProperties()
         MsgPdfCrea = {"Check PDFCreator", "", "", "", ""}
@@ -625,7 +625,7 @@ Partial Public Class FattureStampa
             StampaDoc.PrinterSettings.Copies = prevCopies
             ' True only when the job was printed and converted without error; a timeout or a
             ' failed conversion returns False.
-            StampaPdfDcrea = (pdfErrMsg = "")
+            EsitoPrint = (pdfErrMsg = "")
         End Try
 
         If pdfErrMsg <> "" Then
@@ -637,7 +637,7 @@ Partial Public Class FattureStampa
             End If
         End If
 
-        Return StampaPdfDcrea
+        Return EsitoPrint
 
     End Function
 
