@@ -171,10 +171,10 @@ Partial Public Class BvImportForm
                         ' every other row. The counter assumes the grid rows and
                         ' DataViewImportGruppi are in the same order. A null Selez is set to False
                         ' as well.
-                        Dim sKiep1 As Integer = hti.Row
+                        Dim ClickedRow As Integer = hti.Row
                         Dim sKiep2 As Integer = 0
                         For Each drItm As DataRowView In DataViewImportGruppi
-                            If sKiep2 <> sKiep1 Then
+                            If sKiep2 <> ClickedRow Then
                                 If drItm("Selez") Is DBNull.Value OrElse CBool(drItm("Selez")) Then
                                     drItm("Selez") = False
                                 End If
