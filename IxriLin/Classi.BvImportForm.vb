@@ -172,14 +172,14 @@ Partial Public Class BvImportForm
                         ' DataViewImportGruppi are in the same order. A null Selez is set to False
                         ' as well.
                         Dim ClickedRow As Integer = hti.Row
-                        Dim sKiep2 As Integer = 0
+                        Dim RowIndex As Integer = 0
                         For Each drItm As DataRowView In DataViewImportGruppi
-                            If sKiep2 <> ClickedRow Then
+                            If RowIndex <> ClickedRow Then
                                 If drItm("Selez") Is DBNull.Value OrElse CBool(drItm("Selez")) Then
                                     drItm("Selez") = False
                                 End If
                             End If
-                            sKiep2 += 1
+                            RowIndex += 1
                         Next
                     End If
                 Else
