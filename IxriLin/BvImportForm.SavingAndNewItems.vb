@@ -301,19 +301,19 @@ Partial Public Class BvImportForm
         Me.ProgressBarImp.Value = 0
         Windows.Forms.Cursor.Current = Cursors.WaitCursor
 
-        Dim strTestCICLO As String = ""
+        Dim strNotImported As String = ""
         ToolTip1.SetToolTip(Me.butSave, "Tabelle Artikelgruppenzuordung und Tabelle Ausführungszuordnung werden mitgespeichert")
         If TipoImport = "ArticoliIxsatra" Or TipoImport = "PrezziIxsatra" Then
             If TipoImport = "PrezziIxsatra" Then
                 ToolTip1.SetToolTip(Me.butSave, "Nur Tabelle Artikelgruppenzuordung (und nicht Ausführungszuordnung) wird mitgespeichert")
             End If
-            strTestCICLO = CreaNewItemsFromIxsatra()
+            strNotImported = CreaNewItemsFromIxsatra()
         End If
-        If TipoImport = "PrezziExcel" Then strTestCICLO = CreaNewItemsFromExcel()
-        If TipoImport = "PrezziXml" Then strTestCICLO = CreaNewItemsFromXml()
-        If TipoImport = "AltriImport" Then strTestCICLO = CreaNewItemsAltriImport()
-        If strTestCICLO <> "" Then
-            MessageBox.Show("Nicht importiert:" & strTestCICLO, "Daten Import", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        If TipoImport = "PrezziExcel" Then strNotImported = CreaNewItemsFromExcel()
+        If TipoImport = "PrezziXml" Then strNotImported = CreaNewItemsFromXml()
+        If TipoImport = "AltriImport" Then strNotImported = CreaNewItemsAltriImport()
+        If strNotImported <> "" Then
+            MessageBox.Show("Nicht importiert:" & strNotImported, "Daten Import", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
 
         Me.DataGridMod.DataSource = Me.DataViewMod
@@ -359,7 +359,7 @@ Partial Public Class BvImportForm
         Dim i As Integer
         For i = 0 To ListViewImport.Items.Count - 1
             If ListViewImport.Items.Item(i).Selected Then
-                Dim strTestCICLO As String = ""
+                Dim strNotImported As String = ""
                 Dim arrDati() As String = ListViewImport.Items.Item(i).Text.Split(" "c)
 
                 ' The first space-separated token is the model ID. Items without a second token
@@ -377,13 +377,13 @@ Partial Public Class BvImportForm
                             ' colour must always be selected.
                             If Not Me.RadioArticoliNuovi.Checked OrElse arrImportArtGruppiSelez.Contains(CStr(.Item("Group" & Me.VarCulture))) Then
                                 If arrImportColoriSelez.Contains(CStr(.Item("ColorID"))) Then
-                                    strTestCICLO = CreaTableEntriesFromSimoart(arrModImportExchRows(j), arrHtCodMod)
+                                    strNotImported = CreaTableEntriesFromSimoart(arrModImportExchRows(j), arrHtCodMod)
                                     ' Error text is capped. With MAXERRMSG = 40, errors 1 to 40
                                     ' are listed and the 41st adds " ... und mehr!". Later ones
                                     ' are dropped because the count then exceeds the limit.
-                                    If strTestCICLO > "" AndAlso (strMessErr = "" Or MessErrCount <= MAXERRMSG) Then
+                                    If strNotImported > "" AndAlso (strMessErr = "" Or MessErrCount <= MAXERRMSG) Then
                                         If strMessErr = "" Or MessErrCount < MAXERRMSG Then
-                                            strMessErr &= vbCrLf & strTestCICLO
+                                            strMessErr &= vbCrLf & strNotImported
                                         ElseIf MessErrCount = MAXERRMSG Then
                                             strMessErr &= vbCrLf & " ... und mehr!"
                                         End If
@@ -426,20 +426,20 @@ Partial Public Class BvImportForm
         Dim strMessErr As String = ""
         Dim MessErrCount As Integer = 0
         For Each i In ListBoxImport.SelectedIndices
-            Dim strTestCICLO As String = ""
+            Dim strNotImported As String = ""
             ' The list box index is used as the ImportData row index, so the list must hold one
             ' entry per row, in table order.
             With Me.DsPExchange1.ImportData.Rows(i)
                 If Not Me.RadioArticoliNuovi.Checked OrElse arrImportArtGruppiSelez.Contains(CStr(.Item("Group" & VarCulture))) Then
                     If arrImportColoriSelez.Contains(CStr(.Item("ColorID"))) Then
-                        strTestCICLO = CreaTableEntriesFromSimoart(DsPExchange1.ImportData.Rows(i), arrHtCodMod)
+                        strNotImported = CreaTableEntriesFromSimoart(DsPExchange1.ImportData.Rows(i), arrHtCodMod)
                     End If
                 End If
 
                 ' Same cap as in the XML import.
-                If strTestCICLO <> "" And MessErrCount <= MAXERRMSG Then
+                If strNotImported <> "" And MessErrCount <= MAXERRMSG Then
                     If MessErrCount < MAXERRMSG Then
-                        strMessErr &= vbCrLf & strTestCICLO
+                        strMessErr &= vbCrLf & strNotImported
                     Else
                         strMessErr &= vbCrLf & " ... und mehr!"
                     End If
@@ -499,11 +499,11 @@ Partial Public Class BvImportForm
             ' Lines whose tab-separated field count differs from the number of defined fields are
             ' skipped, but the progress bar still steps.
             If rowImport.Length = IForCampiEnd + 1 Then
-                Dim strTestCICLO As String = CreaTableEntriesFromAltriImport(rowImport, HashColoreFor, itGrupp, ArtGruppiFor)
+                Dim strNotImported As String = CreaTableEntriesFromAltriImport(rowImport, HashColoreFor, itGrupp, ArtGruppiFor)
                 ' Same cap as in the XML import.
-                If strTestCICLO > "" AndAlso (strMessErr = "" Or MessErrCount <= MAXERRMSG) Then
+                If strNotImported > "" AndAlso (strMessErr = "" Or MessErrCount <= MAXERRMSG) Then
                     If strMessErr = "" Or MessErrCount < MAXERRMSG Then
-                        strMessErr &= vbCrLf & strTestCICLO
+                        strMessErr &= vbCrLf & strNotImported
                     ElseIf MessErrCount = MAXERRMSG Then
                         strMessErr &= vbCrLf & " ... und mehr!"
                     End If
