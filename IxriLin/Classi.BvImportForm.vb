@@ -83,7 +83,7 @@ Partial Public Class BvImportForm
         Dim rNum As Integer = DataGridColori.CurrentCell.RowNumber
         ' The selection checkbox is editable only when the current row has values in both columns
         ' 2 and 3.
-        If DataGridColori(rNum, 3) Is DBNull.Value Or DataGridColori(rNum, 2) Is DBNull.Value Then
+        If DataGridColori(rNum, DBCOLORISELEZCOL) Is DBNull.Value Or DataGridColori(rNum, DGCOLIDCOL) Is DBNull.Value Then
             Me.DataGridBoolColumn1.ReadOnly = True
         Else
             Me.DataGridBoolColumn1.ReadOnly = False
@@ -94,14 +94,14 @@ Partial Public Class BvImportForm
         ' For Ixsatra and AltriImport only column 2 is editable. For the other types the checkbox
         ' stays locked until column 1 holds a value.
         If TipoImport.IndexOf("Ixsatra") > -1 Or TipoImport = "AltriImport" Then
-            If DataGridGruppi.CurrentCell.ColumnNumber = 2 Then
+            If DataGridGruppi.CurrentCell.ColumnNumber = GRUPPISELEZCOLUMN Then
                 DataGridTableStyle5.ReadOnly = False
             Else
                 DataGridTableStyle5.ReadOnly = True
             End If
         Else
             Dim rNum As Integer = DataGridGruppi.CurrentCell.RowNumber
-            If DataGridGruppi(rNum, 1) Is DBNull.Value Then
+            If DataGridGruppi(rNum, DGGRUPPOIDCOL) Is DBNull.Value Then
                 Me.DataGridBoolColumn2.ReadOnly = True
             Else
                 Me.DataGridBoolColumn2.ReadOnly = False
@@ -141,8 +141,8 @@ Partial Public Class BvImportForm
     Private Sub dataGridColori_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridColori.MouseUp
         Dim hti As DataGrid.HitTestInfo = DataGridColori.HitTest(e.X, e.Y)
         If hti.Type = DataGrid.HitTestType.Cell Then
-            If hti.Column = 3 Then
-                If Not DataGridBoolColumn1.ReadOnly Then DataGridColori(hti.Row, 3) = Not CBool(DataGridColori(hti.Row, 3))
+            If hti.Column = DBCOLORISELEZCOL Then
+                If Not DataGridBoolColumn1.ReadOnly Then DataGridColori(hti.Row, DBCOLORISELEZCOL) = Not CBool(DataGridColori(hti.Row, DBCOLORISELEZCOL))
             End If
 
         End If
@@ -160,13 +160,13 @@ Partial Public Class BvImportForm
     Private Sub dataGridGruppi_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridGruppi.MouseUp
         Dim hti As DataGrid.HitTestInfo = DataGridGruppi.HitTest(e.X, e.Y)
         If hti.Type = DataGrid.HitTestType.Cell Then
-            If hti.Column = 2 Then
+            If hti.Column = GRUPPISELEZCOLUMN Then
                 If TipoImport.IndexOf("Ixsatra") > -1 Or TipoImport = "AltriImport" Then
                     ' A single click toggles the checkbox, so the user does not have to enter the
                     ' cell first.
-                    DataGridGruppi(hti.Row, 2) = Not CBool(DataGridGruppi(hti.Row, 2))
+                    DataGridGruppi(hti.Row, GRUPPISELEZCOLUMN) = Not CBool(DataGridGruppi(hti.Row, GRUPPISELEZCOLUMN))
                     'se true togli tutti checkmarks precedenti
-                    If CBool(DataGridGruppi(hti.Row, 2)) Then
+                    If CBool(DataGridGruppi(hti.Row, GRUPPISELEZCOLUMN)) Then
                         ' Ixsatra and AltriImport allow a single choice, so checking a group clears
                         ' every other row. The counter assumes the grid rows and
                         ' DataViewImportGruppi are in the same order. A null Selez is set to False
@@ -185,7 +185,7 @@ Partial Public Class BvImportForm
                 Else
                     ' For other types the toggle obeys the read-only state set in
                     ' DataGridGruppi_CurrentCellChanged, which needs a value in column 1.
-                    If Not DataGridBoolColumn2.ReadOnly Then DataGridGruppi(hti.Row, 2) = Not CBool(DataGridGruppi(hti.Row, 2))
+                    If Not DataGridBoolColumn2.ReadOnly Then DataGridGruppi(hti.Row, GRUPPISELEZCOLUMN) = Not CBool(DataGridGruppi(hti.Row, GRUPPISELEZCOLUMN))
                 End If
                 SetbutSelectOK()
             End If
