@@ -42,7 +42,7 @@ Partial Public Class BvImportForm
 
         If Me.CheckConvertiSizeID.Checked Then
             If IsNumeric(CStr(drExp("SizeID"))) Then
-                Dim tmp As Single = CSng(Single.Parse(drExp("SizeID")))
+                Dim tmp As Single = Single.Parse(drExp("SizeID"))
                 ' hashMisID is looked up with a Single key, so its keys must be Single values too.
                 ' An integer key for the same number would not match.
                 If hashMisID(tmp) IsNot Nothing Then
