@@ -128,7 +128,7 @@ Partial Public Class BvImportForm
         ' The confirmation appears only when the write reports success; a failed write is silent
         ' here.
         If SaveClientServerConfig(CfgParam, CfgValue) Then
-            Dim Msg() As String = CStr("Einstellungen für """ & CfgSectionDesc &
+            Dim Msg() As String = ("Einstellungen für """ & CfgSectionDesc &
                                             """ wurden erfolgreich gespeichert!|Einstellungen als Standard speichern").Split("|"c)
             MessageBox.Show(Msg(0), Msg(1), MessageBoxButtons.OK, MessageBoxIcon.Information)
 
