@@ -1,6 +1,6 @@
 ' The Windows Forms designer part of OrdiniForm that came without its file: InitializeComponent creates
-' the controls and components that OrdiniForm.designer.vb, .2.Designer.vb, .3.Designer.vb and the
-' region of OrdiniForm.2.vb declare, binds them to dsOrdini and DataViewOrdini, gives the 14 data
+' the controls and components that OrdiniForm.designer.vb, .Controls.Designer.vb, .ShippingAndInsegnaControls.Designer.vb
+' and the region of OrdiniForm.Loading.vb declare, binds them to dsOrdini and DataViewOrdini, gives the 14 data
 ' adapters their SQL (OrdiniForm.resx) and builds the grids' table styles in the column order the code
 ' indexes, the menus and the toolbar in the order its handlers switch on. Also the fields the code uses
 ' without declaring them.
