@@ -1,5 +1,5 @@
 ' The Windows Forms designer part of OrdiniWebForm, which came without one: the constructor, Dispose
-' and InitializeComponent for the controls and components that OrdiniWebForm.vb and .2.vb declare
+' and InitializeComponent for the controls and components that OrdiniWebForm.vb and .WebOrderList.vb declare
 ' (SQL in OrdiniWebForm.resx). Web customers and customers with web orders on the left, the orders of
 ' the customer picked in the middle, the lines of the orders ticked on the right (sub-item 8 of a line
 ' is its OrdiniWeb ID), the transfer buttons below them.
