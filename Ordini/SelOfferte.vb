@@ -336,15 +336,15 @@ Public Class SelOfferte
         tblOfferteDetail.AcceptChanges()
 
         ' Scorre le righe delle Offerte e toglie quelle non selezionate
-        Dim testatum As Boolean
-        testatum = False
+        Dim HasTestata As Boolean
+        HasTestata = False
         For Each RowOfferte As DataRow In tblOfferte.Rows
 
             If Not CBool(RowOfferte("Selez")) Then
                 RowOfferte.Delete()
             Else
                 If CBool(RowOfferte("Testata")) Then
-                    testatum = True
+                    HasTestata = True
                 End If
             End If
         Next
@@ -353,7 +353,7 @@ Public Class SelOfferte
         Dv.Filter = filter
         ' Guarantees at least one remaining quote has Testata; with none ticked, the last kept row
         ' gets it.
-        If Not testatum And tblOfferte.Rows.Count > 0 Then
+        If Not HasTestata And tblOfferte.Rows.Count > 0 Then
             tblOfferte.Rows(tblOfferte.Rows.Count - 1).Item("Testata") = True
         End If
 
