@@ -352,14 +352,14 @@ Partial Public Class OrdiniStampa
         Dim TxtIdx As Integer
         Dim IdxRow As Integer
         Dim SqlCmdStr As String = ""
-        Dim Paz As String
+        Dim ModListText As String
         Dim SqlCmd As SqlClient.SqlCommand
         Dim drMod As SqlClient.SqlDataReader
         SqlConn.Open()
         Try
             For TxtIdx = 0 To TextTrans.Length - 1
-                Paz = TextTrans(TxtIdx)
-                Dim ModList() As String = Paz.Split(";"c)
+                ModListText = TextTrans(TxtIdx)
+                Dim ModList() As String = ModListText.Split(";"c)
                 For IdxRow = 0 To ModList.Length - 1
                     ' Empty entries, such as from a trailing ";", are skipped. IDs not found in
                     ' Modelli add nothing.
