@@ -525,10 +525,10 @@ Partial Public Class OrdiniStampa
         End If
 
         Try
-            Dim YY As Image
-            YY = Image.FromFile(StrPicture)
-            e.Graphics.DrawImage(YY, New Rectangle(0, 0, YY.Width, YY.Height))
-            YY.Dispose()
+            Dim LogoPageImage As Image
+            LogoPageImage = Image.FromFile(StrPicture)
+            e.Graphics.DrawImage(LogoPageImage, New Rectangle(0, 0, LogoPageImage.Width, LogoPageImage.Height))
+            LogoPageImage.Dispose()
         Catch ex As Exception
             ' Any failure, including a missing fallback file, shows a message and the page is
             ' printed without the logo.
