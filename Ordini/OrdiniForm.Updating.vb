@@ -599,7 +599,7 @@ Partial Public Class OrdiniForm
             If drv Is Nothing Then
                 MsgBox("drC is nothing!")
             Else
-                InitCliValues(CType(drv, DataRow))
+                InitCliValues(drv)
 
                 DataGridOrdiniDetail.Enabled = True
 
