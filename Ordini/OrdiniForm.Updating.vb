@@ -595,11 +595,11 @@ Partial Public Class OrdiniForm
             If drOrdini.Item("PoolCliID") IsNot DBNull.Value Then
                 IntRif = CInt(drOrdini.Item("PoolCliID"))
             End If
-            Dim drv As DataRow = GetCliRow(CInt(drOrdini.Item("CliID")), IntRif)
-            If drv Is Nothing Then
+            Dim drC As DataRow = GetCliRow(CInt(drOrdini.Item("CliID")), IntRif)
+            If drC Is Nothing Then
                 MsgBox("drC is nothing!")
             Else
-                InitCliValues(drv)
+                InitCliValues(drC)
 
                 DataGridOrdiniDetail.Enabled = True
 
