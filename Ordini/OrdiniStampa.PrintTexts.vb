@@ -64,9 +64,8 @@ Partial Public Class OrdiniStampa
     ''' row.
     ''' </summary>
     Private Sub AddRowNoCompress(ByVal drD As DataRow)
-        Dim T2 As Object = drD.ItemArray
         Dim R2 As DataRow = TblCompressa.NewRow
-        R2.ItemArray = CType(T2, Object())
+        R2.ItemArray = drD.ItemArray
         TblCompressa.Rows.Add(R2)
     End Sub
 
