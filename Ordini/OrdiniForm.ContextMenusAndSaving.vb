@@ -503,9 +503,8 @@ Partial Public Class OrdiniForm
 
                 Dim CodC As New Config.CodControl(CStr(drv("CodControl")))
                 If CodC.ArtMisura AndAlso CodC.ArtColore Then
-                    Dim row As Object = drv.Row.ItemArray
                     Dim drGrouped As DataRow = DsOrdini1.OrdiniDetail.NewRow
-                    drGrouped.ItemArray = CType(row, Object())
+                    drGrouped.ItemArray = drv.Row.ItemArray
                     DsOrdini1.OrdiniDetail.Rows.Add(drGrouped)
                 End If
             Next
@@ -514,9 +513,8 @@ Partial Public Class OrdiniForm
             For Each drv As DataRowView In myTbl.DefaultView
                 Dim CodC As New Config.CodControl(CStr(drv("CodControl")))
                 If Not (CodC.ArtMisura And CodC.ArtColore) Then
-                    Dim row As Object = drv.Row.ItemArray
                     Dim drNotGrouped As DataRow = DsOrdini1.OrdiniDetail.NewRow
-                    drNotGrouped.ItemArray = CType(row, Object())
+                    drNotGrouped.ItemArray = drv.Row.ItemArray
                     DsOrdini1.OrdiniDetail.Rows.Add(drNotGrouped)
                 End If
             Next

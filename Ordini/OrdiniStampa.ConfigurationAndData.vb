@@ -438,9 +438,8 @@ Partial Public Class OrdiniStampa
         ' Copying by ItemArray requires TblCompressa to have the same columns in the same order as
         ' the detail table. Only the rows the detail view currently shows are copied.
         For Each drV As DataRowView In DataViewOrdiniDetail
-            Dim obj As Object = drV.Row.ItemArray
             NvDr = TblCompressa.NewRow()
-            NvDr.ItemArray = CType(obj, Object())
+            NvDr.ItemArray = drV.Row.ItemArray
             TblCompressa.Rows.Add(NvDr)
         Next
         If RadioRimanenzaCliente.Checked = True Or RadioRimanenzaLavoro.Checked = True Then
