@@ -197,12 +197,12 @@ Partial Public Class OrdFornitoriStampa
         End Try
         AddHandler bmTblMain.CurrentChanged, AddressOf TblMain_PositionChanged
 
-        If DsOrdiniFor1.OrdiniFor.Rows.Count > 0 Then 'MODPOSIT1 ADDED
+        If DsOrdiniFor1.OrdiniFor.Rows.Count > 0 Then
             If bmTblMain.Count > 0 Then
                 ' The last row of the view is selected and its detail is shown.
-                bmTblMain.Position = bmTblMain.Count - 1 'MODPOSIT1 S.O.
-                DataGridOrdiniFor.Select(bmTblMain.Position) 'MODPOSIT1 S.O.
-                Dim dr As DataRow = DirectCast(bmTblMain.Current, DataRowView).Row 'MODPOSIT1 S.O.
+                bmTblMain.Position = bmTblMain.Count - 1
+                DataGridOrdiniFor.Select(bmTblMain.Position)
+                Dim dr As DataRow = DirectCast(bmTblMain.Current, DataRowView).Row
                 'SHOW DETAIL
                 SetupOrdineToShow(dr)
             Else
