@@ -236,7 +236,7 @@ Partial Class OrdFornitoriForm
         Me.GroupOrdineFor.Controls.Add(Me.labDocData)
         Me.GroupOrdineFor.Controls.Add(Me.txbDocID)
         Me.GroupOrdineFor.Controls.Add(Me.labDocNum)
-        Me.GroupOrdineFor.Location = New System.Drawing.Point(8, CODTESTOSHIFT)
+        Me.GroupOrdineFor.Location = New System.Drawing.Point(8, 200)
         Me.GroupOrdineFor.Name = "GroupOrdineFor"
         Me.GroupOrdineFor.Size = New System.Drawing.Size(432, 144)
         Me.GroupOrdineFor.TabIndex = 4
@@ -425,7 +425,7 @@ Partial Class OrdFornitoriForm
         Me.DataGridOrdiniFor.DataMember = ""
         Me.DataGridOrdiniFor.DataSource = Me.DataViewOrdiniFor
         Me.DataGridOrdiniFor.HeaderForeColor = System.Drawing.SystemColors.ControlText
-        Me.DataGridOrdiniFor.Location = New System.Drawing.Point(440, CODTESTOSHIFT)
+        Me.DataGridOrdiniFor.Location = New System.Drawing.Point(440, 200)
         Me.DataGridOrdiniFor.Name = "DataGridOrdiniFor"
         Me.DataGridOrdiniFor.Size = New System.Drawing.Size(552, 144)
         Me.DataGridOrdiniFor.TabIndex = 27
@@ -574,7 +574,7 @@ Partial Class OrdFornitoriForm
         Me.CheckOrdForDataUltimoOrd.Enabled = False
         Me.CheckOrdForDataUltimoOrd.Location = New System.Drawing.Point(11, 18)
         Me.CheckOrdForDataUltimoOrd.Name = "CheckOrdForDataUltimoOrd"
-        Me.CheckOrdForDataUltimoOrd.Size = New System.Drawing.Size(231, LASTDETAILCOL)
+        Me.CheckOrdForDataUltimoOrd.Size = New System.Drawing.Size(231, 17)
         Me.CheckOrdForDataUltimoOrd.TabIndex = 27
         Me.CheckOrdForDataUltimoOrd.Text = "ab der letzten Lieferantenbestellung"
         Me.CheckOrdForDataUltimoOrd.UseVisualStyleBackColor = True
@@ -622,7 +622,7 @@ Partial Class OrdFornitoriForm
         Me.RadioPosizAperte.AutoSize = True
         Me.RadioPosizAperte.Location = New System.Drawing.Point(8, 39)
         Me.RadioPosizAperte.Name = "RadioPosizAperte"
-        Me.RadioPosizAperte.Size = New System.Drawing.Size(182, LASTDETAILCOL)
+        Me.RadioPosizAperte.Size = New System.Drawing.Size(182, 17)
         Me.RadioPosizAperte.TabIndex = 1
         Me.RadioPosizAperte.Text = "Offene Kundenbestellungen"
         '
@@ -631,7 +631,7 @@ Partial Class OrdFornitoriForm
         Me.RadioPosizAll.AutoSize = True
         Me.RadioPosizAll.Location = New System.Drawing.Point(8, 18)
         Me.RadioPosizAll.Name = "RadioPosizAll"
-        Me.RadioPosizAll.Size = New System.Drawing.Size(165, LASTDETAILCOL)
+        Me.RadioPosizAll.Size = New System.Drawing.Size(165, 17)
         Me.RadioPosizAll.TabIndex = 0
         Me.RadioPosizAll.Text = "Alle Kundenbestellungen"
         '
@@ -669,7 +669,7 @@ Partial Class OrdFornitoriForm
         Me.labOrdCliDataA.Location = New System.Drawing.Point(148, 38)
         Me.labOrdCliDataA.Name = "labOrdCliDataA"
         Me.labOrdCliDataA.Size = New System.Drawing.Size(24, 21)
-        Me.labOrdCliDataA.TabIndex = LASTDETAILCOL
+        Me.labOrdCliDataA.TabIndex = 17
         Me.labOrdCliDataA.Text = "bis"
         Me.labOrdCliDataA.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
