@@ -16,7 +16,7 @@ Partial Public Class OrdiniStampa
     ''' <summary>
     ''' Left inset of the address text inside its box, 12 units (0.04 inch).
     ''' </summary>
-    Private Const RIFIDCOL As Integer = 12
+    Private Const BOXDEST_INSET As Integer = 12
 
 #End Region
 
@@ -201,14 +201,14 @@ Partial Public Class OrdiniStampa
             BoxDestW = 1150
             BoxDestRect = New Rectangle(MargLeft + MargWidth - BoxDestW, MargTop + BoxDestY, BoxDestW, BoxDestH)
 
-            RectDestPrt = New RectangleF(BoxDestRect.X + RIFIDCOL, BoxDestRect.Y + FontStd.GetHeight(e.Graphics) / 2, BoxDestRect.Width - RIFIDCOL, DescH)
+            RectDestPrt = New RectangleF(BoxDestRect.X + BOXDEST_INSET, BoxDestRect.Y + FontStd.GetHeight(e.Graphics) / 2, BoxDestRect.Width - BOXDEST_INSET, DescH)
 
             RectFoglioPosizione = New Rectangle(0, 0, MargWidth - BoxDestRect.Width - BoxDestX + MargLeft, 0)
         Else
             BoxDestW = MargWidth / 2
             BoxDestRect = New Rectangle(Math.Max(MargLeft, 120), MargTop + BoxDestY, BoxDestW - PrtDefaultGap0 - 20, BoxDestH)
 
-            RectDestPrt = New RectangleF(BoxDestRect.X + RIFIDCOL, BoxDestRect.Y + FontStd.GetHeight(e.Graphics) / 2, BoxDestRect.Width - RIFIDCOL, DescH)
+            RectDestPrt = New RectangleF(BoxDestRect.X + BOXDEST_INSET, BoxDestRect.Y + FontStd.GetHeight(e.Graphics) / 2, BoxDestRect.Width - BOXDEST_INSET, DescH)
 
             RectFoglioPosizione = New Rectangle(MargLeft + MargWidth / 2, MargTop, MargWidth / 2, 0)
         End If
