@@ -180,9 +180,9 @@ Public Class BolleTests
         Return id
     End Function
 
-    ' Job 1: the window opens with its lookup lists read from the database.
+    ' The window opens with its lookup lists read from the database.
     <Fact>
-    Public Sub Job01_OpensWithItsLookupLists()
+    Public Sub OpensWithItsLookupLists()
         Db.Exec("INSERT INTO TabOperatori (ID, Cognome, Status) VALUES (N'MARIA', N'Rossi', 0)")
         Open()
         Assert.Equal(16, Ui.Run(Function() F.DsBolle1.TabCauParti.Count))
@@ -193,9 +193,9 @@ Public Class BolleTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' Job 2: "Ändern" lists the notes of the last days not yet invoiced; "verrechnet" those invoiced.
+    ' "Ändern" lists the notes of the last days not yet invoiced; "verrechnet" those invoiced.
     <Fact>
-    Public Sub Job02_ListsAndFiltersTheNotes()
+    Public Sub ListsAndFiltersTheNotes()
         Note(1, "PRECOMM", Date.Today, "KR100,10,NA,2,25")
         Note(2, "PRECOMM", Date.Today.AddDays(-1), "LA01,-,-,1,40")
         Dim old As Integer = Note(1, "PRECOMM", Date.Today.AddDays(-60), "LA01,-,-,1,40")
@@ -214,9 +214,9 @@ Public Class BolleTests
         Assert.Equal("Krippenhaus Bayern", Ui.Run(Function() String.Join(",", F.DataViewBolle.Cast(Of DataRowView)().Select(Function(r) r("RagioneSoc")))))
     End Sub
 
-    ' Job 3: the chosen note opens with its lines and its total.
+    ' The chosen note opens with its lines and its total.
     <Fact>
-    Public Sub Job03_OpensANoteWithItsLines()
+    Public Sub OpensANoteWithItsLines()
         Note(1, "PRECOMM", Date.Today, "KR100,10,NA,2,25", "LA01,-,-,3,40")
         Open()
         Ui.Run(Sub() F.MenuEdit.PerformClick())
@@ -227,9 +227,9 @@ Public Class BolleTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' Job 4 (with 10 and 19): a commission note for a customer, two lines typed (one in lower case), saved.
+    ' A commission note for a customer, two lines typed (one in lower case), saved.
     <Fact>
-    Public Sub Job04_CommissionNoteIsTypedAndSaved()
+    Public Sub CommissionNoteIsTypedAndSaved()
         Open()
         NewCommissione("Holzwerk Alpin")
         TypeLine("KR100", "10", "NA", 2)
@@ -242,9 +242,9 @@ Public Class BolleTests
         Assert.Equal("1,PRECOMM,170", String.Join(",", Db.Query("SELECT CliForID, CauID, Importo3 FROM PartiCli").Rows(0).ItemArray.Select(Function(v) CStr(If(TypeOf v Is Decimal OrElse TypeOf v Is Double, CDec(v).ToString("0.##"), v)))))
     End Sub
 
-    ' Job 5: a transport document takes the next number of the year and books it once saved.
+    ' A transport document takes the next number of the year and books it once saved.
     <Fact>
-    Public Sub Job05_TransportDocumentIsNumberedAndSaved()
+    Public Sub TransportDocumentIsNumberedAndSaved()
         Db.Exec("INSERT INTO Control (VarName, VarValue) VALUES (@p0, N'41')", "Int32ProgPRETRASP" & Date.Today.Year)
         Open()
         PickCustomer("Krippenhaus Bayern")
@@ -258,9 +258,9 @@ Public Class BolleTests
         Assert.Equal("KR100,12,NA,1,30,30 | LA01,-,-,2,40,80", Lines())
     End Sub
 
-    ' Job 6: a "distinta" for the fixed customer is priced and printed (on PDFCreator), never saved.
+    ' A "distinta" for the fixed customer is priced and printed (on PDFCreator), never saved.
     <Fact>
-    Public Sub Job06_DistintaIsPrintedNotSaved()
+    Public Sub DistintaIsPrintedNotSaved()
         Open()
         Ui.Run(Sub() F.MenuDistinta.PerformClick())
         Ui.Run(Sub() F.butPrezziOK.PerformClick())
@@ -276,9 +276,9 @@ Public Class BolleTests
         Assert.Equal(0, Db.Query("SELECT ID FROM Bolle").Rows.Count)
     End Sub
 
-    ' Job 7: a cash sale for the fixed cash customer, saved with its price list in the delivery note.
+    ' A cash sale for the fixed cash customer, saved with its price list in the delivery note.
     <Fact>
-    Public Sub Job07_CashSaleIsSaved()
+    Public Sub CashSaleIsSaved()
         Open()
         Ui.Run(Sub() F.MenuVenditaCash.PerformClick())
         Ui.Run(Sub() F.butPrezziOK.PerformClick())
@@ -290,9 +290,9 @@ Public Class BolleTests
         Assert.Equal("LA01,-,-,2,40,80 | KR100,12,NA,1,30,30", Lines())
     End Sub
 
-    ' Job 8: a note from the customer's open order: its lines taken over, the order marked with the note.
+    ' A note from the customer's open order: its lines taken over, the order marked with the note.
     <Fact>
-    Public Sub Job08_NoteFromAnOrder()
+    Public Sub NoteFromAnOrder()
         Setting("BolleDaOrdini", "1")
         Db.Exec("INSERT INTO Ordini (Data, Numero, CliID, MagID, OperatoreID, PagamentoID, AgenteID, VettoreID, Porto, CausaleTraspID, PoolCliID, ConsegnaNote) VALUES (@p0, 5, 1, N'MAIN', N'MARIA', N'-', N'-', N'-', N'-', N'-', 0, N'Weihnachten')", Date.Today.AddDays(-3))
         Db.Exec("INSERT INTO OrdiniDetail (OrdineID, ModID, MisID, ColID, Gruppo, DescMod, Quantita, Prezzo, Importo, Sconto, Provvigione, QEvaso, QPreparato, CodControl) VALUES (1, N'KR100', N'10', N'NA', N'KRIPPE', N'Hirte', 3, 25, 75, 0, 0, 0, 0, @p0)", Art)
@@ -309,10 +309,10 @@ Public Class BolleTests
         Assert.Equal("1,1", String.Join(",", Db.Query("SELECT OrdID FROM BolleDetail").Rows.Cast(Of DataRow)().Select(Function(r) r(0))))
     End Sub
 
-    ' Job 9: articles picked from the picture catalogue of a group become lines; an article with sizes
+    ' Articles picked from the picture catalogue of a group become lines; an article with sizes
     ' is refused in the "universal" layout.
     <Fact>
-    Public Sub Job09_PicksArticlesFromTheCatalogue()
+    Public Sub PicksArticlesFromTheCatalogue()
         Db.Exec("UPDATE Clienti SET Nazione = N'' WHERE ID = 1")   ' no country: sizes in cm
         Open()
         NewCommissione("Holzwerk Alpin")
@@ -330,10 +330,10 @@ Public Class BolleTests
         Assert.Equal("LA01,1,40", Ui.Run(Function() String.Join(" | ", F.DataViewDetail.Cast(Of DataRowView)().Select(Function(r) r("ModID") & "," & r("Quantita") & "," & r("Importo")))))
     End Sub
 
-    ' Job 10: a typed line gets its description and list price; a new amount re-prices it; an unknown
+    ' A typed line gets its description and list price; a new amount re-prices it; an unknown
     ' code is refused with a message.
     <Fact>
-    Public Sub Job10_TypedLinesArePricedFromTheList()
+    Public Sub TypedLinesArePricedFromTheList()
         Open()
         NewCommissione("Holzwerk Alpin")
         TypeLine("KR100", "12", "NA")
@@ -363,9 +363,9 @@ Public Class BolleTests
         Assert.Equal("KR100,4,30,120 | LA01,7,21428.59,150000.13 | KR100,5,30000.03,150000.15", Shown())
     End Sub
 
-    ' Job 11: a new header discount re-prices the lines that had the old one; a line discounted by hand keeps its own.
+    ' A new header discount re-prices the lines that had the old one; a line discounted by hand keeps its own.
     <Fact>
-    Public Sub Job11_HeaderDiscountRepricesTheLines()
+    Public Sub HeaderDiscountRepricesTheLines()
         Setting("ScontoActive", "2")
         Open()
         NewCommissione("Holzwerk Alpin")
@@ -380,10 +380,10 @@ Public Class BolleTests
         Assert.StartsWith("83", Ui.Run(Function() F.labTotaleBolla.Text))
     End Sub
 
-    ' Job 12: a price carried over from the order that differs from the list is marked; the context
+    ' A price carried over from the order that differs from the list is marked; the context
     ' menu applies the list price.
     <Fact>
-    Public Sub Job12_CarriedOverPriceDifferenceIsResolved()
+    Public Sub CarriedOverPriceDifferenceIsResolved()
         Setting("BolleDaOrdini", "1")
         Setting("BolChkPrezziRiportati", "1")
         Db.Exec("INSERT INTO Ordini (Data, Numero, CliID, MagID, OperatoreID, PagamentoID, AgenteID, VettoreID, Porto, CausaleTraspID, PoolCliID) VALUES (@p0, 5, 1, N'MAIN', N'MARIA', N'-', N'-', N'-', N'-', N'-', 0)", Date.Today.AddDays(-3))
@@ -397,9 +397,9 @@ Public Class BolleTests
         Assert.False(Ui.Run(Function() F.DataViewDetail(0).Row.HasErrors))
     End Sub
 
-    ' Job 13: the lines copied and pasted come back as new lines of the note (without order references).
+    ' The lines copied and pasted come back as new lines of the note (without order references).
     <Fact>
-    Public Sub Job13_CopiesAndPastesLines()
+    Public Sub CopiesAndPastesLines()
         Open()
         NewCommissione("Holzwerk Alpin")
         TypeLine("KR100", "10", "NA", 2)
@@ -412,9 +412,9 @@ Public Class BolleTests
         Assert.Equal(4, Db.Query("SELECT ID FROM BolleDetail").Rows.Count)
     End Sub
 
-    ' Job 14: the selected line moves up and down.
+    ' The selected line moves up and down.
     <Fact>
-    Public Sub Job14_MovesALineUpAndDown()
+    Public Sub MovesALineUpAndDown()
         Open()
         NewCommissione("Holzwerk Alpin")
         TypeLine("KR100", "10", "NA", 2)
@@ -430,9 +430,9 @@ Public Class BolleTests
         Assert.Equal("KR100,2,25,50 | LA01,1,40,40 | KR100,1,30,30", Shown())
     End Sub
 
-    ' Job 15: the ticked lines of another delivery note are taken over.
+    ' The ticked lines of another delivery note are taken over.
     <Fact>
-    Public Sub Job15_ImportsLinesFromAnotherDocument()
+    Public Sub ImportsLinesFromAnotherDocument()
         Note(1, "PRECOMM", Date.Today.AddDays(-5), "KR100,12,NA,2,28", "LA01,-,-,1,40")
         Open()
         NewCommissione("Holzwerk Alpin")
@@ -446,10 +446,10 @@ Public Class BolleTests
         Assert.StartsWith("136", Ui.Run(Function() F.labTotaleBolla.Text))
     End Sub
 
-    ' Job 16: the customer's shipping address comes into the note, the button clears it and takes it
+    ' The customer's shipping address comes into the note, the button clears it and takes it
     ' again; a pool owner's note names one of the pool's customers.
     <Fact>
-    Public Sub Job16_ShippingAddressAndPoolCustomer()
+    Public Sub ShippingAddressAndPoolCustomer()
         Db.Exec("UPDATE Clienti SET SpedNome = N'pool#' WHERE ID = 1")
         Db.Exec("UPDATE Clienti SET SpedNome = N'Lager Nord', SpedInd = N'Hafenstr. 3', SpedLoc = N'Rosenheim' WHERE ID = 2")
         Db.Exec("INSERT INTO Clienti (RagioneSoc, Localita, Lingua, Listino, SpedNome, Status) VALUES (N'Krippenfreunde Meran', N'Meran', N'Deu', N'BASE', N'pool# 1', 0)")
@@ -476,9 +476,9 @@ Public Class BolleTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' Job 17: the document text opened with its link, typed, and saved with the note.
+    ' The document text opened with its link, typed, and saved with the note.
     <Fact>
-    Public Sub Job17_DocumentTextIsSaved()
+    Public Sub DocumentTextIsSaved()
         Open()
         NewCommissione("Holzwerk Alpin")
         Ui.Run(Sub() F.LinkTestoDoc.Links(0).Enabled = True)
@@ -493,9 +493,9 @@ Public Class BolleTests
         Assert.Equal("Lieferung frei Haus", CStr(Db.Query("SELECT TestoDoc FROM Bolle").Rows(0)(0)))
     End Sub
 
-    ' Job 18: the shop sign chosen before the note gives the note its layout.
+    ' The shop sign chosen before the note gives the note its layout.
     <Fact>
-    Public Sub Job18_ShopSignGivesTheLayout()
+    Public Sub ShopSignGivesTheLayout()
         Dim key As String = New Config.Config().GetDittaKeyNbr()
         Dim pics As String = Path.Combine(Path.GetTempPath(), "BollePics" & Date.Now.Ticks)
         Setting("PicturePath", pics)
@@ -519,9 +519,9 @@ Public Class BolleTests
         Directory.Delete(pics, True)
     End Sub
 
-    ' Job 19: a saved note books its lines out of stock and into the archive, and is printed.
+    ' A saved note books its lines out of stock and into the archive, and is printed.
     <Fact>
-    Public Sub Job19_SaveBooksStockAndArchiveAndPrints()
+    Public Sub SaveBooksStockAndArchiveAndPrints()
         Setting("MagActive", "1")
         Setting("ArchActive", "1")
         Setting("BolNoPrtAfterSave", "0")
@@ -539,9 +539,9 @@ Public Class BolleTests
         Assert.Matches("Holzwerk Alpin(.|\n)*KR100/10/NA +Hirte(.|\n)*LA01 +Laterne +3 +40[.,]00 +120[.,]00(.|\n)*170[.,]00", text)
     End Sub
 
-    ' Job 20: a note deleted after the question is gone with its lines, and its stock comes back.
+    ' A note deleted after the question is gone with its lines, and its stock comes back.
     <Fact>
-    Public Sub Job20_DeletesANote()
+    Public Sub DeletesANote()
         Setting("MagActive", "1")
         Dim id As Integer = Note(1, "PRECOMM", Date.Today, "KR100,10,NA,2,25", "LA01,-,-,3,40")
         Note(2, "PRECOMM", Date.Today, "LA01,-,-,1,40")
@@ -558,10 +558,10 @@ Public Class BolleTests
         Assert.Equal("1", CStr(Db.Query("SELECT QOut FROM ArtMagaz WHERE ModID = N'LA01'").Rows(0)(0)))
     End Sub
 
-    ' Job 20 with three notes: the last note of the list deleted, no error; the list shows the other two,
+    ' With three notes: the last note of the list deleted, no error; the list shows the other two,
     ' the new last one current.
     <Fact>
-    Public Sub Job20_DeletesTheLastNoteOfTheList()
+    Public Sub DeletesTheLastNoteOfTheList()
         Note(1, "PRECOMM", Date.Today.AddDays(-2), "KR100,10,NA,2,25")
         Note(2, "PRECOMM", Date.Today.AddDays(-1), "LA01,-,-,3,40")
         Note(1, "PRECOMM", Date.Today, "KR100,12,NA,5,30")
@@ -574,10 +574,10 @@ Public Class BolleTests
         Assert.Equal("1 Holzwerk Alpin,2 Krippenhaus Bayern|1", Ui.Run(Function() String.Join(",", {0, 1}.Select(Function(i) F.DataGridBolle(i, 0) & " " & F.DataGridBolle(i, 5))) & "|" & F.DataGridBolle.CurrentRowIndex))
     End Sub
 
-    ' Job 21: cancelling an edit with typed lines asks first: "No" keeps the lines, "Yes" drops them;
+    ' Cancelling an edit with typed lines asks first: "No" keeps the lines, "Yes" drops them;
     ' closing the form with typed lines asks the same.
     <Fact>
-    Public Sub Job21_CancelAndCloseAskAboutChanges()
+    Public Sub CancelAndCloseAskAboutChanges()
         Open()
         NewCommissione("Holzwerk Alpin")
         TypeLine("LA01", "-", "-", 1)
@@ -598,9 +598,9 @@ Public Class BolleTests
         Assert.Equal(0, Db.Query("SELECT ID FROM Bolle").Rows.Count)
     End Sub
 
-    ' Job 22: the orders a note was made from are shown from the opened note.
+    ' The orders a note was made from are shown from the opened note.
     <Fact>
-    Public Sub Job22_ShowsTheSourceOrders()
+    Public Sub ShowsTheSourceOrders()
         Dim id As Integer = Note(1, "PRECOMM", Date.Today, "KR100,10,NA,2,25")
         Db.Exec("INSERT INTO Ordini (Data, Numero, CliID, MagID, BollaID, PoolCliID, Evaso) VALUES (@p0, 5, 1, N'MAIN', @p1, 0, 1)", Date.Today.AddDays(-3), id)
         Db.Exec("INSERT INTO OrdiniDetail (OrdineID, ModID, MisID, ColID, Quantita, Prezzo, Importo, QEvaso, CodControl) VALUES (1, N'KR100', N'10', N'NA', 2, 25, 50, 2, @p0)", Art)
@@ -618,9 +618,9 @@ Public Class BolleTests
         Assert.Equal("SelOrdini:5", shown)
     End Sub
 
-    ' Job 23: the customer's notes pad opens from the customer link of the note.
+    ' The customer's notes pad opens from the customer link of the note.
     <Fact>
-    Public Sub Job23_OpensTheCustomerNotesPad()
+    Public Sub OpensTheCustomerNotesPad()
         Open()
         NewCommissione("Holzwerk Alpin")
         Ui.Run(Sub() GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F.LinkLabCliente, {New LinkLabelLinkClickedEventArgs(New LinkLabel.Link())}))
@@ -630,9 +630,9 @@ Public Class BolleTests
         Ui.Run(Sub() Application.OpenForms.OfType(Of CliForQuery.CliForNote)().ToList().ForEach(Sub(p) p.Close()))
     End Sub
 
-    ' Job 24: the label window opens for delivery notes and loads a note's lines, one label per piece.
+    ' The label window opens for delivery notes and loads a note's lines, one label per piece.
     <Fact>
-    Public Sub Job24_LabelsForANote()
+    Public Sub LabelsForANote()
         Dim id As Integer = Note(1, "PRETRASP", Date.Today, "KR100,10,NA,2,25", "LA01,-,-,3,40")
         Db.Exec("UPDATE Bolle SET Numero = 17 WHERE ID = @p0", id)
         Open()
@@ -647,9 +647,9 @@ Public Class BolleTests
         Ui.Run(Sub() eti.Close())
     End Sub
 
-    ' Job 25: "Drucken" opens the print window with the notes and their totals.
+    ' "Drucken" opens the print window with the notes and their totals.
     <Fact>
-    Public Sub Job25_OpensThePrintWindow()
+    Public Sub OpensThePrintWindow()
         Note(1, "PRECOMM", Date.Today, "KR100,10,NA,2,25", "LA01,-,-,1,40")
         Open()
         Ui.Run(Sub() F.MenuStampa.PerformClick())
@@ -659,9 +659,9 @@ Public Class BolleTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' Jobs 26 and 27: the sales tables and the settings (on their sales page) open from the menu.
+    ' The sales tables and the settings (on their sales page) open from the menu.
     <Fact>
-    Public Sub Job26_27_OpenTheSalesTablesAndTheSettings()
+    Public Sub OpenTheSalesTablesAndTheSettings()
         Dim opened As New List(Of String)
         Ui.OnDialog = Sub(d)
                           opened.Add(d.GetType().FullName & If(TypeOf d Is Impostazioni.ImpostazioniForm, ":" & CType(d, Impostazioni.ImpostazioniForm).TabControlName, ""))
@@ -673,9 +673,9 @@ Public Class BolleTests
         Assert.Equal("TabVendite.TabVenditeForm,Impostazioni.ImpostazioniForm:TabVendita", String.Join(",", opened))
     End Sub
 
-    ' Job 28: the chosen open notes up to a date are closed.
+    ' The chosen open notes up to a date are closed.
     <Fact>
-    Public Sub Job28_ClosesDeliveryNotes()
+    Public Sub ClosesDeliveryNotes()
         Note(1, "PRECOMM", Date.Today.AddDays(-2), "LA01,-,-,1,40")
         Note(2, "PRECOMM", Date.Today.AddDays(-1), "LA01,-,-,1,40")
         Open()
@@ -691,9 +691,9 @@ Public Class BolleTests
         Ui.Run(Sub() c.Close())
     End Sub
 
-    ' Job 29: with "no stock booking" ticked, a saved note books neither stock nor archive rows.
+    ' With "no stock booking" ticked, a saved note books neither stock nor archive rows.
     <Fact>
-    Public Sub Job29_SkipsStockAndArchiveBooking()
+    Public Sub SkipsStockAndArchiveBooking()
         Setting("MagActive", "1")
         Setting("ArchActive", "1")
         Open()
@@ -713,10 +713,10 @@ Public Class BolleTests
         Return Ui.Run(Function() Application.OpenForms.OfType(Of Bolle.BolleStampa)().First())
     End Function
 
-    ' Job 30: the print window lists the notes of the last days; "erledigt" shows the closed ones, and
+    ' The print window lists the notes of the last days; "erledigt" shows the closed ones, and
     ' a wider date range the older ones.
     <Fact>
-    Public Sub Job30_ListsNotesForPrinting()
+    Public Sub ListsNotesForPrinting()
         Note(1, "PRECOMM", Date.Today, "KR100,10,NA,2,25")
         Dim closed As Integer = Note(2, "PRETRASP", Date.Today.AddDays(-1), "LA01,-,-,1,40")
         Db.Exec("UPDATE Bolle SET Evaso = 1 WHERE ID = @p0", closed)
@@ -736,9 +736,9 @@ Public Class BolleTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' Jobs 2 and 30: each note names its own pool customer; one whose pool customer is gone names no other.
+    ' Each note names its own pool customer; one whose pool customer is gone names no other.
     <Fact>
-    Public Sub Job02_30_EachNoteNamesItsOwnPoolCustomer()
+    Public Sub EachNoteNamesItsOwnPoolCustomer()
         Dim a As Integer = Note(1, "PRECOMM", Date.Today, "LA01,-,-,1,40")
         Dim b As Integer = Note(1, "PRECOMM", Date.Today, "KR100,10,NA,2,25")
         Db.Exec("UPDATE Bolle SET PoolCliID = 2 WHERE ID = @p0", a)
@@ -753,10 +753,10 @@ Public Class BolleTests
         Assert.Equal("Krippenhaus Bayern|", pools(p.DataViewBolle))
     End Sub
 
-    ' Job 31: the preview of the chosen note shows its page; a customer without phone, province or
+    ' The preview of the chosen note shows its page; a customer without phone, province or
     ' address previews as well.
     <Fact>
-    Public Sub Job31_PreviewsTheNote()
+    Public Sub PreviewsTheNote()
         Note(2, "PRECOMM", Date.Today, "KR100,10,NA,2,25", "LA01,-,-,1,40")
         Dim p As Bolle.BolleStampa = OpenPrintWindow()
         Ui.Run(Sub() p.butPreview.PerformClick())
@@ -771,9 +771,9 @@ Public Class BolleTests
         Assert.Equal(1, pages)
     End Sub
 
-    ' Job 32: the chosen note printed on the printer of the print dialog (PDFCreator) holds its lines and total.
+    ' The chosen note printed on the printer of the print dialog (PDFCreator) holds its lines and total.
     <Fact>
-    Public Sub Job32_PrintsTheNote()
+    Public Sub PrintsTheNote()
         Note(1, "PRECOMM", Date.Today, "KR100,10,NA,2,25", "LA01,-,-,3,40")
         Dim p As Bolle.BolleStampa = OpenPrintWindow()
         PrintOk()
@@ -783,9 +783,9 @@ Public Class BolleTests
         Assert.Matches("Holzwerk Alpin(.|\n)*Kommissionsschein(.|\n)*KR100/10/NA +Hirte +10 cm +natur +2 +25[.,]00 +50[.,]00(.|\n)*LA01 +Laterne +3 +40[.,]00 +120[.,]00(.|\n)*170[.,]00", text)
     End Sub
 
-    ' Job 32 for a transport document whose shipping terms are not in their table: it prints with its lines.
+    ' For a transport document whose shipping terms are not in their table: it prints with its lines.
     <Fact>
-    Public Sub Job32_TransportDocumentWithUnknownShippingTermsIsPrinted()
+    Public Sub TransportDocumentWithUnknownShippingTermsIsPrinted()
         Dim id As Integer = Note(2, "PRETRASP", Date.Today, "KR100,10,NA,2,25", "LA01,-,-,3,40")
         Db.Exec("UPDATE Bolle SET Numero = 12, Porto = N'FRANCO' WHERE ID = @p0", id)
         Dim p As Bolle.BolleStampa = OpenPrintWindow()
@@ -795,9 +795,9 @@ Public Class BolleTests
         Assert.Matches("KR100/10/NA +Hirte(.|\n)*LA01 +Laterne +3", PdfText(PdfFolder, since, "Laterne"))
     End Sub
 
-    ' Job 33: a saved transport document opens the print window on that note alone.
+    ' A saved transport document opens the print window on that note alone.
     <Fact>
-    Public Sub Job33_TransportDocumentOpensItsPrintAfterSave()
+    Public Sub TransportDocumentOpensItsPrintAfterSave()
         Setting("BolNoPrtAfterSave", "0")
         Db.Exec("INSERT INTO Control (VarName, VarValue) VALUES (@p0, N'7')", "Int32ProgPRETRASP" & Date.Today.Year)
         Note(2, "PRECOMM", Date.Today, "LA01,-,-,1,40")
@@ -817,9 +817,9 @@ Public Class BolleTests
         Assert.Equal("2:8", shown)
     End Sub
 
-    ' Job 34: the note's PDF is written under the PDF folder of the settings and handed to the e-mail form.
+    ' The note's PDF is written under the PDF folder of the settings and handed to the e-mail form.
     <Fact>
-    Public Sub Job34_PdfHandedToTheEmailForm()
+    Public Sub PdfHandedToTheEmailForm()
         Dim root As String = Path.Combine(Path.GetTempPath(), "BollePdf" & Date.Now.Ticks)
         Db.Exec("INSERT INTO Control (VarName, VarValue) VALUES (N'StrPdfRootDirectory', @p0)", root)
         Db.Exec("INSERT INTO Control (VarName, VarValue) VALUES (N'BoolPdfEmailActive', N'True')")
@@ -842,10 +842,10 @@ Public Class BolleTests
         Directory.Delete(root, True)
     End Sub
 
-    ' Jobs 31, 32 and 34 with three notes of three customers: the second one clicked is the current note of
+    ' With three notes of three customers: the second one clicked is the current note of
     ' the window, and the preview, the print and the PDF are that note with its own customer and lines.
     <Fact>
-    Public Sub Job31_32_34_TheClickedNoteOfSeveralIsPrinted()
+    Public Sub TheClickedNoteOfSeveralIsPrinted()
         Dim root As String = Path.Combine(Path.GetTempPath(), "BollePdf" & Date.Now.Ticks)
         Db.Exec("INSERT INTO Control (VarName, VarValue) VALUES (N'StrPdfRootDirectory', @p0)", root)
         Db.Exec("INSERT INTO Clienti (RagioneSoc, Localita, Lingua, Listino, Status) VALUES (N'Figuren Tirol', N'Innsbruck', N'Deu', N'BASE', 0)")
@@ -874,10 +874,10 @@ Public Class BolleTests
         Directory.Delete(root, True)
     End Sub
 
-    ' Job 35: landscape chosen in the page setup is kept for the preview; the font dialog starts from the
+    ' Landscape chosen in the page setup is kept for the preview; the font dialog starts from the
     ' font of the settings (SalesFont "Verdana;8;Regular"; the family is the machine's stand-in font).
     <Fact>
-    Public Sub Job35_PageAndFontSetup()
+    Public Sub PageAndFontSetup()
         Note(1, "PRECOMM", Date.Today, "LA01,-,-,1,40")
         Dim p As Bolle.BolleStampa = OpenPrintWindow()
         Ui.OnDialog = Sub(d)
@@ -910,9 +910,9 @@ Public Class BolleTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' Job 36: the shipping addresses of the chosen notes go to the address print, one per customer.
+    ' The shipping addresses of the chosen notes go to the address print, one per customer.
     <Fact>
-    Public Sub Job36_AddressListOfTheChosenNotes()
+    Public Sub AddressListOfTheChosenNotes()
         Db.Exec("UPDATE Clienti SET SpedNome = N'Lager Nord', SpedLoc = N'Rosenheim' WHERE ID = 2")
         Dim a As Integer = Note(1, "PRECOMM", Date.Today, "LA01,-,-,1,40")
         Dim b As Integer = Note(2, "PRECOMM", Date.Today, "LA01,-,-,1,40")
@@ -928,9 +928,9 @@ Public Class BolleTests
         Ui.Run(Sub() st.Close())
     End Sub
 
-    ' Job 37: the labels of the chosen notes (not of cash sales) go to the label print.
+    ' The labels of the chosen notes (not of cash sales) go to the label print.
     <Fact>
-    Public Sub Job37_LabelsOfTheChosenNotes()
+    Public Sub LabelsOfTheChosenNotes()
         Note(1, "PRECOMM", Date.Today, "KR100,10,NA,2,25")
         Note(3, "PRECASH", Date.Today, "LA01,-,-,1,40")
         Dim p As Bolle.BolleStampa = OpenPrintWindow()
@@ -945,9 +945,9 @@ Public Class BolleTests
         Ui.Run(Sub() eti.Close())
     End Sub
 
-    ' Job 38: the package list opens from the print window.
+    ' The package list opens from the print window.
     <Fact>
-    Public Sub Job38_OpensThePackageList()
+    Public Sub OpensThePackageList()
         Dim p As Bolle.BolleStampa = OpenPrintWindow()
         Ui.Run(Sub() p.butPackageList.PerformClick())
         Dim pl As PackageList.PackageListForm = Ui.Run(Function() Application.OpenForms.OfType(Of PackageList.PackageListForm)().FirstOrDefault())
@@ -955,10 +955,10 @@ Public Class BolleTests
         Ui.Run(Sub() pl.Dispose())
     End Sub
 
-    ' Job 39: a typed password does not unlock the "Preparato" flags (the settings ship none); behind
+    ' A typed password does not unlock the "Preparato" flags (the settings ship none); behind
     ' the unlock, the notes of the chosen period are marked prepared and saved.
     <Fact>
-    Public Sub Job39_PreparatoFlagBehindItsPassword()
+    Public Sub PreparatoFlagBehindItsPassword()
         Dim old As Integer = Note(1, "PRECOMM", Date.Today.AddDays(-40), "LA01,-,-,1,40")
         Note(2, "PRECOMM", Date.Today, "LA01,-,-,1,40")
         Dim p As Bolle.BolleStampa = OpenPrintWindow()
@@ -972,9 +972,9 @@ Public Class BolleTests
         Assert.Equal("True,False", String.Join(",", Db.Query("SELECT Preparato FROM Bolle ORDER BY ID").Rows.Cast(Of DataRow)().Select(Function(r) r(0))))
     End Sub
 
-    ' Job 40: the order a line came from opens from the line's context menu.
+    ' The order a line came from opens from the line's context menu.
     <Fact>
-    Public Sub Job40_OpensTheSourceOrderOfALine()
+    Public Sub OpensTheSourceOrderOfALine()
         Dim id As Integer = Note(1, "PRECOMM", Date.Today, "KR100,10,NA,2,25")
         Db.Exec("INSERT INTO Ordini (Data, Numero, CliID, MagID, BollaID, PoolCliID, Evaso) VALUES (@p0, 5, 1, N'MAIN', @p1, 0, 1)", Date.Today.AddDays(-3), id)
         Db.Exec("UPDATE BolleDetail SET OrdID = 1, OrdDetailID = 1")

@@ -109,10 +109,10 @@ Public Class OrdFornitoriTests
                End Sub)
     End Sub
 
-    ' Job 27: the supplier's list holds the suppliers with open lines; the order is built from that
+    ' The supplier's list holds the suppliers with open lines; the order is built from that
     ' supplier's open lines not yet ordered, priced from the supplier's list.
     <Fact>
-    Public Sub Job27_BuildsTheOrderFromOpenCustomerLines()
+    Public Sub BuildsTheOrderFromOpenCustomerLines()
         Catalogue()
         Dim a As Integer() = Order(1, Date.Today.AddDays(-2), "KR100,10,NA,2,0,0", "ST05,-,-,5,0,0", "LA01,-,-,3,3,0")
         Dim b As Integer() = Order(2, Date.Today, "LA01,-,-,4,0,0", "KR100,12,NA,1,0,7")
@@ -145,10 +145,10 @@ Public Class OrdFornitoriTests
         Return F.DsOrdiniFor1.OrdiniForDetail.Rows.Cast(Of DataRow)().First(Function(r) r.RowState <> DataRowState.Deleted AndAlso CStr(r("ModID")) = modID)
     End Function
 
-    ' Job 28: an amount changed re-prices the line, a line deleted leaves the order, a typed code
+    ' An amount changed re-prices the line, a line deleted leaves the order, a typed code
     ' becomes a line priced from the supplier's list; an unknown code is refused.
     <Fact>
-    Public Sub Job28_EditsTheLines()
+    Public Sub EditsTheLines()
         Catalogue()
         Dim a As Integer() = Order(1, Date.Today, "KR100,10,NA,2,0,0", "LA01,-,-,3,0,0")
         Messages()
@@ -176,10 +176,10 @@ Public Class OrdFornitoriTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' Job 29: the saved order holds its header and lines, each customer line taken over is linked to
+    ' The saved order holds its header and lines, each customer line taken over is linked to
     ' it (and is no longer offered), the ordered stock is booked; the print dialog follows.
     <Fact>
-    Public Sub Job29_SavesTheOrder()
+    Public Sub SavesTheOrder()
         Setting("MagActive", "1")
         Setting("OrdForDataUltimoOrd", "")
         Catalogue()
@@ -205,10 +205,10 @@ Public Class OrdFornitoriTests
         Assert.Equal(" andere Lieferanten|2 Laternenbau Tirol", Ui.Run(Function() String.Join("|", F.ListBoxFornitori.Items.Cast(Of String)())))
     End Sub
 
-    ' Job 30: "Bearbeiten" lists the saved orders; one is shown with its lines and an amount changed
+    ' "Bearbeiten" lists the saved orders; one is shown with its lines and an amount changed
     ' is saved; another is deleted with its lines after the question, its customer lines set free.
     <Fact>
-    Public Sub Job30_BrowsesEditsAndDeletesOrders()
+    Public Sub BrowsesEditsAndDeletesOrders()
         Catalogue()
         Dim a As Integer() = Order(1, Date.Today, "KR100,10,NA,2,0,0", "ST05,-,-,5,0,0")
         Messages()
@@ -326,10 +326,10 @@ Public Class OrdFornitoriTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' Job 31: the print window lists the orders of the period (those still to send alone when asked);
+    ' The print window lists the orders of the period (those still to send alone when asked);
     ' the chosen order shows its page in the preview and is printed with its lines and total.
     <Fact>
-    Public Sub Job31_FetchesPreviewsAndPrintsOrders()
+    Public Sub FetchesPreviewsAndPrintsOrders()
         Catalogue()
         Dim sent As Integer = SupplierOrder(2, "ST05,-,-,5,4,1")
         Db.Exec("UPDATE OrdiniFor SET Inviato = 1 WHERE ID = @p0", sent)
@@ -363,10 +363,10 @@ Public Class OrdFornitoriTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' Job 32: the chosen order's XML (the supplier's colour codes) and PDF are written under the PDF
+    ' The chosen order's XML (the supplier's colour codes) and PDF are written under the PDF
     ' folder of the settings, and the PDF is handed to the e-mail form for the supplier.
     <Fact>
-    Public Sub Job32_PdfXmlAndEmail()
+    Public Sub PdfXmlAndEmail()
         Dim root As String = Path.Combine(Path.GetTempPath(), "OrdForPdf" & Date.Now.Ticks)
         Catalogue()
         Db.Exec("INSERT INTO Control (VarName, VarValue) VALUES (N'StrPdfRootDirectory', @p0)", root)
@@ -398,9 +398,9 @@ Public Class OrdFornitoriTests
         Directory.Delete(root, True)
     End Sub
 
-    ' Job 33: the line order chosen is saved as the default and the print window opens with it again.
+    ' The line order chosen is saved as the default and the print window opens with it again.
     <Fact>
-    Public Sub Job33_SavesTheDefaultLineOrder()
+    Public Sub SavesTheDefaultLineOrder()
         For Each k As String In {"OrdForNoSortRighe", "OrdForSortColore", "OrdForSortGruppi", "OrdForSortGruppoColore"}
             Setting(k, New Config.Config().ReadCfg(k))
         Next

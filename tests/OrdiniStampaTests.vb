@@ -151,10 +151,10 @@ Public Class OrdiniStampaTests
 
 #End Region
 
-    ' Job 22: the orders of the period are listed with their totals and lines; the state radios,
+    ' The orders of the period are listed with their totals and lines; the state radios,
     ' a wider period and a single customer change the list.
     <Fact>
-    Public Sub Job22_FetchesOrdersByPeriodStateAndCustomer()
+    Public Sub FetchesOrdersByPeriodStateAndCustomer()
         Dim a As Integer = Order(1, Date.Today, "KR100,10,NA,2,25", "LA01,-,-,3,40")
         Dim b As Integer = Order(2, Date.Today.AddDays(-1), "LA01,-,-,1,40")
         Db.Exec("UPDATE Ordini SET Evaso = 1 WHERE ID = @p0", b)
@@ -191,10 +191,10 @@ Public Class OrdiniStampaTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' Job 23: the chosen orders are previewed, one page each, and printed on the printer of the print
+    ' The chosen orders are previewed, one page each, and printed on the printer of the print
     ' dialog (PDFCreator) as order confirmations with their lines and totals.
     <Fact>
-    Public Sub Job23_PreviewsAndPrintsTheChosenOrders()
+    Public Sub PreviewsAndPrintsTheChosenOrders()
         Db.Exec("UPDATE Clienti SET RagioneSoc = N'Krippenhaus Druck' WHERE ID = 2")
         Dim a As Integer = Order(2, Date.Today, "KR100,10,NA,2,25", "LA01,-,-,3,40")
         Dim b As Integer = Order(1, Date.Today, "LA01,-,-,1,40")
@@ -215,10 +215,10 @@ Public Class OrdiniStampaTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' Job 24: the chosen order's PDF is written under the PDF folder of the settings and handed to the
+    ' The chosen order's PDF is written under the PDF folder of the settings and handed to the
     ' e-mail form; with more than one order chosen it is refused.
     <Fact>
-    Public Sub Job24_PdfHandedToTheEmailForm()
+    Public Sub PdfHandedToTheEmailForm()
         Dim root As String = Path.Combine(Path.GetTempPath(), "OrdiniPdf" & Date.Now.Ticks)
         Restore.Add(Sub() If Directory.Exists(root) Then Directory.Delete(root, True))
         Db.Exec("INSERT INTO Control (VarName, VarValue) VALUES (N'StrPdfRootDirectory', @p0)", root)
@@ -251,10 +251,10 @@ Public Class OrdiniStampaTests
         Assert.Matches("Holzwerk Alpin(.|\n)*KR100/10/NA +Hirte(.|\n)*LA01 +Laterne", PdfText(Path.Combine(root, "PDF_Bestellungen"), Date.Now.AddMinutes(-1), "Laterne"))
     End Sub
 
-    ' Job 25: landscape chosen in the page setup is kept for the preview; the font dialog starts from
+    ' Landscape chosen in the page setup is kept for the preview; the font dialog starts from
     ' the font of the settings (SalesFont "Verdana;8;Regular").
     <Fact>
-    Public Sub Job25_PageAndFontSetup()
+    Public Sub PageAndFontSetup()
         Order(1, Date.Today, "LA01,-,-,1,40")
         Dim p As Ordini.OrdiniStampa = OpenPrint()
         Ui.OnDialog = Sub(d)
@@ -290,10 +290,10 @@ Public Class OrdiniStampaTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' Job 26: with printing after save on, a saved order goes straight to the print dialog and is
+    ' With printing after save on, a saved order goes straight to the print dialog and is
     ' printed (PDFCreator) with its lines.
     <Fact>
-    Public Sub Job26_PrintsDirectlyAfterSaving()
+    Public Sub PrintsDirectlyAfterSaving()
         Setting("OrdNoPrtAfterSave", "0")
         Db.Exec("UPDATE Clienti SET RagioneSoc = N'Krippenhaus Sofortdruck' WHERE ID = 2")
         F = CType(Ui.OpenEntryForm("Ordini.OrdiniForm"), Ordini.OrdiniForm)
@@ -362,10 +362,10 @@ Public Class OrdiniStampaTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' Job 26 with the PDF on save: the saved order's PDF is written under the PDF folder of the
+    ' With the PDF on save: the saved order's PDF is written under the PDF folder of the
     ' settings, without printing.
     <Fact>
-    Public Sub Job26_SaveWritesThePdfWhenAsked()
+    Public Sub SaveWritesThePdfWhenAsked()
         Setting("OrdCreatePDFonSave", "1")
         Dim root As String = Path.Combine(Path.GetTempPath(), "OrdiniSavePdf" & Date.Now.Ticks)
         Restore.Add(Sub() If Directory.Exists(root) Then Directory.Delete(root, True))

@@ -180,9 +180,9 @@ Public Class OrdiniTests
         End Try
     End Sub
 
-    ' Job 1: "Ändern" lists the orders; the state radios filter them.
+    ' "Ändern" lists the orders; the state radios filter them.
     <Fact>
-    Public Sub Job01_BrowsesAndFiltersTheOrders()
+    Public Sub BrowsesAndFiltersTheOrders()
         NewOrder("Holzwerk Alpin")
         NewOrder("Krippenhaus Bayern")
         Db.Exec("UPDATE Ordini SET Evaso = 1 WHERE CliID = (SELECT ID FROM Clienti WHERE RagioneSoc = N'Krippenhaus Bayern')")
@@ -199,9 +199,9 @@ Public Class OrdiniTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' Job 2 (with 4 and 6): a new order for a customer, two lines typed, saved.
+    ' A new order for a customer, two lines typed, saved.
     <Fact>
-    Public Sub Job02_NewOrderIsTypedAndSaved()
+    Public Sub NewOrderIsTypedAndSaved()
         Setting("OrdNoPrtAfterSave", "1")
         Catalogue()
         Messages()
@@ -216,10 +216,10 @@ Public Class OrdiniTests
         Assert.Equal("1,MAIN", String.Join(",", Db.Query("SELECT CliID, MagID FROM Ordini").Rows(0).ItemArray))
     End Sub
 
-    ' Job 2: a customer whose price list is not in the list table gets a new order after the
+    ' A customer whose price list is not in the list table gets a new order after the
     ' warning, with the plain price format, and two lines are typed and saved.
     <Fact>
-    Public Sub Job02_NewOrderForACustomerWithoutAKnownPriceList()
+    Public Sub NewOrderForACustomerWithoutAKnownPriceList()
         Setting("OrdNoPrtAfterSave", "1")
         Catalogue()
         Db.Exec("UPDATE Clienti SET Listino = N'ALT' WHERE RagioneSoc = N'Krippenhaus Bayern'")
@@ -240,7 +240,7 @@ Public Class OrdiniTests
         Return Ui.Run(Function() String.Join(" | ", F.DataViewOrdiniDetail.Cast(Of DataRowView)().Select(Function(r) String.Join(",", r("ModID"), r("Quantita"), CDec(r("Prezzo")).ToString("0.##", Globalization.CultureInfo.InvariantCulture), CDec(r("Importo")).ToString("0.##", Globalization.CultureInfo.InvariantCulture)))))
     End Function
 
-    ' Job 3: articles picked from the picture catalogue of a group become lines; an article with sizes
+    ' Articles picked from the picture catalogue of a group become lines; an article with sizes
     ' is refused in the "universal" layout.
     ' A second lantern, without size and colour, in the catalogue.
     Private Sub BigLantern()
@@ -250,7 +250,7 @@ Public Class OrdiniTests
     End Sub
 
     <Fact>
-    Public Sub Job03_PicksArticlesFromTheCatalogue()
+    Public Sub PicksArticlesFromTheCatalogue()
         Catalogue()
         BigLantern()
         Messages()
@@ -272,10 +272,10 @@ Public Class OrdiniTests
         Assert.Equal("LA01,1,40,40 | LA02,1,55,55", Shown())
     End Sub
 
-    ' Job 4: a typed line gets its description and list price; a new amount re-prices it; an unknown
+    ' A typed line gets its description and list price; a new amount re-prices it; an unknown
     ' code is refused with a message.
     <Fact>
-    Public Sub Job04_TypedLinesArePricedFromTheList()
+    Public Sub TypedLinesArePricedFromTheList()
         Catalogue()
         Messages()
         Open()
@@ -321,9 +321,9 @@ Public Class OrdiniTests
         Ui.Run(Sub() F.BindingContext(F.DataViewOrdini).Position = F.DataViewOrdini.Cast(Of DataRowView)().ToList().FindIndex(Function(r) CInt(r("ID")) = id))
     End Sub
 
-    ' Job 5: the chosen order opens with its lines and total; an amount changed is saved.
+    ' The chosen order opens with its lines and total; an amount changed is saved.
     <Fact>
-    Public Sub Job05_OpensAnOrderForEditing()
+    Public Sub OpensAnOrderForEditing()
         Setting("OrdNoPrtAfterSave", "1")
         Catalogue()
         Dim id As Integer = Order(1, 0, "KR100,10,NA,2,25", "LA01,-,-,3,40")
@@ -345,9 +345,9 @@ Public Class OrdiniTests
         Assert.Equal("LA01,-,-,1,40,40", Lines("OrdineID <> " & id))
     End Sub
 
-    ' Job 6: a saved order books its lines as ordered stock (UpdateMagaz, QOrdCli).
+    ' A saved order books its lines as ordered stock (UpdateMagaz, QOrdCli).
     <Fact>
-    Public Sub Job06_SaveBooksOrderedStock()
+    Public Sub SaveBooksOrderedStock()
         Setting("MagActive", "1")
         Setting("OrdNoPrtAfterSave", "1")
         Catalogue()
@@ -363,9 +363,9 @@ Public Class OrdiniTests
         Assert.Equal("KR100,10,NA,2 | LA01,-,-,3", String.Join(" | ", Db.Query("SELECT ModID, MisID, ColID, QOrdCli FROM ArtMagaz ORDER BY ModID").Rows.Cast(Of DataRow)().Select(Function(r) String.Join(",", r.ItemArray))))
     End Sub
 
-    ' Job 7: an order deleted after the question is gone with its lines, and its ordered stock comes back.
+    ' An order deleted after the question is gone with its lines, and its ordered stock comes back.
     <Fact>
-    Public Sub Job07_DeletesAnOrder()
+    Public Sub DeletesAnOrder()
         Setting("MagActive", "1")
         Catalogue()
         Dim id As Integer = Order(1, 0, "KR100,10,NA,2,25", "LA01,-,-,3,40")
@@ -391,9 +391,9 @@ Public Class OrdiniTests
                End Sub)
     End Sub
 
-    ' Job 8: an order with a delivery note is marked fulfilled: its lines count as delivered.
+    ' An order with a delivery note is marked fulfilled: its lines count as delivered.
     <Fact>
-    Public Sub Job08_MarksAnOrderFulfilled()
+    Public Sub MarksAnOrderFulfilled()
         Catalogue()
         Dim id As Integer = Order(1, 7, "KR100,10,NA,2,25", "LA01,-,-,3,40")
         Order(2, 0, "LA01,-,-,1,40")
@@ -410,10 +410,10 @@ Public Class OrdiniTests
         Assert.False(CBool(Db.Query("SELECT Evaso FROM Ordini WHERE ID <> @p0", id).Rows(0)(0)))
     End Sub
 
-    ' Job 8: marking fulfilled is offered only for an order with a delivery note, and needs the "all"
+    ' Marking fulfilled is offered only for an order with a delivery note, and needs the "all"
     ' option: with another filter it is refused.
     <Fact>
-    Public Sub Job08_MarkingFulfilledNeedsTheAllFilter()
+    Public Sub MarkingFulfilledNeedsTheAllFilter()
         Catalogue()
         Dim id As Integer = Order(1, 7, "KR100,10,NA,2,25")
         Dim noNote As Integer = Order(2, 0, "LA01,-,-,1,40")
@@ -444,9 +444,9 @@ Public Class OrdiniTests
         Return id
     End Function
 
-    ' Job 9: the customer's open offer becomes an order; on saving, the offer is linked and done.
+    ' The customer's open offer becomes an order; on saving, the offer is linked and done.
     <Fact>
-    Public Sub Job09_OrderFromAnOffer()
+    Public Sub OrderFromAnOffer()
         Setting("OrdNoPrtAfterSave", "1")
         Catalogue()
         Dim off As Integer = Offer(1, "KR100,10,NA,2,25", "LA01,-,-,3,38")
@@ -513,10 +513,10 @@ Public Class OrdiniTests
         Return file
     End Function
 
-    ' Job 11: a supplier's order file becomes an order of the customer its file name names (Info5);
+    ' A supplier's order file becomes an order of the customer its file name names (Info5);
     ' the colour given by its name is mapped, an unknown article is listed.
     <Fact>
-    Public Sub Job11_ImportsAnOrderFromAnXmlFile()
+    Public Sub ImportsAnOrderFromAnXmlFile()
         Catalogue()
         Db.Exec("UPDATE Clienti SET Info5 = N'LN3' WHERE RagioneSoc = N'Krippenhaus Bayern'")
         Dim file As String = ExchangeFile("Lieferantenbestellung_2026-12-15_#12_LN3.xml", "2.0", "KR100,10,Natur,2,24", "LA01,-,-,3,40", "ZZ9,-,-,1,5")
@@ -530,9 +530,9 @@ Public Class OrdiniTests
         Assert.Equal(2, Ui.Run(Function() CInt(F.DsOrdini1.Ordini.Rows(0)("CliID"))))
     End Sub
 
-    ' Job 11: a file older than version 2.0 is refused.
+    ' A file older than version 2.0 is refused.
     <Fact>
-    Public Sub Job11_RefusesAnOldXmlFile()
+    Public Sub RefusesAnOldXmlFile()
         Catalogue()
         Dim file As String = ExchangeFile("bestellung.xml", "1.5", "LA01,-,-,3,40")
         Messages()
@@ -543,9 +543,9 @@ Public Class OrdiniTests
         Assert.Equal(0, Ui.Run(Function() F.DataViewOrdiniDetail.Count))
     End Sub
 
-    ' Job 12: the lines of an order shown in the order print become a new order of its customer.
+    ' The lines of an order shown in the order print become a new order of its customer.
     <Fact>
-    Public Sub Job12_NewOrderFromThePrintView()
+    Public Sub NewOrderFromThePrintView()
         Setting("OrdNoPrtAfterSave", "1")
         Catalogue()
         Order(2, 0, "KR100,12,NA,4,30", "LA01,-,-,1,40")
@@ -572,9 +572,9 @@ Public Class OrdiniTests
                            Function(r) String.Join(",", r.ItemArray.Select(Function(v) If(TypeOf v Is String, CStr(v), CDec(v).ToString("0.##", Globalization.CultureInfo.InvariantCulture))))))
     End Function
 
-    ' Job 13: the lines are copied and pasted, the doubled lines compressed, and a line moved up.
+    ' The lines are copied and pasted, the doubled lines compressed, and a line moved up.
     <Fact>
-    Public Sub Job13_CopiesPastesCompressesAndMovesLines()
+    Public Sub CopiesPastesCompressesAndMovesLines()
         Setting("OrdNoPrtAfterSave", "1")
         Catalogue()
         Dim id As Integer = Order(1, 0, "KR100,10,NA,2,25", "LA01,-,-,3,40")
@@ -600,9 +600,9 @@ Public Class OrdiniTests
         Assert.Equal("LA01,6,40,240,1 | KR100,4,25,100,1", Saved(id))
     End Sub
 
-    ' Job 13: moving a line needs exactly one line chosen in the row header.
+    ' Moving a line needs exactly one line chosen in the row header.
     <Fact>
-    Public Sub Job13_MovingNeedsOneChosenLine()
+    Public Sub MovingNeedsOneChosenLine()
         Catalogue()
         Dim id As Integer = Order(1, 0, "KR100,10,NA,2,25", "LA01,-,-,3,40")
         Messages()
@@ -615,9 +615,9 @@ Public Class OrdiniTests
         Assert.Equal("KR100,2,25,50 | LA01,3,40,120", Shown())
     End Sub
 
-    ' Job 13: lines of another document of the customer (an offer) are taken into the order.
+    ' Lines of another document of the customer (an offer) are taken into the order.
     <Fact>
-    Public Sub Job13_ImportsLinesFromAnotherDocument()
+    Public Sub ImportsLinesFromAnotherDocument()
         Catalogue()
         Dim id As Integer = Order(1, 0, "KR100,10,NA,2,25")
         Offer(1, "LA01,-,-,3,38")
@@ -647,10 +647,10 @@ Public Class OrdiniTests
                       End Function)
     End Function
 
-    ' Job 14: the header discount goes to the lines that still have the old one; a line with a
+    ' The header discount goes to the lines that still have the old one; a line with a
     ' discount of its own keeps it; a discount that is not a number is not taken.
     <Fact>
-    Public Sub Job14_HeaderDiscountGoesToTheLines()
+    Public Sub HeaderDiscountGoesToTheLines()
         Setting("ScontoActive", "2")
         Setting("OrdNoPrtAfterSave", "1")
         Catalogue()
@@ -675,10 +675,10 @@ Public Class OrdiniTests
         Assert.Equal("KR100,10,NA,2,25,45 | LA01,-,-,3,40,114", Lines())
     End Sub
 
-    ' Job 15: with the price check on, lines whose price differs from the list are marked; one takes
+    ' With the price check on, lines whose price differs from the list are marked; one takes
     ' the list price, the other keeps the order price.
     <Fact>
-    Public Sub Job15_SettlesPriceDifferencesWithTheList()
+    Public Sub SettlesPriceDifferencesWithTheList()
         Setting("OrdChkPrezziRiportati", "1")
         Setting("OrdNoPrtAfterSave", "1")
         Catalogue()
@@ -700,10 +700,10 @@ Public Class OrdiniTests
         Assert.Equal("KR100,10,NA,2,25,50 | LA01,-,-,3,35,105 | KR100,12,NA,1,30,30", Lines())
     End Sub
 
-    ' Job 16: the stock light of each line is refreshed from the stock (green, yellow, red) without
+    ' The stock light of each line is refreshed from the stock (green, yellow, red) without
     ' making the order count as changed.
     <Fact>
-    Public Sub Job16_RefreshesTheStockLights()
+    Public Sub RefreshesTheStockLights()
         Catalogue()
         Dim id As Integer = Order(1, 0, "KR100,10,NA,2,25", "LA01,-,-,3,40", "KR100,12,NA,1,30")
         Db.Exec("INSERT INTO ArtMagaz (ModID, MisID, ColID, MagID, QIn, QOut) VALUES (N'KR100', N'10', N'NA', N'MAIN', 7, 2)")
@@ -719,9 +719,9 @@ Public Class OrdiniTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' Job 17: the shipping address comes from the customer; the button clears it and brings it back.
+    ' The shipping address comes from the customer; the button clears it and brings it back.
     <Fact>
-    Public Sub Job17_ShippingAddressFromTheCustomer()
+    Public Sub ShippingAddressFromTheCustomer()
         Setting("OrdNoPrtAfterSave", "1")
         Catalogue()
         Db.Exec("UPDATE Clienti SET SpedNome = N'Lager Nord', SpedInd = N'Industriestr. 4', SpedLoc = N'Brixen', SpedCap = N'39042' WHERE ID = 1")
@@ -740,9 +740,9 @@ Public Class OrdiniTests
         Assert.Equal("Lager Nord,Industriestr. 4,Brixen,39042", String.Join(",", Db.Query("SELECT SpedNome, SpedInd, SpedLoc, SpedCap FROM Ordini").Rows(0).ItemArray))
     End Sub
 
-    ' Job 17: for a customer with a pool, the pool customer chosen gives the order its shipping address.
+    ' For a customer with a pool, the pool customer chosen gives the order its shipping address.
     <Fact>
-    Public Sub Job17_PoolCustomerGivesTheShippingAddress()
+    Public Sub PoolCustomerGivesTheShippingAddress()
         Setting("OrdNoPrtAfterSave", "1")
         Catalogue()
         Db.Exec("UPDATE Clienti SET SpedNome = N'pool#' WHERE ID = 1")
@@ -761,10 +761,10 @@ Public Class OrdiniTests
         Assert.Equal("1,3,Filiale Meran,Lauben 5,Meran,39012,BZ", String.Join(",", Db.Query("SELECT CliID, PoolCliID, SpedNome, SpedInd, SpedLoc, SpedCap, SpedProv FROM Ordini").Rows(0).ItemArray))
     End Sub
 
-    ' Job 18: the shop sign chosen gives the new order its sign and layout; an order opened again
+    ' The shop sign chosen gives the new order its sign and layout; an order opened again
     ' takes a sign changed there.
     <Fact>
-    Public Sub Job18_ShopSignAndLayout()
+    Public Sub ShopSignAndLayout()
         Setting("EnableInsegnaLayout1", "1")
         Setting("OrdNoPrtAfterSave", "1")
         Catalogue()
@@ -791,9 +791,9 @@ Public Class OrdiniTests
         Assert.Equal("UNI;universal", CStr(Db.Query("SELECT LayoutInsegna FROM Ordini").Rows(0)(0)))
     End Sub
 
-    ' Job 19: the customer's name opens the customer's notes.
+    ' The customer's name opens the customer's notes.
     <Fact>
-    Public Sub Job19_OpensTheCustomerNotes()
+    Public Sub OpensTheCustomerNotes()
         Catalogue()
         Db.Exec("INSERT INTO CliForNote (CliForTyp, CliForID, Note) VALUES (N'Clienti', 1, N'Nur vormittags liefern')")
         Messages()
@@ -808,10 +808,10 @@ Public Class OrdiniTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' Job 20: the other tools open - order statistics, labels of the orders, the settings on the order
+    ' The other tools open - order statistics, labels of the orders, the settings on the order
     ' page - and a payment term added in the sales tables is offered at once.
     <Fact>
-    Public Sub Job20_OpensTheOtherTools()
+    Public Sub OpensTheOtherTools()
         Catalogue()
         Messages()
         Open()
@@ -847,9 +847,9 @@ Public Class OrdiniTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' Job 21: leaving with unsaved lines asks first; "No" keeps the window and the lines, "Yes" leaves.
+    ' Leaving with unsaved lines asks first; "No" keeps the window and the lines, "Yes" leaves.
     <Fact>
-    Public Sub Job21_LeavingAsksAboutUnsavedLines()
+    Public Sub LeavingAsksAboutUnsavedLines()
         Catalogue()
         Messages()
         Open()
@@ -868,9 +868,9 @@ Public Class OrdiniTests
         Assert.Equal(0, Db.Query("SELECT ID FROM Ordini").Rows.Count)
     End Sub
 
-    ' Job 21: a window with nothing unsaved closes without a question.
+    ' A window with nothing unsaved closes without a question.
     <Fact>
-    Public Sub Job21_LeavingWithoutChangesAsksNothing()
+    Public Sub LeavingWithoutChangesAsksNothing()
         Messages()
         Open()
         Ui.Run(Sub() F.MenuEdit.PerformClick())
@@ -879,11 +879,11 @@ Public Class OrdiniTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' Job 10: a web order of a customer is taken over through the web orders window: the buyer's note
+    ' A web order of a customer is taken over through the web orders window: the buyer's note
     ' becomes the document text, a price differing from the list is marked, and the saved order marks
     ' the web order transferred.
     <Fact>
-    Public Sub Job10_OrderFromTheWebShop()
+    Public Sub OrderFromTheWebShop()
         Dim shop As New TestDb("OrdiniShop")
         Call New Config.Config().WriteCfg("connection", Db.ConnectionString)
         Setting("ShopActive1", "1")
@@ -929,9 +929,9 @@ Public Class OrdiniTests
         Assert.Equal("True", String.Join(",", Db.Query("SELECT Trasferito FROM OrdiniWeb").Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0)))))
     End Sub
 
-    ' Job 9: with shop signs on, offers of different signs are not taken into one order.
+    ' With shop signs on, offers of different signs are not taken into one order.
     <Fact>
-    Public Sub Job09_OffersOfDifferentSignsAreRefused()
+    Public Sub OffersOfDifferentSignsAreRefused()
         Setting("EnableInsegnaLayout1", "1")
         Catalogue()
         Offer(1, "KR100,10,NA,2,25")
@@ -965,7 +965,7 @@ Public Class OrdiniTests
     ' catalogue becomes the next line. Clicking back into the grid and deleting the first line from its
     ' row header leaves the picked line with its own code, and the order is saved with it.
     <Fact>
-    Public Sub Job02_DeletingAnUnfinishedLineKeepsTheNextOne()
+    Public Sub DeletingAnUnfinishedLineKeepsTheNextOne()
         Setting("OrdNoPrtAfterSave", "1")
         Catalogue()
         Messages()

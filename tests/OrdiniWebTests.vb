@@ -1,5 +1,5 @@
-' Ordini, the web orders (jobs 34-37: OrdiniWebForm, opened from the order window's menu as a
-' dialog) and the copy of orders from another company (job 38: OrdiniDaDitta). The web shop is a
+' Ordini, the web orders (OrdiniWebForm, opened from the order window's menu as a
+' dialog) and the copy of orders from another company (OrdiniDaDitta). The web shop is a
 ' catalog of its own on the SQL Server stand-in, named by the setting ShopConnection1.
 Imports System.Data.SqlClient
 Imports System.Threading.Tasks
@@ -150,10 +150,10 @@ Public Class OrdiniWebTests
                            Function(r) String.Join(",", r.ItemArray.Select(Function(v) If(TypeOf v Is Single OrElse TypeOf v Is Double OrElse TypeOf v Is Decimal, CDec(v).ToString("0.##", Globalization.CultureInfo.InvariantCulture), CStr(If(TypeOf v Is DBNull, "", v)))))))
     End Function
 
-    ' Job 34: the new web orders come down from the shop; the open ones list by customer, and the
+    ' The new web orders come down from the shop; the open ones list by customer, and the
     ' transferred ones apart.
     <Fact>
-    Public Sub Job34_DownloadsAndListsWebOrders()
+    Public Sub DownloadsAndListsWebOrders()
         ShopOrders()
         Db.Exec("INSERT INTO OrdiniWeb (Data, Numero, CliID, CliWebID, ModID, MisID, ColID, Qord, Prezzo, TabID, Trasferito, PoolCliID) VALUES (@p0, 3, 2, 0, N'LA01', N'-', N'-', 5, 40, N'BASE', 1, 0)", Date.Today.AddDays(-9))
         OpenWebOrders()
@@ -179,10 +179,10 @@ Public Class OrdiniWebTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' Job 35: a web customer's order becomes a local order: the new customer card (ClientiFornitori.
+    ' A web customer's order becomes a local order: the new customer card (ClientiFornitori.
     ' CliForForm) takes the shop customer over, the order window takes the lines, the save books them.
     <Fact>
-    Public Sub Job35_TransfersAWebOrderIntoALocalOrder()
+    Public Sub TransfersAWebOrderIntoALocalOrder()
         ShopOrders()
         OpenWebOrders()
         Menu(Function() Web.MenuOrdiniNuovi)
@@ -255,10 +255,10 @@ Public Class OrdiniWebTests
         IO.Directory.Delete(pics, True)
     End Sub
 
-    ' Job 36: the web customer's order goes to another customer picked in the search; the shop data
+    ' The web customer's order goes to another customer picked in the search; the shop data
     ' offered for that customer are refused (No), the web customer is dropped.
     <Fact>
-    Public Sub Job36_TransfersAWebOrderToAnotherCustomer()
+    Public Sub TransfersAWebOrderToAnotherCustomer()
         ShopOrders()
         OpenWebOrders()
         Menu(Function() Web.MenuOrdiniNuovi)
@@ -317,10 +317,10 @@ Public Class OrdiniWebTests
         Assert.Equal("8,1,False", Rows(Db, "SELECT Numero, CliID, Trasferito FROM OrdiniWeb WHERE Numero = 8"))
     End Sub
 
-    ' Job 37: the open web orders are closed (marked transferred), then the transferred ones deleted
+    ' The open web orders are closed (marked transferred), then the transferred ones deleted
     ' with the web customers never taken over.
     <Fact>
-    Public Sub Job37_ClosesAndDeletesWebOrders()
+    Public Sub ClosesAndDeletesWebOrders()
         ShopOrders()
         OpenWebOrders()
         Menu(Function() Web.MenuOrdiniNuovi)
@@ -385,10 +385,10 @@ Public Class OrdiniWebTests
                       End Function)
     End Function
 
-    ' Job 38: orders of another company are loaded from its catalog, checked against this one's tables
+    ' Orders of another company are loaded from its catalog, checked against this one's tables
     ' and saved here with new numbers, their lines with them.
     <Fact>
-    Public Sub Job38_CopiesOrdersFromAnotherCompany()
+    Public Sub CopiesOrdersFromAnotherCompany()
         Catalogue(Db)
         Db.Exec("INSERT INTO TabOperatori (ID, Cognome, Status) VALUES (N'MARIA', N'Rossi', 0)")
         Db.Exec("INSERT INTO Ordini (Data, CliID, MagID, Preparato, Evaso, PoolCliID) VALUES (@p0, 2, N'MAIN', 0, 0, 0)", Date.Today.AddYears(-2))

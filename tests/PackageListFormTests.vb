@@ -145,10 +145,10 @@ Public Class PackageListFormTests
 
 #Region " Jobs "
 
-    ' Job 1: delivery notes of the period with their lists; an old note that a list of the period holds
+    ' Delivery notes of the period with their lists; an old note that a list of the period holds
     ' is fetched too; a customer's country missing in TabNazioni is reported.
     <Fact>
-    Public Sub Job01_LoadsDeliveryNotesOfThePeriodWithTheirLists()
+    Public Sub LoadsDeliveryNotesOfThePeriodWithTheirLists()
         Dim note As String = "INSERT INTO Bolle (Data, Numero, CliID, MagID, CauPartiID, VettoreID, Colli) VALUES (@p0, @p1, @p2, N'MAIN', N'PRETRASP', N'BRT', N'1')"
         Db.Exec(note, Date.Today.AddDays(-2), 7, 1)
         Db.Exec(note, Date.Today.AddDays(-1), 8, 4)
@@ -166,10 +166,10 @@ Public Class PackageListFormTests
         Assert.Equal({Date.Today.AddHours(-5).ToString("g") & " Bartolini Trasporti Spa"}, Ui.Run(Function() F.ListBoxPackList.Items.Cast(Of String)().ToArray()))
     End Sub
 
-    ' Job 2: the documents filtered by carrier, then by destination country (the country in brackets
+    ' The documents filtered by carrier, then by destination country (the country in brackets
     ' of the shipping place, else the customer's); carrier "-" shows all again.
     <Fact>
-    Public Sub Job02_FiltersDocumentsByCarrierAndCountry()
+    Public Sub FiltersDocumentsByCarrierAndCountry()
         Open()
         Dim numbers = Function() Ui.Run(Function() String.Join(",", F.FattureBindingSource.Cast(Of DataRowView)().Select(Function(r) CInt(r("Numero"))).OrderBy(Function(n) n)))
         Ui.Run(Sub() F.ComboVettoreDoc.SelectedValue = "BRT")
@@ -180,10 +180,10 @@ Public Class PackageListFormTests
         Assert.Equal("101,102,103,104", numbers())
     End Sub
 
-    ' Job 3: parcels for the marked documents only (context menu): one row per package, the weight on
+    ' Parcels for the marked documents only (context menu): one row per package, the weight on
     ' the first; a document without carrier gets none; marking them again builds nothing.
     <Fact>
-    Public Sub Job03_CreatesParcelsForTheMarkedDocuments()
+    Public Sub CreatesParcelsForTheMarkedDocuments()
         Open()
         Ui.Run(Sub()
                    For Each r As DataGridViewRow In F.DataGridVFatture.Rows
@@ -199,9 +199,9 @@ Public Class PackageListFormTests
         Assert.Equal(2, Ui.Run(Function() F.DsPackageList1.PacchiLista.Count))
     End Sub
 
-    ' Job 4: a list chosen in the list box shows its carrier, date and parcels.
+    ' A list chosen in the list box shows its carrier, date and parcels.
     <Fact>
-    Public Sub Job04_BrowsesAListByCarrierAndDate()
+    Public Sub BrowsesAListByCarrierAndDate()
         Dim t As Date = Date.Today.AddHours(-3)
         Parcel("BRT", t, 1, 1)
         Parcel("BRT", t, 2, 2)
@@ -215,10 +215,10 @@ Public Class PackageListFormTests
         Assert.Equal("1,1,1, | 2,2,1,", Shown())
     End Sub
 
-    ' Job 4: a new list chosen in the list box shows its own carrier, also where another carrier's
+    ' A new list chosen in the list box shows its own carrier, also where another carrier's
     ' name starts as its own does (TNT and TNS Logistik).
     <Fact>
-    Public Sub Job04_NewListsShowTheirOwnCarrier()
+    Public Sub NewListsShowTheirOwnCarrier()
         Db.Exec("INSERT INTO TabVettori (ID, RagioneSoc, Nazione) VALUES (N'TNS', N'TNS Logistik', N'ITALIA')")
         Db.Exec("INSERT INTO TabVettori (ID, RagioneSoc, Nazione) VALUES (N'TNT', N'TNT', N'ITALIA')")
         Invoice(105, 1, 4, "TNS", "1", "2")
@@ -233,11 +233,11 @@ Public Class PackageListFormTests
         Assert.Equal("4,5,2,", Shown())
     End Sub
 
-    ' Job 5: dimensions typed into the grid give the volume weight; a volume weight typed that is no
+    ' Dimensions typed into the grid give the volume weight; a volume weight typed that is no
     ' number is reported and emptied; a parcel added by hand takes the list's carrier and date and the
     ' customer of the invoice chosen.
     <Fact>
-    Public Sub Job05_EditsParcelsInTheGridAndAddsOne()
+    Public Sub EditsParcelsInTheGridAndAddsOne()
         Open()
         BuildAll()
         SelectList("Bartolini")
@@ -271,11 +271,11 @@ Public Class PackageListFormTests
         Assert.True(Ui.Run(Function() F.ToolStripButSalva.Enabled))
     End Sub
 
-    ' Job 5: the new line entered and left untouched again and again adds nothing; then two parcels
+    ' The new line entered and left untouched again and again adds nothing; then two parcels
     ' added by hand one after the other in it (invoice picked, then its weight typed), each kept and
     ' saved once, none more.
     <Fact>
-    Public Sub Job05_AddsTwoParcelsByHandThroughTheNewLine()
+    Public Sub AddsTwoParcelsByHandThroughTheNewLine()
         Open()
         BuildAll()
         SelectList("Bartolini")
@@ -311,9 +311,9 @@ Public Class PackageListFormTests
         Assert.Equal("BRT,1,1,,12,,False,False | BRT,1,1,,,,False,False | BRT,2,2,,4,,False,False | DHL,3,3,,3,,False,False | BRT,2,2,,7,,False,False | BRT,1,1,,7,,False,False", Saved())
     End Sub
 
-    ' Job 6: the pick-up date set on every parcel of the chosen list (marked collected), then cleared.
+    ' The pick-up date set on every parcel of the chosen list (marked collected), then cleared.
     <Fact>
-    Public Sub Job06_SetsAndClearsThePickUpDateOfTheList()
+    Public Sub SetsAndClearsThePickUpDateOfTheList()
         Open()
         BuildAll()
         SelectList("Bartolini")
@@ -329,10 +329,10 @@ Public Class PackageListFormTests
         Assert.Equal("BRT,,False | BRT,,False | BRT,,False | DHL,,False", state())
     End Sub
 
-    ' Job 7: the new lists of two carriers saved (after the warning that both go) and read back by a
+    ' The new lists of two carriers saved (after the warning that both go) and read back by a
     ' new window with their parcels and volume weights.
     <Fact>
-    Public Sub Job07_SavesListsAndReadsThemBackWithTheirParcels()
+    Public Sub SavesListsAndReadsThemBackWithTheirParcels()
         Open()
         BuildAll()
         SelectList("Bartolini")
@@ -351,9 +351,9 @@ Public Class PackageListFormTests
         Assert.Equal("1,1,12,1 | 1,1,, | 2,2,4,", Shown())
     End Sub
 
-    ' Job 8: a save the user stops (he still wants to edit) writes nothing; undo drops the new lists.
+    ' A save the user stops (he still wants to edit) writes nothing; undo drops the new lists.
     <Fact>
-    Public Sub Job08_UndoDropsUnsavedListsAndAStoppedSaveLeavesNoRow()
+    Public Sub UndoDropsUnsavedListsAndAStoppedSaveLeavesNoRow()
         Open()
         BuildAll()
         Ui.Answers.Enqueue(DialogResult.Yes)
@@ -366,10 +366,10 @@ Public Class PackageListFormTests
         Assert.Equal("", Saved())
     End Sub
 
-    ' Job 9: deleting the chosen list asks first (No keeps it); Yes removes it from the list box and
+    ' Deleting the chosen list asks first (No keeps it); Yes removes it from the list box and
     ' the save deletes its parcels, the other list stays.
     <Fact>
-    Public Sub Job09_DeletesTheChosenList()
+    Public Sub DeletesTheChosenList()
         Dim t As Date = Date.Today.AddHours(-3)
         Parcel("BRT", t, 1, 1)
         Parcel("DHL", t, 3, 3)
@@ -387,10 +387,10 @@ Public Class PackageListFormTests
         Assert.Equal("BRT,1,1,,1,,False,False", Saved())
     End Sub
 
-    ' Job 10: leaving the edit with unsaved lists asks (No keeps them); Yes clears the data and opens
+    ' Leaving the edit with unsaved lists asks (No keeps them); Yes clears the data and opens
     ' the selection for a new period.
     <Fact>
-    Public Sub Job10_LeavesEditingForANewSelection()
+    Public Sub LeavesEditingForANewSelection()
         Open()
         BuildAll()
         Ui.Run(Sub() F.TabControl1.SelectedIndex = 0)
@@ -409,9 +409,9 @@ Public Class PackageListFormTests
         Assert.Equal(3, Ui.Run(Function() F.DsPackageList1.Fatture.Count))
     End Sub
 
-    ' Job 11: the preview shows the chosen list on a landscape page.
+    ' The preview shows the chosen list on a landscape page.
     <Fact>
-    Public Sub Job11_PreviewsTheListLandscape()
+    Public Sub PreviewsTheListLandscape()
         Parcel("BRT", Date.Today.AddHours(-3), 1, 1, 20)
         Open()
         SelectList("Bartolini")
@@ -431,10 +431,10 @@ Public Class PackageListFormTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' Job 12: the chosen list printed on the printer of the print dialog (PDFCreator): its rows are on
+    ' The chosen list printed on the printer of the print dialog (PDFCreator): its rows are on
     ' the page, and its parcels are marked printed.
     <Fact>
-    Public Sub Job12_PrintsTheListAndMarksItPrinted()
+    Public Sub PrintsTheListAndMarksItPrinted()
         Parcel("BRT", Date.Today.AddHours(-3), 1, 1, 20)
         Parcel("BRT", Date.Today.AddHours(-3), 2, 2)
         Open()
@@ -449,10 +449,10 @@ Public Class PackageListFormTests
         Assert.Equal("True,True", Ui.Run(Function() String.Join(",", F.DsPackageList1.PacchiLista.Rows.Cast(Of DataRow)().Select(Function(r) r("Stampato")))))
     End Sub
 
-    ' Job 13: the chosen list as a PDF: printed on PDFCreator, the job converted to a file named by the
+    ' The chosen list as a PDF: printed on PDFCreator, the job converted to a file named by the
     ' carrier and the list's date in the PDF folder of the settings.
     <Fact>
-    Public Sub Job13_WritesThePdfNamedByCarrierAndDate()
+    Public Sub WritesThePdfNamedByCarrierAndDate()
         Dim t As New Date(Date.Today.Year, Date.Today.Month, Date.Today.Day, 8, 5, 0)
         Parcel("DHL", t, 3, 3)
         Dim root As String = Path.Combine(Path.GetTempPath(), "PackListPdf" & Date.Now.Ticks)
@@ -467,9 +467,9 @@ Public Class PackageListFormTests
         Directory.Delete(root, True)
     End Sub
 
-    ' Job 14: the module settings saved (after the question: the window closes) and read back.
+    ' The module settings saved (after the question: the window closes) and read back.
     <Fact>
-    Public Sub Job14_SavesTheModuleSettings()
+    Public Sub SavesTheModuleSettings()
         Setting("PackListPeriodoElab", "30")
         Open()
         Ui.Run(Sub()
@@ -487,9 +487,9 @@ Public Class PackageListFormTests
         Assert.Equal({True, False}, Ui.Run(Function() {F.RadioBolle.Checked, F.RadioFatture.Checked}))
     End Sub
 
-    ' Job 15: closing with unsaved lists asks (No keeps the window open, Yes closes it).
+    ' Closing with unsaved lists asks (No keeps the window open, Yes closes it).
     <Fact>
-    Public Sub Job15_AsksBeforeClosingWithUnsavedChanges()
+    Public Sub AsksBeforeClosingWithUnsavedChanges()
         Open()
         BuildAll()
         Ui.Answers.Enqueue(DialogResult.No)

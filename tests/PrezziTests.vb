@@ -321,10 +321,10 @@ Public Class PrezziTests
 
 #Region " Jobs "
 
-    ' Job 1: the models filtered by supplier (its groups only), by category, by group with its
+    ' The models filtered by supplier (its groups only), by category, by group with its
     ' sizes, and by the start of a model code; a supplier without articles is reported.
     <Fact>
-    Public Sub Job01_FiltersArticlesBySupplierCategoryGroupCodeAndSize()
+    Public Sub FiltersArticlesBySupplierCategoryGroupCodeAndSize()
         Open()
         Ui.Run(Sub() F.ComboGruppo.SelectedValue = "KRIPPE")
         Assert.Equal({"-", "10", "20"}, Ui.Run(Function() F.ComboMisura.Items.Cast(Of Object)().Select(Function(o) CStr(o)).ToArray()))
@@ -341,10 +341,10 @@ Public Class PrezziTests
         Assert.Equal("Kein Eintrag gefunden!", Messages())
     End Sub
 
-    ' Job 2: the prices of a model by size and colour as the price list computes them (PLUS is BASE
+    ' The prices of a model by size and colour as the price list computes them (PLUS is BASE
     ' + 10 %), with the colour names of the language chosen; a size shows all its models.
     <Fact>
-    Public Sub Job02_ShowsThePriceTableOfAModelOrASize()
+    Public Sub ShowsThePriceTableOfAModelOrASize()
         Open()
         ShowModel("KRIPPE", "K100")
         Assert.Equal("K100/10:15,12.5 | K100/20:,22", Table())
@@ -358,9 +358,9 @@ Public Class PrezziTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' Job 3: a picture of the user's replaces the photo of the model shown.
+    ' A picture of the user's replaces the photo of the model shown.
     <Fact>
-    Public Sub Job03_ReplacesThePhotoWithAUserImage()
+    Public Sub ReplacesThePhotoWithAUserImage()
         Dim own As String = Path.Combine(Root, "eigen.png")
         Directory.CreateDirectory(Root)
         Using b As New Bitmap(200, 100)
@@ -374,9 +374,9 @@ Public Class PrezziTests
         Assert.Equal(New Size(200, 100), Ui.Run(Function() F.pibFoto.Image.Size))
     End Sub
 
-    ' Job 4: the font dialog sets the font of the sheet as "name;size;style".
+    ' The font dialog sets the font of the sheet as "name;size;style".
     <Fact>
-    Public Sub Job04_ChoosesTheFont()
+    Public Sub ChoosesTheFont()
         Open()
         ConfirmDialogs()
         Ui.Run(Sub() F.txbFont.Text = "Arial;12;Bold")
@@ -384,9 +384,9 @@ Public Class PrezziTests
         Assert.Matches("^[^;]+;12;Bold$", Ui.Run(Function() F.txbFont.Text))
     End Sub
 
-    ' Job 5: the price sheet of a model printed on the printer of the print dialog (PDFCreator).
+    ' The price sheet of a model printed on the printer of the print dialog (PDFCreator).
     <Fact>
-    Public Sub Job05_PrintsThePriceSheet()
+    Public Sub PrintsThePriceSheet()
         Open()
         ShowModel("KRIPPE", "K100")
         ConfirmDialogs()
@@ -398,9 +398,9 @@ Public Class PrezziTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' Job 6: the price sheet of all models of a size in the preview window.
+    ' The price sheet of all models of a size in the preview window.
     <Fact>
-    Public Sub Job06_PreviewsThePriceSheet()
+    Public Sub PreviewsThePriceSheet()
         Open()
         Ui.Run(Sub() F.ComboGruppo.SelectedValue = "KRIPPE")
         Ui.Run(Sub() F.ComboMisura.SelectedItem = "20")
@@ -409,9 +409,9 @@ Public Class PrezziTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' Job 7: the page setup dialog's margins and orientation go to the sheet and the price list.
+    ' The page setup dialog's margins and orientation go to the sheet and the price list.
     <Fact>
-    Public Sub Job07_SetsUpThePages()
+    Public Sub SetsUpThePages()
         Open()
         Ui.OnDialog = Sub(d)
                           Dim dlg As PageSetupDialog = TryCast(d.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(d), PageSetupDialog)
@@ -429,11 +429,11 @@ Public Class PrezziTests
         Assert.InRange(Ui.Run(Function() sheet.DefaultPageSettings.Margins.Top), 75, 80)
     End Sub
 
-    ' Job 8: offers in Word (the stand-in), three in one document: the logo and the title, then per model its
+    ' Offers in Word (the stand-in), three in one document: the logo and the title, then per model its
     ' photo (K200 has none: the no-image picture) and its prices, by default (K100, K200) as a picture of the
     ' price table, with "Preise in einer Wordtabelle" (K100 again) as a table by size and colour.
     <Fact>
-    Public Sub Job08_CreatesAnOfferInWord()
+    Public Sub CreatesAnOfferInWord()
         Open()
         ShowModel("KRIPPE", "K100")
         Ui.Run(Sub()
@@ -475,9 +475,9 @@ Public Class PrezziTests
                End Sub)
     End Sub
 
-    ' Job 9: the composition of the layout chosen is shown and its print buttons enabled.
+    ' The composition of the layout chosen is shown and its print buttons enabled.
     <Fact>
-    Public Sub Job09_SelectsAPriceListLayout()
+    Public Sub SelectsAPriceListLayout()
         Katalog()
         Open()
         ChooseLayout("KATALOG", "BASE")
@@ -487,10 +487,10 @@ Public Class PrezziTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' Job 10: the whole price list printed (PDFCreator) with its header text, groups and the prices of
+    ' The whole price list printed (PDFCreator) with its header text, groups and the prices of
     ' the list chosen; then only the composition row selected in the grid.
     <Fact>
-    Public Sub Job10_PrintsThePriceList()
+    Public Sub PrintsThePriceList()
         Katalog()
         Open()
         ChooseLayout("KATALOG", "PLUS")
@@ -512,9 +512,9 @@ Public Class PrezziTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' Job 11: the price list in the preview window, a page per group.
+    ' The price list in the preview window, a page per group.
     <Fact>
-    Public Sub Job11_PreviewsThePriceList()
+    Public Sub PreviewsThePriceList()
         Katalog()
         Open()
         ChooseLayout("KATALOG", "BASE")
@@ -522,10 +522,10 @@ Public Class PrezziTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' Job 12: the layout, price list and language, the layout options and the colours of the price
+    ' The layout, price list and language, the layout options and the colours of the price
     ' list saved as defaults, and read by the next window.
     <Fact>
-    Public Sub Job12_SavesPrintLayoutAndColourDefaults()
+    Public Sub SavesPrintLayoutAndColourDefaults()
         For Each k As String In {"DefPrtLayout", "DefPrtListino", "DefPrtLingua", "LayoutFotoTabOnly", "LayoutNoPageNbr", "Layout3LangDesc", "Layout3LangCol", "PLGruppiHeader", "PLTabPrezziHeader", "PLTabPrezziDesc"}
             Setting(k, New Config.Config().ReadCfg(k))
         Next
@@ -570,10 +570,10 @@ Public Class PrezziTests
         Return String.Join(",", ds.ImportData.Rows.Cast(Of DataRow)().Select(Function(r) r("SupplierID") & ":" & r("ModelID") & "/" & r("SizeID") & "/" & r("ColorID") & "=" & r("Price")))
     End Function
 
-    ' Job 13: the prices of a supplier exported to XML in the list chosen (PLUS), read back by the
+    ' The prices of a supplier exported to XML in the list chosen (PLUS), read back by the
     ' import; then all groups visible in price lists; then Excel and JPG files.
     <Fact>
-    Public Sub Job13_ExportsPricesToXmlExcelAndJpg()
+    Public Sub ExportsPricesToXmlExcelAndJpg()
         Open()
         Dim folder As String = ExportTab("PLUS", F.RadioFormatXml)
         Ui.Run(Sub()
@@ -611,10 +611,10 @@ Public Class PrezziTests
                      Directory.GetFiles(Path.Combine(folder, "HWA_Pictures")).Select(Function(x) Path.GetFileName(x)).OrderBy(Function(x) x).ToArray())
     End Sub
 
-    ' Job 13, by layout: on a fresh window the saved default layout (the first of two, already shown)
+    ' By layout: on a fresh window the saved default layout (the first of two, already shown)
     ' is exported as JPEG files, the photos and price tables of its models.
     <Fact>
-    Public Sub Job13_ExportsTheDefaultLayoutAsJpgOnAFreshWindow()
+    Public Sub ExportsTheDefaultLayoutAsJpgOnAFreshWindow()
         Setting("DefPrtLayout", "STANDARD")
         Katalog()
         Open()
@@ -628,9 +628,9 @@ Public Class PrezziTests
                      Directory.GetFiles(Path.Combine(folder, "HWA_Pictures")).Select(Function(x) Path.GetFileName(x)).OrderBy(Function(x) x).ToArray())
     End Sub
 
-    ' Job 14: choosing a customer presets the export price list and language with his.
+    ' Choosing a customer presets the export price list and language with his.
     <Fact>
-    Public Sub Job14_PresetsExportListAndLanguageFromACustomer()
+    Public Sub PresetsExportListAndLanguageFromACustomer()
         Db.Exec("INSERT INTO Clienti (RagioneSoc, Lingua, Listino, Status) VALUES (@p0, @p1, @p2, 0)", "Rossi Srl", "Ita", "PLUS")
         Db.Exec("INSERT INTO Clienti (RagioneSoc, Lingua, Listino, Status) VALUES (@p0, @p1, @p2, 0)", "Smith Ltd", "Eng", "BASE")
         Db.Exec("INSERT INTO Clienti (RagioneSoc, Lingua, Listino, Status) VALUES (@p0, @p1, @p2, 2)", "Alt AG", "Deu", "BASE")
@@ -643,9 +643,9 @@ Public Class PrezziTests
         Assert.Equal("BASE English", Ui.Run(Function() F.ComboExpListePrezzi.Text & " " & F.ComboExpLingua.Text))
     End Sub
 
-    ' Job 15: the rows of the last export shown in the grid, then the rows of an export file opened.
+    ' The rows of the last export shown in the grid, then the rows of an export file opened.
     <Fact>
-    Public Sub Job15_ShowsExportedRowsOrOpensAnExportFile()
+    Public Sub ShowsExportedRowsOrOpensAnExportFile()
         Open()
         Dim folder As String = ExportTab("BASE", F.RadioFormatXml)
         Ui.Run(Sub()
@@ -679,9 +679,9 @@ Public Class PrezziTests
         Assert.Equal("ImportData 0", Ui.Run(Function() F.DataGridPrezziExport.DataMember & " " & F.DsPExchange1.ImportData.Count))
     End Sub
 
-    ' Job 16: the export folder chosen in the folder dialog, and the export options saved as defaults.
+    ' The export folder chosen in the folder dialog, and the export options saved as defaults.
     <Fact>
-    Public Sub Job16_ChoosesTheExportFolderAndSavesExportOptions()
+    Public Sub ChoosesTheExportFolderAndSavesExportOptions()
         For Each k As String In {"ExpSelListino", "ExpSelFornitore", "ExpSelVisibilita", "ExpIndexVisibilita", "ExportFilePath", "ExpFormatXml", "ExpFormatExcel", "ExpFormatJpg", "ExpExcel1SheetOnly", "ExpExcel1SheetXGruppo", "ExpNoPicture", "ExpPictureXml", "ExpSplitExport"}
             Setting(k, New Config.Config().ReadCfg(k))
         Next
@@ -699,10 +699,10 @@ Public Class PrezziTests
         Assert.Equal(folder & " True True 2000", Ui.Run(Function() F.txbExportPath.Text & " " & F.RadioFormatExcel.Checked & " " & F.RadioSelFornitore.Checked & " " & F.NumericSplitExport.Value))
     End Sub
 
-    ' Job 17: the cloud upload opens its window (the stand-in); the portal link hands its address to
+    ' The cloud upload opens its window (the stand-in); the portal link hands its address to
     ' the shell, which on this machine has no browser to start (Mono says so).
     <Fact>
-    Public Sub Job17_OpensCloudUploadAndThePortalLink()
+    Public Sub OpensCloudUploadAndThePortalLink()
         Open()
         Ui.Run(Sub()
                    F.TabControl1.SelectedIndex = 2
@@ -713,10 +713,10 @@ Public Class PrezziTests
         Assert.IsType(Of ComponentModel.Win32Exception)(err?.InnerException?.InnerException)
     End Sub
 
-    ' Job 18: with no price list the window asks for one in the price-list table and closes; the
+    ' With no price list the window asks for one in the price-list table and closes; the
     ' list entered there (and one more from the menu) is then offered and priced.
     <Fact>
-    Public Sub Job18_MaintainsThePriceListTable()
+    Public Sub MaintainsThePriceListTable()
         Db.Exec("DELETE FROM TabListePrezzi")
         Dim add = Sub(id As String, realeCalcolo As Boolean, paramCalc As String, magg As Decimal)
                       Ui.OnDialog = Sub(d)
@@ -749,18 +749,18 @@ Public Class PrezziTests
         Assert.Equal("K100/10:12,10 | K100/20:,17.6", Table())
     End Sub
 
-    ' Job 19: the price processing opens its window (the stand-in) from the menu.
+    ' The price processing opens its window (the stand-in) from the menu.
     <Fact>
-    Public Sub Job19_OpensPriceProcessing()
+    Public Sub OpensPriceProcessing()
         Open()
         Ui.Run(Sub() F.MenuPrezziElab.PerformClick())
         Assert.True(Ui.Run(Function() Application.OpenForms.OfType(Of PrezziElab.PrezziElabForm)().Single().Visible))
     End Sub
 
-    ' Job 20: the settings window opens on its general page; a default price list changed there is
+    ' The settings window opens on its general page; a default price list changed there is
     ' checked and priced at once.
     <Fact>
-    Public Sub Job20_ChangesSettings()
+    Public Sub ChangesSettings()
         Setting("DefQueryListino", "BASE")
         Open()
         ShowModel("KRIPPE", "K100")
@@ -779,9 +779,9 @@ Public Class PrezziTests
         Assert.Equal("K100/10:16.5,13.75 | K100/20:,24.2", Table())
     End Sub
 
-    ' Job 21: the group shown last is stored on closing and chosen again on the next opening.
+    ' The group shown last is stored on closing and chosen again on the next opening.
     <Fact>
-    Public Sub Job21_RemembersTheLastGroup()
+    Public Sub RemembersTheLastGroup()
         Open()
         Ui.Run(Sub()
                    F.ComboGruppo.SelectedValue = "FIGUR"
@@ -793,10 +793,10 @@ Public Class PrezziTests
         Assert.Equal({"-", "10"}, Ui.Run(Function() F.ComboMisura.Items.Cast(Of Object)().Select(Function(o) CStr(o)).ToArray()))
     End Sub
 
-    ' Job 22: a new layout named in the editor gets the saved defaults and the first coloured picture
+    ' A new layout named in the editor gets the saved defaults and the first coloured picture
     ' colour; a name with a character not allowed in file names is refused.
     <Fact>
-    Public Sub Job22_CreatesALayout()
+    Public Sub CreatesALayout()
         Setting("ListiniDefFont", "Tahoma;10;Bold")
         Setting("ListiniDefHTextDeu", "Neue Preise")
         InLayouts(Sub(l)
@@ -812,10 +812,10 @@ Public Class PrezziTests
         Assert.Null(Layout("WIN/TER"))
     End Sub
 
-    ' Job 23: the properties of a layout edited (picture colour and resolution, fonts from the font
+    ' The properties of a layout edited (picture colour and resolution, fonts from the font
     ' dialog, margins from the page setup, header and footer texts in five languages) and saved.
     <Fact>
-    Public Sub Job23_EditsLayoutProperties()
+    Public Sub EditsLayoutProperties()
         InLayouts(Sub(l)
                       l.ComboFotoColID.SelectedValue = "NAT"
                       l.ComboFotoResolution.SelectedValue = "FotoMid"
@@ -837,10 +837,10 @@ Public Class PrezziTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' Job 24: full-page pictures chosen per language (a cover by default, a back page in Italian)
+    ' Full-page pictures chosen per language (a cover by default, a back page in Italian)
     ' become JPEG files of the layout on saving; a removed picture's file is deleted on the next save.
     <Fact>
-    Public Sub Job24_AssignsAndRemovesFullPageImages()
+    Public Sub AssignsAndRemovesFullPageImages()
         Dim cover As String = PictureFile("cover.png", Color.Red)
         Dim back As String = PictureFile("back.jpg", Color.Blue)
         InLayouts(Sub(l)
@@ -866,12 +866,12 @@ Public Class PrezziTests
         Assert.True(IO.File.Exists(folder & "\STANDARDCopertinaPath.jpg"))
     End Sub
 
-    ' Job 25: on a new install (the pictures as the start puts them), a new layout made beside two
+    ' On a new install (the pictures as the start puts them), a new layout made beside two
     ' others is current at once; saving it with a header picture stores the row, the picture under
     ' the layout's name and, as asked, as the standard header of the price sheets; a second layout
     ' keeps its own; both show when the layouts are opened again; the price window offers them at once.
     <Fact>
-    Public Sub Job25_SavesLayoutsAndTheirImages()
+    Public Sub SavesLayoutsAndTheirImages()
         Directory.Delete(Path.Combine(Root, "pics"), True)
         FileIO.FileSystem.CopyDirectory(Path.Combine(RepoRoot(), "Start", "Pictures"), Path.Combine(Root, "pics"))
         Katalog()
@@ -905,9 +905,9 @@ Public Class PrezziTests
         Assert.Contains("WINTER", Ui.Run(Function() F.ComboListino.Items.Cast(Of DataRowView)().Select(Function(r) CStr(r("ID"))).ToArray()))
     End Sub
 
-    ' Job 26: deleting a layout (confirmed) deletes its composition too.
+    ' Deleting a layout (confirmed) deletes its composition too.
     <Fact>
-    Public Sub Job26_DeletesALayoutWithItsComposition()
+    Public Sub DeletesALayoutWithItsComposition()
         Katalog()
         Ui.Answers.Enqueue(DialogResult.Yes)
         InLayouts(Sub(l)
@@ -920,9 +920,9 @@ Public Class PrezziTests
         Assert.Equal(1, Db.Query("SELECT * FROM ListiniDetail WHERE ListinoID = @p0", "STANDARD").Rows.Count)
     End Sub
 
-    ' Job 27: the fonts, margins and texts of a layout saved (confirmed) as the defaults of new ones.
+    ' The fonts, margins and texts of a layout saved (confirmed) as the defaults of new ones.
     <Fact>
-    Public Sub Job27_SavesLayoutSettingsAsDefaults()
+    Public Sub SavesLayoutSettingsAsDefaults()
         For Each k As String In {"ListiniDefFont", "ListiniDefMargini", "ListiniDefHeaderFont", "ListiniDefFooterFont", "ListiniDefHTextDeu", "ListiniDefHTextIta", "ListiniDefFTextDeu", "ListiniDefFTextIta"}
             Setting(k, New Config.Config().ReadCfg(k))
         Next
@@ -938,10 +938,10 @@ Public Class PrezziTests
         Assert.Equal("Verdana;8;Regular 8;8;8;8 Preisliste Herbst Listino autunno Gueltig ab Oktober", String.Join(" ", {"ListiniDefFont", "ListiniDefMargini", "ListiniDefHTextDeu", "ListiniDefHTextIta", "ListiniDefFTextDeu"}.Select(Function(k) cfg.ReadCfg(k))))
     End Sub
 
-    ' Job 28: a group added to the composition of the first layout, with one of the group's sizes
+    ' A group added to the composition of the first layout, with one of the group's sizes
     ' chosen from its list (which sets picture colour and resolution to "-"), is saved.
     <Fact>
-    Public Sub Job28_EditsALayoutsComposition()
+    Public Sub EditsALayoutsComposition()
         Dim sizes As String = Nothing
         InComposition(Sub(l)
                           NewRow(l, "FIGUR")
@@ -954,10 +954,10 @@ Public Class PrezziTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' Job 28, fonts: a right click on a row clears its font once confirmed; one on the column
+    ' Fonts: a right click on a row clears its font once confirmed; one on the column
     ' headers asks nothing and clears nothing.
     <Fact>
-    Public Sub Job28_ClearsTheFontOfTheRowClicked()
+    Public Sub ClearsTheFontOfTheRowClicked()
         Katalog()
         Db.Exec("UPDATE ListiniDetail SET Font = @p0 WHERE ListinoID = @p1", "Arial;9;Bold", "KATALOG")
         Ui.Answers.Enqueue(DialogResult.Yes)
@@ -976,10 +976,10 @@ Public Class PrezziTests
         Assert.Equal(1, Messages().Split("|"c).Length)
     End Sub
 
-    ' Job 29: a group picture chosen for a row of one size is copied on saving as
+    ' A group picture chosen for a row of one size is copied on saving as
     ' "<layout>_<Ordine>" into the price-list pictures; removed (confirmed), the row loses it.
     <Fact>
-    Public Sub Job29_AttachesAndRemovesAGroupPicture()
+    Public Sub AttachesAndRemovesAGroupPicture()
         Db.Exec("UPDATE ListiniDetail SET MisID = @p0 WHERE ListinoID = @p1", "20", "STANDARD")
         Dim pic As String = PictureFile("gruppe.jpg", Color.Orange)
         InComposition(Sub(l)
@@ -997,10 +997,10 @@ Public Class PrezziTests
         Assert.Equal("1:KRIPPE:20:NAT:", Composition("STANDARD"))
     End Sub
 
-    ' Job 30: the second row of a layout, selected by its row header, moved up: the rows swap their
+    ' The second row of a layout, selected by its row header, moved up: the rows swap their
     ' contents and keep their numbers.
     <Fact>
-    Public Sub Job30_ReordersCompositionRows()
+    Public Sub ReordersCompositionRows()
         Katalog()
         InComposition(Sub(l)
                           l.ComboListini.SelectedValue = "KATALOG"
@@ -1012,19 +1012,19 @@ Public Class PrezziTests
         Assert.Equal("1:KRIPPE:-:NAT: | 2:FIGUR:10:NAT:", Composition("KATALOG"))
     End Sub
 
-    ' Job 31: the composition of another layout appended to the one chosen, numbered on, and saved.
+    ' The composition of another layout appended to the one chosen, numbered on, and saved.
     <Fact>
-    Public Sub Job31_CopiesTheCompositionFromAnotherLayout()
+    Public Sub CopiesTheCompositionFromAnotherLayout()
         Katalog()
         CopyKatalogIntoStandard()
         Assert.Equal("1:KRIPPE:-:NAT: | 2:FIGUR:10:NAT: | 3:KRIPPE:-:NAT:", Composition("STANDARD"))
         Assert.Equal("1:FIGUR:10:NAT: | 2:KRIPPE:-:NAT:", Composition("KATALOG"))
     End Sub
 
-    ' Job 31, with group pictures: the copied rows get pictures of their own, copied from the other
+    ' With group pictures: the copied rows get pictures of their own, copied from the other
     ' layout's, which keeps its pictures.
     <Fact>
-    Public Sub Job31_CopiesTheCompositionWithItsGroupPictures()
+    Public Sub CopiesTheCompositionWithItsGroupPictures()
         Katalog()
         Db.Exec("UPDATE ListiniDetail SET FotoGruppoPath = @p0 WHERE ListinoID = @p1 AND Ordine = 1", "KATALOG_1.jpg", "KATALOG")
         Db.Exec("UPDATE ListiniDetail SET FotoGruppoPath = @p0 WHERE ListinoID = @p1 AND Ordine = 2", "KATALOG_2.jpg", "KATALOG")
@@ -1042,10 +1042,10 @@ Public Class PrezziTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' Job 32: on saving, the pictures of moved rows are renamed after their new numbers, and the
+    ' On saving, the pictures of moved rows are renamed after their new numbers, and the
     ' picture of a deleted row is deleted.
     <Fact>
-    Public Sub Job32_SavesTheCompositionAndItsPictures()
+    Public Sub SavesTheCompositionAndItsPictures()
         Katalog()
         Db.Exec("UPDATE ListiniDetail SET MisID = @p0, FotoGruppoPath = @p1 WHERE ListinoID = @p2 AND Ordine = 1", "10", "KATALOG_1.jpg", "KATALOG")
         Db.Exec("UPDATE ListiniDetail SET MisID = @p0, FotoGruppoPath = @p1 WHERE ListinoID = @p2 AND Ordine = 2", "20", "KATALOG_2.jpg", "KATALOG")
@@ -1072,10 +1072,10 @@ Public Class PrezziTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' Job 33: the personalised price list of a layout printed (PDFCreator) in German, Italian (the saved
+    ' The personalised price list of a layout printed (PDFCreator) in German, Italian (the saved
     ' choice) and English at once, with the prices of the list chosen; then previewed.
     <Fact>
-    Public Sub Job33_PrintsAPersonalisedMultiLanguagePriceList()
+    Public Sub PrintsAPersonalisedMultiLanguagePriceList()
         Katalog()
         Dim st As StampaListini = OpenStampa()
         Ui.Run(Sub()
@@ -1104,10 +1104,10 @@ Public Class PrezziTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' Job 33, closing pictures: the two closing pages of the layout follow the page of the last
+    ' Closing pictures: the two closing pages of the layout follow the page of the last
     ' group, each on a page of its own.
     <Fact>
-    Public Sub Job33_PrintsTheClosingPicturesOnPagesOfTheirOwn()
+    Public Sub PrintsTheClosingPicturesOnPagesOfTheirOwn()
         Katalog()
         Picture(PricelistFolder() & "\KATALOGPaginaPath.jpg", Color.Green)
         Picture(PricelistFolder() & "\KATALOGPagina1Path.jpg", Color.Red)
@@ -1117,11 +1117,11 @@ Public Class PrezziTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' Job 33, a model too tall for a page under its group's header (its photo is 2940 units high: the
+    ' A model too tall for a page under its group's header (its photo is 2940 units high: the
     ' page leaves 3012 under the page header, 2868 under the group header and the blank line): it is
     ' left out with a warning, and the list ends (the pages are counted and cut off at 20).
     <Fact>
-    Public Sub Job33_LeavesOutAModelTooTallForAPage()
+    Public Sub LeavesOutAModelTooTallForAPage()
         Katalog()
         Model("F400", "FIGUR", "Engel", 2, {"10", "NAT", 9D})
         Db.Exec("INSERT INTO ArtImage (ModID, ColID, FotoLow) VALUES (@p0, @p1, @p2)", "F400", "NAT", Jpeg(Color.Gold, 2940))
@@ -1139,10 +1139,10 @@ Public Class PrezziTests
         Assert.Contains("Artikel F400: Bild zu groß: ausgelassen!", Messages())
     End Sub
 
-    ' Job 33, fonts: a right click on a filled cell of the composition asks to clear it only in the
+    ' Fonts: a right click on a filled cell of the composition asks to clear it only in the
     ' font column; the group and the zoom of the row clicked stay.
     <Fact>
-    Public Sub Job33_ClearsOnlyTheFontOfTheCompositionRowClicked()
+    Public Sub ClearsOnlyTheFontOfTheCompositionRowClicked()
         Katalog()
         Dim st As StampaListini = OpenStampa()
         Ui.Answers.Enqueue(DialogResult.Yes)
@@ -1161,10 +1161,10 @@ Public Class PrezziTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' Job 34: the personalised price list exported as JPEG files into "<layout>_Bilder" of the folder
+    ' The personalised price list exported as JPEG files into "<layout>_Bilder" of the folder
     ' chosen: the model photos and the price tables.
     <Fact>
-    Public Sub Job34_ExportsThePersonalisedPriceListAsJpg()
+    Public Sub ExportsThePersonalisedPriceListAsJpg()
         Katalog()
         Db.Exec("UPDATE ListiniDetail SET FotoColID = @p0 WHERE ListinoID = @p1 AND Ordine = 2", "COL", "KATALOG")
         Dim folder As String = Path.Combine(Root, "bilder")
@@ -1189,10 +1189,10 @@ Public Class PrezziTests
         Assert.Matches("20 cm +22[.,]00", text)
     End Sub
 
-    ' Job 35: the layout, price list, price period, languages and column width of the personalised
+    ' The layout, price list, price period, languages and column width of the personalised
     ' print, and its table colours, saved as defaults and read by the next window.
     <Fact>
-    Public Sub Job35_SavesPersonalisedPrintDefaultsAndColours()
+    Public Sub SavesPersonalisedPrintDefaultsAndColours()
         For Each k As String In {"DefPrtLayout", "DefPrtListino", "DefPrtSelectedPrezzoIdx", "DefPrtListLingue", "LayoutNoPageNbr", "DefPrtColW", "DefPrtCellH", "PLForeColorTPCaption", "PLBackColorTPCaption", "PLForeColorTPColHeader", "PLBackColorTPColHeader", "PLForeColorTPRowHeader", "PLBackColorTPRowHeader"}
             Setting(k, New Config.Config().ReadCfg(k))
         Next
@@ -1218,10 +1218,10 @@ Public Class PrezziTests
         Assert.Equal({0, 2}, Ui.Run(Function() st.CheckedListLingue.CheckedIndices.Cast(Of Integer)().ToArray()))
     End Sub
 
-    ' Job 36: the layout and composition editors open from the personalised print on its layout,
+    ' The layout and composition editors open from the personalised print on its layout,
     ' and a saved change there reloads the print window's composition.
     <Fact>
-    Public Sub Job36_OpensTheEditorsFromThePrintWindows()
+    Public Sub OpensTheEditorsFromThePrintWindows()
         Katalog()
         Dim st As StampaListini = OpenStampa()
         Ui.Run(Sub() st.ComboListino.SelectedValue = "KATALOG")
@@ -1252,10 +1252,10 @@ Public Class PrezziTests
         Assert.Equal("KATALOG", shown.Last())
     End Sub
 
-    ' Job 36, deleting: the layout shown, deleted in the editor opened from the print window, leaves
+    ' Deleting: the layout shown, deleted in the editor opened from the print window, leaves
     ' no layout chosen and the output buttons off.
     <Fact>
-    Public Sub Job36_DeletesTheLayoutShownFromThePrintWindow()
+    Public Sub DeletesTheLayoutShownFromThePrintWindow()
         Katalog()
         Dim st As StampaListini = OpenStampa()
         Ui.Run(Sub() st.ComboListino.SelectedValue = "KATALOG")

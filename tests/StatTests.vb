@@ -251,7 +251,7 @@ Public Class StatTests
         End Try
     End Sub
 
-    ' Job 1. A print-width setting one number short names its own key; "Ende" gives the choice back.
+    ' A print-width setting one number short names its own key; "Ende" gives the choice back.
     <Fact>
     Public Sub ChoosingOrderedOrInvoicedLinesSetsUpTheWindow()
         Dim restore As Action = Setting("StatOrdProductFieldWidth", "12,10,8,8,30,8,8,6,10")
@@ -274,7 +274,7 @@ Public Class StatTests
         End Try
     End Sub
 
-    ' Job 2. Orders as the order window opens the statistics, in the sportswear category with the
+    ' Orders as the order window opens the statistics, in the sportswear category with the
     ' purchase prices of list EK.
     <Fact>
     Public Sub OrderLinesLoadWithCommissionAndPurchasePrice()
@@ -319,7 +319,7 @@ Public Class StatTests
         End Try
     End Sub
 
-    ' Job 3. Invoices as the invoice window opens the statistics, with their payment conditions.
+    ' Invoices as the invoice window opens the statistics, with their payment conditions.
     <Fact>
     Public Sub InvoiceLinesLoadWithPaymentConditions()
         SeedDocuments()
@@ -385,7 +385,7 @@ Public Class StatTests
         End Try
     End Sub
 
-    ' Job 4. Each filter narrows the lines, and the totals follow the lines shown.
+    ' Each filter narrows the lines, and the totals follow the lines shown.
     <Fact>
     Public Sub FiltersNarrowTheLinesAndTheirTotals()
         SeedDocuments()
@@ -412,7 +412,7 @@ Public Class StatTests
         End Try
     End Sub
 
-    ' Job 5. Listing all customers per customer keeps each customer's lines together.
+    ' Listing all customers per customer keeps each customer's lines together.
     <Fact>
     Public Sub ListingPerCustomerSortsByCustomer()
         SeedDocuments()
@@ -447,7 +447,7 @@ Public Class StatTests
         End Try
     End Sub
 
-    ' Job 6. The report goes to the PDF printer and to the preview.
+    ' The report goes to the PDF printer and to the preview.
     <Fact>
     Public Sub ReportPrintsToThePdfPrinterAndPreviews()
         SeedDocuments()
@@ -473,7 +473,7 @@ Public Class StatTests
         End Try
     End Sub
 
-    ' Job 7. Landscape and margins from the page setup, a font from the font dialog; a font above
+    ' Landscape and margins from the page setup, a font from the font dialog; a font above
     ' 13 points is refused.
     <Fact>
     Public Sub PageAndFontSetupChangeTheReport()
@@ -506,7 +506,7 @@ Public Class StatTests
         End Try
     End Sub
 
-    ' Job 8. The layout options become the defaults of the next window.
+    ' The layout options become the defaults of the next window.
     <Fact>
     Public Sub LayoutOptionsAreSavedAsDefaults()
         SeedDocuments()
@@ -537,7 +537,7 @@ Public Class StatTests
         End Try
     End Sub
 
-    ' Jobs 9 and 12. The Pwd button shows the Excel export (the archive only for the enterprise
+    ' The Pwd button shows the Excel export (the archive only for the enterprise
     ' package, which this installation has not) and hides them again.
     <Fact>
     Public Sub PwdButtonShowsTheExportMenu()
@@ -575,7 +575,7 @@ Public Class StatTests
         End Try
     End Sub
 
-    ' Job 10. The settings open on their statistics page.
+    ' The settings open on their statistics page.
     <Fact>
     Public Sub SettingsOpenOnTheStatisticsPage()
         Dim page As String = ""
@@ -592,7 +592,7 @@ Public Class StatTests
         End Try
     End Sub
 
-    ' Job 11. "Ende" empties the lines and gives back the choice; "Zeitraum ändern" the period.
+    ' "Ende" empties the lines and gives back the choice; "Zeitraum ändern" the period.
     <Fact>
     Public Sub EndingTheQueryClearsTheLines()
         SeedDocuments()
@@ -636,7 +636,7 @@ Public Class StatTests
         End Try
     End Sub
 
-    ' Job 13. A year's lines, narrowed by customer, postcode and price list; amounts in euro.
+    ' A year's lines, narrowed by customer, postcode and price list; amounts in euro.
     <Fact>
     Public Sub GeneralAnalysisFiltersTheYearWithTotalsInEuro()
         SeedArchive()
@@ -666,7 +666,7 @@ Public Class StatTests
         End Try
     End Sub
 
-    ' Job 14, the ranking: this year's amounts rank the customers, last year's stand beside them;
+    ' The ranking: this year's amounts rank the customers, last year's stand beside them;
     ' the line without size is reported and counted for nothing.
     <Fact>
     Public Sub CustomerRankingShowsThePreviousYear()
@@ -687,7 +687,7 @@ Public Class StatTests
         End Try
     End Sub
 
-    ' Job 14, per customer and article: the set is split into its components (the shepherd's size
+    ' Per customer and article: the set is split into its components (the shepherd's size
     ' mapped), which carry the quantity; the set keeps the amount.
     <Fact>
     Public Sub CustomerDetailSplitsSetsIntoComponents()
@@ -722,7 +722,7 @@ Public Class StatTests
         End Try
     End Sub
 
-    ' Job 15. Two years of quantities with this year's change, sets split, finishes merged.
+    ' Two years of quantities with this year's change, sets split, finishes merged.
     <Fact>
     Public Sub ArticleQuantitiesPerYearWithChange()
         SeedArchive()
@@ -753,7 +753,7 @@ Public Class StatTests
         End Try
     End Sub
 
-    ' Jobs 13 to 15. A period begins at midnight: documents of 1 January 00:00 count in each analysis.
+    ' A period begins at midnight: documents of 1 January 00:00 count in each analysis.
     <Fact>
     Public Sub EachAnalysisCountsTheDocumentsOfNewYearsMidnight()
         SeedArchive()
@@ -778,7 +778,7 @@ Public Class StatTests
         End Try
     End Sub
 
-    ' Jobs 16 and 17. Each analysis prints to the PDF printer (with the margins of the settings),
+    ' Each analysis prints to the PDF printer (with the margins of the settings),
     ' then its tab is cleared.
     <Fact>
     Public Sub EachAnalysisPrintsAndClears()
@@ -823,7 +823,7 @@ Public Class StatTests
         End Try
     End Sub
 
-    ' Jobs 18 to 20. Lines whose amount is not price times quantity less discount, and lines
+    ' Lines whose amount is not price times quantity less discount, and lines
     ' without quantity but with an amount, are found, repaired (or dropped) and saved.
     <Fact>
     Public Sub InconsistentLinesAreFoundRepairedAndSaved()
@@ -861,7 +861,7 @@ Public Class StatTests
         End Try
     End Sub
 
-    ' Job 21. The year's archive rows go to the export file, francs also in euro; the line without
+    ' The year's archive rows go to the export file, francs also in euro; the line without
     ' size is listed first and exported after the user agrees.
     <Fact>
     Public Sub ExportWritesTheArchiveRowsToTheExcelFile()
