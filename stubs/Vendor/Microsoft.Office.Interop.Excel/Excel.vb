@@ -1,6 +1,6 @@
 ' Stand-in for Microsoft Excel driven through its COM interop (Microsoft.Office.Interop.Excel), which
 ' this machine does not have. It keeps the members that Stat (StatArcForm) and Prezzi
-' (PrezziForm.13) call: a workbook holds sheets of cells in memory, and Workbook.SaveCopyAs writes
+' (PrezziForm.ExcelExportAndMenus) call: a workbook holds sheets of cells in memory, and Workbook.SaveCopyAs writes
 ' the cells of its used sheets to the named file as tab-separated text (one line per row), so the
 ' result of an export can be read back. Formatting (bold, colours, column widths) is accepted and
 ' dropped, since a text file cannot show it.

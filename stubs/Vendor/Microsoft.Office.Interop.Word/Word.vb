@@ -1,5 +1,5 @@
 ' Stand-in for Microsoft Word driven through its COM interop (Microsoft.Office.Interop.Word), which
-' this machine does not have. It keeps the members that Prezzi (PrezziForm.10, the offer in Word)
+' this machine does not have. It keeps the members that Prezzi (PrezziForm.WordExportAndPrintButtons, the offer in Word)
 ' calls: a document holds its text as paragraphs (each ended by a paragraph mark, vbCr) with live
 ' ranges over it, tables of cells, and pasted clipboard content; Document.SaveAs/Save writes the text
 ' to the named file, one line per paragraph and one tab-separated line per table row, so the result
