@@ -1,5 +1,5 @@
 ' The Windows Forms designer part of OfferteForm that came without its file: InitializeComponent creates
-' the controls and components that OfferteForm.Designer.vb, .2.Designer.vb and .3.Designer.vb declare
+' the controls and components that OfferteForm.Designer.vb, .Controls.Designer.vb and .ToolbarAndMessages.Designer.vb declare
 ' (texts from OfferteForm.resx), binds them to dsOfferte and joins the grids' table styles. The text
 ' boxes of the offer write to it as they change: under Mono a BindingSource's EndEdit, which the save
 ' calls, does not take the controls' values as .NET's does.
