@@ -30,17 +30,17 @@ Partial Public Class OfferteStampa
             End If
             e.Graphics.DrawString("" + drCli("Indirizzo"), Me.FontStd, Me.FontBrush, PrtRect)
             PrtRect.Y += PrtRect.Height
-            Dim capFondina As String = ""
+            Dim capText As String = ""
             ' Postcode and province get their separators only when present, giving for example
             ' "20100 - Milano (MI)".
             If drCli("Cap") IsNot DBNull.Value Then
-                capFondina = CStr(drCli("Cap")) & " - "
+                capText = CStr(drCli("Cap")) & " - "
             End If
             Dim provinciaFondina As String = ""
             If drCli("Provincia") IsNot DBNull.Value Then
                 provinciaFondina = " (" & CStr(drCli("Provincia")) & ")"
             End If
-            e.Graphics.DrawString(If(capFondina, "") & drCli("Localita") & provinciaFondina, Me.FontBold, Me.FontBrush, PrtRect)
+            e.Graphics.DrawString(If(capText, "") & drCli("Localita") & provinciaFondina, Me.FontBold, Me.FontBrush, PrtRect)
             PrtRect.Y += PrtRect.Height
             e.Graphics.DrawString("" & drCli("Nazione"), Me.FontStd, Me.FontBrush, PrtRect)
             'stampa del telefono e dell'email del cliente
@@ -65,15 +65,15 @@ Partial Public Class OfferteStampa
                 PrtRect.Y += PrtRect.Height
                 e.Graphics.DrawString("" & drM("SpedInd"), Me.FontStd, Me.FontBrush, PrtRect)
                 PrtRect.Y += PrtRect.Height
-                capFondina = ""
+                capText = ""
                 If drM("SpedCap") IsNot DBNull.Value Then
-                    capFondina = CStr(drM("SpedCap")) & " - "
+                    capText = CStr(drM("SpedCap")) & " - "
                 End If
                 provinciaFondina = ""
                 If drM("SpedProv") IsNot DBNull.Value Then
                     provinciaFondina = " (" & CStr(drM("SpedProv")) & ")"
                 End If
-                e.Graphics.DrawString(capFondina & drM("SpedLoc") & provinciaFondina, Me.FontBold, Me.FontBrush, PrtRect)
+                e.Graphics.DrawString(capText & drM("SpedLoc") & provinciaFondina, Me.FontBold, Me.FontBrush, PrtRect)
                 PrtRect.Y += PrtRect.Height
                 e.Graphics.DrawString("" & drM("SpedNaz"), Me.FontStd, Me.FontBrush, PrtRect)
                 PrtRect.Y += PrtRect.Height
