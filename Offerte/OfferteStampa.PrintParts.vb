@@ -36,11 +36,11 @@ Partial Public Class OfferteStampa
             If drCli("Cap") IsNot DBNull.Value Then
                 capText = CStr(drCli("Cap")) & " - "
             End If
-            Dim provinciaFondina As String = ""
+            Dim provinciaText As String = ""
             If drCli("Provincia") IsNot DBNull.Value Then
-                provinciaFondina = " (" & CStr(drCli("Provincia")) & ")"
+                provinciaText = " (" & CStr(drCli("Provincia")) & ")"
             End If
-            e.Graphics.DrawString(If(capText, "") & drCli("Localita") & provinciaFondina, Me.FontBold, Me.FontBrush, PrtRect)
+            e.Graphics.DrawString(If(capText, "") & drCli("Localita") & provinciaText, Me.FontBold, Me.FontBrush, PrtRect)
             PrtRect.Y += PrtRect.Height
             e.Graphics.DrawString("" & drCli("Nazione"), Me.FontStd, Me.FontBrush, PrtRect)
             'stampa del telefono e dell'email del cliente
@@ -69,11 +69,11 @@ Partial Public Class OfferteStampa
                 If drM("SpedCap") IsNot DBNull.Value Then
                     capText = CStr(drM("SpedCap")) & " - "
                 End If
-                provinciaFondina = ""
+                provinciaText = ""
                 If drM("SpedProv") IsNot DBNull.Value Then
-                    provinciaFondina = " (" & CStr(drM("SpedProv")) & ")"
+                    provinciaText = " (" & CStr(drM("SpedProv")) & ")"
                 End If
-                e.Graphics.DrawString(capText & drM("SpedLoc") & provinciaFondina, Me.FontBold, Me.FontBrush, PrtRect)
+                e.Graphics.DrawString(capText & drM("SpedLoc") & provinciaText, Me.FontBold, Me.FontBrush, PrtRect)
                 PrtRect.Y += PrtRect.Height
                 e.Graphics.DrawString("" & drM("SpedNaz"), Me.FontStd, Me.FontBrush, PrtRect)
                 PrtRect.Y += PrtRect.Height
