@@ -94,7 +94,7 @@ Partial Public Class OfferteStampa
     End Sub
     Private Sub PrtHeader(ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByVal PrtRect As RectangleF)
         Dim FirstLineColW() As Single = {480S, 320S, 200S}
-        Dim StringFondina As String
+        Dim PrtText As String
         ' The widths are nominal values passed through FitToWidth with the available print width.
         FirstLineColW = FitToWidth(FirstLineColW, PrtRect.Width)
         Dim LineRect() As Rectangle = GetLineRect(e, PrtRect, FirstLineColW)
@@ -116,14 +116,14 @@ Partial Public Class OfferteStampa
         End If
 
         ' The quote number falls back to the record ID. A non-null, non-zero Numero replaces it.
-        StringFondina = HeadLine1Desc(2) & CType(drM("ID"), Integer).ToString
+        PrtText = HeadLine1Desc(2) & CType(drM("ID"), Integer).ToString
         If Not drM("Numero") Is DBNull.Value AndAlso drM("Numero") <> 0 Then
-            StringFondina = Me.HeadLine1Desc(2) & CStr(drM("Numero"))
+            PrtText = Me.HeadLine1Desc(2) & CStr(drM("Numero"))
         End If
         e.Graphics.DrawString(Me.HeadLine1Desc(0), FontBig, Me.FontBrush, New RectangleF(PrtRect.X, PrtRect.Y, FirstLineColW(0), PrtRect.Height))
         FontBig.Dispose()
         e.Graphics.DrawString(HeadLine1Desc(1) & CDate(drM("Data")).ToShortDateString, Me.FontBold, Me.FontBrush, LineRectF(1), Me.FormatCenter)
-        e.Graphics.DrawString(StringFondina, Me.FontBold, Me.FontBrush, LineRectF(2), Me.FormatCenter)
+        e.Graphics.DrawString(PrtText, Me.FontBold, Me.FontBrush, LineRectF(2), Me.FormatCenter)
 
 
         PrtRect.Y += PrtRect.Height
@@ -384,12 +384,12 @@ Partial Public Class OfferteStampa
         PrtRectF.X += 16
         ' The total label and amount are kept 16 units in from the left and stop before column 8.
         PrtRectF.Width -= (16 + ProdFieldWidth(8))
-        Dim StringFondina As String = Me.FootDesc(0)
+        Dim PrtText As String = Me.FootDesc(0)
         ' The label changes when prices include VAT.
         If IsPrezziIvati Then
-            StringFondina = Me.FootDesc(1)
+            PrtText = Me.FootDesc(1)
         End If
-        e.Graphics.DrawString(StringFondina, Me.FontBold, Me.FontBrush, PrtRectF)
+        e.Graphics.DrawString(PrtText, Me.FontBold, Me.FontBrush, PrtRectF)
 
         ' The universal layout shows no quantity total; otherwise it goes under column 4.
         If CurrLayout <> "universal" Then
