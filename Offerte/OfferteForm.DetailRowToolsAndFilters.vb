@@ -603,11 +603,11 @@ Partial Public Class OfferteForm
                 Dim mQueryPoolCli As Boolean = QueryPoolCli Or IsDistributor
                 Dim mChkLingua As Boolean = True
                 Dim mChkListino As Boolean = True
-                Dim gg1 As New CliForQuery.CliForQ1(PKGNAME) With {.ChkLingua = mChkLingua, .ChkListino = mChkListino, .ShowQueryPoolCli = mQueryPoolCli}
-                gg1.ShowDialog()
-                cliforQuery1ID = gg1.CliForID
-                DistID = gg1.DistributorID
-                gg1.Dispose()
+                Dim SelCliFor As New CliForQuery.CliForQ1(PKGNAME) With {.ChkLingua = mChkLingua, .ChkListino = mChkListino, .ShowQueryPoolCli = mQueryPoolCli}
+                SelCliFor.ShowDialog()
+                cliforQuery1ID = SelCliFor.CliForID
+                DistID = SelCliFor.DistributorID
+                SelCliFor.Dispose()
                 ' Closing the customer dialog with ID 0 leaves the filter and dates untouched.
                 If cliforQuery1ID = 0 Then Exit Sub
             End If
