@@ -263,16 +263,16 @@ Partial Public Class OfferteStampa
             For i As Int16 = 0 To Me.ProdFieldName.Length - 1
                 Select Case ProdFieldName(i)
                     Case "ModID"
-                        Dim k As Image = Nothing
+                        Dim DetailFoto As Image = Nothing
                         If Me.CheckFotoModello.Checked And PrintDetailFoto Then
-                            k = PrtDetailFoto(dv)
-                            If k IsNot Nothing Then
+                            DetailFoto = PrtDetailFoto(dv)
+                            If DetailFoto IsNot Nothing Then
                                 Dim r As RectangleF
-                                r = New RectangleF(ColRect(i).X, ColRect(i).Y + e.Graphics.MeasureString("A", Me.FontStd, CInt(PrtRect.Width)).Height, k.Width, k.Height)
-                                e.Graphics.DrawImage(k, r)
+                                r = New RectangleF(ColRect(i).X, ColRect(i).Y + e.Graphics.MeasureString("A", Me.FontStd, CInt(PrtRect.Width)).Height, DetailFoto.Width, DetailFoto.Height)
+                                e.Graphics.DrawImage(DetailFoto, r)
                                 ' The image is only needed for this drawing and is disposed right
                                 ' away.
-                                k.Dispose()
+                                DetailFoto.Dispose()
                             End If
                         End If
                         If ColRect(i).Width > 0 Then
