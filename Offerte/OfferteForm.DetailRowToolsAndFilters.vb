@@ -507,7 +507,7 @@ Partial Public Class OfferteForm
         ' GestMagazzino.
         For Each rv1 As DataRowView In OfferteDetailBindingSource
             Dim r1 As DataRow = rv1.Row
-            Dim relS As DataRowState = r1.RowState
+            Dim SavedRowState As DataRowState = r1.RowState
             Dim arrProd() As String = {r1.Item("ModID"), r1.Item("MisID"), r1.Item("ColID")}    '0=ModID | 1=MisID | 2=ColID
             If New CodControl(r1.Item("CodControl")).GestMagazzino Then
                 Dim CurrQta As Single = GetQtaMagazzino(arrProd)
@@ -516,7 +516,7 @@ Partial Public Class OfferteForm
                 ' A row that was Unchanged before the refresh is accepted again, so new stock
                 ' figures alone do not mark it as modified. Rows already edited keep their pending
                 ' state.
-                If relS = DataRowState.Unchanged Then
+                If SavedRowState = DataRowState.Unchanged Then
                     r1.AcceptChanges()
                 End If
             End If
