@@ -570,8 +570,7 @@ Public Class EmailDocForm
     End Sub
 
     Private Sub ListViewEmails_DoubleClick(sender As Object, e As EventArgs) Handles ListViewEmails.DoubleClick
-        Dim LvI As ListViewItem = ListViewEmails.SelectedItems(0)
-        Call OpenEmailDetail(LvI)
+        Call OpenEmailDetail(ListViewEmails.SelectedItems(0))
     End Sub
 
     Private Sub ListViewEmails_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListViewEmails.SelectedIndexChanged
@@ -606,8 +605,7 @@ Public Class EmailDocForm
 
     Private Sub ToolStripMenuApri_Click(sender As Object, e As EventArgs) Handles ToolStripMenuApri.Click
         If ListViewEmails.SelectedItems.Count = 0 Then Exit Sub
-        Dim LvI As ListViewItem = ListViewEmails.SelectedItems(0)
-        Call OpenEmailDetail(LvI)
+        Call OpenEmailDetail(ListViewEmails.SelectedItems(0))
     End Sub
 
     Private Sub PanelEmailDetail_VisibleChanged(sender As Object, e As EventArgs) Handles PanelEmailDetail.VisibleChanged
