@@ -510,8 +510,7 @@ Partial Public Class OfferteForm
             Dim SavedRowState As DataRowState = r1.RowState
             Dim arrProd() As String = {r1.Item("ModID"), r1.Item("MisID"), r1.Item("ColID")}    '0=ModID | 1=MisID | 2=ColID
             If New CodControl(r1.Item("CodControl")).GestMagazzino Then
-                Dim CurrQta As Single = GetQtaMagazzino(arrProd)
-                r1.Item("QtaMagaz") = CurrQta
+                r1.Item("QtaMagaz") = GetQtaMagazzino(arrProd)
                 r1.Item("ImaIdx") = GetSemaforoMagaz(r1.Item("Quantita"), r1.Item("QtaMagaz"))
                 ' A row that was Unchanged before the refresh is accepted again, so new stock
                 ' figures alone do not mark it as modified. Rows already edited keep their pending
