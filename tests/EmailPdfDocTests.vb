@@ -207,7 +207,7 @@ Public Class EmailPdfDocTests
 
 #Region " Jobs of the e-mail form "
 
-    ' Job 1: an invoice to a German customer and an order to a French supplier (with its XML); each mail
+    ' An invoice to a German customer and an order to a French supplier (with its XML); each mail
     ' has the template of its type and language, the PDF, and a row in the outbox.
     <Fact>
     Public Sub SendsTheDocumentPdfWithTheTemplateOfItsTypeAndLanguage()
@@ -239,7 +239,7 @@ Public Class EmailPdfDocTests
         Assert.Contains("1-Huber GmbH (info@huber.de) FAT 7 " & Tag, Items(Outbox()))
     End Sub
 
-    ' Job 2: the PDF button hands the document's path to the shell (no PDF viewer here, so Mono reports
+    ' The PDF button hands the document's path to the shell (no PDF viewer here, so Mono reports
     ' that it cannot start one); without a document it stays off.
     <Fact>
     Public Sub OpensThePdfToBeAttached()
@@ -254,7 +254,7 @@ Public Class EmailPdfDocTests
         Assert.False(Run(Function() t.butShowPdf.Enabled))
     End Sub
 
-    ' Job 3: a template text edited in the grid's editor and saved.
+    ' A template text edited in the grid's editor and saved.
     <Fact>
     Public Sub EditsTheTemplatesOfEachDocumentType()
         Dim t As EmailTextForm = Templates()
@@ -269,7 +269,7 @@ Public Class EmailPdfDocTests
         Assert.Equal("Spettabile {Firma}, offerta.", Db.Query("SELECT TextIta FROM EmailText WHERE CauPartiID = N'OFF'").Rows(0)(0))
     End Sub
 
-    ' Job 3: templates for offers and delivery notes added in the grid's new line, entered from code at a
+    ' Templates for offers and delivery notes added in the grid's new line, entered from code at a
     ' text column (type picked by its caption, texts typed in the editor), are stored with the type's ID;
     ' offers to the German and the Italian customer then get the new text in their language.
     <Fact>
@@ -304,7 +304,7 @@ Public Class EmailPdfDocTests
         Next
     End Sub
 
-    ' Job 4: with no templates at all, an offer to the Italian customer gets the standard text in five
+    ' With no templates at all, an offer to the Italian customer gets the standard text in five
     ' languages; the Italian one is ready to send, and the row is saved.
     <Fact>
     Public Sub CreatesTheStandardTemplateInFiveLanguages()
@@ -325,7 +325,7 @@ Public Class EmailPdfDocTests
         Assert.StartsWith("Estimado/a  {Firma},", CStr(row("TextEsp")))
     End Sub
 
-    ' Job 5: the account of the shop sign "Sud" stored under its own keys; a document of that sign then
+    ' The account of the shop sign "Sud" stored under its own keys; a document of that sign then
     ' uses it. Saving with an invalid address switches e-mailing off.
     <Fact>
     Public Sub SetsTheSettingsAndTheSenderAccountOfEachShopSign()
@@ -363,7 +363,7 @@ Public Class EmailPdfDocTests
         Assert.False(CBool(Ctl.CtlRead("BoolPdfEmailActive")))
     End Sub
 
-    ' Job 6: the test mail goes from the account to itself; with no password it is not sent.
+    ' The test mail goes from the account to itself; with no password it is not sent.
     <Fact>
     Public Sub SendsATestMailToTheOwnAddress()
         Dim t As EmailTextForm = Templates()
@@ -388,7 +388,7 @@ Public Class EmailPdfDocTests
         Assert.Single(Mails(1, "To: " & own))
     End Sub
 
-    ' Job 8: on a fresh set-up (no Email folder under the picture path) signature images chosen from a
+    ' On a fresh set-up (no Email folder under the picture path) signature images chosen from a
     ' folder of many pictures, for operator ABIANCHI of shop sign "Sud" and MROSSI of "Nord" (the second
     ' dialog lists that folder), are stored as PNG; the image switches the HTML body on when the operator
     ' is chosen again, goes inline into the next mail when chosen there, and is deleted with the right mouse button.
@@ -461,7 +461,7 @@ Public Class EmailPdfDocTests
         Assert.Contains("<h3>Sehr geehrte Firma Huber GmbH,</h3><p>A</p><p>anbei unser Angebot.</p>", mail)
     End Sub
 
-    ' Job 10: the PDFCreator download link hands its address to the shell; with no browser here Mono
+    ' The PDFCreator download link hands its address to the shell; with no browser here Mono
     ' reports that it cannot start one (the address itself is not exposed).
     <Fact>
     Public Sub FollowsThePdfCreatorDownloadLink()
@@ -475,7 +475,7 @@ Public Class EmailPdfDocTests
 
 #Region " Jobs of the outbox "
 
-    ' Job 9: the outbox as the start opens it lists the mails of the last year, newest first, each with
+    ' The outbox as the start opens it lists the mails of the last year, newest first, each with
     ' its customer, subject and attachment file name.
     <Fact>
     Public Sub OpensTheOutbox()
@@ -488,7 +488,7 @@ Public Class EmailPdfDocTests
         Assert.Empty(Messages())
     End Sub
 
-    ' Job 11: the list narrowed to one recipient, then to one document type, then (after a reload) to
+    ' The list narrowed to one recipient, then to one document type, then (after a reload) to
     ' the last ten days.
     <Fact>
     Public Sub ListsSentMailsByDateRecipientAndDocumentType()
@@ -508,7 +508,7 @@ Public Class EmailPdfDocTests
         Assert.Equal({"1-Huber GmbH (info@huber.de) Rechnung 7"}, Items(o))
     End Sub
 
-    ' Jobs 12 and 13: one sent mail opened shows its recipient, subject, date and body (Mono has no HTML
+    ' One sent mail opened shows its recipient, subject, date and body (Mono has no HTML
     ' preview, so the body shows as text); its PDF, gone from the disk, is reported with its path.
     <Fact>
     Public Sub ViewsOneSentMailAndItsPdf()
@@ -529,7 +529,7 @@ Public Class EmailPdfDocTests
         Assert.Equal("PDF Datei """ & Dir & "\PDF_Rechnungen\weg.pdf"" nicht mehr vorhanden!", Messages())
     End Sub
 
-    ' Job 14: a reminder resent to two new addresses under a new subject: both get it, with the
+    ' A reminder resent to two new addresses under a new subject: both get it, with the
     ' reminder's PDF and again the PDF of the reminded invoice of this customer; a new log row is added.
     <Fact>
     Public Sub ResendsAMailWithTheRemindedInvoicesAddedAgain()
@@ -561,7 +561,7 @@ Public Class EmailPdfDocTests
         Assert.True(Run(Function() o.IsDisposed))
     End Sub
 
-    ' Job 15: two of three log entries deleted after the question; answered No, nothing goes.
+    ' Two of three log entries deleted after the question; answered No, nothing goes.
     <Fact>
     Public Sub DeletesLogEntries()
         Logged("Clienti", 1, "FAT", 7, 1, "info@huber.de", "Rechnung 7", "C:\PDF\PDF_Rechnungen\a.pdf")
@@ -579,7 +579,7 @@ Public Class EmailPdfDocTests
         Assert.Equal("Offerta 8", Db.Query("SELECT Oggetto FROM EmailDoc").Rows.Cast(Of DataRow)().Single()(0))
     End Sub
 
-    ' Job 16: the outbox's button opens the template and settings form without a document: nothing to
+    ' The outbox's button opens the template and settings form without a document: nothing to
     ' send, the templates listed, and the settings tab first while no PDF root folder is set.
     <Fact>
     Public Sub OpensTheTemplateAndSettingsFormFromTheOutbox()
@@ -643,7 +643,7 @@ Public Class EmailPdfDocTests
         Assert.Equal("Für dieses Dokument konnte der geeignete Text nicht ausgewählt werden. Nehmen Sie die Auswahl selber vor!", Messages())
     End Sub
 
-    ' Job 7 and its rule: after the PDFs were moved, the stored paths keep their part from the last
+    ' After the PDFs were moved, the stored paths keep their part from the last
     ' "\PDF_" on behind the new root folder; paths without one stay; a folder that does not exist, or a
     ' No to the question, changes nothing.
     <Fact>

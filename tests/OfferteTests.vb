@@ -282,7 +282,7 @@ Public Class OfferteTests
 
 #Region " The offer window "
 
-    ' 1. The module opens with its settings read, its lists filled and the shop signs with their logos
+    ' The module opens with its settings read, its lists filled and the shop signs with their logos
     ' (the one of this operator chosen; a sign without logo file shows the placeholder).
     <Fact>
     Public Sub OpensWithListsAndShopSignLogos()
@@ -306,7 +306,7 @@ Public Class OfferteTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' 2. A new offer for a customer: one without price list is refused, the next one taken, with the
+    ' A new offer for a customer: one without price list is refused, the next one taken, with the
     ' header filled from it; then one for the pool customer of a pool owner.
     <Fact>
     Public Sub NewOfferForCustomerAndPoolCustomer()
@@ -331,7 +331,7 @@ Public Class OfferteTests
         Assert.Equal(Cli("Krippenhof Ritten"), Ui.Run(Function() CInt(f.DsOfferte1.Offerte.Rows(0)("PoolCliID"))))
     End Sub
 
-    ' 3. Articles by category, group, size and colour, with their thumbnails.
+    ' Articles by category, group, size and colour, with their thumbnails.
     <Fact>
     Public Sub BrowsesArticlesWithThumbnails()
         SetCfg("SimoartLayout1", "woodcarvings")
@@ -355,7 +355,7 @@ Public Class OfferteTests
         Assert.Equal(View.LargeIcon, Ui.Run(Function() f.ListViewArt.View))
     End Sub
 
-    ' 4. A code typed that does not exist offers the articles whose code starts with it.
+    ' A code typed that does not exist offers the articles whose code starts with it.
     <Fact>
     Public Sub SearchesArticlesByCodePrefix()
         SetCfg("SimoartLayout1", "woodcarvings")
@@ -368,7 +368,7 @@ Public Class OfferteTests
         Assert.Empty(Lines(f))
     End Sub
 
-    ' 5. A line added by picking an article; clicks on it count its quantity up (left) and down (right).
+    ' A line added by picking an article; clicks on it count its quantity up (left) and down (right).
     <Fact>
     Public Sub AddsLineByPickingAndCountsByClicks()
         SetCfg("SimoartLayout1", "woodcarvings")
@@ -384,7 +384,7 @@ Public Class OfferteTests
         Assert.Equal("50.00 EUR", Ui.Run(Function() f.labTotaleDoc.Text))
     End Sub
 
-    ' 6. Lines typed in the grid: code (in small letters), size and colour give description and
+    ' Lines typed in the grid: code (in small letters), size and colour give description and
     ' price; a quantity typed gives the amount.
     <Fact>
     Public Sub TypesLinesInTheGrid()
@@ -405,7 +405,7 @@ Public Class OfferteTests
         Assert.Equal("130.00 EUR", Ui.Run(Function() f.labTotaleDoc.Text))
     End Sub
 
-    ' 7. The offer's free text: the default text of the settings, a text block picked from the
+    ' The offer's free text: the default text of the settings, a text block picked from the
     ' articles added to it, the link showing and hiding it; saved with the offer.
     <Fact>
     Public Sub WritesTheFreeText()
@@ -424,7 +424,7 @@ Public Class OfferteTests
         Assert.Equal("Preise ohne MwSt.Lieferzeit 4 Wochen" & vbCrLf, CStr(Db.Query("SELECT TestoDoc FROM Offerte").Rows(0)(0)))
     End Sub
 
-    ' 8. A surcharge line adds 3 % of the total, a discount line then deducts 5 % of the new total.
+    ' A surcharge line adds 3 % of the total, a discount line then deducts 5 % of the new total.
     <Fact>
     Public Sub AddsSurchargeAndDiscountLines()
         Dim f As OfferteForm = Open()
@@ -437,7 +437,7 @@ Public Class OfferteTests
         Assert.Equal("78.28 EUR", Ui.Run(Function() f.labTotaleDoc.Text))
     End Sub
 
-    ' 8. A surcharge and a discount of a fixed amount (their price in the list; picked, and typed in
+    ' A surcharge and a discount of a fixed amount (their price in the list; picked, and typed in
     ' the grid) are lines of that amount, in the total of the offer saved.
     <Fact>
     Public Sub AddsFixedSurchargeAndDiscountLines()
@@ -468,7 +468,7 @@ Public Class OfferteTests
         Assert.Equal(85D, CDec(Db.Query("SELECT SUM(Importo) FROM OfferteDetail").Rows(0)(0)))
     End Sub
 
-    ' 9. The customer's discount is the global discount of the lines; a new one typed applies to the
+    ' The customer's discount is the global discount of the lines; a new one typed applies to the
     ' lines that carry the old one, not to one given its own; a discount that is no number is refused.
     <Fact>
     Public Sub GlobalDiscountOnAllLines()
@@ -495,7 +495,7 @@ Public Class OfferteTests
         Assert.Equal("26.25 EUR", Ui.Run(Function() f.labTotaleDoc.Text))
     End Sub
 
-    ' 10. With stock management the line shows the stock and its light: covered, partly covered, no
+    ' With stock management the line shows the stock and its light: covered, partly covered, no
     ' stock record; the link reads the stock anew.
     <Fact>
     Public Sub ShowsAndRefreshesStockLight()
@@ -517,7 +517,7 @@ Public Class OfferteTests
         Assert.Equal({"5:1", "8:1", "-999:4"}, light())
     End Sub
 
-    ' 11. Lines copied and pasted come in again as new lines of the offer.
+    ' Lines copied and pasted come in again as new lines of the offer.
     <Fact>
     Public Sub CopiesAndPastesLines()
         SetCfg("OrdNoPrtAfterSave", "1")
@@ -534,7 +534,7 @@ Public Class OfferteTests
         Assert.Equal(4, Db.Query("SELECT ID FROM OfferteDetail").Rows.Count)
     End Sub
 
-    ' 12. A line selected moves up and down; with none selected the user is told to select one.
+    ' A line selected moves up and down; with none selected the user is told to select one.
     <Fact>
     Public Sub MovesLinesUpAndDown()
         Dim f As OfferteForm = Open()
@@ -553,7 +553,7 @@ Public Class OfferteTests
         Assert.Equal({"LA01 - - 1 40 0 40", "ZU03 - - 0 0 0 1.2"}, Lines(f))
     End Sub
 
-    ' 13. Lines imported from another document of the customer.
+    ' Lines imported from another document of the customer.
     <Fact>
     Public Sub ImportsLinesFromOtherDocuments()
         SetCfg("ScontoActive", "2")
@@ -570,7 +570,7 @@ Public Class OfferteTests
         Assert.Equal({"KR200 10 NA 4 12.5 0.1 45", "LA01 - - 1 40 0.1 36"}, Lines(f))
     End Sub
 
-    ' 14. The customer's shipping address, copied into a new offer, is cleared and copied again.
+    ' The customer's shipping address, copied into a new offer, is cleared and copied again.
     <Fact>
     Public Sub CopiesOrClearsTheShippingAddress()
         Dim f As OfferteForm = Open()
@@ -584,7 +584,7 @@ Public Class OfferteTests
         Assert.Equal("Lager Meier", Ui.Run(Function() f.txbSpedNome.Text))
     End Sub
 
-    ' 15. The shop sign chosen sets the layout of the window and of a new offer, and changes that of
+    ' The shop sign chosen sets the layout of the window and of a new offer, and changes that of
     ' an offer edited.
     <Fact>
     Public Sub ChoosesShopSignAndLayout()
@@ -607,7 +607,7 @@ Public Class OfferteTests
         Assert.Equal("SHOP;woodcarvings", CStr(Db.Query("SELECT LayoutInsegna FROM Offerte WHERE ID = @p0", id).Rows(0)(0)))
     End Sub
 
-    ' 16. The offer saved (header and lines together) and printed on the printer chosen.
+    ' The offer saved (header and lines together) and printed on the printer chosen.
     <Fact>
     Public Sub SavesAndPrintsTheOffer()
         SetCfg("SimoartLayout1", "woodcarvings")
@@ -629,7 +629,7 @@ Public Class OfferteTests
         Assert.True(Ui.Run(Function() f.NuovaOffertaMenuItem.Enabled AndAlso f.DsOfferte1.Offerte.Rows.Count = 0))
     End Sub
 
-    ' 17. The offers of the last days listed, and searched by state and customer.
+    ' The offers of the last days listed, and searched by state and customer.
     <Fact>
     Public Sub ListsAndSearchesOffers()
         Dim o1 As Integer = AddOffer("Holzkunst Meier", Date.Today, False, "LA01/-/-", 1)
@@ -657,7 +657,7 @@ Public Class OfferteTests
         Ui.Run(Sub() bs.Position = bs.Cast(Of DataRowView)().ToList().FindIndex(Function(r) CInt(r("ID")) = id))
     End Sub
 
-    ' 18. An offer opened for editing shows its lines and total and saves the change; a fulfilled
+    ' An offer opened for editing shows its lines and total and saves the change; a fulfilled
     ' one only shows its lines.
     <Fact>
     Public Sub OpensOfferForEditing()
@@ -684,7 +684,7 @@ Public Class OfferteTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' 19. The offer shown first (the newest) deleted with its lines after the question, not on No;
+    ' The offer shown first (the newest) deleted with its lines after the question, not on No;
     ' the fulfilled offer shown then cannot be deleted.
     <Fact>
     Public Sub DeletesOfferButNotFulfilledOne()
@@ -708,7 +708,7 @@ Public Class OfferteTests
         Assert.True(Ui.Run(Function() f.ToolStripButCancella.Enabled))
     End Sub
 
-    ' 20. Editing cancelled: after the question the lines typed are dropped, on No they stay.
+    ' Editing cancelled: after the question the lines typed are dropped, on No they stay.
     <Fact>
     Public Sub CancelsEditing()
         Dim f As OfferteForm = Open()
@@ -725,7 +725,7 @@ Public Class OfferteTests
         Assert.Equal(0, Db.Query("SELECT ID FROM Offerte").Rows.Count)
     End Sub
 
-    ' 21. The customer's notes pad: opened with the new offer when the customer has notes, and from
+    ' The customer's notes pad: opened with the new offer when the customer has notes, and from
     ' the customer's name.
     <Fact>
     Public Sub OpensCustomerNotesPad()
@@ -740,7 +740,7 @@ Public Class OfferteTests
         Assert.All(pads, Sub(p) Assert.Equal(Cli("Holzkunst Meier"), p.CliForID))
     End Sub
 
-    ' 22. The settings open on the page of orders and offers.
+    ' The settings open on the page of orders and offers.
     <Fact>
     Public Sub OpensTheSettings()
         Dim page As String = ""
@@ -755,7 +755,7 @@ Public Class OfferteTests
         Assert.Equal("TabOrdini", page)
     End Sub
 
-    ' 23. A payment term added in the sales tables is in the list of the offer at once.
+    ' A payment term added in the sales tables is in the list of the offer at once.
     <Fact>
     Public Sub MaintainsSalesTables()
         OnOther = Function(d)
@@ -804,7 +804,7 @@ Public Class OfferteTests
                End Sub)
     End Sub
 
-    ' 24. The list and print window lists the offers of its period, the newest with its lines shown.
+    ' The list and print window lists the offers of its period, the newest with its lines shown.
     <Fact>
     Public Sub OpensOfferListAndPrintWindow()
         Dim o1 As Integer = AddOffer("Holzkunst Meier", Date.Today, False, "LA01/-/-", 1, "KR200/10/NA", 2)
@@ -816,7 +816,7 @@ Public Class OfferteTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' 25. The window loads the offers of the period chosen, or only the offer OffertaID names.
+    ' The window loads the offers of the period chosen, or only the offer OffertaID names.
     <Fact>
     Public Sub LoadsPeriodOrOneOffer()
         Dim o1 As Integer = AddOffer("Holzkunst Meier", Date.Today, False, "LA01/-/-", 1)
@@ -840,7 +840,7 @@ Public Class OfferteTests
         Assert.False(Ui.Run(Function() one.butSelData.Enabled))
     End Sub
 
-    ' 26. The list filtered by state and by a customer (over all dates).
+    ' The list filtered by state and by a customer (over all dates).
     <Fact>
     Public Sub FiltersListByStateAndCustomer()
         Dim o1 As Integer = AddOffer("Holzkunst Meier", Date.Today, False, "LA01/-/-", 1)
@@ -860,7 +860,7 @@ Public Class OfferteTests
         Assert.Equal({o4, o2, o3, o1}, Shown(s))
     End Sub
 
-    ' 27. The order of the lines of the printout.
+    ' The order of the lines of the printout.
     <Fact>
     Public Sub ChoosesLineOrderOfPrintout()
         AddOffer("Holzkunst Meier", Date.Today, False, "LA01/-/-", 1, "KR200/10/NA", 2, "KR100/12/NA", 1)
@@ -872,7 +872,7 @@ Public Class OfferteTests
         Assert.Equal({"LA01", "KR200", "KR100"}, order())
     End Sub
 
-    ' 28. The print preview of an offer long enough for two pages; without an offer selected the
+    ' The print preview of an offer long enough for two pages; without an offer selected the
     ' user is asked to select one.
     <Fact>
     Public Sub PreviewsTheOffer()
@@ -898,7 +898,7 @@ Public Class OfferteTests
         Assert.True(Ui.Run(Function() Application.OpenForms.OfType(Of PrintPreviewDialog)().Any(Function(p) p.Visible)))
     End Sub
 
-    ' 29. The offer printed on the printer chosen, with its lines and its own total, also when the
+    ' The offer printed on the printer chosen, with its lines and its own total, also when the
     ' window has loaded other offers.
     <Fact>
     Public Sub PrintsTheOfferWithItsOwnTotal()
@@ -914,7 +914,7 @@ Public Class OfferteTests
         Assert.DoesNotContain("Alpenkrippen", pdf)
     End Sub
 
-    ' 30. The offer's PDF made with the PDFCreator printer and handed to the e-mail form; a customer
+    ' The offer's PDF made with the PDFCreator printer and handed to the e-mail form; a customer
     ' without e-mail address is told; a PDF that cannot be written is reported and not mailed.
     <Fact>
     Public Sub CreatesPdfAndMailsIt()
@@ -952,7 +952,7 @@ Public Class OfferteTests
         Assert.Equal("", mailed)
     End Sub
 
-    ' 31. Page setup, font and layout options: the page and font dialogs are taken, and with
+    ' Page setup, font and layout options: the page and font dialogs are taken, and with
     ' "name only" the printout shows the customer's name and number without the address.
     <Fact>
     Public Sub SetsPageFontAndLayoutOptions()
@@ -977,7 +977,7 @@ Public Class OfferteTests
 
 #End Region
 
-#Region " Issue 30: shipping address shown, printed line order kept "
+#Region " Shipping address shown, printed line order kept "
 
     ' The shipping address of the offer edited (the second of two), copied from the customer and
     ' cleared again, shown in its eight boxes.
