@@ -42,55 +42,55 @@ Partial Public Class E_FatturaForm
             CheckDisattivaAllegatiPdf.Checked = Not AttivaAllegatiPdf
 
             If Not String.IsNullOrEmpty(C.CtlRead("StrDittaPartitaIva")) Then
-                DittaAnafrage = New List(Of String)
-                DittaAnafrage.Add(C.CtlRead("StrDittaPartitaIva"))
-                DittaAnafrage.Add(C.CtlRead("StrDittaRagioneSoc"))
-                DittaAnafrage.Add(C.CtlRead("StrDittaCognome"))
-                DittaAnafrage.Add(C.CtlRead("StrDittaNome"))
+                DittaAnagrafe = New List(Of String)
+                DittaAnagrafe.Add(C.CtlRead("StrDittaPartitaIva"))
+                DittaAnagrafe.Add(C.CtlRead("StrDittaRagioneSoc"))
+                DittaAnagrafe.Add(C.CtlRead("StrDittaCognome"))
+                DittaAnagrafe.Add(C.CtlRead("StrDittaNome"))
                 ' The registered office is preferred. The domicile is used only if all four office
                 ' fields are present but incomplete.
                 If Not String.IsNullOrEmpty(C.CtlRead("StrDittaSedeIndirizzo")) AndAlso
                         Not String.IsNullOrEmpty(C.CtlRead("StrDittaSedeComune")) AndAlso
                         Not String.IsNullOrEmpty(C.CtlRead("StrDittaSedeCap")) AndAlso
                         Not String.IsNullOrEmpty(C.CtlRead("StrDittaSedeProvincia")) Then
-                    DittaAnafrage.Add(C.CtlRead("StrDittaSedeIndirizzo"))
-                    DittaAnafrage.Add(C.CtlRead("StrDittaSedeCap"))
-                    DittaAnafrage.Add(C.CtlRead("StrDittaSedeComune"))
-                    DittaAnafrage.Add(C.CtlRead("StrDittaSedeProvincia"))
+                    DittaAnagrafe.Add(C.CtlRead("StrDittaSedeIndirizzo"))
+                    DittaAnagrafe.Add(C.CtlRead("StrDittaSedeCap"))
+                    DittaAnagrafe.Add(C.CtlRead("StrDittaSedeComune"))
+                    DittaAnagrafe.Add(C.CtlRead("StrDittaSedeProvincia"))
                 ElseIf Not String.IsNullOrEmpty(C.CtlRead("StrDittaDomIndirizzo")) AndAlso
                         Not String.IsNullOrEmpty(C.CtlRead("StrDittaDomComune")) AndAlso
                         Not String.IsNullOrEmpty(C.CtlRead("StrDittaDomCap")) AndAlso
                         Not String.IsNullOrEmpty(C.CtlRead("StrDittaDomProvincia")) Then
-                    DittaAnafrage.Add(C.CtlRead("StrDittaDomIndirizzo"))
-                    DittaAnafrage.Add(C.CtlRead("StrDittaDomCap"))
-                    DittaAnafrage.Add(C.CtlRead("StrDittaDomComune"))
-                    DittaAnafrage.Add(C.CtlRead("StrDittaDomProvincia"))
+                    DittaAnagrafe.Add(C.CtlRead("StrDittaDomIndirizzo"))
+                    DittaAnagrafe.Add(C.CtlRead("StrDittaDomCap"))
+                    DittaAnagrafe.Add(C.CtlRead("StrDittaDomComune"))
+                    DittaAnagrafe.Add(C.CtlRead("StrDittaDomProvincia"))
                 Else
                     ErrorMsg.Add("Dati anagrafici ditta mancanti o incompleti.")
                     ErrorMsg.Add("- vedi: Extras -> Einstellungen -> Firmendaten bearbeiten.")
-                    DittaAnafrage.Add("")
-                    DittaAnafrage.Add("")
-                    DittaAnafrage.Add("")
-                    DittaAnafrage.Add("")
+                    DittaAnagrafe.Add("")
+                    DittaAnagrafe.Add("")
+                    DittaAnagrafe.Add("")
+                    DittaAnagrafe.Add("")
                 End If
                 ' Nazione is always "IT" and fills position 8 of the length table.
-                DittaAnafrage.Add("IT")
+                DittaAnagrafe.Add("IT")
                 If Not String.IsNullOrEmpty(C.CtlRead("StrDittaTelefonoPref")) AndAlso Not String.IsNullOrEmpty(C.CtlRead("StrDittaTelefonoNum")) Then
-                    DittaAnafrage.Add(C.CtlRead("StrDittaTelefonoPref") & C.CtlRead("StrDittaTelefonoNum"))
+                    DittaAnagrafe.Add(C.CtlRead("StrDittaTelefonoPref") & C.CtlRead("StrDittaTelefonoNum"))
                 Else
                     ' An empty placeholder keeps Codice fiscale and Email at their expected
                     ' positions for the length check.
-                    DittaAnafrage.Add("")
+                    DittaAnagrafe.Add("")
                 End If
                 If Not String.IsNullOrEmpty(C.CtlRead("StrDittaCodiceFiscale")) Then
-                    DittaAnafrage.Add(C.CtlRead("StrDittaCodiceFiscale")) 'Codice fiscale non obbligatorio se c'è la partita iva
+                    DittaAnagrafe.Add(C.CtlRead("StrDittaCodiceFiscale")) 'Codice fiscale non obbligatorio se c'è la partita iva
                 Else
-                    DittaAnafrage.Add("")
+                    DittaAnagrafe.Add("")
                 End If
                 If Not String.IsNullOrEmpty(C.CtlRead("StrDittaPECEmail")) Then
-                    DittaAnafrage.Add(C.CtlRead("StrDittaPECEmail"))
+                    DittaAnagrafe.Add(C.CtlRead("StrDittaPECEmail"))
                 Else
-                    DittaAnafrage.Add("")
+                    DittaAnagrafe.Add("")
                 End If
                 If Not C.CtlRead("Int32_PdfCaricaPeriodo") Is Nothing Then NumericPdfCaricaPeriodo.Value = CInt(C.CtlRead("Int32_PdfCaricaPeriodo"))
 
@@ -146,13 +146,13 @@ Partial Public Class E_FatturaForm
         Dim arrErroriMsg As New List(Of String)
         Dim arrDenomCampi As String() = {"Partita iva", "Ragione sociale", "Cognome", "Nome", "Indirizzo", "CAP", "Comune", "Provincia", "Nazione", "Telefono", "Codice fiscale", "Email"}
         Dim arrMaxLenCampi As Integer() = {28, 80, 60, 60, 60, 5, 60, 2, 2, 12, 16, 256}
-        ' The positions are read in step with arrDenomCampi and arrMaxLenCampi, so DittaAnafrage
+        ' The positions are read in step with arrDenomCampi and arrMaxLenCampi, so DittaAnagrafe
         ' must be filled in exactly this order: partita iva, ragione sociale, cognome, nome,
         ' indirizzo, CAP, comune, provincia, nazione, telefono, codice fiscale, email.
-        For i As Integer = 0 To DittaAnafrage.Count - 1
+        For i As Integer = 0 To DittaAnagrafe.Count - 1
             ' Empty values are not length-checked. This is why the optional fields are added as ""
             ' rather than left out.
-            If Not String.IsNullOrEmpty(DittaAnafrage.Item(i)) AndAlso DittaAnafrage.Item(i).Length > arrMaxLenCampi(i) Then
+            If Not String.IsNullOrEmpty(DittaAnagrafe.Item(i)) AndAlso DittaAnagrafe.Item(i).Length > arrMaxLenCampi(i) Then
                 arrErroriMsg.Add("lunghezza campo " & arrDenomCampi(i) & " maggiore di " & arrMaxLenCampi(i).ToString)
             End If
         Next

@@ -218,7 +218,7 @@ Partial Public Class E_FatturaForm
         If String.IsNullOrEmpty(ctl.CtlRead("StrFE_SitoAgenziaEntrate")) = False Then txbFE_SitoAgenziaEntrate.Text = ctl.CtlRead("StrFE_SitoAgenziaEntrate")
 
         txbFE_FileXmlIdentificativo.Text = ctl.CtlRead("StrFE_FileXmlIdentificativo")
-        If txbFE_FileXmlIdentificativo.Text = "" Then txbFE_FileXmlIdentificativo.Text = "IT" & DittaAnafrage(0)
+        If txbFE_FileXmlIdentificativo.Text = "" Then txbFE_FileXmlIdentificativo.Text = "IT" & DittaAnagrafe(0)
 
         If String.IsNullOrEmpty(ctl.CtlRead("StrFE_PecSdi")) = False Then txbFE_PecSdi.Text = ctl.CtlRead("StrFE_PecSdi")
 
@@ -226,7 +226,7 @@ Partial Public Class E_FatturaForm
         txbFE_TrasmittentePaese.Text = ctl.CtlRead("StrFE_TrasmittentePaese")
         If txbFE_TrasmittentePaese.Text = "" Then txbFE_TrasmittentePaese.Text = "IT"
         txbFE_TrasmittenteCodice.Text = ctl.CtlRead("StrFE_TrasmittenteCodice")
-        If txbFE_TrasmittenteCodice.Text = "" Then txbFE_TrasmittenteCodice.Text = DittaAnafrage(10)
+        If txbFE_TrasmittenteCodice.Text = "" Then txbFE_TrasmittenteCodice.Text = DittaAnagrafe(10)
         txbFE_TrasmittenteTel.Text = ctl.CtlRead("StrFE_TrasmittenteTel")
         txbFE_TrasmittenteEmail.Text = ctl.CtlRead("StrFE_TrasmittenteEmail")
         ' A missing key sets the counter to 1. NumericUpDown.Value throws

@@ -68,7 +68,7 @@ Partial Class E_FatturaForm
         ApplyPackageLicenseSettings()
 
         ' CARICA ELENCO
-        If DittaAnafrage IsNot Nothing And ErrorMsg.Count = 0 Then
+        If DittaAnagrafe IsNot Nothing And ErrorMsg.Count = 0 Then
 
             ' TABELLE
             ' --------------------------------------------------------------------------------

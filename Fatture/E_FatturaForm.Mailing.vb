@@ -140,7 +140,7 @@ Partial Public Class E_FatturaForm
         Dim EmailTo As String = txbFE_CommPEC.Text
         ' The subject counts InvioInfo rows, i.e. invoices, not attachments, and carries the send
         ' time.
-        Dim Oggetto As String = DittaAnafrage(1) & ": invio " & InvioInfo.Count.ToString & " fatture elettroniche al Commercialista del " & Date.Now.ToString
+        Dim Oggetto As String = DittaAnagrafe(1) & ": invio " & InvioInfo.Count.ToString & " fatture elettroniche al Commercialista del " & Date.Now.ToString
         Dim NL = vbCrLf
         Dim BodyBuilder As New StringBuilder
         BodyBuilder.Append("Invio fatture elettroniche:")
@@ -208,17 +208,17 @@ Partial Public Class E_FatturaForm
                 MsgBody &= "In allegato trasmettiamo la vostra fattura in formato PDF." & vbCrLf
                 MsgBody &= vbCrLf
                 MsgBody &= "Cordiali saluti," & vbCrLf
-                MsgBody &= DittaAnafrage(1)
+                MsgBody &= DittaAnagrafe(1)
             Case "Deu"
                 MsgBody &= "In der Anlage übermitteln wir Ihnen Ihre Rechnung im PDF Format." & vbCrLf
                 MsgBody &= vbCrLf
                 MsgBody &= "Mit freundlichen Grüßen," & vbCrLf
-                MsgBody &= DittaAnafrage(1)
+                MsgBody &= DittaAnagrafe(1)
             Case Else
                 MsgBody &= "Attached we will send your invoice in PDF format." & vbCrLf
                 MsgBody &= vbCrLf
                 MsgBody &= "Best regards," & vbCrLf
-                MsgBody &= DittaAnafrage(1)
+                MsgBody &= DittaAnagrafe(1)
         End Select
         Return MsgBody
     End Function

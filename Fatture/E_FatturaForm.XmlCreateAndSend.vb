@@ -462,7 +462,7 @@ Partial Public Class E_FatturaForm
         Dim emailData() As String
         Dim sendResult As String
         ' The subject counts only the invoices in this batch, not all invoices sent in the run.
-        subject = DittaAnafrage(1) & ": invio " & InvioInfo.Count.ToString() & " fatture elettroniche al SDI del " & Now.ToString()
+        subject = DittaAnagrafe(1) & ": invio " & InvioInfo.Count.ToString() & " fatture elettroniche al SDI del " & Now.ToString()
         sb = New StringBuilder()
         sb.Append("Invio fatture elettroniche:")
         sb.Append(vbCrLf)

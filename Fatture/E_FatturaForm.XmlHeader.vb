@@ -221,19 +221,19 @@ Partial Public Class E_FatturaForm
 
         Else
             '<CedentePrestatore>
-            CedPres.IdPaese = DittaAnafrage(8)
+            CedPres.IdPaese = DittaAnagrafe(8)
             ' Dati con tracciato 1.2.1.2: 1423 <ase IdFiscaleIVA
-            CedPres.IdCodice = DittaAnafrage(0)
-            If DittaAnafrage(10) <> "" Then
-                CedPres.CodiceFiscale = DittaAnafrage(10)
+            CedPres.IdCodice = DittaAnagrafe(0)
+            If DittaAnagrafe(10) <> "" Then
+                CedPres.CodiceFiscale = DittaAnagrafe(10)
             End If
             ' The company name wins. Surname and first name are used only when it is empty and
             ' both are filled.
-            If DittaAnafrage(1) = "" And DittaAnafrage(2) <> "" And DittaAnafrage(3) <> "" Then
-                CedPres.Cognome = DittaAnafrage(2)
-                CedPres.Nome = DittaAnafrage(3)
-            ElseIf DittaAnafrage(1) <> "" Then
-                CedPres.Denominazione = DittaAnafrage(1)
+            If DittaAnagrafe(1) = "" And DittaAnagrafe(2) <> "" And DittaAnagrafe(3) <> "" Then
+                CedPres.Cognome = DittaAnagrafe(2)
+                CedPres.Nome = DittaAnagrafe(3)
+            ElseIf DittaAnagrafe(1) <> "" Then
+                CedPres.Denominazione = DittaAnagrafe(1)
             Else
                 CedPres.Msg.Add("! Dati Ditta propria: mancano Denominazione o Cognome e Nome della ditta.")
                 CedPres.ErroreBlocco = True
@@ -243,33 +243,33 @@ Partial Public Class E_FatturaForm
             ' -------------------------------------------------------------------------
             '<Sede>
             'Obbligatorio
-            If DittaAnafrage(4) <> "" And DittaAnafrage(5) <> "" And DittaAnafrage(6) <> "" _
-            And (DittaAnafrage(7) <> "" Or DittaAnafrage(8) <> "IT") Then
+            If DittaAnagrafe(4) <> "" And DittaAnagrafe(5) <> "" And DittaAnagrafe(6) <> "" _
+            And (DittaAnagrafe(7) <> "" Or DittaAnagrafe(8) <> "IT") Then
                 ' 1426 <CedentePrestatore><Sede><Indirizzo><NumeroCivico>999999999 4 12 Numero civico. Vedi regole di compilazione
-                CedPres.Indirizzo = DittaAnafrage(4)
+                CedPres.Indirizzo = DittaAnagrafe(4)
                 ' 1427 <CedentePrestatore><Sede><Indirizzo><CAP>- 5 5 Codice di avviamento postale
-                CedPres.CAP = DittaAnafrage(5)
+                CedPres.CAP = DittaAnagrafe(5)
                 ' 1428 <CedentePrestatore><Sede><Indirizzo><Comune>- 1 60 Comune
-                CedPres.Comune = DittaAnafrage(6)
+                CedPres.Comune = DittaAnagrafe(6)
                 ' 1429 <CedentePrestatore><Sede><Indirizzo><Provincia>- 2 2 Sigla della Provincia.Obbligatorio se l’Informazione è riferita all'Italia.
                 ' Valori ammessi: Sigle delle Province italiane + sigle ‘EE’, ‘ZZ’
-                CedPres.Provincia = DittaAnafrage(7)
+                CedPres.Provincia = DittaAnagrafe(7)
             Else
                 CedPres.Msg.Add("! Dati Ditta propria: mancano Indirizzo o CAP o Comune o Provincia della ditta.")
                 CedPres.ErroreBlocco = True
             End If
             ' 1430 <CedentePrestatore><Sede><Indirizzo><Nazione> 1 2 Stato in ISO 3166-1 ALPHA-2 CODE
-            CedPres.Nazione = DittaAnafrage(8)
+            CedPres.Nazione = DittaAnagrafe(8)
             ' ------------------------------------------------------------------------------------------------------------------------------------------------
             ' Contatti Ditta propria  1.2.4
             ' 1438 <CedentePrestatore><Contatti><Telefono>- 5 12 Numero di telefono.
-            CedPres.Telefono = DittaAnafrage(9)
+            CedPres.Telefono = DittaAnagrafe(9)
             ' 1440 <CedentePrestatore><Contatti><Email>- 7 256 Indirizzo di posta elettronica
             If txbFE_TrasmittenteEmail.Text <> "" Then
                 ' The transmitter email, when entered, overrides the company's own email.
                 CedPres.Email = txbFE_TrasmittenteEmail.Text
             Else
-                CedPres.Email = DittaAnafrage(11)
+                CedPres.Email = DittaAnagrafe(11)
             End If
         End If
         Return CedPres

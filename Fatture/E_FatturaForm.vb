@@ -90,7 +90,7 @@ Partial Class E_FatturaForm
     ''' The three lists are Nothing until an instance is assigned, and calling Add or reading Count
     ''' before that throws NullReferenceException.
     ''' </summary>
-    Dim DittaAnafrage As List(Of String)
+    Dim DittaAnagrafe As List(Of String)
     Dim ErrorMsg As List(Of String)
     Dim WarningMsg As List(Of String)
     ''' <summary>
