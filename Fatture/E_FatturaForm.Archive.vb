@@ -181,26 +181,26 @@ Partial Public Class E_FatturaForm
     End Sub
 
     ''' <summary>
-    ''' Returns Denominazione when present, otherwise "Cognome Nome". Any other TipoAnafrage returns
+    ''' Returns Denominazione when present, otherwise "Cognome Nome". Any other TipoAnagrafe returns
     ''' "".
     ''' </summary>
-    Private Function GetRagioneSocFromDenomCogNome(ByVal TipoAnafrage As String) As String
+    Private Function GetRagioneSocFromDenomCogNome(ByVal TipoAnagrafe As String) As String
 
         '20170126 Gestione di Denominazione con ragione sociale max 80 caratteri
         Dim mDenominazione As String = ""
-        If TipoAnafrage = "CedentePrestatore" Then
+        If TipoAnagrafe = "CedentePrestatore" Then
             If F_Elettronica.CedentePrestatore.Denominazione IsNot Nothing Then
                 mDenominazione = F_Elettronica.CedentePrestatore.Denominazione.Trim
             Else
                 mDenominazione = F_Elettronica.CedentePrestatore.Cognome.Trim & " " & F_Elettronica.CedentePrestatore.Nome.Trim
             End If
-        ElseIf TipoAnafrage = "CessionarioCommittente" Then
+        ElseIf TipoAnagrafe = "CessionarioCommittente" Then
             If F_Elettronica.CessionarioCommittente.Denominazione IsNot Nothing Then
                 mDenominazione = F_Elettronica.CessionarioCommittente.Denominazione.Trim
             Else
                 mDenominazione = F_Elettronica.CessionarioCommittente.Cognome.Trim & " " & F_Elettronica.CessionarioCommittente.Nome.Trim
             End If
-        ElseIf TipoAnafrage = "DatiGenerali" Then 'per TerzoIntermediario
+        ElseIf TipoAnagrafe = "DatiGenerali" Then 'per TerzoIntermediario
             If F_Elettronica.DatiGenerali.Denominazione IsNot Nothing Then
                 mDenominazione = F_Elettronica.DatiGenerali.Denominazione.Trim
             ElseIf F_Elettronica.DatiGenerali.Cognome IsNot Nothing AndAlso F_Elettronica.DatiGenerali.Nome IsNot Nothing Then
