@@ -323,7 +323,7 @@ Partial Public Class E_FatturaForm
     Private Sub butSalvaImpostazioni_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles butSalvaImpostazioni.Click, butSalvaImpostazioniPdf.Click
         ' --------------------------
         Dim msg() As String = "Einstellungen wurden erfolgreich gespeichert!|Einstellungen speichern".Split("|"c)
-        Dim Sslordinaria As String = ComboSslType.Text
+        Dim DittaPECSslType As String = ComboSslType.Text
 
         Dim cfgarray() As Hashtable = Cfg.ReadClientServerCfgItem()
         Dim AttributeHash As Hashtable = Cfg.xItemAttr
@@ -383,7 +383,7 @@ Partial Public Class E_FatturaForm
         ctl.CtlUpdate(EmailAccountName(3) & CurrInsegna, txbEmailAccountUser.Text) And _
         ctl.CtlUpdate(EmailAccountName(4) & CurrInsegna, txbEmailAccountPwd.Text) And _
         ctl.CtlUpdate(EmailAccountName(6) & CurrInsegna, ComboSslTypeOrdinaria.Text) And _
-        ctl.CtlUpdate("StrDittaPECSslType", Sslordinaria) And _
+        ctl.CtlUpdate("StrDittaPECSslType", DittaPECSslType) And _
         ctl.CtlUpdate("BoolFE_ClientePdf", CheckFE_ClientePdf.Checked) And _
         ctl.CtlUpdate("BoolFE_XmlPdf", CheckFE_XmlPdf.Checked) And _
         ctl.CtlUpdate("BoolAutoFatt_XmlPdf", CheckAutoFatt_XmlPdf.Checked) And _
