@@ -26,7 +26,7 @@ Partial Class E_FatturaForm
         Dim FolderDev As String = System.Environment.CurrentDirectory
         ' This is True only when the working directory starts with the configured dev path and the
         ' machine name also matches. Both operands of And are always evaluated.
-        Dim siDevFolder As Boolean = (FolderDev.StartsWith(Cfg.DevFolderPath) And (System.Environment.MachineName = Cfg.DevMachineName))
+        Dim isDevFolder As Boolean = (FolderDev.StartsWith(Cfg.DevFolderPath) And (System.Environment.MachineName = Cfg.DevMachineName))
 
         Me.WindowState = FormWindowState.Normal
 
