@@ -344,8 +344,8 @@ Partial Public Class FattureAutoForm
         ' CRLF.
         If Sb.Length > 0 Then
             Clipboard.SetText(Sb.ToString)
-            Dim MsdInfo() As String = ("Meldungen wurden in der Zwischenablage kopiert!" + "|Kopiere in Clipboard").Split("|")
-            MessageBox.Show(MsdInfo(0), MsdInfo(1), MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Dim MsgInfo() As String = ("Meldungen wurden in der Zwischenablage kopiert!" + "|Kopiere in Clipboard").Split("|")
+            MessageBox.Show(MsgInfo(0), MsgInfo(1), MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
 
     End Sub
