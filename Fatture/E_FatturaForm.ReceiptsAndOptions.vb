@@ -412,13 +412,13 @@ Partial Public Class E_FatturaForm
         End If
 
         ' Invia le fatture del periodo con allegato XML
-        Dim xx As Int32 = MailCommfileXmlviaPEC()
+        Dim result As Int32 = MailCommfileXmlviaPEC()
 
         ' A result of 0 shows no message at all.
-        If xx < 0 Then
+        If result < 0 Then
             [INFO](0) = "Invio fatture XML al Commercialista: una o piú fatture non sono state inviate."
             MessageBox.Show([INFO](0), [INFO](1), MessageBoxButtons.OK, MessageBoxIcon.Error)
-        ElseIf xx > 0 Then
+        ElseIf result > 0 Then
             [INFO](0) = "Tutte le fatture XML sono state inviate correttamente al Commercialista Contabile"
             MessageBox.Show([INFO](0), [INFO](1), MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
