@@ -18,7 +18,7 @@ Partial Public Class E_FatturaForm
         Dim FattInvioInfo As New List(Of String)
 
         Dim Caption() As String = {"", "Invio file XML al Commercialista Contabile"}
-        Dim Linear As Integer = ListBoxResult.Items.Count
+        Dim ResultLinesBefore As Integer = ListBoxResult.Items.Count
 
         'Imposta dati Email di invio
         If txbDittaPECServerSMTP.Text = "" Or txbDittaPECUsername.Text = "" Or txbDittaPECPassword.Text = "" Or txbDittaPECEmail.Text = "" Or txbFE_CommPEC.Text = "" Then
