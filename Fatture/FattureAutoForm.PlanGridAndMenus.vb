@@ -7,7 +7,7 @@ Partial Public Class FattureAutoForm
       ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) _
       Handles DataGridVPianoDetail.CellValidating
 
-    If e.ColumnIndex = 2 Then
+    If e.ColumnIndex = ARTCODCOLIDX Then
       Dim currGRow As DataGridViewRow = DataGridVPianoDetail.Rows(e.RowIndex)
       Dim currPianoDetailRowView As DataRowView = CType(bmTblDetail.Current, DataRowView)
       Dim NewModID As Object = e.FormattedValue
@@ -41,7 +41,7 @@ Partial Public Class FattureAutoForm
       Handles DataGridVPianoDetail.CellValidated
     Dim colindex As Integer = e.ColumnIndex
     Select Case colindex
-      Case 2
+      Case ARTCODCOLIDX
         ' The stored value is upper-cased to match the form that CellValidating compares against.
         Dim currGRow As DataGridViewRow = DataGridVPianoDetail.Rows(e.RowIndex)
         If currGRow.Cells(colindex).Value IsNot DBNull.Value Then
@@ -162,7 +162,7 @@ Partial Public Class FattureAutoForm
   Private Sub DataGridVPianoFatt_CellClick(ByVal sender As Object, _
       ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) _
       Handles DataGridVPianoFatt.CellClick
-    If e.ColumnIndex = 3 Then
+    If e.ColumnIndex = IMACOLIDX Then
       Dim currPianoRow As DataRowView = CType((PianoFatturazioneBindingSource.Current), DataRowView)
       If currPianoRow("CliID") IsNot DBNull.Value AndAlso _
           currPianoRow("ContrattoID") IsNot DBNull.Value AndAlso _
