@@ -463,9 +463,9 @@ Partial Public Class E_FatturaForm
                             'Quantità e Prezzi
                             If ProdQty <> 0 Then
                                 If ProdQty <> Math.Truncate(ProdQty) Then
-                                    DatiD.Quantita = CDec(ProdQty).ToString("0.0000000", CultureInfo.CreateSpecificCulture("en-US"))
+                                    DatiD.Quantita = ProdQty.ToString("0.0000000", CultureInfo.CreateSpecificCulture("en-US"))
                                 Else
-                                    DatiD.Quantita = CDec(ProdQty).ToString("0.00", CultureInfo.CreateSpecificCulture("en-US"))
+                                    DatiD.Quantita = ProdQty.ToString("0.00", CultureInfo.CreateSpecificCulture("en-US"))
                                 End If
                             End If
                             DatiD.PrezzoUnitario = ProdPrice.ToString(FE_FormatPrezzi, CultureInfo.CreateSpecificCulture("en-US"))
