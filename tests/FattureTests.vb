@@ -236,7 +236,7 @@ Public Class FattureTests
 
 #Region " Invoice window "
 
-    ' 3. An immediate invoice: two lines with two VAT codes, saved with its totals, VAT summary,
+    ' An immediate invoice: two lines with two VAT codes, saved with its totals, VAT summary,
     ' instalments and ledger row.
     <Fact>
     Public Sub ImmediateInvoiceIsSavedWithTotalsVatAndInstalments()
@@ -251,7 +251,7 @@ Public Class FattureTests
         Assert.Equal(2, Db.Query("SELECT * FROM FattureDetail WHERE FatturaID = @p0", id).Rows.Count)
     End Sub
 
-    ' 1. "Bearbeiten" lists the invoices of the period with the customer's name; the pro-forma box
+    ' "Bearbeiten" lists the invoices of the period with the customer's name; the pro-forma box
     ' and an earlier "from" date change the list.
     <Fact>
     Public Sub InvoicesAreListedAndFiltered()
@@ -270,7 +270,7 @@ Public Class FattureTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' 2. An invoice opened for editing shows its lines and totals; a changed quantity is saved with
+    ' An invoice opened for editing shows its lines and totals; a changed quantity is saved with
     ' the new totals.
     <Fact>
     Public Sub OpenedInvoiceIsChangedAndSaved()
@@ -292,7 +292,7 @@ Public Class FattureTests
         Assert.Equal("150000.13", Ui.Run(Function() CDec(f.DsFatture1.FattureDetail.Rows(1)("Importo")).ToString(Globalization.CultureInfo.InvariantCulture)))
     End Sub
 
-    ' 4. A pro-forma: cause FATPRO, prefix "P", its own numbering.
+    ' A pro-forma: cause FATPRO, prefix "P", its own numbering.
     <Fact>
     Public Sub ProformaHasItsOwnNumbers()
         AddInvoice("FAT", 3, Date.Today.AddDays(-1), "Holzwerk Alpin", {"KR100", "10", "NA", "1", "25", "I20"})
@@ -303,7 +303,7 @@ Public Class FattureTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' 5. A receipt (the cash customer set up) for the customer picked, with cause FATRIC.
+    ' A receipt (the cash customer set up) for the customer picked, with cause FATRIC.
     <Fact>
     Public Sub ReceiptGoesToTheCashCustomer()
         SetCfg("RicevutaActive", "1")
@@ -341,7 +341,7 @@ Public Class FattureTests
         Return id
     End Function
 
-    ' 6. An invoice from two delivery notes (SelBolle): their lines, and the invoice written on the notes.
+    ' An invoice from two delivery notes (SelBolle): their lines, and the invoice written on the notes.
     <Fact>
     Public Sub InvoiceFromDeliveryNotesIsWrittenOnTheNotes()
         Dim b1 As Integer = AddSource("Bolle", 11, "Holzwerk Alpin", {"KR100", "10", "NA", "2", "25", "I20"})
@@ -366,7 +366,7 @@ Public Class FattureTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' 7. An invoice from an order (SelOrdiniOfferte): the order is marked done with the invoice.
+    ' An invoice from an order (SelOrdiniOfferte): the order is marked done with the invoice.
     <Fact>
     Public Sub InvoiceFromAnOrderMarksTheOrder()
         SetCfg("SelDocFattureDaOrdini", "1")
@@ -401,7 +401,7 @@ Public Class FattureTests
         Ui.Run(Sub() f.ListViewArt.Items.Cast(Of ListViewItem)().First(Function(i) i.SubItems(1).Text = modID AndAlso i.SubItems(2).Text = misID).Selected = True)
     End Sub
 
-    ' 9. Lines from the article picker at the quantity of the keypad; the "universal" layout refuses
+    ' Lines from the article picker at the quantity of the keypad; the "universal" layout refuses
     ' an article with sizes.
     <Fact>
     Public Sub ArticlePickerAddsLines()
@@ -414,7 +414,7 @@ Public Class FattureTests
         Assert.Equal("LA01 3 40 120 E10", Ui.Run(Function() String.Join(",", f.DsFatture1.FattureDetail.Rows.Cast(Of DataRow)().Select(Function(r) r("ModID") & " " & Num(r("Quantita")) & " " & Num(r("Prezzo")) & " " & Num(r("Importo")) & " " & CStr(r("IvaID"))))))
     End Sub
 
-    ' 10. Lines typed in the grid: the list price, the amount after a changed price, the totals; an
+    ' Lines typed in the grid: the list price, the amount after a changed price, the totals; an
     ' unknown code offers the articles starting with it.
     <Fact>
     Public Sub GridLinesTakeListPricesAndRecalculate()
@@ -433,7 +433,7 @@ Public Class FattureTests
         Assert.Equal(1, Ui.Run(Function() f.DsFatture1.FattureDetail.Rows.Count))
     End Sub
 
-    ' 11. Lines copied and pasted, a line moved down, a line imported from a delivery note (by column
+    ' Lines copied and pasted, a line moved down, a line imported from a delivery note (by column
     ' position); saved.
     <Fact>
     Public Sub LinesAreCopiedMovedAndImported()
@@ -463,7 +463,7 @@ Public Class FattureTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' 12. Header edits: a customer discount re-prices the lines, a payment term splits the total into
+    ' Header edits: a customer discount re-prices the lines, a payment term splits the total into
     ' instalments with due dates, the header VAT code "N…" goes on every line.
     <Fact>
     Public Sub HeaderEditsRepriceAndSplit()
@@ -484,7 +484,7 @@ Public Class FattureTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' 12. "Standardprovision" gives each priced line the agent's standard rate of its amount.
+    ' "Standardprovision" gives each priced line the agent's standard rate of its amount.
     <Fact>
     Public Sub AgentsStandardCommissionIsApplied()
         Db.Exec("INSERT INTO TabAgenti (ID, Cognome, Provvigione1, Provvigione2) VALUES (N'AG1', N'Huber', 10, 0)")
@@ -500,7 +500,7 @@ Public Class FattureTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' 12. End-of-month payment in three instalments: a due date in the month of the one before moves
+    ' End-of-month payment in three instalments: a due date in the month of the one before moves
     ' to the next month's end, one month further each time.
     <Fact>
     Public Sub EndOfMonthInstalmentsMoveOneMonthEach()
@@ -516,7 +516,7 @@ Public Class FattureTests
         Assert.Equal("04-30 05-31 06-30", String.Join(" ", {1, 2, 3}.Select(Function(i) CDate(r("ScadData" & i)).ToString("MM-dd"))))
     End Sub
 
-    ' 12. Invoicing in the previous year: the new invoice takes that year's first number and its
+    ' Invoicing in the previous year: the new invoice takes that year's first number and its
     ' first of January, beside an invoice of this year.
     <Fact>
     Public Sub InvoiceInThePreviousYear()
@@ -538,7 +538,7 @@ Public Class FattureTests
         Return IO.File.Exists(file)
     End Function
 
-    ' 13. A saved invoice opens the print window on itself; its PDF holds the lines and the total.
+    ' A saved invoice opens the print window on itself; its PDF holds the lines and the total.
     <Fact>
     Public Sub SavedInvoiceIsPrintedToPdf()
         SetCfg("FattNoPrtAfterSave", "0")
@@ -565,7 +565,7 @@ Public Class FattureTests
         Assert.Matches("100[.,]00 EUR", t)
     End Sub
 
-    ' 13. "PDF on save" (printing after save off): saving the invoice also writes its PDF, with its lines.
+    ' "PDF on save" (printing after save off): saving the invoice also writes its PDF, with its lines.
     <Fact>
     Public Sub SavedInvoiceGetsItsPdf()
         SetCfg("FattCreatePDFonSave", "1")
@@ -589,7 +589,7 @@ Public Class FattureTests
         Return dir
     End Function
 
-    ' 14. Deleting: an invoice whose e-invoice the SDI accepted is refused; another one goes with its
+    ' Deleting: an invoice whose e-invoice the SDI accepted is refused; another one goes with its
     ' lines and ledger row.
     <Fact>
     Public Sub AcceptedEInvoiceIsNotDeleted()
@@ -626,7 +626,7 @@ Public Class FattureTests
         Next
     End Sub
 
-    ' 15. Direct invoicing of the day's billing orders (the invoice window run as the automatic
+    ' Direct invoicing of the day's billing orders (the invoice window run as the automatic
     ' invoicing runs it): the invoice from the plan's lines, the order marked with it, its PDF.
     <Fact>
     Public Sub BillingOrderIsInvoicedDirectly()
@@ -642,7 +642,7 @@ Public Class FattureTests
         Assert.True(WaitFile(Path.Combine(root, "PDF_Rechnungen", "Rechnung_" & Date.Today.Year & "-" & Date.Today.Month & "-" & Date.Today.Day & "_#1_KN" & Cli("Holzwerk Alpin") & ".pdf")), String.Join(vbLf, f.msgAvvisoFattDiretta))
     End Sub
 
-    ' 15. A plan line without article is reported as a line with missing data; the other lines are
+    ' A plan line without article is reported as a line with missing data; the other lines are
     ' invoiced.
     <Fact>
     Public Sub BillingPlanLineWithoutArticleIsReported()
@@ -663,7 +663,7 @@ Public Class FattureTests
                End Sub)
     End Sub
 
-    ' 16. "Etikettendruck" from the list: the label window with one label per piece of the invoice's lines.
+    ' "Etikettendruck" from the list: the label window with one label per piece of the invoice's lines.
     <Fact>
     Public Sub LabelsOfAnInvoice()
         AddInvoice("FAT", 4, Date.Today, "Holzwerk Alpin", {"KR100", "10", "NA", "2", "25", "I20"}, {"LA01", "-", "-", "1", "40", "E10"})
@@ -679,7 +679,7 @@ Public Class FattureTests
         Assert.Equal("KR100 2,LA01 1", labels)
     End Sub
 
-    ' 17. "Drucken" opens the print window with the invoices of the last days, their lines and totals.
+    ' "Drucken" opens the print window with the invoices of the last days, their lines and totals.
     <Fact>
     Public Sub PrintWindowListsTheInvoices()
         AddInvoice("FAT", 7, Date.Today, "Holzwerk Alpin", {"KR100", "10", "NA", "4", "25", "I20"})
@@ -690,7 +690,7 @@ Public Class FattureTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' 18. The e-invoice window (its menu hidden without the licence option; the test begins behind
+    ' The e-invoice window (its menu hidden without the licence option; the test begins behind
     ' the check) opens with the company data and lists the period's invoices.
     <Fact>
     Public Sub EInvoiceWindowOpens()
@@ -702,7 +702,7 @@ Public Class FattureTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' 19. The sales tables: a payment term added there is offered by the invoice window at once.
+    ' The sales tables: a payment term added there is offered by the invoice window at once.
     <Fact>
     Public Sub NewPaymentTermIsOffered()
         OnOther = Function(d)
@@ -721,7 +721,7 @@ Public Class FattureTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' 20. The invoice statistics (menu hidden without the licence level; the test begins behind the
+    ' The invoice statistics (menu hidden without the licence level; the test begins behind the
     ' check) open on the invoices.
     <Fact>
     Public Sub InvoiceStatisticsOpen()
@@ -734,7 +734,7 @@ Public Class FattureTests
         Ui.Run(Sub() st.Close())
     End Sub
 
-    ' 21. Posting to accounting (menu hidden without the licence level): the stand-in of the
+    ' Posting to accounting (menu hidden without the licence level): the stand-in of the
     ' accounting program opens.
     <Fact>
     Public Sub AccountingPostingOpens()
@@ -746,7 +746,7 @@ Public Class FattureTests
         Ui.Run(Sub() c.Close())
     End Sub
 
-    ' 22. The settings, on the invoices' page: switching receipts on shows their menu.
+    ' The settings, on the invoices' page: switching receipts on shows their menu.
     <Fact>
     Public Sub SettingsSwitchReceiptsOn()
         SetCfg("RicevutaActive", "0")
@@ -774,7 +774,7 @@ Public Class FattureTests
         Return Ui.Run(Function() String.Join(",", p.DataViewFatture.Cast(Of DataRowView)().Select(Function(r) CStr(r("Numero")))))
     End Function
 
-    ' 23. The print window lists the invoices of a period, of a customer, of a number.
+    ' The print window lists the invoices of a period, of a customer, of a number.
     <Fact>
     Public Sub PrintWindowSelectsByPeriodCustomerNumber()
         AddInvoice("FAT", 1, Date.Today.AddDays(-400), "Holzwerk Alpin", {"KR100", "10", "NA", "1", "25", "I20"})
@@ -840,7 +840,7 @@ Public Class FattureTests
         Return n
     End Function
 
-    ' 24. Two invoices selected: the print (to the PDFCreator printer) holds both; then, in the same
+    ' Two invoices selected: the print (to the PDFCreator printer) holds both; then, in the same
     ' window, the preview shows a page for each, also a second time.
     <Fact>
     Public Sub SelectedInvoicesArePrintedAndPreviewed()
@@ -861,7 +861,7 @@ Public Class FattureTests
         Assert.Equal(2, PreviewPages(p))
     End Sub
 
-    ' 25. PDF files of the two invoices selected in the print window (after a preview there), each
+    ' PDF files of the two invoices selected in the print window (after a preview there), each
     ' with its lines.
     <Fact>
     Public Sub PdfsOfTheSelectedInvoices()
@@ -882,7 +882,7 @@ Public Class FattureTests
         Assert.Matches("KR100/12/NA +Hirte +12 cm +natur +3 +30[.,]00 +90[.,]00 EUR +N41", PdfText(name(6, "Krippenhaus Bayern")))
     End Sub
 
-    ' 25. Unattended, as the direct invoicing opens it, the print window writes the invoice's PDF and
+    ' Unattended, as the direct invoicing opens it, the print window writes the invoice's PDF and
     ' closes; the warnings of the settings read on opening come back with it.
     <Fact>
     Public Sub UnattendedPdfKeepsTheSettingWarnings()
@@ -920,7 +920,7 @@ Public Class FattureTests
         Loop
     End Function
 
-    ' 26. PDF and e-mail of one invoice: the e-mail window opens on the customer and sends the PDF
+    ' PDF and e-mail of one invoice: the e-mail window opens on the customer and sends the PDF
     ' to the local mail receiver.
     <Fact>
     Public Sub InvoicePdfIsMailed()
@@ -953,7 +953,7 @@ Public Class FattureTests
         Assert.Contains("Rechnung_" & Date.Today.Year & "-" & Date.Today.Month & "-" & Date.Today.Day & "_#8_KN" & Cli("Holzwerk Alpin") & ".pdf", mail)
     End Sub
 
-    ' 27. "Warenbegleitrechnung" shows the transport data; typed there, they are saved with the print.
+    ' "Warenbegleitrechnung" shows the transport data; typed there, they are saved with the print.
     <Fact>
     Public Sub TransportDataAreSavedWithThePrint()
         Dim id As Integer = AddInvoice("FAT", 5, Date.Today, "Holzwerk Alpin", {"KR100", "10", "NA", "2", "25", "I20"})
@@ -972,7 +972,7 @@ Public Class FattureTests
         Assert.Equal("3 Lager Alpin True", String.Join(" ", Db.Query("SELECT Colli, SpedNome, IsFattAcc FROM Fatture WHERE ID = @p0", id).Rows(0).ItemArray))
     End Sub
 
-    ' 28. Print layout "woodcarvings": compressed by code (without size and colour) the two shepherd
+    ' Print layout "woodcarvings": compressed by code (without size and colour) the two shepherd
     ' lines print as one; by price they stay two.
     <Fact>
     Public Sub LinesAreCompressedByCode()
@@ -992,7 +992,7 @@ Public Class FattureTests
         Assert.Equal("KR100/10 2 50,KR100/12 1 30,LA01/- 1 40", printed())
     End Sub
 
-    ' 29. Address labels of the selected invoices: the label window gets each customer's shipping
+    ' Address labels of the selected invoices: the label window gets each customer's shipping
     ' address and the number of parcels.
     <Fact>
     Public Sub AddressLabelsOfTheSelectedInvoices()
@@ -1009,7 +1009,7 @@ Public Class FattureTests
         Ui.Run(Sub() l.Close())
     End Sub
 
-    ' 30. Product labels of the selected invoices: one label per piece of their lines.
+    ' Product labels of the selected invoices: one label per piece of their lines.
     <Fact>
     Public Sub ProductLabelsOfTheSelectedInvoices()
         AddInvoice("FAT", 5, Date.Today, "Holzwerk Alpin", {"KR100", "10", "NA", "2", "25", "I20"})
@@ -1025,7 +1025,7 @@ Public Class FattureTests
         Ui.Run(Sub() l.Close())
     End Sub
 
-    ' 31. The package list from the print window (its button is hidden in the designer and nothing
+    ' The package list from the print window (its button is hidden in the designer and nothing
     ' shows it: the test begins behind it).
     <Fact>
     Public Sub PackageListOpens()
@@ -1039,7 +1039,7 @@ Public Class FattureTests
         Assert.Equal("", Messages())
     End Sub
 
-    ' 32. The help button explains the print window's buttons.
+    ' The help button explains the print window's buttons.
     <Fact>
     Public Sub PrintHelp()
         AddInvoice("FAT", 5, Date.Today, "Holzwerk Alpin", {"KR100", "10", "NA", "2", "25", "I20"})
@@ -1048,7 +1048,7 @@ Public Class FattureTests
         Assert.StartsWith("PDF-Button: erzeugt eine PDF-Datei der gewählten Rechnungen", Messages())
     End Sub
 
-    ' 8. A pro-forma turned into an invoice from the list's context menu takes the next invoice number;
+    ' A pro-forma turned into an invoice from the list's context menu takes the next invoice number;
     ' with no invoice before it, its date stays a real date.
     <Fact>
     Public Sub ProformaBecomesTheNextInvoice()
@@ -1094,7 +1094,7 @@ Public Class FattureTests
         a.ComboScadenze.SelectedIndex = a.ComboScadenze.Items.Cast(Of Object)().ToList().FindIndex(Function(o) IsDate(o) AndAlso CDate(o) = Date.Today)
     End Sub
 
-    ' 33. A billing plan with a line: a due day in the wrong format is refused, corrected it is saved
+    ' A billing plan with a line: a due day in the wrong format is refused, corrected it is saved
     ' with the line's amount.
     <Fact>
     Public Sub BillingPlanIsCheckedAndSaved()
@@ -1132,7 +1132,7 @@ Public Class FattureTests
         Assert.Equal("W-7 LA01 120", String.Join(" ", Db.Query("SELECT ContrattoID, ModID, Importo FROM PianoFattDetail").Rows(0).ItemArray.Select(Function(v) If(TypeOf v Is Decimal, Num(v), v))))
     End Sub
 
-    ' 34. Billing orders for the second of two due dates within the notice days: one per plan due then,
+    ' Billing orders for the second of two due dates within the notice days: one per plan due then,
     ' with the plan's amount, saved.
     <Fact>
     Public Sub BillingOrdersForADueDate()
@@ -1170,7 +1170,7 @@ Public Class FattureTests
         Assert.DoesNotContain(Date.Today.AddDays(10), offered)
     End Sub
 
-    ' 35. The test run of the day's billing orders lists the invoice it would make and the order
+    ' The test run of the day's billing orders lists the invoice it would make and the order
     ' whose line is wrong (amount not quantity x price), and saves nothing; the execution then
     ' invoices the good order only after the wrong one is unselected.
     <Fact>
@@ -1213,7 +1213,7 @@ Public Class FattureTests
         Assert.Equal(0, Db.Query("SELECT * FROM Fatture").Rows.Count)
     End Sub
 
-    ' 36. The automatic invoicing's log (written by the scheduled run): the lines of the period, and
+    ' The automatic invoicing's log (written by the scheduled run): the lines of the period, and
     ' its errors alone.
     <Fact>
     Public Sub LogOfTheAutomaticInvoicing()
@@ -1239,7 +1239,7 @@ Public Class FattureTests
         End Try
     End Sub
 
-    ' 37. The settings of the automatic invoicing: the defaults, saved to the settings table.
+    ' The settings of the automatic invoicing: the defaults, saved to the settings table.
     <Fact>
     Public Sub AutomaticInvoicingSettingsAreSaved()
         Dim a As FattureAutoForm = OpenAuto()
@@ -1280,7 +1280,7 @@ Public Class FattureTests
         Return xml
     End Function
 
-    ' 38. The invoices of the period (no pro-formas) with their SDI state, read from the receipt files.
+    ' The invoices of the period (no pro-formas) with their SDI state, read from the receipt files.
     <Fact>
     Public Sub EInvoicesWithTheirSdiState()
         Dim id As Integer = AddInvoice("FAT", 1, Date.Today, "Holzwerk Alpin", {"KR100", "10", "NA", "1", "25", "I20"})
@@ -1297,7 +1297,7 @@ Public Class FattureTests
         Assert.Equal("RC_001", CStr(Db.Query("SELECT FE_Esito FROM Fatture WHERE ID = @p0", id).Rows(0)(0)))
     End Sub
 
-    ' 39. The FatturaPA XML file of an invoice: refused while the customer's price list has a currency
+    ' The FatturaPA XML file of an invoice: refused while the customer's price list has a currency
     ' the code does not know ("EUR" for "€"); then written with its number, lines, VAT summary and
     ' total, and the invoice notes the file's name.
     <Fact>
@@ -1343,7 +1343,7 @@ Public Class FattureTests
         Ui.Run(Sub() e.butCreaFattureXml.PerformClick())
     End Sub
 
-    ' 40. The XML file sent to the SDI's certified-mail address: the mail holds the file, the invoice
+    ' The XML file sent to the SDI's certified-mail address: the mail holds the file, the invoice
     ' is marked as transmitted.
     <Fact>
     Public Sub EInvoiceIsSentToTheSdi()
@@ -1385,7 +1385,7 @@ Public Class FattureTests
         Assert.Equal("False False", Ui.Run(Function() String.Join(" ", e.DsFatture1.Fatture.Rows.Cast(Of DataRow)().Select(Function(r) CBool(r("FE_trasmesso")).ToString()))))
     End Sub
 
-    ' 41. The XML files of last month to the accountant (monthly): last month's period is offered and
+    ' The XML files of last month to the accountant (monthly): last month's period is offered and
     ' loaded, and the mail holds the file.
     <Fact>
     Public Sub EInvoicesGoToTheAccountant()
@@ -1414,7 +1414,7 @@ Public Class FattureTests
         Assert.Contains(CStr(name), mail)
     End Sub
 
-    ' 42. The invoice PDFs mailed to the customers (the setting on): the customer's mail holds the
+    ' The invoice PDFs mailed to the customers (the setting on): the customer's mail holds the
     ' PDF, the invoice is marked as sent.
     <Fact>
     Public Sub InvoicePdfsAreMailedToTheCustomers()
@@ -1453,7 +1453,7 @@ Public Class FattureTests
                           "<Descrizione>IdFiscaleIVA del CessionarioCommittente non valido</Descrizione></Errore></ListaErrori></RicevutaScarto>")
     End Sub
 
-    ' 43. Receipts: the Outlook import (its stand-in: Outlook is not here) imports nothing; a receipt
+    ' Receipts: the Outlook import (its stand-in: Outlook is not here) imports nothing; a receipt
     ' saved into the receipts folder is read by "aggiorna esiti".
     <Fact>
     Public Sub ReceiptsAreImportedAndRead()
@@ -1466,7 +1466,7 @@ Public Class FattureTests
         Assert.Equal("NS_001", CStr(Db.Query("SELECT FE_Esito FROM Fatture").Rows(0)(0)))
     End Sub
 
-    ' 44. A click on the receipts cell shows the receipt: its SDI number, file and the error.
+    ' A click on the receipts cell shows the receipt: its SDI number, file and the error.
     <Fact>
     Public Sub ReceiptIsShown()
         Dim e As E_FatturaForm = Nothing
@@ -1485,7 +1485,7 @@ Public Class FattureTests
         Assert.Contains("IdFiscaleIVA del CessionarioCommittente non valido", shown)
     End Sub
 
-    ' 45. Rejected invoices become sendable again: the "sent" mark goes and is saved.
+    ' Rejected invoices become sendable again: the "sent" mark goes and is saved.
     <Fact>
     Public Sub RejectedInvoicesMayBeSentAgain()
         Dim e As E_FatturaForm = Nothing
@@ -1504,7 +1504,7 @@ Public Class FattureTests
         Assert.False(CBool(Db.Query("SELECT FE_trasmesso FROM Fatture").Rows(0)(0)))
     End Sub
 
-    ' 46. The e-invoice settings: the test mail is refused without the PEC account, sent once the
+    ' The e-invoice settings: the test mail is refused without the PEC account, sent once the
     ' account is typed in, and the account is saved.
     <Fact>
     Public Sub EInvoiceSettingsAndTestMail()
@@ -1528,7 +1528,7 @@ Public Class FattureTests
         Assert.Equal("krippenwerk", CStr(New Config.Control(Db.ConnectionString).CtlRead("StrDittaPECUsername")))
     End Sub
 
-    ' 47. The archive of the issued XML files: the year's files read back with number, date,
+    ' The archive of the issued XML files: the year's files read back with number, date,
     ' customer and total.
     <Fact>
     Public Sub ArchiveOfTheIssuedXmlFiles()
