@@ -415,7 +415,7 @@ Partial Public Class BolleForm
                 If ContoID Is DBNull.Value And ForID IsNot DBNull.Value Then
                     ContoID = GetContoByModForGruppo(Hash, "F", ForID)
                 End If
-                If ContoID Is DBNull.Value Then
+                If ContoID Is DBNull.Value And Gruppo IsNot DBNull.Value Then
                     ContoID = GetContoByModForGruppo(Hash, "G", Gruppo)
                 End If
                 If ContoID Is DBNull.Value Then

@@ -242,6 +242,23 @@ Public Class BolleTests
         Assert.Equal("1,PRECOMM,170", String.Join(",", Db.Query("SELECT CliForID, CauID, Importo3 FROM PartiCli").Rows(0).ItemArray.Select(Function(v) CStr(If(TypeOf v Is Decimal OrElse TypeOf v Is Double, CDec(v).ToString("0.##"), v)))))
     End Sub
 
+    ' With the accounts given by rules (mode "T"), a note with a line whose model has no group is saved.
+    <Fact>
+    Public Sub AccountRulesLeaveAModelWithoutGroup()
+        Setting("TipoAttribIvaConti", "T")
+        Db.Exec("INSERT INTO TabAttribConti (TipoAttrib, Gruppo, ContoID) VALUES (N'G', N'KRIPPE', N'4010')")
+        Db.Exec("INSERT INTO TabAttribConti (TipoAttrib, ContoID) VALUES (N'-', N'4000')")
+        Db.Exec("UPDATE Modelli SET Gruppo = NULL WHERE ID = N'LA01'")
+        Note(1, "PRECOMM", Date.Today, "KR100,10,NA,2,25", "LA01,-,-,3,40")
+        Open()
+        Ui.Run(Sub() F.MenuEdit.PerformClick())
+        Toolbar(1)
+        Ui.Run(Sub() F.DataViewDetail(0)("Quantita") = 5)
+        Toolbar(0)
+        Assert.Equal("", Messages())
+        Assert.Equal("KR100,10,NA,5,25,125 | LA01,-,-,3,40,120", Lines())
+    End Sub
+
     ' A transport document takes the next number of the year and books it once saved.
     <Fact>
     Public Sub TransportDocumentIsNumberedAndSaved()
