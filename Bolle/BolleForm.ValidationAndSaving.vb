@@ -163,6 +163,7 @@ Partial Public Class BolleForm
         ContextMenuBolle.MenuItems.Add("Dokument anzeigen", New System.EventHandler(AddressOf Edita))
         ContextMenuBolle.MenuItems.Add("Dokument löschen", New System.EventHandler(AddressOf Cancella))
         ContextMenuBolle.MenuItems.Add("Etikettendruck", New System.EventHandler(AddressOf StampaEtichette))
+        If bmTblMain.Count = 0 Then Exit Sub
         Dim dr As DataRow = CType(bmTblMain.Current, DataRowView).Row
     End Sub
 

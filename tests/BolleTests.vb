@@ -214,6 +214,20 @@ Public Class BolleTests
         Assert.Equal("Krippenhaus Bayern", Ui.Run(Function() String.Join(",", F.DataViewBolle.Cast(Of DataRowView)().Select(Function(r) r("RagioneSoc")))))
     End Sub
 
+    ' The context menu of an empty list opens, and its items do nothing.
+    <Fact>
+    Public Sub ContextMenuOfAnEmptyList()
+        Note(1, "PRECOMM", Date.Today, "KR100,10,NA,2,25")
+        Note(2, "PRECOMM", Date.Today, "LA01,-,-,1,40")
+        Open()
+        Ui.Run(Sub() F.MenuEdit.PerformClick())
+        Ui.Run(Sub() F.RadioEvaso.Checked = True)
+        Assert.Equal(0, Ui.Run(Function() F.DataViewBolle.Count))
+        Ui.Run(Sub() ContextClick(F.ContextMenuBolle, "Dokument anzeigen"))
+        Assert.Equal("", Messages())
+        Assert.Equal(0, Ui.Run(Function() F.DataViewDetail.Count))
+    End Sub
+
     ' The chosen note opens with its lines and its total.
     <Fact>
     Public Sub OpensANoteWithItsLines()
