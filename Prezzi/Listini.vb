@@ -758,8 +758,9 @@ Public Class Listini
 
         Cursor.Current = Cursors.WaitCursor
         ' Every pending picture is saved under the current layout's ID. This holds because the
-        ' arrays are cleared whenever the position changes.
-        ListinoID = CType(bmListB.Current, DataRowView).Row("ID").ToString
+        ' arrays are cleared whenever the position changes. After the last layout is deleted there
+        ' is no current row, and nothing is pending.
+        If bmListB.Count > 0 Then ListinoID = CType(bmListB.Current, DataRowView).Row("ID").ToString
         ' prima verifica & rinomina le immagini
         ProgressBar1.Maximum = 36
         ProgressBar1.Value = 0

@@ -920,6 +920,16 @@ Public Class PrezziTests
         Assert.Equal(1, Db.Query("SELECT * FROM ListiniDetail WHERE ListinoID = @p0", "STANDARD").Rows.Count)
     End Sub
 
+    ' The only layout left, deleted (confirmed), goes with both rows of its composition.
+    <Fact>
+    Public Sub DeletesTheLastLayout()
+        Db.Exec("INSERT INTO ListiniDetail (ListinoID, Ordine, Gruppo, MisID, FotoColID, FotoResolution, FotoZoom) VALUES (@p0, 2, @p1, @p2, @p3, @p4, 100)", "STANDARD", "FIGUR", "10", "NAT", "FotoLow")
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        InLayouts(Sub(l) l.butDelete.PerformClick())
+        Assert.Null(Layout("STANDARD"))
+        Assert.Equal(0, Db.Query("SELECT * FROM ListiniDetail WHERE ListinoID = @p0", "STANDARD").Rows.Count)
+    End Sub
+
     ' The fonts, margins and texts of a layout saved (confirmed) as the defaults of new ones.
     <Fact>
     Public Sub SavesLayoutSettingsAsDefaults()
