@@ -787,7 +787,8 @@ Public Class Listini
                             Try
                                 ImageFoto.Save(FotoLocalPath, MyCodecInfo, encParams)
                                 ' Only a successful write moves the original path forward. On
-                                ' failure the slot stays pending and the error text is collected.
+                                ' failure the slot stays pending and the error text is collected
+                                ' and shown after the loop.
                                 FotoLocalOriginalPath(i, j) = FotoLocalPath
                             Catch ex As Exception
                                 MsgErr = MsgErr & vbCrLf & FotoLocalPath & ": " & vbCrLf & ex.Message
@@ -798,6 +799,12 @@ Public Class Listini
                 ProgressBar1.PerformStep()
             Next
         Next
+        If Not MsgErr = "" Then
+            MessageBox.Show("Bilder konnten nicht gespeichert werden:" & MsgErr, _
+                            "Bild speichern", _
+                            MessageBoxButtons.OK, _
+                            MessageBoxIcon.Error)
+        End If
         ' After saving, the header of the currently selected language is copied over
         ' StandardHeader.jpg when the check box is set and that header file exists.
         If Not FotoLocalOriginalPath(LinguaIdx, 0) = "" And CheckStandardHeader.Checked Then

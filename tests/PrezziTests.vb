@@ -866,6 +866,26 @@ Public Class PrezziTests
         Assert.True(IO.File.Exists(folder & "\STANDARDCopertinaPath.jpg"))
     End Sub
 
+    ' Of two pictures chosen, one that cannot be written to the storage folder (a folder there has
+    ' its name) is reported on saving; the other is stored.
+    <Fact>
+    Public Sub ReportsAFullPageImageThatCannotBeStored()
+        Dim cover As String = PictureFile("cover.jpg", Color.Red)
+        Dim back As String = PictureFile("back.jpg", Color.Blue)
+        Directory.CreateDirectory((PricelistFolder() & "\STANDARDRetroPath.jpg").Replace("\", "/"))
+        InLayouts(Sub(l)
+                      NextFile = cover
+                      MouseDown(l.pibCopertina)
+                      NextFile = back
+                      MouseDown(l.pibRetro)
+                      l.butSave.PerformClick()
+                  End Sub)
+        Dim msg As String = Messages()
+        Assert.Contains("STANDARDRetroPath.jpg", msg)
+        Assert.DoesNotContain("STANDARDCopertinaPath.jpg", msg)
+        Assert.True(IO.File.Exists(PricelistFolder() & "\STANDARDCopertinaPath.jpg"))
+    End Sub
+
     ' On a new install (the pictures as the start puts them), a new layout made beside two
     ' others is current at once; saving it with a header picture stores the row, the picture under
     ' the layout's name and, as asked, as the standard header of the price sheets; a second layout
