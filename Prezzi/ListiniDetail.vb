@@ -431,10 +431,10 @@ Public Class ListiniDetail
     End Sub
     ''' <summary>
     ''' Writing MisID fires Tbl_ColumnChanged, which updates the picture state and resets the photo
-    ''' columns.
+    ''' columns. Clearing the list on a row change leaves no item selected, and nothing is written.
     ''' </summary>
     Private Sub ListBoxMisure_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBoxMisure.SelectedIndexChanged
-        CType(BmDet.Current, DataRowView).Row("MisID") = ListBoxMisure.SelectedItem.ToString()
+        If ListBoxMisure.SelectedItem IsNot Nothing Then CType(BmDet.Current, DataRowView).Row("MisID") = ListBoxMisure.SelectedItem.ToString()
     End Sub
     ''' <summary>
     ''' The chosen full path is stored in the row. It is copied into the shared folder only on save.
