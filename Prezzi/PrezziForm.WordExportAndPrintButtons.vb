@@ -362,6 +362,10 @@ Partial Public Class PrezziForm
             Else
                 ErrMsgOfficeApplication("Word", ex.Message, "new")
             End If
+            ' References to a Word that was closed stay unusable, so the next click starts anew.
+            WordRange = Nothing
+            WordDoc = Nothing
+            WordApp = Nothing
         End Try
     End Sub
 
