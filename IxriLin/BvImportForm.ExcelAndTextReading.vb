@@ -379,7 +379,7 @@ Partial Public Class BvImportForm
 
 
                 ' Lieferant suchen und auswählen
-                Dim IxsatraLiefKz As String = Me.labRagioneSoc.Text.Substring(0, Me.labRagioneSoc.Text.IndexOf(" "c))
+                Dim IxsatraLiefKz As String = Me.labRagioneSoc.Text.Split(" "c)(0)
                 Me.ComboFornitore.SelectedIndex = -1
                 Me.ComboFornitore.SelectedIndex = ComboFornitore.FindString(IxsatraLiefKz)
                 If Me.ComboFornitore.Text = "" Then

@@ -396,6 +396,27 @@ Public Class IxriLinTests
     End Sub
 
     <Fact>
+    Public Sub IxsatraPriceTableWithASingleWordSenderFindsTheSupplier()
+        Seed()
+        ' The sender line of the price table holds only the first word of the supplier.
+        Dim dir As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), NameOf(IxriLinTests), "Kurz")).FullName
+        File.Copy(Path.Combine(Data, "PREISE.TXT"), Path.Combine(dir, "PREISE.TXT"), True)
+        Dim table As String() = File.ReadAllLines(Path.Combine(Data, "PRETAB.TXT"))
+        table(0) = "Holzwerk"
+        File.WriteAllLines(Path.Combine(dir, "PRETAB.TXT"), table)
+        Dim f As BvImportForm = Open()
+        Try
+            Ui.Run(Sub() f.ToolBarButton13.Pushed = True)
+            Tool(f, 12)
+            Answer(Path.Combine(dir, "PREISE.TXT"), Sub(d) d.Close())
+            Tool(f, 3)
+            Assert.Equal("3 Holzwerk Alpin", Ui.Run(Function() f.ListBoxImport.Items.Count & " " & f.ComboFornitore.Text))
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub IxsatraArticleFileBuildsArticlesStockAndPrices()
         Seed()
         Db.Exec("INSERT INTO TabColori (ID, DescIta, DescDeu) VALUES ('2', 'Colorato', 'Koloriert')")
