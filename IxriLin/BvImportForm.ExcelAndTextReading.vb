@@ -650,6 +650,7 @@ Partial Public Class BvImportForm
                     While FStreamImport.Peek() <> -1
 
                         ImportLine = FStreamImport.ReadLine()
+                        If ImportLine = "" Then Continue While
 
                         ' prüft das erste Zeichen, muss mit '@@' anfangen (= Belvevik-Exportkriterium für Artikelsdatei)
                         If FirstLine AndAlso ImportLine.Substring(0, 3) <> "@@" & vbTab Then

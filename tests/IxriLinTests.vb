@@ -441,6 +441,23 @@ Public Class IxriLinTests
     End Sub
 
     <Fact>
+    Public Sub IxsatraArticleFileSkipsEmptyLines()
+        Seed()
+        Dim file1 As String = Path.Combine(Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), NameOf(IxriLinTests))).FullName, "ARTIKEL.TXT")
+        Dim lines As New List(Of String)(File.ReadAllLines(Path.Combine(Data, "ARTIKEL.TXT")))
+        lines.Insert(5, "")
+        File.WriteAllLines(file1, lines)
+        Dim f As BvImportForm = Open()
+        Try
+            Answer(file1, Sub(d) d.Close())
+            Tool(f, 4)
+            Assert.Equal("3 Eigenwerk 5 6", Ui.Run(Function() f.ListBoxImport.Items.Count & " " & f.ComboFornitore.Text & " " & f.NumericUpDownDa.Value & " " & f.NumericUpDownA.Value))
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub MainGridsMapAndCreateMissingColoursAndGroups()
         Seed()
         Dim f As BvImportForm = Open()
