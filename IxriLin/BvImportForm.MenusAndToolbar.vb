@@ -29,11 +29,10 @@ Partial Public Class BvImportForm
 			DataViewPrezzi.RowStateFilter = DataViewRowState.ModifiedCurrent
 			ImportDesc = " geänderte"
 		Else
-			' With neither toggle pushed, RowStateFilter None hides every row, so the grids show
-			' nothing and the captions read "0 Modelle".
-			DataViewMod.RowStateFilter = DataViewRowState.None
-			DataViewArtDetail.RowStateFilter = DataViewRowState.None
-			DataViewPrezzi.RowStateFilter = DataViewRowState.None
+			' With neither toggle pushed, every current row is shown without a filter.
+			DataViewMod.RowStateFilter = DataViewRowState.CurrentRows
+			DataViewArtDetail.RowStateFilter = DataViewRowState.CurrentRows
+			DataViewPrezzi.RowStateFilter = DataViewRowState.CurrentRows
 			ImportDesc = ""
 		End If
 

@@ -577,6 +577,24 @@ Public Class IxriLinTests
     End Sub
 
     <Fact>
+    Public Sub ReleasingBothRowTogglesShowsEveryRow()
+        Seed()
+        Dim f As BvImportForm = Open()
+        Try
+            LoadXml(f, AddressOf MapAndSave)
+            Build(f)
+            Ui.Run(Sub()
+                       f.ToolBarButton8.Pushed = False
+                       f.ToolBarButton9.Pushed = False
+                   End Sub)
+            Tool(f, 9)
+            Assert.Equal({"2 Modelle", "4 Artikel", "8  Preise"}, Ui.Run(Function() {f.DataGridMod.CaptionText, f.DataGridArt.CaptionText, f.DataGridPrezzi.CaptionText}))
+        Finally
+            Close(f)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SaveReportsAndKeepsTheRowsTheDatabaseRefused()
         Seed()
         Dim f As BvImportForm = Open()
