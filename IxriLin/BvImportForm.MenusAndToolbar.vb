@@ -121,7 +121,7 @@ Partial Public Class BvImportForm
         ' Convert.ToInt32 of a Boolean gives 1 or 0, so a checked box is stored as "1".
         Dim CfgValue() As String = {Convert.ToInt32(RadioArticoliNuovi.Checked).ToString, Convert.ToInt32(RadioSoloPrezzi.Checked).ToString,
             Convert.ToInt32(RadioSoloPrezziCodProprio.Checked).ToString, Convert.ToInt32(CheckOverwriteDesc.Checked).ToString, Convert.ToInt32(CheckPrezzoNoZero.Checked).ToString,
-            Convert.ToInt32(CheckOverwriteProprieta.Checked).ToString, ComboListino.SelectedText}
+            Convert.ToInt32(CheckOverwriteProprieta.Checked).ToString, ComboListino.Text}
 
 
         ' The confirmation appears only when the write reports success; a failed write is silent
@@ -143,7 +143,7 @@ Partial Public Class BvImportForm
 
         For i As Short = 0 To CfgParam.Length - 1
             ' Empty values are skipped, so a setting can never be cleared to an empty string, and
-            ' an empty ComboListino.SelectedText leaves ImpDefListino unchanged.
+            ' an empty ComboListino.Text leaves ImpDefListino unchanged.
             If CfgValue(i) <> "" Then
                 aCfg(0)(CfgParam(i)) = CfgValue(i)
                 ' Only keys marked "server" are copied to the second table, and only when that

@@ -707,6 +707,27 @@ Public Class IxriLinTests
     End Sub
 
     <Fact>
+    Public Sub ChosenPriceListIsSavedAsDefault()
+        Seed()
+        Dim cfg As New Config.Config()
+        Dim before As String = cfg.ReadCfg("ImpDefListino")
+        Dim f As BvImportForm = Open()
+        Try
+            LoadXml(f, AddressOf MapOk)
+            Ui.Run(Sub()
+                       f.ComboListino.SelectedValue = "VEND"
+                       ' The user then clicks into the box, so none of its text is highlighted.
+                       f.ComboListino.SelectionLength = 0
+                   End Sub)
+            Tool(f, 15)
+            Assert.Equal("VEND", cfg.ReadCfg("ImpDefListino"))
+        Finally
+            cfg.WriteCfg("ImpDefListino", before)
+            Close(f)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub MasterDataEditorsOpenAndReloadTheLists()
         Seed()
         Dim f As BvImportForm = Open()
