@@ -201,6 +201,14 @@ Partial Public Class OfferteForm
         OfferteTableAdapter1.Connection = SqlConn
         OfferteDetailTableAdapter1.Connection = SqlConn
         Dim sqlTran As SqlClient.SqlTransaction = Nothing
+        ' The rows are accepted only after the commit. They are taken before any is saved, as a new
+        ' row reads back its ID and is then modified; a failed save sets the new rows back to added.
+        OfferteTableAdapter1.Adapter.AcceptChangesDuringUpdate = False
+        OfferteDetailTableAdapter1.Adapter.AcceptChangesDuringUpdate = False
+        Dim OffAdded() As DataRow = Me.DsOfferte1.Offerte.Select("", "", DataViewRowState.Added)
+        Dim DtlAdded() As DataRow = Me.DsOfferte1.OfferteDetail.Select("", "", DataViewRowState.Added)
+        Dim OffModified() As DataRow = Me.DsOfferte1.Offerte.Select("", "", DataViewRowState.ModifiedCurrent)
+        Dim DtlModified() As DataRow = Me.DsOfferte1.OfferteDetail.Select("", "", DataViewRowState.ModifiedCurrent)
 
         Try
         SqlConn.Open()
@@ -217,15 +225,21 @@ Partial Public Class OfferteForm
             ' deleted (deleting the current offer moves the list, whose handler empties the lines).
             Me.OfferteDetailTableAdapter1.Update(If(TblDetailChanges, Me.DsOfferte1.OfferteDetail).Select("", "", DataViewRowState.Deleted))
             Me.OfferteTableAdapter1.Update(Me.DsOfferte1.Offerte.Select("", "", DataViewRowState.Deleted))
-            Me.OfferteTableAdapter1.Update(Me.DsOfferte1.Offerte.Select("", "", DataViewRowState.Added))
-            Me.OfferteDetailTableAdapter1.Update(Me.DsOfferte1.OfferteDetail.Select("", "", DataViewRowState.Added))
-            Me.OfferteTableAdapter1.Update(Me.DsOfferte1.Offerte.Select("", "", DataViewRowState.ModifiedCurrent))
-            Me.OfferteDetailTableAdapter1.Update(Me.DsOfferte1.OfferteDetail.Select("", "", DataViewRowState.ModifiedCurrent))
+            Me.OfferteTableAdapter1.Update(OffAdded)
+            Me.OfferteDetailTableAdapter1.Update(DtlAdded)
+            Me.OfferteTableAdapter1.Update(OffModified)
+            Me.OfferteDetailTableAdapter1.Update(DtlModified)
 
             sqlTran.Commit()
+            Me.DsOfferte1.Offerte.AcceptChanges()
+            Me.DsOfferte1.OfferteDetail.AcceptChanges()
             UpdateOfferte = True
         Catch ex As Exception
             If sqlTran IsNot Nothing Then sqlTran.Rollback()
+            For Each r As DataRow In OffAdded.Concat(DtlAdded)
+                r.AcceptChanges()
+                r.SetAdded()
+            Next
             MsgBox("Save Offerte:" & vbCrLf & ex.Message)
         Finally
             If sqlTran IsNot Nothing Then sqlTran.Dispose()

@@ -684,6 +684,27 @@ Public Class OfferteTests
         Assert.Equal("", Messages())
     End Sub
 
+    ' A save whose changed line was changed meanwhile at another desk fails as a whole: the header
+    ' edit saved with it stays pending in the window, not taken as saved.
+    <Fact>
+    Public Sub FailedSaveKeepsTheHeaderEditPending()
+        SetCfg("OrdNoPrtAfterSave", "1")
+        Dim o1 As Integer = AddOffer("Holzkunst Meier", Date.Today, False, "LA01/-/-", 1, "KR200/10/NA", 2)
+        Dim f As OfferteForm = Open()
+        Ui.Run(Sub() f.EditMenuItem.PerformClick())
+        MoveTo(f.OfferteBindingSource, o1)
+        Ui.Run(Sub() f.ToolStripButEdita.PerformClick())
+        Db.Exec("UPDATE OfferteDetail SET Quantita = 4 WHERE OffertaID = @p0 AND ModID = N'LA01'", o1)
+        Ui.Run(Sub()
+                   f.txbConsNote.Text = "Abholung"
+                   TypeCell(f.DataGridOfferteDetail, 0, 6, "3")
+                   f.ToolStripButSalva.PerformClick()
+               End Sub)
+        Assert.Contains("Save Offerte:", Messages())
+        Assert.Equal(DBNull.Value, Db.Query("SELECT ConsegnaNote FROM Offerte WHERE ID = @p0", o1).Rows(0)(0))
+        Assert.Equal({"Abholung", "Modified"}, Ui.Run(Function() {CStr(f.DsOfferte1.Offerte.FindByID(o1)("ConsegnaNote")), f.DsOfferte1.Offerte.FindByID(o1).RowState.ToString()}))
+    End Sub
+
     ' The offer shown first (the newest) deleted with its lines after the question, not on No;
     ' the fulfilled offer shown then cannot be deleted.
     <Fact>
