@@ -117,13 +117,12 @@ Partial Public Class OfferteStampa
         ProdFieldName = New String() {"ModID", "DescMod", "DescMis", "DescCol", "Quantita", "Prezzo", "Sconto", "Importo", "Note"}
 
         If CurrLayout = "universal" Then
-            ' ProdFieldWidth refers to the same array as the layout array, not a copy. Setting
-            ' ProdFieldWidth(6) = 0 below therefore also changes ProdFieldWidthUniv or
-            ' ProdFieldWidthWood for every later document with that layout. With any other
-            ' CurrLayout value, ProdFieldWidth keeps whatever it held before.
-            ProdFieldWidth = ProdFieldWidthUniv
+            ' ProdFieldWidth is a copy of the layout array, so setting ProdFieldWidth(6) = 0 below
+            ' leaves ProdFieldWidthUniv and ProdFieldWidthWood as they are for later documents.
+            ' With any other CurrLayout value, ProdFieldWidth keeps whatever it held before.
+            ProdFieldWidth = ProdFieldWidthUniv.Clone()
         ElseIf CurrLayout = "woodcarvings" Then
-            ProdFieldWidth = ProdFieldWidthWood
+            ProdFieldWidth = ProdFieldWidthWood.Clone()
         End If
 
         '----------> default terms

@@ -935,6 +935,28 @@ Public Class OfferteTests
         Assert.DoesNotContain("Alpenkrippen", pdf)
     End Sub
 
+    ' With the discount column only for customers with discount: an offer of a customer without
+    ' discount printed without it, then one of a customer with discount printed with it.
+    <Fact>
+    Public Sub PrintsDiscountColumnOnlyForCustomersWithDiscount()
+        SetCfg("ScontoActive", "4")
+        Dim o1 As Integer = AddOffer("Alpenkrippen", Date.Today, False, "LA01/-/-", 1, "KR200/10/NA", 2)
+        Dim o2 As Integer = AddOffer("Holzkunst Meier", Date.Today, False, "LA01/-/-", 3, "KR200/10/NA", 4)
+        OnOther = AddressOf ConfirmPrint
+        Dim s As OfferteStampa = OpenStampa()
+        SelectOffer(s, o1)
+        Dim since As Date = Date.Now
+        Ui.Run(Sub() s.butStampa.PerformClick())
+        Dim pdf As String = PrintedPdf(since, "Alpenkrippen", "Laterne")
+        Assert.NotEqual("", pdf)
+        Assert.DoesNotContain("Sko.", pdf)
+        SelectOffer(s, o2)
+        since = Date.Now
+        Ui.Run(Sub() s.butStampa.PerformClick())
+        Assert.Contains("Sko.", PrintedPdf(since, "Holzkunst Meier", "Laterne"))
+        Assert.DoesNotContain("Skontospalte", Messages())
+    End Sub
+
     ' The offer's PDF made with the PDFCreator printer and handed to the e-mail form; a customer
     ' without e-mail address is told; a PDF that cannot be written is reported and not mailed.
     <Fact>
