@@ -493,7 +493,9 @@ Partial Public Class OfferteForm
                 If Arr.Length > 0 Then
                     Dim stream As New MemoryStream(Arr.Length)
                     stream.Write(Arr, 0, Arr.Length)
+                    stream.Position = 0
                     Me.ImageLarge.Images.Add(Bitmap.FromStream(stream))
+                    stream.Position = 0
                     Me.ImageSmall.Images.Add(Bitmap.FromStream(stream))
                     stream.Close()
                     Exit Sub
@@ -514,6 +516,7 @@ Partial Public Class OfferteForm
                 If Arr.Length > 0 Then
                     Dim stream As New MemoryStream(Arr.Length)
                     stream.Write(Arr, 0, Arr.Length)
+                    stream.Position = 0
                     Me.pibFoto.Image = Bitmap.FromStream(stream)
                     stream.Close()
                     Exit Sub

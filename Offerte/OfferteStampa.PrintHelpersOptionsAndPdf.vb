@@ -39,6 +39,7 @@ Partial Public Class OfferteStampa
                     If img.Length > 0 Then
                         Dim oStream As New MemoryStream(img.Length)
                         oStream.Write(img, 0, img.Length)
+                        oStream.Position = 0
                         FotoBitmap = Bitmap.FromStream(oStream)
                         oStream.Close()
                         FotoImage = PrintCfg.ResizePicture(FotoBitmap, FotoModelloSize, True, False)
