@@ -205,6 +205,18 @@ Partial Public Class FattureForm
         ' All four adapters share this transaction. A failure in any Update rolls back the
         ' invoice, its lines, customer data and IntraStat together.
         Dim TrsSql As SqlTransaction = Nothing
+        ' Each adapter accepts the rows it writes, so after a rollback they would look saved and the
+        ' next save would skip them: the new rows and the other pending changes are kept here.
+        Dim TblsToSave As DataTable() = {DsFatture1.Fatture, DsFatture1.FattureDetail, DsFatture1.PartiCli, DsFatture1.IntraStat}
+        Dim TblsChanges(TblsToSave.Length - 1) As DataTable
+        Dim AddedRows As New List(Of DataRow)
+        Dim AddedKeys As New List(Of Object)
+        For i As Integer = 0 To TblsToSave.Length - 1
+            TblsChanges(i) = TblsToSave(i).GetChanges(DataRowState.Modified Or DataRowState.Deleted)
+            For Each dr As DataRow In TblsToSave(i).Select("", "", DataViewRowState.Added)
+                AddedRows.Add(dr) : AddedKeys.Add(dr(0))
+            Next
+        Next
 
         Try
             SqlConn.Open()
@@ -266,7 +278,18 @@ Partial Public Class FattureForm
         Catch ex As Exception
             ' A failure before the commit leaves bUpdated False, so none of the follow-up updates,
             ' file deletion or counter update below will run.
-            If TrsSql IsNot Nothing AndAlso Not bUpdated Then TrsSql.Rollback()
+            ' The rolled back rows get back their pending state: the new ones added again with the
+            ' temporary key of column 0 (the key of each table), the changed and deleted ones with
+            ' their original values.
+            If TrsSql IsNot Nothing AndAlso Not bUpdated Then
+                TrsSql.Rollback()
+                For k As Integer = 0 To AddedRows.Count - 1
+                    If AddedRows(k).RowState <> DataRowState.Added Then AddedRows(k)(0) = AddedKeys(k) : AddedRows(k).AcceptChanges() : AddedRows(k).SetAdded()
+                Next
+                For i As Integer = 0 To TblsToSave.Length - 1
+                    If TblsChanges(i) IsNot Nothing Then TblsToSave(i).Merge(TblsChanges(i))
+                Next
+            End If
             If isFattDiretta Then
                 Dim ErrMsg = "Save Fatture: " & ex.Message
                 msgAvvisoFattDiretta.Add("! " & ErrMsg)

@@ -292,6 +292,25 @@ Public Class FattureTests
         Assert.Equal("150000.13", Ui.Run(Function() CDec(f.DsFatture1.FattureDetail.Rows(1)("Importo")).ToString(Globalization.CultureInfo.InvariantCulture)))
     End Sub
 
+    ' A save whose ledger row was changed meanwhile by another user is rolled back; once that change
+    ' is undone, the next save writes the changed line and the new totals, not only the ledger row.
+    <Fact>
+    Public Sub SaveRolledBackIsSentAgainInFull()
+        Dim id As Integer = AddInvoice("FAT", 5, Date.Today, "Holzwerk Alpin", {"KR100", "10", "NA", "2", "25", "I20"}, {"LA01", "-", "-", "1", "40", "E10"})
+        Dim f As FattureForm = Open()
+        EditInvoice(f, 5)
+        Ui.Run(Sub() TypeCell(f.DataGridFattureDetail, 0, "Quantita", "4"))
+        Db.Exec("UPDATE PartiCli SET IsClosed = 1 WHERE DocID = @p0", id)
+        Save(f)
+        Assert.StartsWith("Save Fatture:", Messages())
+        Assert.Equal("FAT 5 50 I20 10 40 E10 0", Saved(id))
+        Db.Exec("UPDATE PartiCli SET IsClosed = 0 WHERE DocID = @p0", id)
+        Save(f)
+        Assert.Equal("FAT 5 100 I20 20 40 E10 0", Saved(id))
+        Assert.Equal("4 1", String.Join(" ", Db.Query("SELECT Quantita FROM FattureDetail WHERE FatturaID = @p0 ORDER BY ID", id).Rows.Cast(Of DataRow)().Select(Function(r) Num(r(0)))))
+        Assert.Equal("160", Num(Db.Query("SELECT Importo1 FROM PartiCli WHERE DocID = @p0", id).Rows(0)(0)))
+    End Sub
+
     ' A pro-forma: cause FATPRO, prefix "P", its own numbering.
     <Fact>
     Public Sub ProformaHasItsOwnNumbers()
