@@ -382,6 +382,7 @@ Partial Public Class E_FatturaForm
         ctl.CtlUpdate(EmailAccountName(2) & CurrInsegna, txbEmailAccountServer.Text) And _
         ctl.CtlUpdate(EmailAccountName(3) & CurrInsegna, txbEmailAccountUser.Text) And _
         ctl.CtlUpdate(EmailAccountName(4) & CurrInsegna, txbEmailAccountPwd.Text) And _
+        ctl.CtlUpdate(EmailAccountName(5) & CurrInsegna, txbEmailPort.Text) And _
         ctl.CtlUpdate(EmailAccountName(6) & CurrInsegna, ComboSslTypeOrdinaria.Text) And _
         ctl.CtlUpdate("StrDittaPECSslType", DittaPECSslType) And _
         ctl.CtlUpdate("BoolFE_ClientePdf", CheckFE_ClientePdf.Checked) And _

@@ -1547,6 +1547,21 @@ Public Class FattureTests
         Assert.Equal("krippenwerk", CStr(New Config.Control(Db.ConnectionString).CtlRead("StrDittaPECUsername")))
     End Sub
 
+    ' The ordinary mail account of the settings: its server and port are saved.
+    <Fact>
+    Public Sub OrdinaryMailAccountIsSavedWithItsPort()
+        Dim e As E_FatturaForm = Nothing
+        OpenEInvoice(e)
+        Ui.Run(Sub()
+                   ShowTab(e.butSalvaImpostazioni)
+                   e.txbEmailAccountServer.Text = "mail.example.com"
+                   e.txbEmailPort.Text = "587"
+                   e.butSalvaImpostazioni.PerformClick()
+               End Sub)
+        Assert.Contains("Einstellungen wurden erfolgreich gespeichert!", Messages())
+        Assert.Equal("mail.example.com 587", String.Join(" ", Db.Query("SELECT VarValue FROM Control WHERE VarName LIKE N'StrEmailAccountServer%' OR VarName LIKE N'StrEmailAccountPort%' ORDER BY VarName DESC").Rows.Cast(Of DataRow)().Select(Function(r) r(0))))
+    End Sub
+
     ' The archive of the issued XML files: the year's files read back with number, date,
     ' customer and total.
     <Fact>
