@@ -500,7 +500,7 @@ Partial Public Class E_FatturaForm
 
         End Try
 
-        ' Known symbols map to codes: "€" to EUR, "$" to USD, "SFr" to SFR. "" stays "". Any other
+        ' Known symbols map to codes: "€" to EUR, "$" to USD, "SFr" to CHF. "" stays "". Any other
         ' symbol gives Nothing, so callers must handle a null code.
         Select Case Valuta(0)
             Case ""
@@ -509,7 +509,7 @@ Partial Public Class E_FatturaForm
             Case "$"
                 Valuta(0) = "USD"
             Case "SFr"
-                Valuta(0) = "SFR"
+                Valuta(0) = "CHF"
             Case Else
                 Valuta(0) = Nothing
         End Select

@@ -1341,6 +1341,19 @@ Public Class FattureTests
         Assert.Matches("<Descrizione>Laterne", t)
     End Sub
 
+    ' A price list in Swiss francs ("SFr"): the XML file carries the ISO currency code CHF.
+    <Fact>
+    Public Sub EInvoiceInSwissFrancsCarriesCHF()
+        Db.Exec("UPDATE TabListePrezzi SET Valuta = N'SFr' WHERE ID = N'BASE'")
+        Dim id As Integer = AddInvoice("FAT", 1, Date.Today, "Holzwerk Alpin", {"KR100", "10", "NA", "2", "25", "I20"}, {"LA01", "-", "-", "1", "40", "E10"})
+        Dim e As E_FatturaForm = Nothing
+        Dim xml As String = OpenEInvoice(e)
+        CreateXml(e)
+        Dim name As Object = Db.Query("SELECT FE_XmlNome FROM Fatture WHERE ID = @p0", id).Rows(0)(0)
+        Assert.True(name IsNot DBNull.Value, Ui.Run(Function() String.Join(vbLf, e.ListBoxResult.Items.Cast(Of Object)())))
+        Assert.Contains("<Divisa>CHF</Divisa>", File.ReadAllText(Path.Combine(xml, CStr(name))))
+    End Sub
+
     ' A customer's declaration of intent without its receipt date: the invoice whose first line is
     ' taxed and whose second is under the declaration (N82) is refused with the message, no file.
     <Fact>
