@@ -687,6 +687,8 @@ Public Class IxriLinTests
         Dim cfg As New Config.Config()
         Dim keys As String() = {"ImpXmlArticoliNuovi", "ImpXmlSoloPrezzi", "ImpXmlOverwriteDesc", "ImpPrezzoNoZero"}
         Dim before As String() = keys.Select(Function(k) cfg.ReadCfg(k)).ToArray()
+        ' The chosen price list is saved with the options and put back as well.
+        Dim beforeListino As String = cfg.ReadCfg("ImpDefListino")
         Dim f As BvImportForm = Open()
         Try
             LoadXml(f, AddressOf MapOk)
@@ -702,6 +704,7 @@ Public Class IxriLinTests
             For i As Integer = 0 To keys.Length - 1
                 cfg.WriteCfg(keys(i), before(i))
             Next
+            cfg.WriteCfg("ImpDefListino", beforeListino)
             Close(f)
         End Try
     End Sub
