@@ -164,16 +164,22 @@ Public Class PrezziTests
     Private Shared Sub AnswerFileDialog(file As String)
         Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
         Dim answered As Boolean = False
+        Dim listed As Boolean = False
         Ui.OnDialog = Sub(d)
                           If d.GetType().Name <> "DialogForm" Then Return
                           If answered Then
                               d.DialogResult = DialogResult.Cancel
                               Return
                           End If
-                          answered = True
                           Dim dlg As Object = d.GetType().GetField("owner", Flags).GetValue(d)
                           ' The file's own folder first: the dialog may start in a folder that no longer exists.
-                          GetType(FileDialog).GetMethod("SetFileAndDirectory", Flags).Invoke(dlg, {file})
+                          ' The file is typed at the next look (see Ui.ThumbnailsStopped).
+                          If Not listed Then
+                              GetType(FileDialog).GetMethod("SetFileAndDirectory", Flags).Invoke(dlg, {file})
+                              listed = True
+                              Return
+                          End If
+                          answered = True
                           CType(GetType(FileDialog).GetField("fileNameComboBox", Flags).GetValue(dlg), ComboBox).Text = file
                           GetType(FileDialog).GetMethod("OnClickOpenSaveButton", Flags).Invoke(dlg, {Nothing, EventArgs.Empty})
                       End Sub
@@ -201,6 +207,7 @@ Public Class PrezziTests
     Private Sub InDialog(Of T As Form)(work As Action(Of T))
         Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
         Dim started As Boolean = False
+        Dim listed As Object = Nothing
         DialogError = Nothing
         Ui.OnDialog = Sub(d)
                           If TypeOf d Is T Then
@@ -216,7 +223,13 @@ Public Class PrezziTests
                                                               End Sub))
                           ElseIf TypeOf d.GetType().GetField("owner", Flags)?.GetValue(d) Is FileDialog AndAlso NextFile IsNot Nothing Then
                               Dim dlg As Object = d.GetType().GetField("owner", Flags).GetValue(d)
-                              GetType(FileDialog).GetMethod("SetFileAndDirectory", Flags).Invoke(dlg, {NextFile})
+                              ' The file's folder at one look, the file at the next (see Ui.ThumbnailsStopped).
+                              If listed IsNot dlg Then
+                                  GetType(FileDialog).GetMethod("SetFileAndDirectory", Flags).Invoke(dlg, {NextFile})
+                                  listed = dlg
+                                  Return
+                              End If
+                              listed = Nothing
                               CType(GetType(FileDialog).GetField("fileNameComboBox", Flags).GetValue(dlg), ComboBox).Text = NextFile
                               NextFile = Nothing
                               GetType(FileDialog).GetMethod("OnClickOpenSaveButton", Flags).Invoke(dlg, {Nothing, EventArgs.Empty})

@@ -44,6 +44,8 @@ Public Module Ui
                     Messages.Add(If(fi Is Nothing, f.Text, CStr(fi.GetValue(f))))
                 End SyncLock
                 f.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
+            ElseIf f.Modal AndAlso Not ThumbnailsStopped(f) Then
+                Continue For
             ElseIf f.Modal AndAlso OnDialog IsNot Nothing Then
                 OnDialog(f)
             ElseIf f.Modal Then
@@ -51,6 +53,31 @@ Public Module Ui
             End If
         Next
     End Sub
+
+    ''' <summary>
+    ''' Mono's file dialog makes the thumbnails of a folder's pictures on a thread that holds a lock while it
+    ''' waits for this thread to draw each one, and the dialog's next change of folder takes that lock. A
+    ''' dialog answered while thumbnails are under way can so hang this thread when it opens again before
+    ''' this thread has drawn them. So the thumbnails are stopped first, and the dialog is answered at a
+    ''' later look, once the lock is free.
+    ''' </summary>
+    Private Function ThumbnailsStopped(f As Form) As Boolean
+        Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+        Dim dlg As FileDialog = TryCast(f.GetType().GetField("owner", Flags)?.GetValue(f), FileDialog)
+        If dlg Is Nothing Then Return True
+        Dim view As Object = GetType(FileDialog).GetField("mwfFileView", Flags).GetValue(dlg)
+        Dim creator As Object = view.GetType().GetField("thumbCreator", Flags).GetValue(view)
+        If creator Is Nothing Then Return True
+        Dim stopped As FieldInfo = creator.GetType().GetField("stopped", Flags)
+        If Not CBool(stopped.GetValue(creator)) Then
+            stopped.SetValue(creator, True)
+            Return False
+        End If
+        Dim lock As Object = creator.GetType().GetField("lockobject", Flags).GetValue(creator)
+        If Not Monitor.TryEnter(lock) Then Return False
+        Monitor.Exit(lock)
+        Return True
+    End Function
 
     ''' <summary>
     ''' Runs the action on the UI thread, as a user's click would run it. An action still running after
